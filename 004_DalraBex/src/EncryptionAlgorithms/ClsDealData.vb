@@ -1,0 +1,7 @@
+Option Strict On
+
+Imports BCLWeldaRo
+Namespace EncryptionAlgorithms
+
+
+End Namespace

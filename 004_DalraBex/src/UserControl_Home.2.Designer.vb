@@ -1,0 +1,53 @@
+Partial Class UserControl_Home
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents btn_Grade As System.Windows.Forms.Button
+    Friend WithEvents btn_Branch As System.Windows.Forms.Button
+    Friend WithEvents Button24 As System.Windows.Forms.Button
+    Friend WithEvents btn_Downloadd_Att As System.Windows.Forms.Button
+    Friend WithEvents btn_Device As System.Windows.Forms.Button
+    Friend WithEvents btn_Designation As System.Windows.Forms.Button
+    Friend WithEvents btn_Blood_grp As System.Windows.Forms.Button
+    Friend WithEvents btn_Holiday As System.Windows.Forms.Button
+    Friend WithEvents btn_Shift_Roster As System.Windows.Forms.Button
+    Friend WithEvents btn_Device_Admin As System.Windows.Forms.Button
+    Friend WithEvents Button16 As System.Windows.Forms.Button
+    Friend WithEvents btn_Leave As System.Windows.Forms.Button
+    Friend WithEvents btn_Department As System.Windows.Forms.Button
+    Friend WithEvents btn_religion As System.Windows.Forms.Button
+    Friend WithEvents btn_Social_Status As System.Windows.Forms.Button
+    Friend WithEvents btn_Nationality As System.Windows.Forms.Button
+    Friend WithEvents btn_Qualification As System.Windows.Forms.Button
+    Friend WithEvents btn_EmpMaster As System.Windows.Forms.Button
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents btn_Country As System.Windows.Forms.Button
+    Friend WithEvents btn_State As System.Windows.Forms.Button
+    Friend WithEvents btn_City As System.Windows.Forms.Button
+    Friend WithEvents pnl_Top As System.Windows.Forms.Panel
+    Friend WithEvents btn_Category As System.Windows.Forms.Button
+    Friend WithEvents btn_ShiftMaster As System.Windows.Forms.Button
+    Friend WithEvents btn_LeaveGroup As System.Windows.Forms.Button
+    Friend WithEvents btn_HolidayGroup As System.Windows.Forms.Button
+    Friend WithEvents btn_LeaveApproval As System.Windows.Forms.Button
+    Friend WithEvents btn_Company As System.Windows.Forms.Button
+    Friend WithEvents btn_leaveEntry As System.Windows.Forms.Button
+    Friend WithEvents btn_ImportEmployee As System.Windows.Forms.Button
+    Friend WithEvents btn_UserMst As System.Windows.Forms.Button
+    Friend WithEvents btnSiftGrp As System.Windows.Forms.Button
+    Friend WithEvents btnAttendance As System.Windows.Forms.Button
+    Friend WithEvents btnPunch As System.Windows.Forms.Button
+    Friend WithEvents btnOnDuty As System.Windows.Forms.Button
+    Friend WithEvents chk_Sundry As System.Windows.Forms.CheckBox
+    Friend WithEvents pnl_SundryMaster As System.Windows.Forms.Panel
+    Friend WithEvents pnl_Device As System.Windows.Forms.Panel
+    Friend WithEvents pnl_Master As System.Windows.Forms.Panel
+    Friend WithEvents pnl_Shift As System.Windows.Forms.Panel
+    Friend WithEvents chk_Shift As System.Windows.Forms.CheckBox
+    Friend WithEvents pnl_Leave As System.Windows.Forms.Panel
+    Friend WithEvents chk_Leave As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_Master As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_Device As System.Windows.Forms.CheckBox
+    Friend WithEvents pnl_Transaction As System.Windows.Forms.Panel
+    Friend WithEvents chk_Transaction As System.Windows.Forms.CheckBox
+    Friend WithEvents btn_AttnLogAll As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,52 @@
+Partial Class UserControl_Home
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents btn_DailyAttLog As System.Windows.Forms.Button
+    Friend WithEvents btn_MonthlyAttendance As System.Windows.Forms.Button
+    Friend WithEvents FlowLayoutPanelMenu1 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents FlowLayoutPanelMenu2 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents pnl_Report As System.Windows.Forms.Panel
+    Friend WithEvents Chk_Report As System.Windows.Forms.CheckBox
+    Friend WithEvents FlowLayoutPanelMenu3 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents FlowLayoutPanelMenu4 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents pnl_Utility As System.Windows.Forms.Panel
+    Friend WithEvents chk_Utility As System.Windows.Forms.CheckBox
+    Friend WithEvents FlowLayoutPanelMenu5 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents CMS_Home As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ContextEmpMaster As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ModifyAltMToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteAltDToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ViewAltVToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btn_Salary_Report As System.Windows.Forms.Button
+    Friend WithEvents btn_EmpInfo As System.Windows.Forms.Button
+    Friend WithEvents btnLeave As System.Windows.Forms.Button
+    Friend WithEvents btnRptOnduty As System.Windows.Forms.Button
+    Friend WithEvents btn_Shift As System.Windows.Forms.Button
+    Friend WithEvents tTipHome As System.Windows.Forms.ToolTip
+    Friend WithEvents btnMasterReport As System.Windows.Forms.Button
+    Friend WithEvents btnEmpRoster As System.Windows.Forms.Button
+    Friend WithEvents btnLic As System.Windows.Forms.Button
+    Friend WithEvents btnImporttxt As System.Windows.Forms.Button
+    Friend WithEvents pnl_Support As System.Windows.Forms.Panel
+    Friend WithEvents chk_Support As System.Windows.Forms.CheckBox
+    Friend WithEvents btn_Help As System.Windows.Forms.Button
+    Friend WithEvents btn_About As System.Windows.Forms.Button
+    Friend WithEvents btnQryAnalyzer As System.Windows.Forms.Button
+    Friend WithEvents btnRestorUtil As System.Windows.Forms.Button
+    Friend WithEvents btnBakUtil As System.Windows.Forms.Button
+    Friend WithEvents btnDoorData As System.Windows.Forms.Button
+    Friend WithEvents btn_RoleApplied As System.Windows.Forms.Button
+    Friend WithEvents btn_Role As System.Windows.Forms.Button
+    Friend WithEvents btn_AppMst As System.Windows.Forms.Button
+    Friend WithEvents pnl_MiscReport As System.Windows.Forms.Panel
+    Friend WithEvents chk_OtherReport As System.Windows.Forms.CheckBox
+    Friend WithEvents btn_MemoReport As System.Windows.Forms.Button
+    Friend WithEvents btn_GraphReport As System.Windows.Forms.Button
+    Friend WithEvents btn_EmpReport As System.Windows.Forms.Button
+    Friend WithEvents btn_BulkUpdate As System.Windows.Forms.Button
+    Friend WithEvents pnl_Scheduler As System.Windows.Forms.Panel
+    Friend WithEvents btnScheduler As System.Windows.Forms.Button
+    Friend WithEvents btnReportGroupApply As System.Windows.Forms.Button
+    Friend WithEvents chk_Scheduler As System.Windows.Forms.CheckBox
+    Friend WithEvents btnReportGroup As System.Windows.Forms.Button
+End Class
