@@ -88,10 +88,8 @@ Partial Module ModDev
             fgtmp = True
             ' Records with FingerNo 50 or above are skipped and never read.
             If (FingerNo < 50) Then
-              ' The address is passed as a 32-bit integer through ToInt32, which throws
-              ' OverflowException when the address does not fit in 32 bits. A return of -1 means
-              ' success; anything else skips this record.
-              If AxSBXPC.GetEnrollData1(lon, id, FingerNo, priv, pin.ToInt32(), Password) <> -1 Then
+              ' A return of -1 means success; anything else skips this record.
+              If AxSBXPC.GetEnrollData1(lon, id, FingerNo, priv, pin.ToInt64(), Password) <> -1 Then
                 fgtmp = False
                 errstr = "GetEnrollData"
                 AxSBXPC.GetLastError(intTemp)
@@ -262,7 +260,7 @@ likha:
           While SBXPCDLL.GetAllUserID(lon, id, dev, FingerNo, priv, Enrolled) = -1
             fgtmp = True
             If (FingerNo < 50) Then
-              If SBXPCDLL.GetEnrollData1(lon, id, FingerNo, priv, pin.ToInt32(), Password) <> -1 Then
+              If SBXPCDLL.GetEnrollData1(lon, id, FingerNo, priv, pin.ToInt64(), Password) <> -1 Then
                 fgtmp = False
                 errstr = "GetEnrollData"
                 SBXPCDLL.GetLastError(intTemp, 0)
@@ -419,7 +417,7 @@ likha:
           While AxSBXPC.GetAllUserID(lon, id, dev, FingerNo, priv, Enrolled) = -1
             fgtmp = True
             If (FingerNo < 50) Then
-              If AxSBXPC.GetEnrollData1(lon, id, FingerNo, priv, pin.ToInt32(), Password) <> -1 Then
+              If AxSBXPC.GetEnrollData1(lon, id, FingerNo, priv, pin.ToInt64(), Password) <> -1 Then
                 fgtmp = False
                 errstr = "GetEnrollData"
                 AxSBXPC.GetLastError(intTemp)
@@ -578,7 +576,7 @@ likha:
           pin = gch2.AddrOfPinnedObject
           ' A return of -1 means the terminal accepted the row. Any other result adds the row to
           ' the failed list and moves on to the next row.
-          If SBXPCDLL.SetEnrollData1(lon, fp_Lon, FinGer, Privilige, pin.ToInt32(), pass) <> -1 Then
+          If SBXPCDLL.SetEnrollData1(lon, fp_Lon, FinGer, Privilige, pin.ToInt64(), pass) <> -1 Then
             fgtmp = False
             Dim errstr As String = "SetEnrollData"
 

@@ -108,13 +108,11 @@ Partial Module ModDev
                 ' The buffer is pinned so the address handed to the SDK as an Integer cannot move
                 ' while the terminal reads it.
                 hPtr = GCHandle.Alloc(Buffer, GCHandleType.Pinned)
-                ' ToInt32 holds the address only in a 32-bit process; on 64-bit a larger address
-                ' raises an overflow.
                 Dim BuffLocation As IntPtr = hPtr.AddrOfPinnedObject() 'buffer pointer before sending to machine
 
                 ' SetEnrollData1 returns -1 on success; any other value sends the row to the
                 ' failed list.
-                intret = AxSBXPC.SetEnrollData1(intDeviceId1, intEnrollNumber, intFingerIndex, intPrivilege, BuffLocation.ToInt32, intEnrollPassword)
+                intret = AxSBXPC.SetEnrollData1(intDeviceId1, intEnrollNumber, intFingerIndex, intPrivilege, BuffLocation.ToInt64, intEnrollPassword)
 
                 If intret = -1 Then
                     Success = True
@@ -171,7 +169,7 @@ Partial Module ModDev
 
                         ' Sends iLen bytes starting at the pinned image, so the image must stay
                         ' pinned until GeneralOperationXML returns.
-                        SBXPCDLL.XML_AddBinaryLong(sActionId, "PhotoData", PhotoBufferpic.ToInt32, iLen)
+                        SBXPCDLL.XML_AddBinaryLong(sActionId, "PhotoData", PhotoBufferpic.ToInt64, iLen)
                         ' The photo result is not checked, and Dt_Emp_Failed lists fingerprint
                         ' rows only.
                         intret = SBXPCDLL.GeneralOperationXML(intDeviceId1, sActionId)
@@ -269,7 +267,7 @@ Partial Module ModDev
                     hPtr = GCHandle.Alloc(Buffer, GCHandleType.Pinned)
                     Dim BuffLocation As IntPtr = hPtr.AddrOfPinnedObject() 'buffer pointer before sending to machine
 
-                    intret = SBXPCDLL.SetEnrollData1(intDevIDD, intEnrollNumber, intFingerIndex, intPrivilege, BuffLocation.ToInt32, intEnrollPassword)
+                    intret = SBXPCDLL.SetEnrollData1(intDevIDD, intEnrollNumber, intFingerIndex, intPrivilege, BuffLocation.ToInt64, intEnrollPassword)
 
                     If intret <> -1 Then
                         transstatus = False
@@ -374,7 +372,7 @@ Partial Module ModDev
 again:
                 ' Only backup numbers below 50 are read and listed; higher ones are skipped.
                 If dbackupnumber < 50 Then
-                    intRet = AxSBXPC.GetEnrollData1(intDevIDD, dwEnrollNumber, dbackupnumber, PRIVILEGE, GPermission_BuffLocation.ToInt32, dpassword)
+                    intRet = AxSBXPC.GetEnrollData1(intDevIDD, dwEnrollNumber, dbackupnumber, PRIVILEGE, GPermission_BuffLocation.ToInt64, dpassword)
                     If intRet <> -1 Then
                         transstatus = False
                         strActioned = "GetEnrollData"
@@ -540,7 +538,7 @@ NextUser:
                 transstatus = True
 again:
                 If dbackupnumber < 50 Then
-                    intRet = SBXPCDLL.GetEnrollData1(intDevIDD, dwEnrollNumber, dbackupnumber, PRIVILEGE, GPermission_BuffLocation.ToInt32, dpassword)
+                    intRet = SBXPCDLL.GetEnrollData1(intDevIDD, dwEnrollNumber, dbackupnumber, PRIVILEGE, GPermission_BuffLocation.ToInt64, dpassword)
 
                     If intRet <> -1 Then
                         transstatus = False

@@ -324,7 +324,7 @@ Partial Module ModDev
             ' Only backup numbers below 50 are read. Other entries are skipped without adding a
             ' row.
             If c < 50 Then
-                ret = AxSBXPC.GetEnrollData1(lngDevId, lngEmpId, c, o2, inbuf1.ToInt32, intPassword)
+                ret = AxSBXPC.GetEnrollData1(lngDevId, lngEmpId, c, o2, inbuf1.ToInt64, intPassword)
                 If ret = False Then
                     blnGetFlag = False
                     strMsg = "GetEnrollData"

@@ -43,7 +43,7 @@ Partial Public Class frmDevAdmin
                         If (strBrand="Standard" Or strBrand="Picture" Or strBrand="Face With Temperature") And strUniqueId.Length=0 Then
                             Dim objFE1 As New DalraBex.frmDeviceSdk
                             objFE1.AxSBXPC.DotNET()
-                            Select Case Connect_GalvaVel(objFE1.AxSBXPC, strDevCode, strIpAddress, strCommunication, intPortNum,
+                            Select Case Connect_SecurEye(objFE1.AxSBXPC, strDevCode, strIpAddress, strCommunication, intPortNum,
                                                         intPassword, intCommPort, intbaudRate, strBrand)
                                 Case False
                                     blnDevConStat = False 'Connect to device fail... 
@@ -61,7 +61,7 @@ Partial Public Class frmDevAdmin
                         ElseIf (strBrand="Cloud" Or strBrand="Face With Temperature") And strUniqueId.Length>0 Then
                             Dim objFE1 As New DalraBex.frmDeviceSdk
                             objFE1.AxSBXPC.DotNET()
-                            Select Case Connect_GalvaVel(objFE1.AxSBXPC, strUniqueId, strIpAddress, strCommunication, intPortNum,
+                            Select Case Connect_SecurEye(objFE1.AxSBXPC, strUniqueId, strIpAddress, strCommunication, intPortNum,
                                                         intPassword, intCommPort, intbaudRate, strBrand)
                                 Case False
                                     blnDevConStat = False 'Connect to device fail... 
@@ -77,7 +77,7 @@ Partial Public Class frmDevAdmin
                             If strProduct <> "S-FBD4K" Then
                                 Dim objFE1 As New DalraBex.frmDeviceSdk
                                 objFE1.AxSBXPC.DotNET()
-                                Select Case Connect_GalvaVel(objFE1.AxSBXPC, strDevCode, strIpAddress, strCommunication, intPortNum,
+                                Select Case Connect_SecurEye(objFE1.AxSBXPC, strDevCode, strIpAddress, strCommunication, intPortNum,
                                                         intPassword, intCommPort, intbaudRate, strBrand)
                                     Case False
                                         blnDevConStat = False 'Connect to device fail... 
@@ -92,7 +92,7 @@ Partial Public Class frmDevAdmin
                             End If
 
                             If strProduct = "S-FBD4K" Then
-                                Select Case Connect_TimmyGalvaVel(strDevCode, strIpAddress, strCommunication, intPortNum,
+                                Select Case Connect_TimmySecurEye(strDevCode, strIpAddress, strCommunication, intPortNum,
                                                                   intPassword, intCommPort, intbaudRate, strBrand)
                                     Case False
                                         blnDevConStat = False 'Connect to device fail... 
@@ -293,7 +293,7 @@ Partial Public Class frmDevAdmin
                         Dim objFE1 As New DalraBex.frmDeviceSdk
                         objFE1.AxSBXPC.DotNET()
                         If strProduct <> "S-FBD4K" Then
-                            Select Case Connect_GalvaVel(objFE1.AxSBXPC, strDevCode, strIpAddress, strCommunication, intPortNum,
+                            Select Case Connect_SecurEye(objFE1.AxSBXPC, strDevCode, strIpAddress, strCommunication, intPortNum,
                                                     intPassword, intCommPort, intbaudRate, strBrand)
                                 Case False
                                     blnDevConStat = False 'Connect to device fail... 
@@ -318,7 +318,7 @@ Partial Public Class frmDevAdmin
                         End If
 
                         If strProduct = "S-FBD4K" Then
-                            Select Case Connect_TimmyGalvaVel(strDevCode, strIpAddress, strCommunication, intPortNum,
+                            Select Case Connect_TimmySecurEye(strDevCode, strIpAddress, strCommunication, intPortNum,
                                                               intPassword, intCommPort, intbaudRate, strBrand)
                                 Case False
                                     blnDevConStat = False 'Connect to device fail... 
@@ -340,7 +340,7 @@ Partial Public Class frmDevAdmin
                     ElseIf strBrand = "Cloud" Then
                         Dim objFE1 As New DalraBex.frmDeviceSdk
                         objFE1.AxSBXPC.DotNET()
-                        Select Case Connect_GalvaVel(objFE1.AxSBXPC, strUniqueId, strIpAddress, strCommunication, intPortNum,
+                        Select Case Connect_SecurEye(objFE1.AxSBXPC, strUniqueId, strIpAddress, strCommunication, intPortNum,
                                                     intPassword, intCommPort, intbaudRate, strBrand)
                             Case False
                                 blnDevConStat = False 'Connect to device fail... 
@@ -380,10 +380,10 @@ Partial Public Class frmDevAdmin
                         ' final True argument selects the unique-id form, and the disconnect below
                         ' then uses intDeviceCode instead of strDevCode.
                         If strUniqueId.Length = 0 Then
-                            FK_RetVal = Connect_GalvaVel_Temperature_SB6CB(strDevCode, strIpAddress, strCommunication, intPortNum,
+                            FK_RetVal = Connect_SecurEye_Temperature_SB6CB(strDevCode, strIpAddress, strCommunication, intPortNum,
                                                                         intPassword, intCommPort, intbaudRate, strBrand, False)
                         Else
-                            FK_RetVal = Connect_GalvaVel_Temperature_SB6CB(strUniqueId, strIpAddress, strCommunication, intPortNum,
+                            FK_RetVal = Connect_SecurEye_Temperature_SB6CB(strUniqueId, strIpAddress, strCommunication, intPortNum,
                                                                        intPassword, intCommPort, intbaudRate, strBrand, True)
 
                         End If

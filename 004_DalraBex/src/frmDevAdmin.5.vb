@@ -57,7 +57,7 @@ Partial Public Class frmDevAdmin
                     frmnew.AxSBXPC.DotNET()
 
                     'enable connection status of command
-                    Dim strConn_Stat As Boolean = ModDev.Connect_GalvaVel(frmnew.AxSBXPC, strDevCode, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand)
+                    Dim strConn_Stat As Boolean = ModDev.Connect_SecurEye(frmnew.AxSBXPC, strDevCode, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand)
 
                     If strConn_Stat = False Then
                         blnDevConStat = False
@@ -101,7 +101,7 @@ Partial Public Class frmDevAdmin
                     frmnew.AxSBXPC.DotNET()
 
                     'enable connection status of command
-                    Dim strConn_Stat As Boolean = ModDev.Connect_GalvaVel(frmnew.AxSBXPC, strUniqueId, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand)
+                    Dim strConn_Stat As Boolean = ModDev.Connect_SecurEye(frmnew.AxSBXPC, strUniqueId, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand)
 
                     If strConn_Stat = False Then
                         blnDevConStat = False
@@ -164,10 +164,10 @@ Partial Public Class frmDevAdmin
                     ' strUniqueId. The final flag passed to the connect call tells which of the
                     ' two was given.
                     If strUniqueId.Length = 0 Then
-                        strConn_Stat = ModDev.Connect_GalvaVel_Temperature_SB6CB(strDevCode, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand, False)
+                        strConn_Stat = ModDev.Connect_SecurEye_Temperature_SB6CB(strDevCode, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand, False)
                     Else
 
-                        strConn_Stat = ModDev.Connect_GalvaVel_Temperature_SB6CB(strUniqueId, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand, True)
+                        strConn_Stat = ModDev.Connect_SecurEye_Temperature_SB6CB(strUniqueId, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand, True)
                     End If
 
 
@@ -266,7 +266,7 @@ Partial Public Class frmDevAdmin
                     frmnew.AxSBXPC.DotNET()
 
                     'enable connection status of command
-                    Dim strConn_Stat As Boolean = ModDev.Connect_GalvaVel(frmnew.AxSBXPC, strDevCode, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand)
+                    Dim strConn_Stat As Boolean = ModDev.Connect_SecurEye(frmnew.AxSBXPC, strDevCode, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand)
 
                     If strConn_Stat = False Then
 
@@ -303,7 +303,7 @@ Partial Public Class frmDevAdmin
                     frmnew.AxSBXPC.DotNET()
 
                     'enable connection status of command
-                    Dim strConn_Stat As Boolean = ModDev.Connect_GalvaVel(frmnew.AxSBXPC, strUniqueId, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand)
+                    Dim strConn_Stat As Boolean = ModDev.Connect_SecurEye(frmnew.AxSBXPC, strUniqueId, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand)
 
                     If strConn_Stat = False Then
 
@@ -366,10 +366,10 @@ Partial Public Class frmDevAdmin
 
                     Dim strConn_Stat As Boolean
                     If strUniqueId.Length = 0 Then
-                        strConn_Stat = ModDev.Connect_GalvaVel_Temperature_SB6CB(strDevCode, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand, False)
+                        strConn_Stat = ModDev.Connect_SecurEye_Temperature_SB6CB(strDevCode, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand, False)
                     Else
 
-                        strConn_Stat = ModDev.Connect_GalvaVel_Temperature_SB6CB(strUniqueId, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand, True)
+                        strConn_Stat = ModDev.Connect_SecurEye_Temperature_SB6CB(strUniqueId, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand, True)
                     End If
 
 

@@ -59,7 +59,7 @@ Partial Public Class frmDevAdmin
                         End If
                         ' The connection result decides the whole branch. On failure nothing is
                         ' sent to the device and the tabs are left in place.
-                        Dim ChkConnection As Boolean = ModDev.Connect_TimmyGalvaVel(strDevCode, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand)
+                        Dim ChkConnection As Boolean = ModDev.Connect_TimmySecurEye(strDevCode, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand)
                         If ChkConnection = False Then
                             blnDevConStat = False
                             EnableDisable(True)
@@ -130,7 +130,7 @@ Partial Public Class frmDevAdmin
                         If strBrand.ToUpper = "CLOUD" Then
                             strDevCode = strUniqueId
                         End If
-                        Dim ChkConnection As Boolean = ModDev.Connect_GalvaVel(obj.AxSBXPC, strDevCode, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand)
+                        Dim ChkConnection As Boolean = ModDev.Connect_SecurEye(obj.AxSBXPC, strDevCode, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand)
                         If ChkConnection = False Then
                             blnDevConStat = False
                             ' The SDK host form is disposed on every exit after it was created.
@@ -216,9 +216,9 @@ endoffunc:
                         ' argument is False. Otherwise the unique id is used and the flag is True.
                         ' A Nothing unique id throws into the Catch.
                         If strUniqueId.Length = 0 Then
-                            ChkConnection = ModDev.Connect_GalvaVel_Temperature_SB6CB(strDevCode, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand, False)
+                            ChkConnection = ModDev.Connect_SecurEye_Temperature_SB6CB(strDevCode, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand, False)
                         Else
-                            ChkConnection = ModDev.Connect_GalvaVel_Temperature_SB6CB(strUniqueId, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand, True)
+                            ChkConnection = ModDev.Connect_SecurEye_Temperature_SB6CB(strUniqueId, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand, True)
                         End If
                         If ChkConnection = False Then
                         ElseIf ChkConnection = True Then
@@ -330,7 +330,7 @@ endoffunc:
                             If strBrand.ToUpper = "CLOUD" Then
                                 strDevCode = strUniqueId
                             End If
-                            Dim ChkConnection As Boolean = ModDev.Connect_TimmyGalvaVel(strDevCode, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand)
+                            Dim ChkConnection As Boolean = ModDev.Connect_TimmySecurEye(strDevCode, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand)
                             If ChkConnection = False Then
                                 blnDevConStat = False
                                 EnableDisable(True)
@@ -396,7 +396,7 @@ endoffunc:
                             End If
                             ' As in the clear handler, Cloud devices pass the unique id through
                             ' strDevCode. The field keeps that value afterwards.
-                            Dim ChkConnection As Boolean = ModDev.Connect_GalvaVel(obj.AxSBXPC, strDevCode, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand)
+                            Dim ChkConnection As Boolean = ModDev.Connect_SecurEye(obj.AxSBXPC, strDevCode, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand)
                             If ChkConnection = False Then
                                 blnDevConStat = False
                                 obj.Dispose()
@@ -467,9 +467,9 @@ endoffunc:
                         ElseIf strBrand = "Face With Temperature" Then
                             Dim ChkConnection As Boolean
                             If strUniqueId.Length = 0 Then
-                                ChkConnection = ModDev.Connect_GalvaVel_Temperature_SB6CB(strDevCode, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand, False)
+                                ChkConnection = ModDev.Connect_SecurEye_Temperature_SB6CB(strDevCode, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand, False)
                             Else
-                                ChkConnection = ModDev.Connect_GalvaVel_Temperature_SB6CB(strUniqueId, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand, True)
+                                ChkConnection = ModDev.Connect_SecurEye_Temperature_SB6CB(strUniqueId, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand, True)
                             End If
                             If ChkConnection = False Then
                             ElseIf ChkConnection = True Then

@@ -112,7 +112,7 @@ Partial Public Class frmDevAdmin
             gpUser = ghUser.AddrOfPinnedObject()
             ' The control writes up to gCompressPhotoSize bytes into the pinned buffer, so the
             ' array must stay pinned until this call returns.
-            bRes = frmDeviceSdk.AxSBXPC.XML_ParseBinaryLong(xml, "PhotoData", gpUser.ToInt32, gCompressPhotoSize)
+            bRes = frmDeviceSdk.AxSBXPC.XML_ParseBinaryLong(xml, "PhotoData", gpUser.ToInt64, gCompressPhotoSize)
 
             ' Disposing the shown image releases the file lock Bitmap.FromFile holds, so the
             ' File.Delete below can replace the temp file.

@@ -1867,10 +1867,9 @@ Public Class frmEmpUpDown
                 Else
                     ReturnCode = True
                     ' Only finger numbers below 50 are read and listed; entries at 50 or above are
-                    ' passed over. hTempDataAddr.ToInt32 throws OverflowException when the address
-                    ' does not fit in 32 bits, so this call needs the process to run as 32-bit.
+                    ' passed over.
                     If vFingerNumber < 50 Then
-                        intDevId = objFrm.AxSBXPC.GetEnrollData1(mMachineNumber, vEnrollNumber, vFingerNumber, vPrivilege, hTempDataAddr.ToInt32, glngEnrollPData)
+                        intDevId = objFrm.AxSBXPC.GetEnrollData1(mMachineNumber, vEnrollNumber, vFingerNumber, vPrivilege, hTempDataAddr.ToInt64, glngEnrollPData)
                         Dim myTempRow As DataRow
                         Dim dtRow As DataRow
                         dtRow = Ds_Permission.Tables(0).NewRow
@@ -2044,7 +2043,7 @@ DBEnd:
                     ReturnCode = True
 tryagin:
                     If vFingerNumber < 50 Then
-                        intDevId = SBXPCDLL.GetEnrollData1(mMachineNumber, vEnrollNumber, vFingerNumber, vPrivilege, hTempDataAddr.ToInt32, glngEnrollPData)
+                        intDevId = SBXPCDLL.GetEnrollData1(mMachineNumber, vEnrollNumber, vFingerNumber, vPrivilege, hTempDataAddr.ToInt64, glngEnrollPData)
                         Dim myTempRow As DataRow
                         Dim dtRow As DataRow
                         dtRow = Ds_Permission.Tables(0).NewRow

@@ -216,7 +216,7 @@ Partial Public Class frmPunchDownload
                                 ' must stay pinned while XML_ParseBinaryLong runs.
                                 ph2 = Runtime.InteropServices.GCHandle.Alloc(buffer, Runtime.InteropServices.GCHandleType.Pinned)
                                 Dim p2 As IntPtr = ph2.AddrOfPinnedObject()
-                                bRet = frmDeviceSdk.AxSBXPC.XML_ParseBinaryLong(vRet, "PhotoData", p2.ToInt32, gCompressPhotoSize)
+                                bRet = frmDeviceSdk.AxSBXPC.XML_ParseBinaryLong(vRet, "PhotoData", p2.ToInt64, gCompressPhotoSize)
                             End If
                         End If
                     End If

@@ -201,7 +201,7 @@ Partial Public Class frmPunchDownload
                                     pData = h.AddrOfPinnedObject    ' Get the address of the Memory Block
                                     ' The Cloud path always parses into the full 8192-byte buffer.
                                     ' It does not read PhotoSize.
-                                    bRet = frmDeviceSdk.AxSBXPC.XML_ParseBinaryLong(strCmd, "PhotoData", pData.ToInt32, gCompressPhotoSize)
+                                    bRet = frmDeviceSdk.AxSBXPC.XML_ParseBinaryLong(strCmd, "PhotoData", pData.ToInt64, gCompressPhotoSize)
                                 End If
                             End If
                         Else
@@ -237,7 +237,7 @@ Partial Public Class frmPunchDownload
                                         ' to the parser.
                                         h = GCHandle.Alloc(pPhotoData, GCHandleType.Pinned)
                                         pData = h.AddrOfPinnedObject
-                                        bRet = SBXPCDLL.XML_ParseBinaryLong(strCmd, "PhotoData", pData.ToInt32, lPhotoLen)
+                                        bRet = SBXPCDLL.XML_ParseBinaryLong(strCmd, "PhotoData", pData.ToInt64, lPhotoLen)
                                     End If
                                 End If
                             End If

@@ -218,9 +218,7 @@ Partial Public Class frmPunchDownload
                             ' in between may leave the loop.
                             phdata = GCHandle.Alloc(PunchImage, GCHandleType.Pinned)
                             rawData = phdata.AddrOfPinnedObject()
-                            ' ToInt32 passes the address as a 32-bit value, so this call needs a
-                            ' 32-bit process.
-                            bRet = frmDeviceSdk.AxSBXPC.XML_ParseBinaryLong(xmlcommand, "PhotoData", rawData.ToInt32, gCompressPhotoSize)
+                            bRet = frmDeviceSdk.AxSBXPC.XML_ParseBinaryLong(xmlcommand, "PhotoData", rawData.ToInt64, gCompressPhotoSize)
                             phdata.Free()
 
                         End If

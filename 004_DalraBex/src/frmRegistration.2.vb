@@ -5,6 +5,7 @@ Imports System.Net.Dns
 Imports ADODB
 Imports BCLWeldaRo
 Imports System.Globalization
+Imports System.Management
 
 
 #End Region
@@ -542,6 +543,35 @@ Partial Public Class frmRegistration
             MessageBox.Show(ex.Message.ToString)
         End Try
 
+    End Sub
+
+    ''' <summary>
+    ''' Reads this computer's identity for the licence record, as the licence check reads it: the
+    ''' operating system's name, version and computer name, the processor id, the MAC address, the
+    ''' motherboard serial, the first disk's serial and the physical memory. An empty value (a blank
+    ''' motherboard serial) becomes "NONE".
+    ''' </summary>
+    Private Sub DeviceInformation()
+        Dim NoneIfEmpty = Function(value As Object) If(Convert.ToString(value) = String.Empty, "NONE", Convert.ToString(value))
+        For Each oReturn As ManagementObject In New ManagementObjectSearcher("SELECT * FROM Win32_OperatingSystem").Get()
+            strOSName = NoneIfEmpty(oReturn("name"))
+            strOSVersion = NoneIfEmpty(oReturn("version"))
+            strSysName = NoneIfEmpty(oReturn("csname"))
+        Next
+        For Each oReturn As ManagementObject In New ManagementObjectSearcher("select * from Win32_Processor").Get()
+            strProcessorSerial = NoneIfEmpty(oReturn("ProcessorId"))
+        Next
+        strMACSerial = NoneIfEmpty(GetMACAddress())
+        For Each oReturn As ManagementObject In New ManagementObjectSearcher("select * from Win32_BaseBoard").Get()
+            strMBSerial = If(Convert.ToString(oReturn("SerialNumber")).Trim = String.Empty, "NONE", Convert.ToString(oReturn("SerialNumber")))
+        Next
+        For Each oReturn As ManagementObject In New ManagementObjectSearcher("SELECT * FROM Win32_DiskDrive").Get()
+            strHDSerial = NoneIfEmpty(oReturn("SerialNumber"))
+            Exit For
+        Next
+        For Each oReturn As ManagementObject In New ManagementObjectSearcher("SELECT * FROM Win32_ComputerSystem").Get()
+            strTotMemory = NoneIfEmpty(oReturn("totalphysicalmemory"))
+        Next
     End Sub
 
 End Class

@@ -220,7 +220,7 @@ Partial Public Class frm_BackupRestorePunch
                                     ' succeeded.
                                     Dim axSBX As New frmDeviceSdk
                                     axSBX.AxSBXPC.DotNET()
-                                    Dim status As Boolean = Connect_GalvaVel(axSBX.AxSBXPC, strDevCode, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand)
+                                    Dim status As Boolean = Connect_SecurEye(axSBX.AxSBXPC, strDevCode, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand)
 
 
                                     If status = False Then
@@ -269,7 +269,7 @@ Partial Public Class frm_BackupRestorePunch
                                 ' Cloud devices connect by UniqueId, and the calls below address
                                 ' intDeviceCode rather than Dev_Code. Restore_Employee gets True
                                 ' here, where the other SDK devices pass False.
-                                Dim status As Boolean = Connect_GalvaVel(axSBX.AxSBXPC, strUniqueId, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand)
+                                Dim status As Boolean = Connect_SecurEye(axSBX.AxSBXPC, strUniqueId, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand)
 
                                 If status = False Then
                                     lblStatus.Text = "Device ID :" + strDevCode + ", " + "Location : " + strDevLocation + " ," + "with IP Address :" + strIpAddress + " is not connected"
@@ -362,7 +362,7 @@ Partial Public Class frm_BackupRestorePunch
                                 If strProduct = "S-FB4K" Then
                                     Dim axSBX As New frmDeviceSdk
                                     axSBX.AxSBXPC.DotNET()
-                                    Dim status As Boolean = ModDev.Connect_GalvaVel(axSBX.AxSBXPC, strDevCode, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand)
+                                    Dim status As Boolean = ModDev.Connect_SecurEye(axSBX.AxSBXPC, strDevCode, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand)
 
                                     If status = False Then
                                         lblStatus.Text = "Device ID :" + strDevCode + ", " + "Location : " + strDevLocation + " ," + "with IP Address :" + strIpAddress + " is not connected"
@@ -408,7 +408,7 @@ Partial Public Class frm_BackupRestorePunch
                                     axSBX.Dispose()
                                 End If
                                 If strProduct = "S-FBD4K" Then
-                                    Dim status As Boolean = Connect_TimmyGalvaVel(strDevCode, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand)
+                                    Dim status As Boolean = Connect_TimmySecurEye(strDevCode, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand)
                                     If status = False Then
                                         lblStatus.Text = "Device ID :" + strDevCode + ", " + "Location : " + strDevLocation + " ," + "with IP Address :" + strIpAddress + " is not connected"
                                         lblStatus.Refresh()
@@ -457,10 +457,10 @@ Partial Public Class frm_BackupRestorePunch
                                 ' calls use intDeviceCode. Assigning strDevCode to an Integer
                                 ' needs numeric text.
                                 If strUniqueId.Length = 0 Then
-                                    status = Connect_GalvaVel_Temperature_SB6CB(strDevCode, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand, False)
+                                    status = Connect_SecurEye_Temperature_SB6CB(strDevCode, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand, False)
                                     intTempDevCode = strDevCode
                                 Else
-                                    status = Connect_GalvaVel_Temperature_SB6CB(strUniqueId, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand, True)
+                                    status = Connect_SecurEye_Temperature_SB6CB(strUniqueId, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand, True)
                                     intTempDevCode = intDeviceCode
                                 End If
 

@@ -481,7 +481,7 @@ RetryEnroll:
             ' Records with a value of 50 or more here are skipped with no row and no progress
             ' message.
             If FPTemplateSize >= 50 Then Continue While
-            status = objSbxpc.AxSBXPC.GetEnrollData1(mMachineNumber, m_CardNo, FPTemplateSize, valPIN2, pEnrollData.ToInt32, glngEnrollPData)
+            status = objSbxpc.AxSBXPC.GetEnrollData1(mMachineNumber, m_CardNo, FPTemplateSize, valPIN2, pEnrollData.ToInt64, glngEnrollPData)
             If status <> True Then
                 blnOK = False
                 pString = "GetEnrollData"

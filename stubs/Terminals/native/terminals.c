@@ -125,7 +125,7 @@ static void loadtmpl(void);
 
 /* ---------------------------------------------------------------- users and templates */
 
-typedef struct { long id, priv, en; char name[96], card[32], pwd[32]; } User;
+typedef struct { long id, priv, en; char name[96], card[32], pwd[32], valid[32]; } User;
 typedef struct { long id, idx; int len; unsigned char *d; } Tmpl;
 typedef struct { long id, idx; } Entry;
 
@@ -142,7 +142,7 @@ static void loadusers(void)
     nus = 0;
     if (!cur[0] || !(fp = ffile(cur, "users.txt", "r"))) return;
     while (fgets(line, sizeof line, fp)) {
-        int n = split(line, f, 6);
+        int n = split(line, f, 7);
         if (!n) continue;
         us = realloc(us, (nus + 1) * sizeof *us);
         User *u = &us[nus++];
@@ -154,6 +154,7 @@ static void loadusers(void)
         if (n > 3) u->en = atol(f[3]);
         if (n > 4) snprintf(u->card, sizeof u->card, "%s", f[4]);
         if (n > 5) snprintf(u->pwd, sizeof u->pwd, "%s", f[5]);
+        if (n > 6) snprintf(u->valid, sizeof u->valid, "%s", f[6]);
     }
     fclose(fp);
 }
@@ -163,7 +164,7 @@ static void saveusers(void)
     FILE *fp = ffile(cur, "users.txt", "w");
     if (!fp) return;
     for (int i = 0; i < nus; i++)
-        fprintf(fp, "%ld\t%s\t%ld\t%ld\t%s\t%s\n", us[i].id, us[i].name, us[i].priv, us[i].en, us[i].card, us[i].pwd);
+        fprintf(fp, "%ld\t%s\t%ld\t%ld\t%s\t%s%s%s\n", us[i].id, us[i].name, us[i].priv, us[i].en, us[i].card, us[i].pwd, us[i].valid[0] ? "\t" : "", us[i].valid);
     fclose(fp);
 }
 
@@ -282,22 +283,22 @@ static void slog(const char *op, long id, long idx)
     fclose(fp);
 }
 
-typedef struct { long id, verify, inout; time_t t; char photo[128]; } Log;
+typedef struct { long id, verify, inout, pos; time_t t; double temp; char photo[128]; } Log;
 static Log *ls; static int nls, lpos;
 
 /* Loads the general log for reading: every line, or only the lines after readmark (which
  * then moves to the end, as the terminal hands them out). */
 static int loadlogs(int onlynew)
 {
-    char line[512], *f[5];
+    char line[512], *f[6];
     int y, mo, d, h, mi, s;
     long mark = kvl(cur, "readmark", 0), n = 0;
     FILE *fp = ffile(cur, "glog.txt", "r");
     nls = lpos = 0;
     while (fp && fgets(line, sizeof line, fp)) {
-        int k = split(line, f, 5);
+        int k = split(line, f, 6);
         if (k < 2 || sscanf(f[1], "%d-%d-%d %d:%d:%d", &y, &mo, &d, &h, &mi, &s) != 6) continue;
-        if (onlynew && n++ < mark) continue;
+        if (n++ < mark && onlynew) continue;
         ls = realloc(ls, (nls + 1) * sizeof *ls);
         Log *l = &ls[nls++];
         memset(l, 0, sizeof *l);
@@ -306,6 +307,8 @@ static int loadlogs(int onlynew)
         if (k > 2) l->verify = atol(f[2]);
         if (k > 3) l->inout = atol(f[3]);
         if (k > 4) snprintf(l->photo, sizeof l->photo, "%s", f[4]);
+        if (k > 5) l->temp = atof(f[5]);
+        l->pos = n - 1;
     }
     if (fp) fclose(fp);
     if (onlynew) kvsetl(cur, "readmark", mark + nls);
@@ -343,6 +346,22 @@ static long readfile(const char *name, unsigned char **out)
     n = (long)fread(*out, 1, n, fp);
     fclose(fp);
     return n;
+}
+
+/* The photo of the general log line at pos (counting log lines from 0), -1 when none. */
+static long logphoto(long pos, unsigned char **out)
+{
+    char line[512], *f[6];
+    long n = 0, size = -1;
+    int y, mo, d, h, mi, s;
+    FILE *fp = ffile(cur, "glog.txt", "r");
+    while (fp && size < 0 && fgets(line, sizeof line, fp)) {
+        int k = split(line, f, 6);
+        if (k < 2 || sscanf(f[1], "%d-%d-%d %d:%d:%d", &y, &mo, &d, &h, &mi, &s) != 6) continue;
+        if (n++ == pos && k > 4) size = readfile(f[4], out);
+    }
+    if (fp) fclose(fp);
+    return size;
 }
 
 static char *dupstr(const char *s) { char *r = malloc(strlen(s) + 1); strcpy(r, s); return r; }
@@ -674,6 +693,283 @@ int FK_GetProductData(int h, int idx, char **out)
     kv(cur, idx == 1 ? "serial" : "product", v, sizeof v);
     outstr(out, v);
     return FK_OK;
+}
+
+
+/* ---------------------------------------------------------------- SBXPCDLL.dll (and the SBXPC control) */
+
+/* Error codes GetLastError reports: 0 success, 1 not connected (port), 4 no such record,
+ * 6 end of the list. */
+static int lasterr;
+
+static int sbx(int ok, int err) { lasterr = ok ? 0 : cur[0] ? err : 1; return ok; }
+
+/* Template sizes: fingers 0-9 are 354 integers, the visual finger (17) 6917. */
+static int sbxsize(long idx) { return idx < 10 ? 1416 : idx == 17 ? 27668 : 0; }
+
+int _DotNET(void) { return 1; }
+int _DisableTranseiveCallback(void) { return 1; }
+
+int _ConnectTcpip(int dev, const char *ip, int port, int pwd) { return sbx(attach(BY_NET, ip, port, dev), 1); }
+
+/* Port 0 is USB. */
+int _ConnectSerial(int dev, int com, int baud) { return sbx(com ? attach(BY_COM, NULL, com, dev) : attach(BY_USB, NULL, 0, dev), 1); }
+
+/* A cloud connection answers with a machine number above 5: 100 plus the terminal's own. */
+int _ConnectP2p(const char *id, const char *ip, int port, int pwd, int *err)
+{
+    int ok = sbx(attach(BY_P2P, id, 0, -1), 1);
+    *err = lasterr;
+    return ok ? 100 + (int)kvl(cur, "machine", 1) : 0;
+}
+
+void _Disconnect(int dev) { cur[0] = 0; }
+int _EnableDevice(int dev, int flag) { return sbx(cur[0] != 0, 1); }
+void _GetLastError(int *err, int dev) { *err = lasterr; }
+
+int _ReadGeneralLogData(int dev) { return sbx(cur[0] && loadlogs(1), 1); }
+int _ReadAllGLogData(int dev) { return sbx(cur[0] && loadlogs(0), 1); }
+int _ReadGeneralLogData_Ext(int dev, int flag) { return _ReadGeneralLogData(dev); }
+int _ReadAllGLogData_Ext(int dev) { return _ReadAllGLogData(dev); }
+
+/* The next log: its photo position (or -1), the verify word inout*256 + verify, the time, and
+ * (Ext) the temperature as (tenths of a degree - 300) in the low byte. */
+int _GetGeneralLogData_Ext(int dev, int *tmach, int *enroll, int *smach, int *verify, int *y, int *mo, int *d, int *h, int *mi, int *s, int *ext)
+{
+    struct tm tm;
+    if (!cur[0] || lpos >= nls) return sbx(0, 6);
+    Log *l = &ls[lpos++];
+    localtime_r(&l->t, &tm);
+    *tmach = l->photo[0] ? (int)l->pos : -1;
+    *enroll = (int)l->id;
+    *smach = (int)kvl(cur, "machine", 1);
+    *verify = (int)(l->inout * 256 + l->verify);
+    *y = tm.tm_year + 1900; *mo = tm.tm_mon + 1; *d = tm.tm_mday;
+    *h = tm.tm_hour; *mi = tm.tm_min; *s = tm.tm_sec;
+    *ext = l->temp > 0 ? ((int)(l->temp * 10 + 0.5) - 300) & 255 : 0;
+    return sbx(1, 0);
+}
+
+int _GetAllGLogData_Ext(int dev, int *tmach, int *enroll, int *smach, int *verify, int *y, int *mo, int *d, int *h, int *mi, int *s, int *ext)
+{ return _GetGeneralLogData_Ext(dev, tmach, enroll, smach, verify, y, mo, d, h, mi, s, ext); }
+
+int _GetGeneralLogData(int dev, int *tmach, int *enroll, int *smach, int *verify, int *y, int *mo, int *d, int *h, int *mi, int *s)
+{ int ext; return _GetGeneralLogData_Ext(dev, tmach, enroll, smach, verify, y, mo, d, h, mi, s, &ext); }
+
+int _GetAllGLogData(int dev, int *tmach, int *enroll, int *smach, int *verify, int *y, int *mo, int *d, int *h, int *mi, int *s)
+{ return _GetGeneralLogData(dev, tmach, enroll, smach, verify, y, mo, d, h, mi, s); }
+
+int _EmptyGeneralLogData(int dev) { if (cur[0]) clearlogs(); return sbx(cur[0] != 0, 1); }
+
+int _ReadAllUserID(int dev) { if (cur[0]) entries(); return sbx(cur[0] != 0, 1); }
+
+int _GetAllUserID(int dev, int *enroll, int *emach, int *backup, int *priv, int *enable)
+{
+    if (!cur[0] || epos >= nes) return sbx(0, 6);
+    FK_GetAllUserID(0, enroll, backup, priv, enable);
+    *emach = (int)kvl(cur, "machine", 1);
+    return sbx(1, 0);
+}
+
+/* Templates go through the buffer at buf; password (10) and card (11) through pwd. */
+int _GetEnrollData1(int dev, int enroll, int backup, int *priv, intptr_t buf, int *pwd)
+{
+    User *u = user(enroll, 0);
+    Tmpl *t = tmpl(enroll, backup);
+    if (!cur[0]) return sbx(0, 1);
+    if ((backup == 10 || backup == 11) && u && *(backup == 10 ? u->pwd : u->card)) *pwd = atoi(backup == 10 ? u->pwd : u->card);
+    else if (t && buf) {
+        int n = sbxsize(backup);
+        memset((void *)buf, 0, n);
+        memcpy((void *)buf, t->d, t->len < n ? t->len : n);
+        *pwd = 0;
+    } else return sbx(0, 4);
+    *priv = (int)privof(enroll);
+    return sbx(1, 0);
+}
+
+int _SetEnrollData1(int dev, int enroll, int backup, int priv, intptr_t buf, int pwd)
+{
+    if (!cur[0]) return sbx(0, 1);
+    User *u = user(enroll, 1);
+    u->priv = priv;
+    if (backup == 10 || backup == 11) snprintf(backup == 10 ? u->pwd : u->card, 32, "%d", pwd);
+    else {
+        const unsigned char *d = (const unsigned char *)buf;
+        int n = d ? sbxsize(backup) : 0;
+        while (n > 0 && !d[n - 1]) n--;
+        puttmpl(enroll, backup, d, n);
+    }
+    saveusers();
+    savetmpl();
+    slog("enroll", enroll, backup);
+    return sbx(1, 0);
+}
+
+int _DeleteEnrollData(int dev, int enroll, int emach, int backup) { return sbx(FK_DeleteEnrollData(0, enroll, backup) == FK_OK, 4); }
+int _EmptyEnrollData(int dev) { if (cur[0]) clearusers(); return sbx(cur[0] != 0, 1); }
+int _ClearKeeperData(int dev) { return sbx(FK_ClearKeeperData(0) == FK_OK, 1); }
+int _ModifyPrivilege(int dev, int enroll, int emach, int backup, int priv) { return sbx(FK_ModifyPrivilege(0, enroll, backup, priv) == FK_OK, 4); }
+int _SetUserName1(int dev, int enroll, const char *name) { return sbx(FK_SetUserName(0, enroll, name) == FK_OK, 1); }
+
+int _GetCompanyName1(int dev, char **name)
+{
+    char v[256] = "";
+    if (!cur[0]) return sbx(0, 1);
+    kv(cur, "company", v, sizeof v);
+    outstr(name, v);
+    return sbx(1, 0);
+}
+
+int _SetCompanyName1(int dev, int flag, const char *name) { return sbx(FK_SetNewsMessage(0, flag, name) == FK_OK, 1); }
+
+int _GetSerialNumber(int dev, char **serial) { return sbx(FK_GetProductData(0, 1, serial) == FK_OK, 1); }
+
+/* Day of week 0 is Sunday. */
+int _GetDeviceTime(int dev, int *y, int *mo, int *d, int *h, int *mi, int *s, int *dow)
+{
+    struct tm tm;
+    time_t t = devnow();
+    if (!cur[0]) return sbx(0, 1);
+    localtime_r(&t, &tm);
+    *y = tm.tm_year + 1900; *mo = tm.tm_mon + 1; *d = tm.tm_mday;
+    *h = tm.tm_hour; *mi = tm.tm_min; *s = tm.tm_sec; *dow = tm.tm_wday;
+    return sbx(1, 0);
+}
+
+/* Sets the terminal's clock to the PC's. */
+int _SetDeviceTime(int dev)
+{
+    if (!cur[0]) return sbx(0, 1);
+    kvset(cur, "clock", "0");
+    slog("time", 0, 0);
+    return sbx(1, 0);
+}
+
+/* Status: 1 managers, 2 users, 3 fingerprints, 4 passwords, 5 super logs, 6 general logs,
+ * 7 cards (the FK counts under other numbers). */
+int _GetDeviceStatus(int dev, int idx, int *value)
+{
+    static const int fk[] = { 0, 1, 2, 3, 4, 6, 8, 9 };
+    if (!cur[0]) return sbx(0, 1);
+    *value = idx >= 1 && idx <= 7 ? (int)devstatus(fk[idx]) : 0;
+    return sbx(1, 0);
+}
+
+/* Info: 1 the most managers, 2 the machine number; the rest (date format, verify mode) 0. */
+int _GetDeviceInfo(int dev, int idx, int *value) { return sbx(FK_GetDeviceInfo(0, idx, value) == FK_OK, 1); }
+
+/* The XML of the general operations: <TAG>value</TAG> one after the other, binary as hex. */
+static void xadd(char **xml, const char *tag, const char *val)
+{
+    const char *old = *xml ? *xml : "";
+    char *n = malloc(strlen(old) + 2 * strlen(tag) + strlen(val) + 8);
+    sprintf(n, "%s<%s>%s</%s>", old, tag, val, tag);
+    free(*xml);
+    *xml = n;
+}
+
+/* Finds <TAG>...</TAG>; returns the value's start and length. */
+static const char *xfind(const char *xml, const char *tag, int *len)
+{
+    char open[128], close[128];
+    snprintf(open, sizeof open, "<%s>", tag);
+    snprintf(close, sizeof close, "</%s>", tag);
+    const char *a = xml ? strstr(xml, open) : NULL, *b;
+    if (!a || !(b = strstr(a += strlen(open), close))) return NULL;
+    *len = (int)(b - a);
+    return a;
+}
+
+static long xint(const char *xml, const char *tag)
+{
+    int n;
+    const char *v = xfind(xml, tag, &n);
+    return v ? atol(v) : 0;
+}
+
+static char *tohex(const unsigned char *d, long n)
+{
+    char *h = malloc(2 * n + 1);
+    for (long i = 0; i < n; i++) sprintf(h + 2 * i, "%02x", d[i]);
+    h[2 * n] = 0;
+    return h;
+}
+
+void _XML_AddString(char **xml, const char *tag, const char *val) { xadd(xml, tag, val ? val : ""); }
+void _XML_AddInt(char **xml, const char *tag, int val) { char v[32]; snprintf(v, sizeof v, "%d", val); xadd(xml, tag, v); }
+void _XML_AddLong(char **xml, const char *tag, int val) { _XML_AddInt(xml, tag, val); }
+
+void _XML_AddBinaryLong(char **xml, const char *tag, intptr_t buf, int len)
+{
+    char *h = tohex((const unsigned char *)buf, buf ? len : 0);
+    xadd(xml, tag, h);
+    free(h);
+}
+
+int _XML_ParseInt(const char *xml, const char *tag) { return (int)xint(xml, tag); }
+int _XML_ParseLong(const char *xml, const char *tag) { return (int)xint(xml, tag); }
+
+/* Copies at most len bytes of the binary value into buf. */
+int _XML_ParseBinaryLong(const char *xml, const char *tag, intptr_t buf, int len)
+{
+    int n;
+    const char *v = xfind(xml, tag, &n);
+    if (!v || !buf) return 0;
+    for (int i = 0; i < n / 2 && i < len; i++) ((unsigned char *)buf)[i] = (unsigned char)(hexval(v[2 * i]) * 16 + hexval(v[2 * i + 1]));
+    return 1;
+}
+
+/* Answers a request: GetGLogPhotoData (PhotoPos), GetUserPhotoData / SetUserPhotoData (UserID,
+ * PhotoData) and SetUserPeriod (UserID, Used, Start, End packed as yy*65536 + mm*256 + dd).
+ * The answer replaces the request. */
+int _GeneralOperationXML(int dev, char **xml)
+{
+    char req[64] = "", *out = NULL, v[32];
+    unsigned char *photo = NULL;
+    long size = -1, id = xint(*xml, "UserID");
+    int n;
+    const char *r = xfind(*xml, "REQUEST", &n);
+    if (!cur[0]) return sbx(0, 1);
+    if (r) snprintf(req, sizeof req, "%.*s", n, r);
+    if (!strcmp(req, "GetGLogPhotoData")) size = logphoto(xint(*xml, "PhotoPos"), &photo); else if (!strcmp(req, "GetUserPhotoData")) {
+        loadtmpl();
+        Tmpl *t = tmpl(id, 50);
+        if (t) { size = t->len; photo = malloc(size + 1); memcpy(photo, t->d, size); }
+    } else if (!strcmp(req, "SetUserPhotoData") && (r = xfind(*xml, "PhotoData", &n))) {
+        photo = malloc(n / 2 + 1);
+        for (int i = 0; i < n / 2; i++) photo[i] = (unsigned char)(hexval(r[2 * i]) * 16 + hexval(r[2 * i + 1]));
+        loadtmpl();
+        puttmpl(id, 50, photo, n / 2);
+        savetmpl();
+        slog("enroll", id, 50);
+        size = 0;
+    } else if (!strcmp(req, "SetUserPeriod")) {
+        long a = xint(*xml, "Start"), b = xint(*xml, "End");
+        loadusers();
+        User *u = user(id, 0);
+        if (u) {
+            if (xint(*xml, "Used")) snprintf(u->valid, sizeof u->valid, "%04ld-%02ld-%02ld..%04ld-%02ld-%02ld",
+                                             2000 + (a >> 16), (a >> 8) & 255, a & 255, 2000 + (b >> 16), (b >> 8) & 255, b & 255);
+            else u->valid[0] = 0;
+            saveusers();
+            slog("period", id, 0);
+            size = 0;
+        }
+    }
+    if (size < 0) { free(photo); return sbx(0, 4); }
+    xadd(&out, "RESPONSE", req);
+    snprintf(v, sizeof v, "%ld", size);
+    xadd(&out, "PhotoSize", v);
+    if (size > 0) {
+        char *h = tohex(photo, size);
+        xadd(&out, "PhotoData", h);
+        free(h);
+    }
+    free(photo);
+    free(*xml);
+    *xml = out;
+    return sbx(1, 0);
 }
 
 /* ---------------------------------------------------------------- kernel32 Global* */
