@@ -1,0 +1,168 @@
+Imports System.ComponentModel
+
+Namespace CustomGridView
+
+    ''' <summary>
+    ''' The data grid of the suite's forms. Columns are made by the Create* builders after the
+    ''' DataSource is set: each builder binds a column to the data column of the same name, so the
+    ''' grid shows only the columns the form builds, in the order it builds them.
+    ''' </summary>
+    Public Class CustomGridView
+        Inherits DataGridView
+
+        Private _CellBackgroundColor As Color = SystemColors.Highlight
+        Private _CellForeColor As Color = SystemColors.HighlightText
+        Private _CellEditColorBegin As Color = Color.Empty
+        Private _CellEditColorAfter As Color = Color.Empty
+        Private _GridDateFormat As String
+
+        Public Sub New()
+            MyBase.New()
+            ' Columns come from the builders; a form that wants every data column sets
+            ' AutoGenerateColumns back to True.
+            Me.AutoGenerateColumns = False
+        End Sub
+
+        Public Sub New(ByVal container As IContainer)
+            Me.New()
+            If container IsNot Nothing Then container.Add(Me)
+        End Sub
+
+        ''' <summary>Back colour of the selected cells.</summary>
+        Public Property CellBackgroundColor() As Color
+            Get
+                Return _CellBackgroundColor
+            End Get
+            Set(ByVal value As Color)
+                _CellBackgroundColor = value
+                Me.DefaultCellStyle.SelectionBackColor = value
+            End Set
+        End Property
+
+        ''' <summary>Text colour of the selected cells.</summary>
+        Public Property CellForeColor() As Color
+            Get
+                Return _CellForeColor
+            End Get
+            Set(ByVal value As Color)
+                _CellForeColor = value
+                Me.DefaultCellStyle.SelectionForeColor = value
+            End Set
+        End Property
+
+        ''' <summary>Back colour of a cell while it is being edited.</summary>
+        Public Property CellEditColorBegin() As Color
+            Get
+                Return _CellEditColorBegin
+            End Get
+            Set(ByVal value As Color)
+                _CellEditColorBegin = value
+            End Set
+        End Property
+
+        ''' <summary>Back colour a cell keeps after it has been edited.</summary>
+        Public Property CellEditColorAfter() As Color
+            Get
+                Return _CellEditColorAfter
+            End Get
+            Set(ByVal value As Color)
+                _CellEditColorAfter = value
+            End Set
+        End Property
+
+        ''' <summary>Format of the date values the grid shows (e.g. "dd/MM/yyyy"); Nothing keeps the default.</summary>
+        Public Property GridDateFormat() As String
+            Get
+                Return _GridDateFormat
+            End Get
+            Set(ByVal value As String)
+                _GridDateFormat = value
+                Me.Invalidate()
+            End Set
+        End Property
+
+        Protected Overrides Sub OnCellBeginEdit(ByVal e As DataGridViewCellCancelEventArgs)
+            If Not _CellEditColorBegin.IsEmpty AndAlso e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
+                Me.Rows(e.RowIndex).Cells(e.ColumnIndex).Style.BackColor = _CellEditColorBegin
+            End If
+            MyBase.OnCellBeginEdit(e)
+        End Sub
+
+        Protected Overrides Sub OnCellEndEdit(ByVal e As DataGridViewCellEventArgs)
+            If Not _CellEditColorAfter.IsEmpty AndAlso e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
+                Me.Rows(e.RowIndex).Cells(e.ColumnIndex).Style.BackColor = _CellEditColorAfter
+            End If
+            MyBase.OnCellEndEdit(e)
+        End Sub
+
+        Protected Overrides Sub OnCellFormatting(ByVal e As DataGridViewCellFormattingEventArgs)
+            ' Dates of a column without a format of its own are shown in GridDateFormat.
+            If Not String.IsNullOrEmpty(_GridDateFormat) AndAlso TypeOf e.Value Is DateTime _
+                AndAlso String.IsNullOrEmpty(e.CellStyle.Format) Then
+                e.Value = CDate(e.Value).ToString(_GridDateFormat)
+                e.FormattingApplied = True
+            End If
+            MyBase.OnCellFormatting(e)
+        End Sub
+
+        ''' <summary>Adds a text column bound to the data column strName.</summary>
+        Public Sub CreateTextBox(ByVal strName As String, ByVal strHeader As String, ByVal intWidth As Integer,
+                                 Optional ByVal blnReadOnly As Boolean = True, Optional ByVal blnVisible As Boolean = True)
+            AddColumn(New DataGridViewTextBoxColumn(), strName, strHeader, intWidth, blnReadOnly, blnVisible)
+        End Sub
+
+        ''' <summary>Adds a check box column bound to the data column strName, which holds 1 (ticked) or 0.</summary>
+        Public Sub CreateCheckBox(ByVal strName As String, ByVal strHeader As String, ByVal intWidth As Integer,
+                                  ByVal blnReadOnly As Boolean, ByVal blnVisible As Boolean,
+                                  ByVal blnThreeState As Boolean, ByVal blnSortable As Boolean)
+            Dim col As New DataGridViewCheckBoxColumn(blnThreeState)
+            col.TrueValue = 1
+            col.FalseValue = 0
+            If blnSortable Then col.SortMode = DataGridViewColumnSortMode.Automatic
+            AddColumn(col, strName, strHeader, intWidth, blnReadOnly, blnVisible)
+        End Sub
+
+        ''' <summary>Adds a drop-down column bound to the data column strName, offering the values in arrItems.</summary>
+        Public Sub CreateCombo(ByVal strName As String, ByVal strHeader As String, ByVal arrItems As IList, ByVal intWidth As Integer,
+                               Optional ByVal blnReadOnly As Boolean = True, Optional ByVal blnVisible As Boolean = True)
+            Dim col As New DataGridViewComboBoxColumn()
+            For Each item As Object In arrItems
+                If Not col.Items.Contains(item) Then col.Items.Add(item)
+            Next
+            col.DisplayStyle = DataGridViewComboBoxDisplayStyle.DropDownButton
+            AddColumn(col, strName, strHeader, intWidth, blnReadOnly, blnVisible)
+        End Sub
+
+        ''' <summary>Adds a date column bound to the data column strName, shown in strFormat.</summary>
+        Public Sub CreateDatePicker(ByVal strName As String, ByVal strHeader As String, ByVal intWidth As Integer,
+                                    ByVal blnReadOnly As Boolean, ByVal blnVisible As Boolean, ByVal strFormat As String)
+            Dim col As New DataGridViewTextBoxColumn()
+            col.ValueType = GetType(DateTime)
+            col.DefaultCellStyle.Format = strFormat
+            AddColumn(col, strName, strHeader, intWidth, blnReadOnly, blnVisible)
+        End Sub
+
+        ''' <summary>
+        ''' A builder called again for the same name (the forms rebuild their columns on every
+        ''' refresh) replaces the earlier column.
+        ''' </summary>
+        Private Sub AddColumn(ByVal col As DataGridViewColumn, ByVal strName As String, ByVal strHeader As String,
+                              ByVal intWidth As Integer, ByVal blnReadOnly As Boolean, ByVal blnVisible As Boolean)
+            Dim index As Integer = Me.Columns.Count
+            If Me.Columns.Contains(strName) Then
+                index = Me.Columns(strName).Index
+                Me.Columns.Remove(strName)
+            End If
+            col.Name = strName
+            col.DataPropertyName = strName
+            col.HeaderText = strHeader
+            ' Key columns are built with width 0 (and hidden); a column cannot be narrower than its minimum.
+            If intWidth >= col.MinimumWidth Then col.Width = intWidth
+            col.ReadOnly = blnReadOnly
+            col.Visible = blnVisible
+            Me.Columns.Insert(index, col)
+        End Sub
+
+    End Class
+
+End Namespace
