@@ -1,0 +1,239 @@
+// Stand-in for the Oracle data provider Oracle.DataAccess.Client (unmanaged ODP.NET), which
+// cannot be had here: only the members that 003_DALWeldaRo (DALBase) and 004 (ModSql) call.
+// There is no Oracle server either. Every call is handed on through SqlClient to the SQL Server
+// that holds the same data (stubs/SqlServer):
+//  - the connection string is passed on; a Data Source written the Oracle way, host:port/service,
+//    becomes Data Source=host,port;Initial Catalog=service;
+//  - bind variables :name become @name, parameters are bound by name;
+//  - a command whose text is a procedure name runs that procedure with its input parameters by
+//    name; a RefCursor output parameter is not sent: the procedure's result set is what fills;
+//  - the few Oracle forms that the callers' SQL text uses (NVL, ||, FROM DUAL, SYSDATE,
+//    NUMBER(n), LENGTH) are rewritten to their T-SQL equivalents.
+using System;
+using System.Collections.Generic;
+using System.Data;
+using System.Data.Common;
+using System.Data.SqlClient;
+using System.Text;
+using System.Text.RegularExpressions;
+
+namespace Oracle.DataAccess.Client
+{
+    public enum OracleDbType { Date, Int32, NVarchar2, RefCursor, Varchar2 }
+
+    public sealed class OracleConnection : IDisposable
+    {
+        internal readonly SqlConnection Sql;
+
+        public OracleConnection(string connectionString)
+        {
+            ConnectionString = connectionString;
+            Sql = new SqlConnection(ToSqlServer(connectionString));
+        }
+
+        public string ConnectionString { get; }
+        public ConnectionState State => Sql.State;
+        public void Open() => Sql.Open();
+        public void Close() => Sql.Close();
+        public void Dispose() => Sql.Dispose();
+
+        static string ToSqlServer(string connectionString)
+        {
+            var b = new DbConnectionStringBuilder { ConnectionString = connectionString };
+            if (b.TryGetValue("Data Source", out var ds))
+            {
+                var m = Regex.Match(ds.ToString().Trim(), @"^([^:/,]+):(\d+)(?:/(.+))?$");
+                if (m.Success)
+                {
+                    b["Data Source"] = m.Groups[1].Value + "," + m.Groups[2].Value;
+                    if (m.Groups[3].Success) b["Initial Catalog"] = m.Groups[3].Value;
+                }
+            }
+            return b.ConnectionString;
+        }
+    }
+
+    public sealed class OracleParameter
+    {
+        public OracleParameter(string parameterName, OracleDbType type)
+        {
+            ParameterName = parameterName;
+            OracleDbType = type;
+        }
+
+        public string ParameterName { get; set; }
+        public OracleDbType OracleDbType { get; set; }
+        public int Size { get; set; }
+        public object Value { get; set; }
+        public ParameterDirection Direction { get; set; } = ParameterDirection.Input;
+
+        internal string SqlName => "@" + ParameterName.TrimStart(':', '@');
+
+        internal SqlParameter ToSql()
+        {
+            SqlDbType t;
+            switch (OracleDbType)
+            {
+                case OracleDbType.Date: t = SqlDbType.DateTime; break;
+                case OracleDbType.Int32: t = SqlDbType.Int; break;
+                case OracleDbType.NVarchar2: t = SqlDbType.NVarChar; break;
+                default: t = SqlDbType.VarChar; break;
+            }
+            var p = new SqlParameter(SqlName, t) { Direction = Direction, Value = Value ?? DBNull.Value };
+            if (t == SqlDbType.NVarChar || t == SqlDbType.VarChar) p.Size = Size;
+            return p;
+        }
+    }
+
+    public sealed class OracleParameterCollection : List<OracleParameter>
+    {
+        public new OracleParameter Add(OracleParameter p) { base.Add(p); return p; }
+
+        public OracleParameter Add(string name, OracleDbType type, ParameterDirection direction) =>
+            Add(new OracleParameter(name, type) { Direction = direction });
+
+        public OracleParameter Add(string name, OracleDbType type, int size, object value, ParameterDirection direction) =>
+            Add(new OracleParameter(name, type) { Size = size, Value = value, Direction = direction });
+    }
+
+    public sealed class OracleCommand : IDisposable
+    {
+        public OracleCommand() { }
+
+        public OracleCommand(string commandText, OracleConnection connection)
+        {
+            CommandText = commandText;
+            Connection = connection;
+        }
+
+        public string CommandText { get; set; }
+        public CommandType CommandType { get; set; } = CommandType.Text;
+        public int CommandTimeout { get; set; } = 30;
+        public OracleConnection Connection { get; set; }
+        public OracleParameterCollection Parameters { get; } = new OracleParameterCollection();
+
+        public int ExecuteNonQuery()
+        {
+            using (var cmd = ToSql())
+            {
+                bool open = Connection.State == ConnectionState.Open;
+                if (!open) Connection.Open();
+                try { return cmd.ExecuteNonQuery(); }
+                finally { if (!open) Connection.Close(); }
+            }
+        }
+
+        public void Dispose() { }
+
+        // The SqlClient command that does this command's work on the SQL Server.
+        internal SqlCommand ToSql()
+        {
+            var cmd = new SqlCommand { Connection = Connection.Sql, CommandTimeout = CommandTimeout };
+            var sent = new List<OracleParameter>();
+            foreach (var p in Parameters)
+                if (p.OracleDbType != OracleDbType.RefCursor) sent.Add(p);
+            if (CommandType == CommandType.StoredProcedure)
+            {
+                var args = new List<string>();
+                foreach (var p in sent) args.Add(p.SqlName + "=" + p.SqlName);
+                cmd.CommandText = "exec " + CommandText.Trim() + " " + string.Join(",", args);
+            }
+            else
+            {
+                cmd.CommandText = ToTSql(CommandText);
+            }
+            foreach (var p in sent) cmd.Parameters.Add(p.ToSql());
+            return cmd;
+        }
+
+        static readonly (Regex, string)[] Dialect =
+        {
+            (new Regex(@"\bNVL\s*\(", RegexOptions.IgnoreCase), "ISNULL("),
+            (new Regex(@"\|\|"), "+"),
+            (new Regex(@"\bFROM\s+DUAL\b", RegexOptions.IgnoreCase), ""),
+            (new Regex(@"\bSYSDATE\b", RegexOptions.IgnoreCase), "GETDATE()"),
+            (new Regex(@"\bNUMBER\s*\(", RegexOptions.IgnoreCase), "NUMERIC("),
+            (new Regex(@"\bLENGTH\s*\(", RegexOptions.IgnoreCase), "LEN("),
+            (new Regex(@"(?<![:\w]):(?=[A-Za-z_])"), "@"),
+        };
+
+        // Rewrites the parts of the text outside '...' literals; the literals pass unchanged.
+        static string ToTSql(string text)
+        {
+            var sb = new StringBuilder();
+            int i = 0;
+            while (i < text.Length)
+            {
+                int q = text.IndexOf('\'', i);
+                string code = q < 0 ? text.Substring(i) : text.Substring(i, q - i);
+                foreach (var (re, to) in Dialect) code = re.Replace(code, to);
+                sb.Append(code);
+                if (q < 0) break;
+                int end = q + 1;
+                while (end < text.Length && (text[end] != '\'' || (end + 1 < text.Length && text[end + 1] == '\'')))
+                    end += text[end] == '\'' ? 2 : 1;
+                end = Math.Min(end + 1, text.Length);
+                sb.Append(text, q, end - q);
+                i = end;
+            }
+            return sb.ToString();
+        }
+    }
+
+    public sealed class OracleDataAdapter : IDisposable
+    {
+        public OracleDataAdapter() { }
+        public OracleDataAdapter(OracleCommand selectCommand) { SelectCommand = selectCommand; }
+
+        public OracleCommand SelectCommand { get; set; }
+
+        public int Fill(DataSet dataSet) => Run(a => a.Fill(dataSet));
+        public int Fill(DataSet dataSet, string srcTable) => Run(a => a.Fill(dataSet, srcTable));
+        public int Fill(DataTable dataTable) => Run(a => a.Fill(dataTable));
+
+        int Run(Func<SqlDataAdapter, int> fill)
+        {
+            using (var cmd = SelectCommand.ToSql())
+            using (var a = new SqlDataAdapter(cmd))
+                return fill(a);
+        }
+
+        public void Dispose() { }
+    }
+
+    public sealed class OracleBulkCopyColumnMappingCollection : List<KeyValuePair<string, string>>
+    {
+        public void Add(string sourceColumn, string destinationColumn) =>
+            Add(new KeyValuePair<string, string>(sourceColumn, destinationColumn));
+    }
+
+    public sealed class OracleBulkCopy : IDisposable
+    {
+        readonly OracleConnection connection;
+
+        public OracleBulkCopy(OracleConnection connection) { this.connection = connection; }
+
+        public string DestinationTableName { get; set; }
+        public int BulkCopyTimeout { get; set; } = 30;
+        public OracleBulkCopyColumnMappingCollection ColumnMappings { get; } = new OracleBulkCopyColumnMappingCollection();
+
+        public void WriteToServer(DataTable table)
+        {
+            bool open = connection.State == ConnectionState.Open;
+            if (!open) connection.Open();
+            try
+            {
+                using (var bulk = new SqlBulkCopy(connection.Sql))
+                {
+                    bulk.DestinationTableName = DestinationTableName;
+                    bulk.BulkCopyTimeout = BulkCopyTimeout;
+                    foreach (var m in ColumnMappings) bulk.ColumnMappings.Add(m.Key, m.Value);
+                    bulk.WriteToServer(table);
+                }
+            }
+            finally { if (!open) connection.Close(); }
+        }
+
+        public void Dispose() { }
+    }
+}
