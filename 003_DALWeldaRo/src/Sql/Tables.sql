@@ -109,12 +109,12 @@ CREATE TABLE tbl_fkdevice_status (
 GO
 CREATE TABLE Mst_DevBackup (
     Device_Id nvarchar(50) NOT NULL, Enroll_No nvarchar(50) NOT NULL, Finger_No int NULL, Privilige int NULL,
-    Password int NULL, FP_Data image NULL, Backup_Date datetime NULL, comp_id int NULL, Face_Data nvarchar(max) NULL,
+    Password int NULL, FP_Data varbinary(max) NULL, Backup_Date datetime NULL, comp_id int NULL, Face_Data nvarchar(max) NULL,
     User_EnbStat bit NULL, User_Flag int NULL)
 GO
 CREATE TABLE Temp_Mst_DevBackup (
     Device_Id nvarchar(50) NULL, Enroll_No nvarchar(50) NULL, Finger_No int NULL, Privilige int NULL, Password int NULL,
-    FP_Data image NULL, Backup_Date datetime NULL, comp_id int NULL, Face_Data nvarchar(max) NULL, User_EnbStat bit NULL,
+    FP_Data varbinary(max) NULL, Backup_Date datetime NULL, comp_id int NULL, Face_Data nvarchar(max) NULL, User_EnbStat bit NULL,
     User_Flag int NULL)
 GO
 CREATE TABLE tbl_FaceBackup (Dev_Id nvarchar(50) NOT NULL, Card_No nvarchar(50) NOT NULL, Face_Data nvarchar(max) NULL, Backup_Date datetime NULL)
@@ -129,7 +129,7 @@ CREATE TABLE Tran_DeviceAttRec (
     Punch_month datetime NULL, Emp_id int NULL, Card_Number nvarchar(50) NULL, Att_PunchDownDate datetime NULL,
     Att_PunchRecDate datetime NULL, Dev_Id nvarchar(50) NULL, Dev_Location int NULL, Dev_Direction nvarchar(100) NULL,
     Punch_RawDate datetime NULL, Dev_Verify nvarchar(50) NULL, Punch_Tag nvarchar(20) NULL, Aprved_Tag nvarchar(5) NULL,
-    Apl_userid int NULL, comp_id int NULL, Punch_Img image NULL, remarks nvarchar(200) NULL, tran_id bigint NULL,
+    Apl_userid int NULL, comp_id int NULL, Punch_Img varbinary(max) NULL, remarks nvarchar(200) NULL, tran_id bigint NULL,
     shift_id int NULL, dev_sno nvarchar(50) NULL, att_status nvarchar(20) NULL, antipass nvarchar(20) NULL,
     temperature nvarchar(20) NULL)
 GO
@@ -137,7 +137,7 @@ CREATE TABLE Tran_DeviceAttRec_denied (
     Punch_month datetime NULL, Emp_id int NULL, Card_Number nvarchar(50) NULL, Att_PunchDownDate datetime NULL,
     Att_PunchRecDate datetime NULL, Dev_Id nvarchar(50) NULL, Dev_Location int NULL, Dev_Direction nvarchar(100) NULL,
     Punch_RawDate datetime NULL, Dev_Verify nvarchar(50) NULL, Punch_Tag nvarchar(20) NULL, Aprved_Tag nvarchar(5) NULL,
-    Apl_userid int NULL, comp_id int NULL, Punch_Img image NULL, remarks nvarchar(200) NULL, tran_id bigint NULL,
+    Apl_userid int NULL, comp_id int NULL, Punch_Img varbinary(max) NULL, remarks nvarchar(200) NULL, tran_id bigint NULL,
     shift_id int NULL, dev_sno nvarchar(50) NULL, att_status nvarchar(20) NULL, antipass nvarchar(20) NULL,
     temperature nvarchar(20) NULL)
 GO
