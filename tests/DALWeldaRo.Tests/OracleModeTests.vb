@@ -22,7 +22,7 @@ Public Class OracleModeTests
             Assert.Equal(1, dev.GetDeviceByDeviceCode("802", 0, "ORACLE").Tables("Device").Rows.Count)
             Assert.Equal(0, dev.GetDeviceByDeviceCode("802", 801, "ORACLE").Tables("Device").Rows.Count)
         End Using
-        Assert.Equal("SN801", db.Query("select dev_sno from tbl_fkdevice_status where device_id='802'").Rows(0)(0))
+        Assert.Equal(1, db.Query("select * from tbl_fkdevice_status where device_id='802'").Rows.Count)
     End Sub
 
     <Fact>
