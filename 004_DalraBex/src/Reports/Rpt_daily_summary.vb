@@ -1,0 +1,7 @@
+''' <summary>
+''' Typed report Rpt_daily_summary.rpt. Its design is missing, so its layout is a blank
+''' placeholder that shows the tables and parameter values handed to it.
+''' </summary>
+Public Class Rpt_daily_summary
+    Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
+End Class

@@ -1,0 +1,7 @@
+''' <summary>
+''' Typed report rpt_Memo.rpt. Its design is missing, so its layout is a blank
+''' placeholder that shows the tables and parameter values handed to it.
+''' </summary>
+Public Class rpt_Memo
+    Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
+End Class
