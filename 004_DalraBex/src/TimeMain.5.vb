@@ -441,7 +441,7 @@ Partial Public Class TimeMain
             ElseIf e.KeyCode = Keys.F7 Then 'ShortCuts Daily Attendance Report
                 If m_Variable.blnDailyRptDisable = True Then Exit Sub
                 Dim frmDaiRpt As New frm_ReportCaller_Daily("DAILY", "Daily Attendance Report", 0, strDbtype)
-                Dim Access_Check As New UserAccess(m_Variable.intGlobalUserID, 50, strDbtype)
+                Dim Access_Check As New UserAccess(50, m_Variable.intGlobalUserID, strDbtype)
                 Access_Check.ApplyRestriction(frmDaiRpt)
                 frmDaiRpt.ShowDialog()
             ElseIf e.KeyCode = Keys.F8 Then 'ShortCuts Device Master

@@ -14,8 +14,6 @@ Partial Public Class frmDevAdmin
 
     'Common variables
 
-    Public Declare Function SendMessage Lib "user32.dll" Alias "SendMessage" (ByVal hWnd As IntPtr, ByVal Msg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
-    Public Declare Function ReleaseCapture Lib "user32.dll" Alias "ReleaseCapture" () As Boolean
 
     Private Sub btn_Exit_Click(ByVal sender As Object, ByVal e As EventArgs)
         ' Only these product families are explicitly disconnected, and only while the button

@@ -6,10 +6,6 @@ Imports CrystalDecisions.Shared
 Partial Public Class frmPunchDownload
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' 1024 * 8 = 8192 bytes, the size of the image buffer stored with each punch.
-    ''' </summary>
-    Public Const gCompressPhotoSize As Integer = 1024 * 8
 
     ''' <summary>
     ''' Reads all punches from an H-series device over USB or network in batches and adds rows to

@@ -7,15 +7,6 @@ Partial Public Class frm_WeekWorkHrReportCaller
 
 #End Region
 
-    Public Const WM_NCLBUTTONDOWN As Integer = &HA1
-
-    <DllImport("user32.dll", EntryPoint:="SendMessage")>
-    Public Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal Msg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
-    End Function
-
-    <DllImport("user32.dll", EntryPoint:="ReleaseCapture")>
-    Public Shared Function ReleaseCapture() As Boolean
-    End Function
 
     Private Sub AddHeaderCheckBox()
 
