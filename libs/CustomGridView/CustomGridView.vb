@@ -116,6 +116,7 @@ Namespace CustomGridView
                                   ByVal blnReadOnly As Boolean, ByVal blnVisible As Boolean,
                                   ByVal blnThreeState As Boolean, ByVal blnSortable As Boolean)
             Dim col As New DataGridViewCheckBoxColumn(blnThreeState)
+            col.CellTemplate = New CheckBoxCell()
             col.TrueValue = 1
             col.FalseValue = 0
             If blnSortable Then col.SortMode = DataGridViewColumnSortMode.Automatic
@@ -163,6 +164,51 @@ Namespace CustomGridView
             Me.Columns.Insert(index, col)
         End Sub
 
+    End Class
+
+    ''' <summary>
+    ''' Check box cell that is ticked when its value is the column's TrueValue (1) or True, and
+    ''' that toggles the value itself, so the data keeps 1/0 on every runtime.
+    ''' </summary>
+    Public Class CheckBoxCell
+        Inherits DataGridViewCheckBoxCell
+
+        Private Function IsTicked(ByVal value As Object) As Boolean
+            If value Is Nothing OrElse IsDBNull(value) Then Return False
+            If TypeOf value Is Boolean Then Return CBool(value)
+            If IsNumeric(value) Then Return CDbl(value) <> 0
+            Return Object.Equals(value, Me.TrueValue)
+        End Function
+
+        Private Sub Toggle()
+            If Me.ReadOnly Then Return
+            If TypeOf Me.Value Is Boolean Then
+                Me.Value = Not CBool(Me.Value)
+            Else
+                Me.Value = If(IsTicked(Me.Value), Me.FalseValue, Me.TrueValue)
+            End If
+        End Sub
+
+        Protected Overrides Sub OnContentClick(ByVal e As DataGridViewCellEventArgs)
+            Toggle()
+        End Sub
+
+        Protected Overrides Sub OnKeyUp(ByVal e As KeyEventArgs, ByVal rowIndex As Integer)
+            If e.KeyData = Keys.Space Then Toggle() Else MyBase.OnKeyUp(e, rowIndex)
+        End Sub
+
+        Protected Overrides Sub Paint(ByVal graphics As Graphics, ByVal clipBounds As Rectangle, ByVal cellBounds As Rectangle,
+                                      ByVal rowIndex As Integer, ByVal elementState As DataGridViewElementStates, ByVal value As Object,
+                                      ByVal formattedValue As Object, ByVal errorText As String, ByVal cellStyle As DataGridViewCellStyle,
+                                      ByVal advancedBorderStyle As DataGridViewAdvancedBorderStyle, ByVal paintParts As DataGridViewPaintParts)
+            MyBase.Paint(graphics, clipBounds, cellBounds, rowIndex, elementState, value, formattedValue, errorText, cellStyle,
+                         advancedBorderStyle, paintParts And Not DataGridViewPaintParts.ContentForeground)
+            If (paintParts And DataGridViewPaintParts.ContentForeground) = 0 Then Return
+            Dim state As VisualStyles.CheckBoxState = If(IsTicked(value), VisualStyles.CheckBoxState.CheckedNormal, VisualStyles.CheckBoxState.UncheckedNormal)
+            Dim glyph As Size = CheckBoxRenderer.GetGlyphSize(graphics, state)
+            CheckBoxRenderer.DrawCheckBox(graphics, New Point(cellBounds.X + (cellBounds.Width - glyph.Width) \ 2,
+                                                              cellBounds.Y + (cellBounds.Height - glyph.Height) \ 2), state)
+        End Sub
     End Class
 
 End Namespace

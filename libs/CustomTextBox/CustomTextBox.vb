@@ -161,7 +161,7 @@ Public Class CustomTextBox
     End Property
 
     ''' <summary>True when c may be typed at position SelectionStart given the current text.</summary>
-    Public Function IsAllowedChar(ByVal c As Char) As Boolean
+    Private Function IsAllowedChar(ByVal c As Char) As Boolean
         Select Case _InputType
             Case KTB_INPUTTYPES_SETTINGS.KTB_INPUTTYPE_ALPHA_NUMERIC
                 Return Char.IsLetterOrDigit(c) OrElse c = " "c

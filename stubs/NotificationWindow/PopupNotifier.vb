@@ -58,7 +58,7 @@ Public Class PopupNotifier
         Private ReadOnly _owner As PopupNotifier
         Private ReadOnly _timer As New Timer()
         Private ReadOnly _target As Point
-        Private _elapsed As Integer
+        Private ReadOnly _clock As New Stopwatch()
         Private _shown As Boolean
 
         Public Sub New(ByVal owner As PopupNotifier)
@@ -81,13 +81,14 @@ Public Class PopupNotifier
         Public Sub Start()
             If Not _owner.Scroll Then Me.Opacity = 0
             Me.Show()
+            _clock.Start()
             _timer.Start()
         End Sub
 
         Private Sub OnTick(ByVal sender As Object, ByVal e As EventArgs)
-            _elapsed += _timer.Interval
+            Dim elapsed As Long = _clock.ElapsedMilliseconds
             If Not _shown Then
-                Dim part As Double = If(_owner.AnimationDuration <= 0, 1.0, Math.Min(1.0, _elapsed / _owner.AnimationDuration))
+                Dim part As Double = If(_owner.AnimationDuration <= 0, 1.0, Math.Min(1.0, elapsed / _owner.AnimationDuration))
                 If _owner.Scroll Then
                     Dim bottom As Integer = Screen.PrimaryScreen.WorkingArea.Bottom
                     Me.Top = CInt(bottom - (bottom - _target.Y) * part)
@@ -96,9 +97,9 @@ Public Class PopupNotifier
                 End If
                 If part >= 1.0 Then
                     _shown = True
-                    _elapsed = 0
+                    _clock.Restart()
                 End If
-            ElseIf _elapsed >= _owner.Delay Then
+            ElseIf elapsed >= _owner.Delay Then
                 Me.Close()
             End If
         End Sub
