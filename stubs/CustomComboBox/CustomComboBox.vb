@@ -153,6 +153,7 @@ Namespace CustomControls
                     Me.Items.Add(New MTGCComboBoxItem(cols(0), cols(1), cols(2), cols(3)))
                 Next
                 Me.EndUpdate()
+                FitDropDown()
             End Set
         End Property
 
@@ -168,13 +169,17 @@ Namespace CustomControls
             Return widths
         End Function
 
-        Protected Overrides Sub OnDropDown(ByVal e As EventArgs)
-            ' The list is as wide as its shown columns.
+        ''' <summary>Makes the list as wide as its shown columns.</summary>
+        Private Sub FitDropDown()
             Dim total As Integer = 0
             For Each w As Integer In ColumnWidths()
                 total += w
             Next
             If total > Me.DropDownWidth Then Me.DropDownWidth = total
+        End Sub
+
+        Protected Overrides Sub OnDropDown(ByVal e As EventArgs)
+            FitDropDown()
             MyBase.OnDropDown(e)
         End Sub
 
