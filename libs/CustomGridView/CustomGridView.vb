@@ -81,6 +81,17 @@ Namespace CustomGridView
             End Set
         End Property
 
+        Protected Overrides Sub OnAutoGenerateColumnsChanged(ByVal e As EventArgs)
+            MyBase.OnAutoGenerateColumnsChanged(e)
+            ' A form that turns AutoGenerateColumns on after binding gets every data column (the
+            ' runtime under Mono does not rebuild the columns by itself).
+            If Me.AutoGenerateColumns AndAlso Me.DataSource IsNot Nothing AndAlso Me.Columns.Count = 0 Then
+                Dim source As Object = Me.DataSource
+                Me.DataSource = Nothing
+                Me.DataSource = source
+            End If
+        End Sub
+
         Protected Overrides Sub OnCellBeginEdit(ByVal e As DataGridViewCellCancelEventArgs)
             If Not _CellEditColorBegin.IsEmpty AndAlso e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
                 Me.Rows(e.RowIndex).Cells(e.ColumnIndex).Style.BackColor = _CellEditColorBegin
