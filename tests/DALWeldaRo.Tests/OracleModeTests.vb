@@ -13,12 +13,12 @@ Public Class OracleModeTests
     <Fact>
     Public Sub Devices_AreAddedUpdatedLookedUpAndCheckedInOracleMode()
         Using dev As New BCLDevice(db.OracleConString(), 0, "ORACLE")
-            Assert.True(dev.AddDevice(DeviceTests.DeviceSet(801, "801", "Oracle Gate", "10.8.0.1"), "ORACLE"))
-            Assert.True(dev.UpdateDevice(DeviceTests.DeviceSet(801, "802", "Oracle Gate", "10.8.0.2", "801"), "ORACLE"))
+            Assert.True(dev.AddDevice(DeviceTests.DeviceSet(801, "801", "Oracle Gate", "127.8.0.1"), "ORACLE"))
+            Assert.True(dev.UpdateDevice(DeviceTests.DeviceSet(801, "802", "Oracle Gate", "127.8.0.2", "801"), "ORACLE"))
 
             Dim row As DataRow = dev.GetDeviceOrderByID(801, "ORACLE").Tables("Device").Rows(0)
             Assert.Equal("802", row("Dev_Code"))
-            Assert.Equal("10.8.0.2", row("Dev_Ip"))
+            Assert.Equal("127.8.0.2", row("Dev_Ip"))
             Assert.Equal(1, dev.GetDeviceByDeviceCode("802", 0, "ORACLE").Tables("Device").Rows.Count)
             Assert.Equal(0, dev.GetDeviceByDeviceCode("802", 801, "ORACLE").Tables("Device").Rows.Count)
         End Using
