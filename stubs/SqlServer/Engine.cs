@@ -20,6 +20,8 @@ sealed class Frame
     public readonly Dictionary<string, Var> Vars = new(StringComparer.OrdinalIgnoreCase);
     public readonly Dictionary<string, Cursor> Cursors = new(StringComparer.OrdinalIgnoreCase);
     public readonly List<string> TableVars = new();
+    /// <summary>#tables made in this procedure or EXEC, dropped when it ends (none for the batch itself).</summary>
+    public List<string> Temps;
     public ISink Sink; public bool InProc; public int Level; public string ProcName = ""; public SqlError CaughtError;
     public Var Var(string name) => Vars.TryGetValue(name, out var v) ? v : throw new SqlError(137, $"Must declare the scalar variable \"{name}\".");
 }
@@ -265,6 +267,7 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
                 t.Columns.Add(c.Groups["n"].Value);
             return t;
         }
+        if (Regex.IsMatch(sql, @"^\s*backup\s+log\b", RegexOptions.IgnoreCase)) return null; // the stand-in keeps no transaction log
         var f = new Frame { Sink = sink };
         try { RunScript(Parse(sql), f, sql); }
         finally { DropTableVars(f); }
@@ -372,7 +375,8 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
                 foreach (var t in tables)
                 {
                     var text = cmdText.Replace("?", "[dbo].[" + t + "]");
-                    RunScript(Parse(text), new Frame { Sink = sink, InProc = true, Level = level + 1 }, text);
+                    var ff = new Frame { Sink = sink, InProc = true, Level = level + 1, Temps = new() };
+                    try { RunScript(Parse(text), ff, text); } finally { DropTableVars(ff); }
                 }
                 return 0;
             }
@@ -413,7 +417,7 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
 
     int RunBody(IList<ProcedureParameter> ps, IList<TSqlStatement> body, List<Arg> args, ISink sink, int level, string procName, string text)
     {
-        var pf = new Frame { Sink = sink, InProc = true, Level = level + 1, ProcName = procName };
+        var pf = new Frame { Sink = sink, InProc = true, Level = level + 1, ProcName = procName, Temps = new() };
         int pos = 0;
         var bound = new List<(ProcedureParameter p, Arg a)>();
         foreach (var p in ps)
@@ -473,6 +477,8 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
 
     static SqlError Map(SqliteException e)
     {
+        var raised = Functions.Raised; Functions.Raised = null;
+        if (raised != null && e.Message.Contains(raised.Message)) return raised;
         var m = e.Message;
         Match x;
         if ((x = Regex.Match(m, @"UNIQUE constraint failed: (\S+)")).Success)
@@ -539,7 +545,7 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
             {
                 var n = ct.SchemaObjectName.BaseIdentifier.Value;
                 Run(db, CreateTableSql(n, ct.Definition, n.StartsWith('#'), f));
-                InvalidateSchema();
+                MadeTemp(n, f); InvalidateSchema();
                 break;
             }
             case DropTableStatement dt:
@@ -737,9 +743,12 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
 
     void DropTableVars(Frame f)
     {
-        foreach (var t in f.TableVars) try { Run(db, $"DROP TABLE IF EXISTS temp.{Translator.Q(t)}"); } catch (SqliteException) { }
-        if (f.TableVars.Count > 0) InvalidateSchema();
+        var all = f.TableVars.Concat(f.Temps ?? new List<string>()).ToList();
+        foreach (var t in all) try { Run(db, $"DROP TABLE IF EXISTS temp.{Translator.Q(t)}"); } catch (SqliteException) { }
+        if (all.Count > 0) InvalidateSchema();
     }
+
+    void MadeTemp(string name, Frame f) { if (name.StartsWith('#')) f.Temps?.Add(name); }
 
     // ---- DDL ---------------------------------------------------------------------------------------
 
@@ -753,7 +762,7 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
         }
         var t = SqlType.From(c.DataType);
         if (c.IdentityOptions != null) return name + " INTEGER PRIMARY KEY AUTOINCREMENT";
-        var sb = new StringBuilder(name + " " + t.Decl());
+        var sb = new StringBuilder(name + " " + t.StoreDecl());
         if (t.IsString || t.Kind == TK.Guid) sb.Append(" COLLATE TSQL");
         foreach (var k in c.Constraints)
         {
@@ -814,7 +823,7 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
         var t = SqlType.From(ac.DataType);
         var col = Regex.Escape(Translator.Q(ac.ColumnIdentifier.Value));
         var re = new Regex(col + @"\s+[\w]+(\([^)]*\))?", RegexOptions.IgnoreCase);
-        var newSql = re.Replace(sql, Translator.Q(ac.ColumnIdentifier.Value) + " " + t.Decl(), 1);
+        var newSql = re.Replace(sql, Translator.Q(ac.ColumnIdentifier.Value) + " " + t.StoreDecl(), 1);
         if (newSql == sql) return;
         var tmp = Translator.Q("__alter_" + table);
         var cols = string.Join(", ", Table(table, null).cols.Select(c => Translator.Q(c.Name)));

@@ -207,11 +207,15 @@ static class Functions
         }, true);
     }
 
-    static void F(SqliteConnection c, string n, Func<object> f, bool det) => c.CreateFunction(n, f, det);
-    static void F(SqliteConnection c, string n, Func<object, object> f, bool det) => c.CreateFunction(n, f, det);
-    static void F(SqliteConnection c, string n, Func<object, object, object> f, bool det) => c.CreateFunction(n, f, det);
-    static void F(SqliteConnection c, string n, Func<object, object, object, object> f, bool det) => c.CreateFunction(n, f, det);
-    static void F(SqliteConnection c, string n, Func<object, object, object, object, object> f, bool det) => c.CreateFunction(n, f, det);
+    /// <summary>The T-SQL error a function raised, handed back to the statement that called it (SQLite keeps only its text).</summary>
+    [ThreadStatic] public static SqlError Raised;
+
+    static T Guard<T>(Func<T> f) { try { return f(); } catch (SqlError e) { Raised = e; throw; } }
+    static void F(SqliteConnection c, string n, Func<object> f, bool det) => c.CreateFunction(n, () => Guard(f), det);
+    static void F(SqliteConnection c, string n, Func<object, object> f, bool det) => c.CreateFunction<object, object>(n, a => Guard(() => f(a)), det);
+    static void F(SqliteConnection c, string n, Func<object, object, object> f, bool det) => c.CreateFunction<object, object, object>(n, (a, b) => Guard(() => f(a, b)), det);
+    static void F(SqliteConnection c, string n, Func<object, object, object, object> f, bool det) => c.CreateFunction<object, object, object, object>(n, (a, b, d) => Guard(() => f(a, b, d)), det);
+    static void F(SqliteConnection c, string n, Func<object, object, object, object, object> f, bool det) => c.CreateFunction<object, object, object, object, object>(n, (a, b, d, e) => Guard(() => f(a, b, d, e)), det);
 
     static DateTime Trunc(DateTime d, long unit) => new(d.Ticks / unit * unit);
 

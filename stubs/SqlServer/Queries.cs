@@ -153,9 +153,10 @@ sealed partial class Session
         if (TableExists(name)) throw new SqlError(2714, $"There is already an object named '{name}' in the database.");
         var identity = q.cols.Count(c => c.Identity) == 1;
         var defs = q.cols.Select(c => Translator.Q(c.Name) + " " + (identity && c.Identity ? "INTEGER PRIMARY KEY AUTOINCREMENT"
-            : c.Type.Decl() + (c.Type.IsString ? " COLLATE TSQL" : "")));
+            : c.Type.StoreDecl() + (c.Type.IsString ? " COLLATE TSQL" : "")));
         Run(db, $"CREATE {(temp ? "TEMP " : "")}TABLE {Translator.Q(name)} ({string.Join(", ", defs)})");
         InvalidateSchema();
+        MadeTemp(name, f);
         var n = NonQuery($"INSERT INTO {Translator.Q(name)} ({string.Join(", ", q.cols.Select(c => Translator.Q(c.Name)))}) SELECT {string.Join(", ", q.cols.Select((_, i) => Translator.Q("c" + i)))} FROM ({q.sql})", tr.Params);
         RowCount = n;
         Done(f, false, n);
@@ -367,7 +368,7 @@ sealed partial class Session
             case ExecutableStringList sl:
             {
                 var text = string.Concat(sl.Strings.Select(x => Types.Str(Eval(x, f).value)));
-                var sf = new Frame { Sink = sink, InProc = f.InProc, Level = f.Level + 1, ProcName = f.ProcName };
+                var sf = new Frame { Sink = sink, InProc = f.InProc, Level = f.Level + 1, ProcName = f.ProcName, Temps = new() };
                 try { RunScript(Parse(text), sf, text); }
                 finally { DropTableVars(sf); }
                 break;

@@ -306,6 +306,22 @@ sealed class Translator
                 return Table(u.FirstTableReference, scope) + " CROSS JOIN " + Table(u.SecondTableReference, scope);
             }
             case JoinParenthesisTableReference jp: return "(" + Table(jp.Join, scope) + ")";
+            case UnpivotedTableReference up:
+            {
+                // one SELECT per folded column, NULL values left out, the other columns carried along
+                var inner = new Scope { Parent = scope.Parent };
+                var srcSql = Table(up.TableReference, inner);
+                var src = inner.Srcs[0];
+                var folded = up.InColumns.Select(c => c.MultiPartIdentifier.Identifiers[^1].Value).ToList();
+                var keep = src.Cols.Where(c => !folded.Contains(c.Name, StringComparer.OrdinalIgnoreCase)).ToList();
+                var vt = folded.Select(n => src.Cols.FirstOrDefault(c => c.Name.Equals(n, StringComparison.OrdinalIgnoreCase))?.Type ?? SqlType.Unknown).Aggregate(SqlType.Unknown, SqlType.Wider);
+                var parts = folded.Select(n => "SELECT " + string.Join("", keep.Select(c => Q(src.Alias) + "." + Q(c.Name) + " AS " + Q(c.Name) + ", "))
+                    + Lit(n) + " AS " + Q(up.PivotColumn.Value) + ", " + Q(src.Alias) + "." + Q(n) + " AS " + Q(up.ValueColumn.Value)
+                    + " FROM " + srcSql + " WHERE " + Q(src.Alias) + "." + Q(n) + " IS NOT NULL");
+                var cols = keep.Select(c => new Column(c.Name, c.Type)).Append(new Column(up.PivotColumn.Value, new SqlType(TK.NVarChar, 128))).Append(new Column(up.ValueColumn.Value, vt)).ToList();
+                scope.Srcs.Add(new Src { Alias = up.Alias.Value, Table = up.Alias.Value, Cols = cols });
+                return "(" + string.Join(" UNION ALL ", parts) + ") AS " + Q(up.Alias.Value);
+            }
             case InlineDerivedTable idt:
             {
                 var rows = idt.RowValues.Select(rv => "SELECT " + string.Join(", ", rv.ColumnValues.Select((v, i) => Expr(v, scope).sql + " AS " + Q(idt.Columns[i].Value))));
@@ -567,6 +583,7 @@ sealed class Translator
     static string DatePartName(ScalarExpression e) => e switch
     {
         ColumnReferenceExpression c => c.MultiPartIdentifier.Identifiers[^1].Value,
+        IdentifierLiteral i => i.Value,
         StringLiteral s => s.Value,
         _ => throw new SqlError(155, "Invalid date part"),
     };

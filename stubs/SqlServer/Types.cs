@@ -47,7 +47,7 @@ sealed class SqlType
     public static SqlType Parse(string decl)
     {
         if (string.IsNullOrWhiteSpace(decl)) return Unknown;
-        var m = Regex.Match(decl.Trim(), @"^\[?(\w+)\]?\s*(?:\(\s*(\w+)\s*(?:,\s*(\d+)\s*)?\))?", RegexOptions.IgnoreCase);
+        var m = Regex.Match(decl.Trim(), @"^\[?(\w+)\]?\s*(?:\(\s*([-\w]+)\s*(?:,\s*(\d+)\s*)?\))?", RegexOptions.IgnoreCase);
         var n = m.Groups[1].Value;
         if (n.Equals("INTEGER", StringComparison.OrdinalIgnoreCase)) return Int;
         if (!names.TryGetValue(n, out var k)) return Unknown;
@@ -96,6 +96,9 @@ sealed class SqlType
     };
 
     public override string ToString() => Decl();
+
+    /// <summary>The declared type of a SQLite column (SQLite takes no "max" in a type name).</summary>
+    public string StoreDecl() => Decl().Replace("(max)", "(-1)");
 
     /// <summary>The type of an expression combining two others (SQL Server's type precedence).</summary>
     public static SqlType Wider(SqlType a, SqlType b)
