@@ -157,7 +157,7 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
             baseName = schemaName + "_" + baseName;
         if (baseName.Equals("sysdatabases", StringComparison.OrdinalIgnoreCase) || baseName.Equals("sys_databases", StringComparison.OrdinalIgnoreCase))
             if (tr != null) tr.UsesDatabases = true;
-        bool system = sysNames.ContainsKey(baseName) || baseName.StartsWith("sys_", StringComparison.OrdinalIgnoreCase) || baseName.StartsWith("INFORMATION_SCHEMA_", StringComparison.OrdinalIgnoreCase);
+        bool system = IsSystem(baseName);
         if (dbName != null && !system && !baseName.StartsWith('#') && !dbName.Equals(Database, StringComparison.OrdinalIgnoreCase) && !dbName.Equals("tempdb", StringComparison.OrdinalIgnoreCase))
         {
             Attach(dbName);
@@ -193,10 +193,26 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
                 }
             }
             if (cols.Count == 0) throw new SqlError(208, $"Invalid object name '{baseName}'.");
+            if (IsSystem(baseName))
+                for (int i = 0; i < cols.Count; i++)
+                    if (cols[i].Type.Kind == TK.Unknown) cols[i] = new Column(cols[i].Name, SysType(cols[i].Name));
             schema[key] = cols;
         }
         return (prefix + Translator.Q(baseName), cols);
     }
+
+    static bool IsSystem(string n) => sysNames.ContainsKey(n) || n.StartsWith("sys_", StringComparison.OrdinalIgnoreCase) || n.StartsWith("INFORMATION_SCHEMA_", StringComparison.OrdinalIgnoreCase);
+
+    /// <summary>Types of the system views' columns (SQLite knows no type for a view's computed column).</summary>
+    static SqlType SysType(string col) => col.ToLowerInvariant() switch
+    {
+        "crdate" or "create_date" or "modify_date" => SqlType.DateTime,
+        "xtype" or "type" => new SqlType(TK.NChar, 2),
+        "is_ms_shipped" or "is_nullable" or "isnullable" => SqlType.Bit,
+        var c when c.Contains("name") || c.Contains("desc") || c.StartsWith("table_") || c.StartsWith("routine_") || c.StartsWith("specific_")
+            || c.Contains("definition") || c is "data_type" or "is_nullable" or "column_default" or "status" or "hostname" or "loginame" => SqlType.NVarChar,
+        _ => SqlType.Int,
+    };
 
     void Attach(string dbName)
     {

@@ -182,6 +182,9 @@ sealed partial class Session
         }
     }
 
+    /// <summary>The table behind a FROM-clause alias named as the target of UPDATE/DELETE.</summary>
+    static (string sql, List<Column> cols, string alias) Target(Src src, Translator tr) => (src.Ref, src.Cols, src.Alias);
+
     static Column Col(List<Column> cols, string name) =>
         cols.FirstOrDefault(c => c.Name.Equals(name, StringComparison.OrdinalIgnoreCase)) ?? throw new SqlError(207, $"Invalid column name '{name}'.");
 
@@ -263,14 +266,14 @@ sealed partial class Session
         var scope = new Scope();
         var prefix = "";
         if (upd.WithCtesAndXmlNamespaces != null) tr.Ctes(upd.WithCtesAndXmlNamespaces, scope, out prefix);
-        var (table, cols, alias) = Target(spec.Target, tr);
         string from = null; Src src = null;
         if (spec.FromClause != null)
         {
             from = tr.From(spec.FromClause.TableReferences, scope);
-            src = scope.Find(alias);
+            if (spec.Target is NamedTableReference { SchemaObject.SchemaIdentifier: null } nt0 && nt0.Alias == null) src = scope.Find(nt0.SchemaObject.BaseIdentifier.Value);
             if (src != null && !src.Rowid) throw new SqlError(50000, "UPDATE of a derived table is not supported by the stand-in.");
         }
+        var (table, cols, alias) = src != null ? Target(src, tr) : Target(spec.Target, tr);
         if (src == null) scope.Srcs.Insert(0, new Src { Alias = alias, Table = alias, Cols = cols, Rowid = true });
         string self = src == null ? Translator.Q(alias) : Translator.Q(src.Alias);
         var sets = new List<string>();
@@ -309,12 +312,12 @@ sealed partial class Session
         var scope = new Scope();
         var prefix = "";
         if (del.WithCtesAndXmlNamespaces != null) tr.Ctes(del.WithCtesAndXmlNamespaces, scope, out prefix);
-        var (table, cols, alias) = Target(spec.Target, tr);
         string sql;
         if (spec.FromClause != null)
         {
             var from = tr.From(spec.FromClause.TableReferences, scope);
-            var src = scope.Find(alias);
+            Src src = spec.Target is NamedTableReference { SchemaObject.SchemaIdentifier: null } nt0 && nt0.Alias == null ? scope.Find(nt0.SchemaObject.BaseIdentifier.Value) : null;
+            var (table, cols, alias) = src != null ? Target(src, tr) : Target(spec.Target, tr);
             if (src == null)
             {
                 scope.Srcs.Add(new Src { Alias = alias, Table = alias, Cols = cols, Rowid = true });
@@ -326,6 +329,7 @@ sealed partial class Session
         }
         else
         {
+            var (table, cols, alias) = Target(spec.Target, tr);
             scope.Srcs.Add(new Src { Alias = alias, Table = alias, Cols = cols, Rowid = true });
             var where = spec.WhereClause?.SearchCondition != null ? " WHERE " + tr.Bool(spec.WhereClause.SearchCondition, scope) : "";
             sql = spec.TopRowFilter != null

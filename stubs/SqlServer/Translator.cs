@@ -10,7 +10,7 @@ namespace SqlServerStandIn;
 /// <summary>A table, view or derived table in a FROM clause.</summary>
 sealed class Src
 {
-    public string Alias, Table; public List<Column> Cols; public bool Rowid;
+    public string Alias, Table, Ref; public List<Column> Cols; public bool Rowid;
 }
 
 sealed class Scope
@@ -272,7 +272,7 @@ sealed class Translator
                     return "(" + vsql + ") AS " + Q(alias);
                 }
                 var (table, info) = s.Table(name, this);
-                scope.Srcs.Add(new Src { Alias = alias, Table = name.BaseIdentifier.Value, Cols = info, Rowid = true });
+                scope.Srcs.Add(new Src { Alias = alias, Table = name.BaseIdentifier.Value, Cols = info, Rowid = true, Ref = table });
                 return table + " AS " + Q(alias);
             }
             case VariableTableReference vt:
@@ -280,7 +280,7 @@ sealed class Translator
                 var tname = Session.TableVarName(vt.Variable.Name);
                 var (table, info) = s.Table(tname, this);
                 var alias = vt.Alias?.Value ?? vt.Variable.Name;
-                scope.Srcs.Add(new Src { Alias = alias, Table = tname, Cols = info, Rowid = true });
+                scope.Srcs.Add(new Src { Alias = alias, Table = tname, Cols = info, Rowid = true, Ref = table });
                 return table + " AS " + Q(alias);
             }
             case QueryDerivedTable dt:
@@ -667,28 +667,28 @@ sealed class Translator
             case "stdev": return ("NULL", SqlType.Float);
             case "string_agg": { var a = A(); return ("group_concat(" + a[0].sql + ", " + a[1].sql + ")", new SqlType(TK.NVarChar, -1)); }
             case "object_id":
-                return ("(SELECT id FROM sysobjects WHERE name = tsql_objname(" + Expr(ps[0], scope).sql + ") COLLATE TSQL)", SqlType.Int);
+                return ("(SELECT \"__o\".id FROM sysobjects AS \"__o\" WHERE \"__o\".name = tsql_objname(" + Expr(ps[0], scope).sql + ") COLLATE TSQL)", SqlType.Int);
             case "object_name":
-                return ("(SELECT name FROM sysobjects WHERE id = " + Expr(ps[0], scope).sql + ")", SqlType.NVarChar);
+                return ("(SELECT \"__o\".name FROM sysobjects AS \"__o\" WHERE \"__o\".id = " + Expr(ps[0], scope).sql + ")", SqlType.NVarChar);
             case "objectproperty":
             {
                 var id = Expr(ps[0], scope).sql; var prop = Expr(ps[1], scope).sql;
-                return ("(SELECT CASE lower(" + prop + ") WHEN 'isprocedure' THEN xtype = 'P' WHEN 'isusertable' THEN xtype = 'U' WHEN 'isview' THEN xtype = 'V' " +
-                        "WHEN 'istable' THEN xtype = 'U' ELSE 0 END FROM sysobjects WHERE id = " + id + ")", SqlType.Int);
+                return ("(SELECT CASE lower(" + prop + ") WHEN 'isprocedure' THEN \"__o\".xtype = 'P' WHEN 'isusertable' THEN \"__o\".xtype = 'U' WHEN 'isview' THEN \"__o\".xtype = 'V' " +
+                        "WHEN 'istable' THEN \"__o\".xtype = 'U' ELSE 0 END FROM sysobjects AS \"__o\" WHERE \"__o\".id = " + id + ")", SqlType.Int);
             }
             case "col_length":
             {
                 var a = A();
                 return ("(SELECT tsql_typelen(type) * (CASE WHEN lower(type) LIKE 'n%' THEN 2 ELSE 1 END) FROM pragma_table_info(tsql_objname(" + a[0].sql + ")) WHERE name = " + a[1].sql + " COLLATE TSQL)", SqlType.SmallInt);
             }
-            case "db_name": UsesDatabases |= ps.Count > 0; return (ps.Count == 0 ? "tsql_dbname()" : "(SELECT name FROM sysdatabases WHERE dbid = " + Expr(ps[0], scope).sql + ")", SqlType.NVarChar);
-            case "db_id": UsesDatabases = true; return (ps.Count == 0 ? "(SELECT dbid FROM sysdatabases WHERE name = tsql_dbname())" : "(SELECT dbid FROM sysdatabases WHERE name = " + Expr(ps[0], scope).sql + " COLLATE TSQL)", SqlType.SmallInt);
+            case "db_name": UsesDatabases |= ps.Count > 0; return (ps.Count == 0 ? "tsql_dbname()" : "(SELECT \"__d\".name FROM sysdatabases AS \"__d\" WHERE \"__d\".dbid = " + Expr(ps[0], scope).sql + ")", SqlType.NVarChar);
+            case "db_id": UsesDatabases = true; return (ps.Count == 0 ? "(SELECT \"__d\".dbid FROM sysdatabases AS \"__d\" WHERE \"__d\".name = tsql_dbname())" : "(SELECT \"__d\".dbid FROM sysdatabases AS \"__d\" WHERE \"__d\".name = " + Expr(ps[0], scope).sql + " COLLATE TSQL)", SqlType.SmallInt);
             case "user_name": case "suser_name": case "suser_sname": case "current_user": case "system_user": return (Lit(s.User), SqlType.NVarChar);
             case "host_name": return (Lit(Environment.MachineName), SqlType.NVarChar);
             case "app_name": return (Lit(""), SqlType.NVarChar);
             case "scope_identity": return (Param(s.LastIdentity), SqlType.Identity);
             case "ident_current":
-                return ("(SELECT seq FROM sqlite_sequence WHERE name = tsql_objname(" + Expr(ps[0], scope).sql + ") COLLATE TSQL)", SqlType.Identity);
+                return ("(SELECT \"__s\".seq FROM sqlite_sequence AS \"__s\" WHERE \"__s\".name = tsql_objname(" + Expr(ps[0], scope).sql + ") COLLATE TSQL)", SqlType.Identity);
             case "error_message": return (Param(f.CaughtError?.Message), SqlType.NVarChar);
             case "error_number": return (Param(f.CaughtError?.Number), SqlType.Int);
             case "error_severity": return (Param(f.CaughtError == null ? null : (object)(int)f.CaughtError.Class), SqlType.Int);
