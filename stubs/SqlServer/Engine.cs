@@ -125,7 +125,16 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
     {
         if (InTransaction) { try { Run(db, "ROLLBACK"); } catch (SqliteException) { } TranCount = 0; }
         NoCount = false; FmtOnly = false;
-        Use(loginDb);
+        if (!Database.Equals(loginDb, StringComparison.OrdinalIgnoreCase)) { Use(loginDb); return; }
+        var temps = new List<string>();
+        using (var cmd = db.CreateCommand())
+        {
+            cmd.CommandText = "SELECT name FROM temp.sqlite_master WHERE type = 'table' AND substr(name, 1, 2) <> '__'";
+            using var r = cmd.ExecuteReader();
+            while (r.Read()) temps.Add(r.GetString(0));
+        }
+        foreach (var t in temps) Run(db, "DROP TABLE temp." + Translator.Q(t));
+        InvalidateSchema();
     }
 
     public void Dispose()

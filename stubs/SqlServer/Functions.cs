@@ -108,7 +108,10 @@ static class Functions
         F(c, "tsql_patindex", (object p, object v) =>
         {
             if (Null(p) || Null(v)) return DBNull.Value;
-            var m = LikeRegex(Str(p), null, false).Match(Str(v));
+            var pat = Str(p); bool lead = pat.StartsWith('%'), trail = pat.EndsWith('%') && pat.Length > 1;
+            var core = pat[(lead ? 1 : 0)..(trail ? pat.Length - 1 : pat.Length)];
+            var re = LikeRegex(core, null, false);
+            var m = new Regex((lead ? "" : "^") + re + (trail ? "" : "$"), re.Options).Match(Str(v));
             return m.Success ? m.Index + 1L : 0L;
         }, true);
         F(c, "tsql_substring", (object v, object start, object len) =>

@@ -306,6 +306,24 @@ sealed class Translator
                 return Table(u.FirstTableReference, scope) + " CROSS JOIN " + Table(u.SecondTableReference, scope);
             }
             case JoinParenthesisTableReference jp: return "(" + Table(jp.Join, scope) + ")";
+            case PivotedTableReference pv:
+            {
+                // GROUP BY the other columns, one aggregate of CASE per listed value
+                var inner = new Scope { Parent = scope.Parent };
+                var srcSql = Table(pv.TableReference, inner);
+                var src = inner.Srcs[0];
+                string piv = pv.PivotColumn.MultiPartIdentifier.Identifiers[^1].Value, val = pv.ValueColumns[0].MultiPartIdentifier.Identifiers[^1].Value;
+                var pivCol = src.Cols.First(c => c.Name.Equals(piv, StringComparison.OrdinalIgnoreCase));
+                var valCol = src.Cols.First(c => c.Name.Equals(val, StringComparison.OrdinalIgnoreCase));
+                var keep = src.Cols.Where(c => c != pivCol && c != valCol).ToList();
+                var agg = pv.AggregateFunctionIdentifier.Identifiers[^1].Value.ToLowerInvariant();
+                var aggType = agg is "count" or "count_big" ? SqlType.Int : valCol.Type;
+                var items = keep.Select(c => Q(src.Alias) + "." + Q(c.Name) + " AS " + Q(c.Name)).Concat(pv.InColumns.Select(v =>
+                    agg + "(CASE WHEN " + Compare(Q(src.Alias) + "." + Q(pivCol.Name), pivCol.Type, "=", Lit(v.Value), SqlType.VarChar) + " THEN " + Q(src.Alias) + "." + Q(valCol.Name) + " END) AS " + Q(v.Value)));
+                var sql = "(SELECT " + string.Join(", ", items) + " FROM " + srcSql + (keep.Count > 0 ? " GROUP BY " + string.Join(", ", keep.Select(c => Q(src.Alias) + "." + Q(c.Name))) : "") + ") AS " + Q(pv.Alias.Value);
+                scope.Srcs.Add(new Src { Alias = pv.Alias.Value, Table = pv.Alias.Value, Cols = keep.Select(c => new Column(c.Name, c.Type)).Concat(pv.InColumns.Select(v => new Column(v.Value, aggType))).ToList() });
+                return sql;
+            }
             case UnpivotedTableReference up:
             {
                 // one SELECT per folded column, NULL values left out, the other columns carried along
