@@ -464,13 +464,14 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
         if (args.Count(a => a.Name == null) > ps.Count)
             throw new SqlError(8144, $"Procedure or function {procName} has too many arguments specified.") { Proc = procName };
         int status = 0;
+        bool noCount = NoCount; // SET NOCOUNT inside a procedure lasts until it returns
         try
         {
             foreach (var st in body) Exec(st, pf, text);
         }
         catch (ReturnSignal r) { status = r.Status ?? 0; }
         catch (SqlError e) { if (e.Proc == "") e.Proc = procName; throw; }
-        finally { DropTableVars(pf); }
+        finally { DropTableVars(pf); NoCount = noCount; }
         foreach (var (p, a) in bound)
             if (a.Output)
             {

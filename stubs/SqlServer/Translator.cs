@@ -165,7 +165,7 @@ sealed class Translator
                     var (e, t) = Expr(se.Expression, scope);
                     string name = se.ColumnName?.Value ?? (se.Expression is ColumnReferenceExpression cr && cr.ColumnType == ColumnType.Regular
                         ? cr.MultiPartIdentifier.Identifiers[^1].Value : "");
-                    bool ident = se.ColumnName == null && se.Expression is ColumnReferenceExpression cr2 && IsIdentityRef(cr2, scope);
+                    bool ident = se.Expression is IdentityFunctionCall || se.ColumnName == null && se.Expression is ColumnReferenceExpression cr2 && IsIdentityRef(cr2, scope);
                     items.Add(e); cols.Add(new Column(name, t, ident));
                     break;
                 }
@@ -458,6 +458,12 @@ sealed class Translator
                 var (a, at) = Expr(ni.FirstExpression, scope); var (b, bt) = Expr(ni.SecondExpression, scope);
                 return ("nullif(" + a + ", " + ConvertTo(b, bt, at) + ")", at);
             }
+            case ScalarSubquery sq when sq.QueryExpression.ForClause is XmlForClause:
+            {
+                // (SELECT ',' + x FROM ... FOR XML PATH('')): the rows' text joined together
+                var (sql, cols) = Query(sq.QueryExpression, new Scope { Parent = scope }, true);
+                return ("(SELECT group_concat(\"c0\", '') FROM (" + sql + "))", new SqlType(TK.NVarChar, -1));
+            }
             case ScalarSubquery sq:
             {
                 var (sql, cols) = Query(sq.QueryExpression, new Scope { Parent = scope });
@@ -472,7 +478,10 @@ sealed class Translator
                     ParameterlessCallType.CurrentDate => ("substr(tsql_getdate(), 1, 10) || ' 00:00:00.000'", new SqlType(TK.Date)),
                     _ => (Lit("dbo"), SqlType.NVarChar),
                 };
+            case FunctionCall { CallTarget: ExpressionCallTarget et } xv when xv.FunctionName.Value.Equals("value", StringComparison.OrdinalIgnoreCase):
+                return Expr(et.Expression, scope); // (... FOR XML PATH(''), TYPE).value('.', 'nvarchar(max)')
             case FunctionCall fc: return Func(fc.FunctionName.Value.ToLowerInvariant(), fc.Parameters, scope, fc);
+            case IdentityFunctionCall: return ("NULL", SqlType.Int); // SELECT IDENTITY(int, 1, 1) AS x INTO ...: numbered by the new table
             default: throw new SqlError(50000, "Unsupported expression: " + e.GetType().Name);
         }
     }
@@ -511,7 +520,7 @@ sealed class Translator
     {
         if (to == null || to.Kind == TK.Unknown || sql == "NULL" || sql == "DEFAULT") return sql;
         if (from.Kind == to.Kind && !to.IsString && to.Kind != TK.Decimal) return sql;
-        if (to.IsString && from.IsString && (to.Length < 0 || from.Length > 0 && from.Length <= to.Length)) return sql;
+        if (to.IsString && from.IsString) return sql;
         if (to.IsInteger && to.Kind != TK.Bit && from.IsInteger && from.Kind != TK.Bit) return sql;
         if ((to.Kind is TK.Float or TK.Real) && from.IsNumeric) return sql;
         if (to.Kind == TK.Decimal && from.IsInteger && from.Kind != TK.Bit) return sql;
@@ -637,16 +646,16 @@ sealed class Translator
             case "eomonth": return ("tsql_eomonth(" + Expr(ps[0], scope).sql + ")", new SqlType(TK.Date));
             case "datefromparts": return (Call("tsql_datefromparts", A()), new SqlType(TK.Date));
             case "isdate": return (Call("tsql_isdate", A()), SqlType.Int);
-            case "len": return (Call("tsql_len", A()), SqlType.Int);
+            case "len": { var a = A(); Txt(a); return (Call("tsql_len", a), SqlType.Int); }
             case "datalength": { var a = A(); return ("tsql_datalength(" + a[0].sql + ", " + (a[0].type.IsUnicode ? 1 : 0) + ")", SqlType.Int); }
             case "space": return (Call("tsql_space", A()), SqlType.VarChar);
             case "replicate": { var a = A(); return (Call("tsql_replicate", a), new SqlType(a[0].type.IsUnicode ? TK.NVarChar : TK.VarChar, -1)); }
-            case "charindex": { var a = A(); Opt(a, 3); return (Call("tsql_charindex", a), SqlType.Int); }
+            case "charindex": { var a = A(); Txt(a); Opt(a, 3); return (Call("tsql_charindex", a), SqlType.Int); }
             case "patindex": return (Call("tsql_patindex", A()), SqlType.Int);
-            case "substring": { var a = A(); return (Call("tsql_substring", a), a[0].type.IsString || a[0].type.IsBinary ? a[0].type : SqlType.VarChar); }
+            case "substring": { var a = A(); Txt(a); return (Call("tsql_substring", a), a[0].type.IsString || a[0].type.IsBinary ? a[0].type : SqlType.VarChar); }
             case "left": case "right": case "ltrim": case "rtrim": case "trim": case "upper": case "lower": case "reverse": case "replace": case "stuff":
             {
-                var a = A();
+                var a = A(); Txt(a);
                 return (Call("tsql_" + name, a), a[0].type.IsString ? a[0].type : SqlType.VarChar);
             }
             case "concat": return (Call("tsql_concat", A()), new SqlType(TK.NVarChar, -1));
@@ -722,6 +731,13 @@ sealed class Translator
             }
             default: throw new SqlError(195, $"'{name}' is not a recognized built-in function name.");
         }
+    }
+
+    /// <summary>A date handed to a string function is first written as text, as SQL Server converts it (style 0).</summary>
+    static void Txt(List<(string sql, SqlType type)> a)
+    {
+        for (int i = 0; i < a.Count; i++)
+            if (a[i].type.IsDate) a[i] = (ConvertTo(a[i].sql, a[i].type, SqlType.VarChar), SqlType.VarChar);
     }
 
     (string, SqlType) Window(string name, IList<ScalarExpression> ps, Scope scope, FunctionCall fc)

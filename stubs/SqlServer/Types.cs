@@ -236,6 +236,7 @@ sealed class SqlType
             case DateTimeOffset o: return o.DateTime;
             case long or int or double or decimal: return new DateTime(1900, 1, 1).AddDays((double)ToDecimal(v));
             case string s:
+                if (s.Trim() == "") return new System.DateTime(1900, 1, 1);
                 if (TryDate(s, style, out var r)) return r;
                 throw new SqlError(241, "Conversion failed when converting date and/or time from character string.");
             default: throw new SqlError(529, $"Explicit conversion from data type {v.GetType().Name} to datetime is not allowed.");
