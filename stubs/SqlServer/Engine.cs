@@ -204,7 +204,7 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
             if (cols.Count == 0) throw new SqlError(208, $"Invalid object name '{baseName}'.");
             if (IsSystem(baseName))
                 for (int i = 0; i < cols.Count; i++)
-                    if (cols[i].Type.Kind == TK.Unknown) cols[i] = new Column(cols[i].Name, SysType(cols[i].Name));
+                    if (cols[i].Type.Kind == TK.Unknown) cols[i] = new Column(cols[i].Name, SysType(baseName, cols[i].Name));
             schema[key] = cols;
         }
         return (prefix + Translator.Q(baseName), cols);
@@ -213,8 +213,10 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
     static bool IsSystem(string n) => sysNames.ContainsKey(n) || n.StartsWith("sys_", StringComparison.OrdinalIgnoreCase) || n.StartsWith("INFORMATION_SCHEMA_", StringComparison.OrdinalIgnoreCase);
 
     /// <summary>Types of the system views' columns (SQLite knows no type for a view's computed column).</summary>
-    static SqlType SysType(string col) => col.ToLowerInvariant() switch
+    static SqlType SysType(string view, string col) => col.ToLowerInvariant() switch
     {
+        var c when view.StartsWith("INFORMATION_SCHEMA_", StringComparison.OrdinalIgnoreCase) =>
+            c is "ordinal_position" or "character_maximum_length" ? SqlType.Int : SqlType.NVarChar,
         "crdate" or "create_date" or "modify_date" => SqlType.DateTime,
         "xtype" or "type" => new SqlType(TK.NChar, 2),
         "is_ms_shipped" or "is_nullable" or "isnullable" => SqlType.Bit,
