@@ -320,7 +320,7 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
             var status = ExecuteSql(stmt, decl, args, sink, 0);
             return (status, args.Where(a => a.Output).Select(a => new RpcParam { Name = a.Name, Value = a.Result }).ToList());
         }
-        var a2 = ps.Select(p => new Arg { Name = p.Name == "" ? null : p.Name, Value = p.Type.Convert(p.Value), Output = p.Output }).ToList();
+        var a2 = ps.Select(p => new Arg { Name = p.Name == "" ? null : p.Name, Value = p.Default ? new DefaultMarker() : p.Type.Convert(p.Value), Output = p.Output }).ToList();
         var st = CallProc(proc, a2, sink, 0);
         return (st, a2.Where(a => a.Output).Select(a => new RpcParam { Name = a.Name, Value = a.Result }).ToList());
     }

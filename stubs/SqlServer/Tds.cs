@@ -17,7 +17,7 @@ sealed class Column
 /// <summary>A parameter of an RPC call or of sp_executesql (name as the client wrote it).</summary>
 sealed class RpcParam
 {
-    public string Name; public SqlType Type; public object Value; public bool Output;
+    public string Name; public SqlType Type; public object Value; public bool Output, Default;
 }
 
 /// <summary>Where the engine sends what a request produces.</summary>
@@ -415,17 +415,17 @@ sealed class TdsConnection : ISink
             while (r.Pos < m.Length && m[r.Pos] != 0xFF && m[r.Pos] != 0x80)
             {
                 var p = new RpcParam { Name = r.Unicode(r.Byte()) };
-                p.Output = (r.Byte() & 1) != 0;
+                var status = r.Byte(); p.Output = (status & 1) != 0; p.Default = (status & 2) != 0;
                 var ti = TypeInfoIn.Read(r);
                 p.Type = ti.Sql; p.Value = ti.ReadValue(r);
                 ps.Add(p);
             }
             if (server.Verbose) Console.WriteLine($"[{session.Spid}] rpc {proc}: " + string.Join(", ", ps.Select(p => $"{p.Name}={p.Value}")));
-            int status = 0; List<RpcParam> outs = null;
-            try { (status, outs) = session.ExecuteRpc(proc, ps, this); }
+            int ret = 0; List<RpcParam> outs = null;
+            try { (ret, outs) = session.ExecuteRpc(proc, ps, this); }
             catch (SqlError e) { Error(e); }
             catch (Exception e) when (e is not IOException) { Console.Error.WriteLine(e); Error(new SqlError(50000, e.Message)); }
-            B(TokRetStatus); I32(status);
+            B(TokRetStatus); I32(ret);
             if (outs != null)
                 for (int i = 0; i < ps.Count; i++)
                 {
