@@ -150,8 +150,6 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
         return parts.Count == 0 ? s : parts[^1];
     }
 
-    public static string TableVarName(string v) => v;
-
     static readonly Dictionary<string, string> sysNames = new(StringComparer.OrdinalIgnoreCase)
     {
         ["sysobjects"] = "sysobjects", ["syscolumns"] = "syscolumns", ["sysprocesses"] = "sysprocesses", ["sysdatabases"] = "sysdatabases",
@@ -314,8 +312,8 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
         var name = ObjectName(proc);
         if (name.Equals("sp_executesql", StringComparison.OrdinalIgnoreCase))
         {
-            var stmt = Types.Str(ps[0].Value);
-            var decl = ps.Count > 1 && (ps[1].Name == "" || ps[1].Name.Equals("@params", StringComparison.OrdinalIgnoreCase)) ? Types.Str(ps[1].Value) : null;
+            var stmt = SqlType.Str(ps[0].Value);
+            var decl = ps.Count > 1 && (ps[1].Name == "" || ps[1].Name.Equals("@params", StringComparison.OrdinalIgnoreCase)) ? SqlType.Str(ps[1].Value) : null;
             var args = ps.Skip(decl != null ? 2 : 1).Select(p => new Arg { Name = p.Name == "" ? null : p.Name, Value = p.Type.Convert(p.Value), Output = p.Output }).ToList();
             var status = ExecuteSql(stmt, decl, args, sink, 0);
             return (status, args.Where(a => a.Output).Select(a => new RpcParam { Name = a.Name, Value = a.Result }).ToList());
@@ -359,7 +357,12 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
             }
             if (own) Run(db, "COMMIT");
         }
-        catch (SqliteException e) { if (own) Run(db, "ROLLBACK"); throw Map(e); }
+        catch (Exception e)
+        {
+            if (own) Run(db, "ROLLBACK");
+            if (e is SqliteException se) throw Map(se);
+            throw;
+        }
         RowCount = rows.Count;
         return rows.Count;
     }
@@ -384,14 +387,14 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
         {
             case "sp_executesql":
             {
-                var stmt = Types.Str(args[0].Value);
-                string decl = args.Count > 1 && args[1].Name == null ? Types.Str(args[1].Value) : null;
+                var stmt = SqlType.Str(args[0].Value);
+                string decl = args.Count > 1 && args[1].Name == null ? SqlType.Str(args[1].Value) : null;
                 var rest = args.Skip(decl != null ? 2 : 1).ToList();
                 return ExecuteSql(stmt, decl, rest, sink, level);
             }
             case "sp_msforeachtable":
             {
-                var cmdText = Types.Str(args[0].Value);
+                var cmdText = SqlType.Str(args[0].Value);
                 var tables = new List<string>();
                 using (var cmd = db.CreateCommand())
                 {
@@ -409,7 +412,7 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
             }
             case "sp_tablecollations_100": case "sp_tablecollations_90":
             {
-                var (_, cols) = Table(ParseName(Types.Str(args[0].Value)), null);
+                var (_, cols) = Table(ParseName(SqlType.Str(args[0].Value)), null);
                 sink.Result(new List<Column> { new("colid", SqlType.Int), new("name", SqlType.NVarChar), new("tds_collation", new SqlType(TK.VarBinary, 5)), new("collation_name", SqlType.NVarChar) },
                     cols.Select((c, i) => new object[] { i + 1, c.Name, DBNull.Value, DBNull.Value }).ToList());
                 sink.Done(true, true, cols.Count, false);
@@ -417,11 +420,11 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
             }
             case "sp_rename":
             {
-                string from = ObjectName(Types.Str(args[0].Value)), to = Types.Str(args[1].Value);
-                var kind = args.Count > 2 ? Types.Str(args[2].Value) : "object";
+                string from = ObjectName(SqlType.Str(args[0].Value)), to = SqlType.Str(args[1].Value);
+                var kind = args.Count > 2 ? SqlType.Str(args[2].Value) : "object";
                 if (kind.Equals("column", StringComparison.OrdinalIgnoreCase))
                 {
-                    var parts = Types.Str(args[0].Value).Split('.');
+                    var parts = SqlType.Str(args[0].Value).Split('.');
                     Run(db, $"ALTER TABLE {Translator.Q(ObjectName(string.Join(".", parts[..^1])))} RENAME COLUMN {Translator.Q(ObjectName(parts[^1]))} TO {Translator.Q(to)}");
                 }
                 else Run(db, $"ALTER TABLE {Translator.Q(from)} RENAME TO {Translator.Q(to)}");
@@ -636,7 +639,7 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
             case DropProcedureStatement dp: DropObjects(dp.Objects, "P", dp.IsIfExists); break;
             case DropViewStatement dv: DropObjects(dv.Objects, "V", dv.IsIfExists); break;
             case ExecuteStatement ex: Execute(ex.ExecuteSpecification, f, null); break;
-            case PrintStatement p: f.Sink.Message(Types.Str(Eval(p.Expression, f).value) ?? ""); break;
+            case PrintStatement p: f.Sink.Message(SqlType.Str(Eval(p.Expression, f).value) ?? ""); break;
             case RaiseErrorStatement re:
             {
                 var msg = Eval(re.FirstParameter, f).value;
@@ -648,7 +651,7 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
             }
             case ThrowStatement th:
                 if (th.ErrorNumber == null) throw f.CaughtError ?? new SqlError(10704, "To rethrow an error, a THROW statement must be used inside a CATCH block.");
-                throw new SqlError((int)SqlType.Int.Convert(Eval(th.ErrorNumber, f).value), Types.Str(Eval(th.Message, f).value)) { State = (byte)(int)SqlType.Int.Convert(Eval(th.State, f).value) };
+                throw new SqlError((int)SqlType.Int.Convert(Eval(th.ErrorNumber, f).value), SqlType.Str(Eval(th.Message, f).value)) { State = (byte)(int)SqlType.Int.Convert(Eval(th.State, f).value) };
             case BeginTransactionStatement: BeginTran(f.Sink); break;
             case CommitTransactionStatement: if (TranCount > 0) EndTran(true, f.Sink); else throw new SqlError(3902, "The COMMIT TRANSACTION request has no corresponding BEGIN TRANSACTION."); break;
             case RollbackTransactionStatement: if (TranCount > 0) EndTran(false, f.Sink); else throw new SqlError(3903, "The ROLLBACK TRANSACTION request has no corresponding BEGIN TRANSACTION."); break;
@@ -716,7 +719,7 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
             case CloseCursorStatement cc: CursorOf(cc.Cursor, f).Rows = null; break;
             case DeallocateCursorStatement dc: f.Cursors.Remove(dc.Cursor.Name.Value); break;
             case WaitForStatement wf:
-                if (wf.WaitForOption == WaitForOption.Delay && SqlType.TryDate(Types.Str(Eval(wf.Parameter, f).value), -1, out var delay))
+                if (wf.WaitForOption == WaitForOption.Delay && SqlType.TryDate(SqlType.Str(Eval(wf.Parameter, f).value), -1, out var delay))
                     Thread.Sleep(delay.TimeOfDay);
                 break;
             case GoToStatement: case LabelStatement: break;
@@ -727,7 +730,7 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
     static string Format(string msg, List<object> args)
     {
         int i = 0;
-        return Regex.Replace(msg, @"%[-+ 0#]*\d*(?:\.\d+)?[dislouxX]", m => i < args.Count ? Types.Str(args[i++]) ?? "(null)" : m.Value);
+        return Regex.Replace(msg, @"%[-+ 0#]*\d*(?:\.\d+)?[dislouxX]", m => i < args.Count ? SqlType.Str(args[i++]) ?? "(null)" : m.Value);
     }
 
     Cursor CursorOf(CursorId id, Frame f) =>
@@ -866,14 +869,14 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
     string DevicePath(IList<DeviceInfo> devices, Frame f)
     {
         var d = devices[0];
-        var raw = Types.Str(d.PhysicalDevice != null ? Eval(d.PhysicalDevice, f).value : d.LogicalDevice.Value);
+        var raw = SqlType.Str(d.PhysicalDevice != null ? Eval(d.PhysicalDevice, f).value : d.LogicalDevice.Value);
         var p = raw.Replace('\\', '/');
         if (Regex.IsMatch(p, "^[A-Za-z]:/")) p = p[2..];
         return p;
     }
 
     string DbNameOf(IdentifierOrValueExpression e, Frame f) =>
-        e.ValueExpression != null ? Types.Str(Eval(e.ValueExpression, f).value) : e.Identifier.Value;
+        e.ValueExpression != null ? SqlType.Str(Eval(e.ValueExpression, f).value) : e.Identifier.Value;
 
     void Backup(BackupDatabaseStatement bk, Frame f)
     {
@@ -908,9 +911,4 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
         InvalidateSchema(); objCache.Clear();
         f.Sink.Message("RESTORE DATABASE successfully processed.");
     }
-}
-
-static class Types
-{
-    public static string Str(object v) => v == null || v is DBNull ? null : SqlType.ToText(v);
 }

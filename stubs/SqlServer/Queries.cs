@@ -175,7 +175,7 @@ sealed partial class Session
             }
             case VariableTableReference vt:
             {
-                var (sql, cols) = Table(TableVarName(vt.Variable.Name), tr);
+                var (sql, cols) = Table(vt.Variable.Name, tr);
                 return (sql, cols, vt.Variable.Name);
             }
             default: throw new SqlError(50000, "Unsupported DML target: " + t.GetType().Name);
@@ -352,7 +352,7 @@ sealed partial class Session
             {
                 string name = pr.ProcedureReference.ProcedureReference != null
                     ? pr.ProcedureReference.ProcedureReference.Name.BaseIdentifier.Value
-                    : Types.Str(f.Var(pr.ProcedureReference.ProcedureVariable.Name).Value);
+                    : SqlType.Str(f.Var(pr.ProcedureReference.ProcedureVariable.Name).Value);
                 var args = new List<Arg>();
                 foreach (var p in pr.Parameters)
                 {
@@ -371,7 +371,7 @@ sealed partial class Session
             }
             case ExecutableStringList sl:
             {
-                var text = string.Concat(sl.Strings.Select(x => Types.Str(Eval(x, f).value)));
+                var text = string.Concat(sl.Strings.Select(x => SqlType.Str(Eval(x, f).value)));
                 var sf = new Frame { Sink = sink, InProc = f.InProc, Level = f.Level + 1, ProcName = f.ProcName, Temps = new() };
                 try { RunScript(Parse(text), sf, text); }
                 finally { DropTableVars(sf); }

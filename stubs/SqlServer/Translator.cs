@@ -62,15 +62,15 @@ sealed class Translator
     public (string sql, List<Column> cols) Select(SelectStatement st, Scope outer = null, bool positional = false)
     {
         var scope = new Scope { Parent = outer };
-        var with = Ctes(st.WithCtesAndXmlNamespaces, scope, out var prefix);
+        Ctes(st.WithCtesAndXmlNamespaces, scope, out var prefix);
         var (sql, cols) = Query(st.QueryExpression, scope, positional);
         return (prefix + sql, cols);
     }
 
-    public string Ctes(WithCtesAndXmlNamespaces w, Scope scope, out string prefix)
+    public void Ctes(WithCtesAndXmlNamespaces w, Scope scope, out string prefix)
     {
         prefix = "";
-        if (w == null || w.CommonTableExpressions.Count == 0) return "";
+        if (w == null || w.CommonTableExpressions.Count == 0) return;
         scope.Ctes = new(StringComparer.OrdinalIgnoreCase);
         var parts = new List<string>();
         bool recursive = false;
@@ -90,7 +90,6 @@ sealed class Translator
             parts.Add(Q(name) + "(" + string.Join(", ", cols.Select(c => Q(c.Name))) + ") AS (" + sql + ")");
         }
         prefix = "WITH " + (recursive ? "RECURSIVE " : "") + string.Join(", ", parts) + " ";
-        return prefix;
     }
 
     static bool References(TSqlFragment q, string name)
@@ -277,7 +276,7 @@ sealed class Translator
             }
             case VariableTableReference vt:
             {
-                var tname = Session.TableVarName(vt.Variable.Name);
+                var tname = vt.Variable.Name;
                 var (table, info) = s.Table(tname, this);
                 var alias = vt.Alias?.Value ?? vt.Variable.Name;
                 scope.Srcs.Add(new Src { Alias = alias, Table = tname, Cols = info, Rowid = true, Ref = table });
@@ -428,7 +427,7 @@ sealed class Translator
                 var sb = new StringBuilder("CASE"); SqlType t = SqlType.Unknown;
                 foreach (var w in sc.WhenClauses) { var (x, xt) = Expr(w.ThenExpression, scope); t = SqlType.Wider(t, xt); sb.Append(" WHEN ").Append(Bool(w.WhenExpression, scope)).Append(" THEN ").Append(x); }
                 if (sc.ElseExpression != null) { var (x, xt) = Expr(sc.ElseExpression, scope); t = SqlType.Wider(t, xt); sb.Append(" ELSE ").Append(x); }
-                return (CaseConvert(sb.Append(" END").ToString(), t), t);
+                return (sb.Append(" END").ToString(), t);
             }
             case SimpleCaseExpression sc:
             {
@@ -440,7 +439,7 @@ sealed class Translator
                     sb.Append(" WHEN ").Append(Compare(input, it, "=", wv, wt)).Append(" THEN ").Append(x);
                 }
                 if (sc.ElseExpression != null) { var (x, xt) = Expr(sc.ElseExpression, scope); t = SqlType.Wider(t, xt); sb.Append(" ELSE ").Append(x); }
-                return (CaseConvert(sb.Append(" END").ToString(), t), t);
+                return (sb.Append(" END").ToString(), t);
             }
             case IIfCall ii:
             {
@@ -485,9 +484,6 @@ sealed class Translator
             default: throw new SqlError(50000, "Unsupported expression: " + e.GetType().Name);
         }
     }
-
-    /// <summary>CASE yielding dates, bits or decimals keeps its branches in storage form; nothing to do but keep the text.</summary>
-    static string CaseConvert(string sql, SqlType t) => sql;
 
     (string, SqlType) Global(string name)
     {
@@ -619,7 +615,7 @@ sealed class Translator
     {
         List<(string sql, SqlType type)> A() => ps.Select(p => Expr(p, scope)).ToList();
         string Call(string fn, List<(string sql, SqlType type)> a) => fn + "(" + string.Join(", ", a.Select(x => x.sql)) + ")";
-        string Opt(List<(string sql, SqlType type)> a, int n) { while (a.Count < n) a.Add(("NULL", SqlType.Unknown)); return ""; }
+        void Opt(List<(string sql, SqlType type)> a, int n) { while (a.Count < n) a.Add(("NULL", SqlType.Unknown)); }
         if (fc?.OverClause != null) return Window(name, ps, scope, fc);
         if (fc?.CallTarget != null && fc.CallTarget is MultiPartIdentifierCallTarget mt && mt.MultiPartIdentifier.Identifiers[^1].Value.Equals("dbo", StringComparison.OrdinalIgnoreCase) == false)
             throw new SqlError(4121, $"Cannot find either column or the user-defined function \"{name}\".");

@@ -263,6 +263,8 @@ sealed class SqlType
         return System.DateTime.TryParse(s, inv, DateTimeStyles.AllowWhiteSpaces, out r);
     }
 
+    public static string Str(object v) => v == null || v is DBNull ? null : ToText(v);
+
     /// <summary>A value as text, the way CAST/CONVERT(varchar, v[, style]) writes it.</summary>
     public static string ToText(object v, int style = -1)
     {
