@@ -205,6 +205,18 @@ sealed partial class Session
             case ValuesInsertSource v when v.IsDefaultValues: sql = $"INSERT INTO {table} DEFAULT VALUES"; break;
             case ValuesInsertSource v:
             {
+                if (v.RowValues.Count == 1 && v.RowValues[0].ColumnValues.Count == targets.Count && v.RowValues[0].ColumnValues.Any(e => e is DefaultLiteral))
+                {
+                    // VALUES (..., DEFAULT, ...): SQLite has no DEFAULT there, so the column is left out
+                    var keep = v.RowValues[0].ColumnValues.Select((e, i) => (e, i)).Where(x => x.e is not DefaultLiteral).ToList();
+                    var row = new RowValue();
+                    foreach (var (e, _) in keep) row.ColumnValues.Add(e);
+                    targets = keep.Select(x => targets[x.i]).ToList();
+                    v = new ValuesInsertSource { IsDefaultValues = targets.Count == 0 };
+                    v.RowValues.Add(row);
+                    list = " (" + string.Join(", ", targets.Select(c => Translator.Q(c.Name))) + ")";
+                    if (targets.Count == 0) { sql = $"INSERT INTO {table} DEFAULT VALUES"; break; }
+                }
                 var rows = v.RowValues.Select(r =>
                 {
                     if (r.ColumnValues.Count != targets.Count)
