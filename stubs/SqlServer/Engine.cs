@@ -302,8 +302,11 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
     void RunScript(TSqlScript script, Frame f, string text)
     {
         foreach (var batch in script.Batches)
-            foreach (var st in batch.Statements)
-                Exec(st, f, text);
+            try
+            {
+                foreach (var st in batch.Statements) Exec(st, f, text);
+            }
+            catch (ReturnSignal) { } // RETURN ends the batch
     }
 
     public (int status, List<RpcParam> outs) ExecuteRpc(string proc, List<RpcParam> ps, ISink sink)
