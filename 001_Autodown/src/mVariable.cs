@@ -20,7 +20,7 @@ using System.Net.NetworkInformation;
 
 namespace Autodown
 {
-    class mVariable
+    public class mVariable
     {
         public string G_ConString;
         public string G_strAppMode;
