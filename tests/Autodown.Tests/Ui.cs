@@ -45,6 +45,13 @@ namespace Autodown.Tests
             return seen;
         }
 
+        /// <summary>One tick of a form's timer (the timers of these windows tick every few seconds).</summary>
+        public static void Tick(Form form, string timer)
+        {
+            var t = (System.Windows.Forms.Timer)form.GetType().GetField(timer, BindingFlags.NonPublic | BindingFlags.Instance).GetValue(form);
+            typeof(System.Windows.Forms.Timer).GetMethod("OnTick", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(t, new object[] { EventArgs.Empty });
+        }
+
         public static T Find<T>(Control parent, string name) where T : Control
         {
             return (T)parent.Controls.Find(name, true).Single();
