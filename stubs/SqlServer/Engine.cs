@@ -20,6 +20,8 @@ sealed class Frame
     public readonly Dictionary<string, Var> Vars = new(StringComparer.OrdinalIgnoreCase);
     public readonly Dictionary<string, Cursor> Cursors = new(StringComparer.OrdinalIgnoreCase);
     public readonly List<string> TableVars = new();
+    /// <summary>#tables made in this procedure or EXEC, dropped when it ends (none for the batch itself).</summary>
+    public List<string> Temps;
     public ISink Sink; public bool InProc; public int Level; public string ProcName = ""; public SqlError CaughtError;
     public Var Var(string name) => Vars.TryGetValue(name, out var v) ? v : throw new SqlError(137, $"Must declare the scalar variable \"{name}\".");
 }
@@ -123,7 +125,16 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
     {
         if (InTransaction) { try { Run(db, "ROLLBACK"); } catch (SqliteException) { } TranCount = 0; }
         NoCount = false; FmtOnly = false;
-        Use(loginDb);
+        if (!Database.Equals(loginDb, StringComparison.OrdinalIgnoreCase)) { Use(loginDb); return; }
+        var temps = new List<string>();
+        using (var cmd = db.CreateCommand())
+        {
+            cmd.CommandText = "SELECT name FROM temp.sqlite_master WHERE type = 'table' AND substr(name, 1, 2) <> '__'";
+            using var r = cmd.ExecuteReader();
+            while (r.Read()) temps.Add(r.GetString(0));
+        }
+        foreach (var t in temps) Run(db, "DROP TABLE temp." + Translator.Q(t));
+        InvalidateSchema();
     }
 
     public void Dispose()
@@ -139,8 +150,6 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
         return parts.Count == 0 ? s : parts[^1];
     }
 
-    public static string TableVarName(string v) => v;
-
     static readonly Dictionary<string, string> sysNames = new(StringComparer.OrdinalIgnoreCase)
     {
         ["sysobjects"] = "sysobjects", ["syscolumns"] = "syscolumns", ["sysprocesses"] = "sysprocesses", ["sysdatabases"] = "sysdatabases",
@@ -155,7 +164,7 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
             baseName = schemaName + "_" + baseName;
         if (baseName.Equals("sysdatabases", StringComparison.OrdinalIgnoreCase) || baseName.Equals("sys_databases", StringComparison.OrdinalIgnoreCase))
             if (tr != null) tr.UsesDatabases = true;
-        bool system = sysNames.ContainsKey(baseName) || baseName.StartsWith("sys_", StringComparison.OrdinalIgnoreCase) || baseName.StartsWith("INFORMATION_SCHEMA_", StringComparison.OrdinalIgnoreCase);
+        bool system = IsSystem(baseName);
         if (dbName != null && !system && !baseName.StartsWith('#') && !dbName.Equals(Database, StringComparison.OrdinalIgnoreCase) && !dbName.Equals("tempdb", StringComparison.OrdinalIgnoreCase))
         {
             Attach(dbName);
@@ -191,10 +200,28 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
                 }
             }
             if (cols.Count == 0) throw new SqlError(208, $"Invalid object name '{baseName}'.");
+            if (IsSystem(baseName))
+                for (int i = 0; i < cols.Count; i++)
+                    if (cols[i].Type.Kind == TK.Unknown) cols[i] = new Column(cols[i].Name, SysType(baseName, cols[i].Name));
             schema[key] = cols;
         }
         return (prefix + Translator.Q(baseName), cols);
     }
+
+    static bool IsSystem(string n) => sysNames.ContainsKey(n) || n.StartsWith("sys_", StringComparison.OrdinalIgnoreCase) || n.StartsWith("INFORMATION_SCHEMA_", StringComparison.OrdinalIgnoreCase);
+
+    /// <summary>Types of the system views' columns (SQLite knows no type for a view's computed column).</summary>
+    static SqlType SysType(string view, string col) => col.ToLowerInvariant() switch
+    {
+        var c when view.StartsWith("INFORMATION_SCHEMA_", StringComparison.OrdinalIgnoreCase) =>
+            c is "ordinal_position" or "character_maximum_length" ? SqlType.Int : SqlType.NVarChar,
+        "crdate" or "create_date" or "modify_date" => SqlType.DateTime,
+        "xtype" or "type" => new SqlType(TK.NChar, 2),
+        "is_ms_shipped" or "is_nullable" or "isnullable" => SqlType.Bit,
+        var c when c.Contains("name") || c.Contains("desc") || c.StartsWith("table_") || c.StartsWith("routine_") || c.StartsWith("specific_")
+            || c.Contains("definition") || c is "data_type" or "is_nullable" or "column_default" or "status" or "hostname" or "loginame" => SqlType.NVarChar,
+        _ => SqlType.Int,
+    };
 
     void Attach(string dbName)
     {
@@ -265,6 +292,7 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
                 t.Columns.Add(c.Groups["n"].Value);
             return t;
         }
+        if (Regex.IsMatch(sql, @"^\s*backup\s+log\b", RegexOptions.IgnoreCase)) return null; // the stand-in keeps no transaction log
         var f = new Frame { Sink = sink };
         try { RunScript(Parse(sql), f, sql); }
         finally { DropTableVars(f); }
@@ -274,8 +302,11 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
     void RunScript(TSqlScript script, Frame f, string text)
     {
         foreach (var batch in script.Batches)
-            foreach (var st in batch.Statements)
-                Exec(st, f, text);
+            try
+            {
+                foreach (var st in batch.Statements) Exec(st, f, text);
+            }
+            catch (ReturnSignal) { } // RETURN ends the batch
     }
 
     public (int status, List<RpcParam> outs) ExecuteRpc(string proc, List<RpcParam> ps, ISink sink)
@@ -284,13 +315,13 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
         var name = ObjectName(proc);
         if (name.Equals("sp_executesql", StringComparison.OrdinalIgnoreCase))
         {
-            var stmt = Types.Str(ps[0].Value);
-            var decl = ps.Count > 1 && (ps[1].Name == "" || ps[1].Name.Equals("@params", StringComparison.OrdinalIgnoreCase)) ? Types.Str(ps[1].Value) : null;
+            var stmt = SqlType.Str(ps[0].Value);
+            var decl = ps.Count > 1 && (ps[1].Name == "" || ps[1].Name.Equals("@params", StringComparison.OrdinalIgnoreCase)) ? SqlType.Str(ps[1].Value) : null;
             var args = ps.Skip(decl != null ? 2 : 1).Select(p => new Arg { Name = p.Name == "" ? null : p.Name, Value = p.Type.Convert(p.Value), Output = p.Output }).ToList();
             var status = ExecuteSql(stmt, decl, args, sink, 0);
             return (status, args.Where(a => a.Output).Select(a => new RpcParam { Name = a.Name, Value = a.Result }).ToList());
         }
-        var a2 = ps.Select(p => new Arg { Name = p.Name == "" ? null : p.Name, Value = p.Type.Convert(p.Value), Output = p.Output }).ToList();
+        var a2 = ps.Select(p => new Arg { Name = p.Name == "" ? null : p.Name, Value = p.Default ? new DefaultMarker() : p.Type.Convert(p.Value), Output = p.Output }).ToList();
         var st = CallProc(proc, a2, sink, 0);
         return (st, a2.Where(a => a.Output).Select(a => new RpcParam { Name = a.Name, Value = a.Result }).ToList());
     }
@@ -329,7 +360,12 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
             }
             if (own) Run(db, "COMMIT");
         }
-        catch (SqliteException e) { if (own) Run(db, "ROLLBACK"); throw Map(e); }
+        catch (Exception e)
+        {
+            if (own) Run(db, "ROLLBACK");
+            if (e is SqliteException se) throw Map(se);
+            throw;
+        }
         RowCount = rows.Count;
         return rows.Count;
     }
@@ -354,14 +390,14 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
         {
             case "sp_executesql":
             {
-                var stmt = Types.Str(args[0].Value);
-                string decl = args.Count > 1 && args[1].Name == null ? Types.Str(args[1].Value) : null;
+                var stmt = SqlType.Str(args[0].Value);
+                string decl = args.Count > 1 && args[1].Name == null ? SqlType.Str(args[1].Value) : null;
                 var rest = args.Skip(decl != null ? 2 : 1).ToList();
                 return ExecuteSql(stmt, decl, rest, sink, level);
             }
             case "sp_msforeachtable":
             {
-                var cmdText = Types.Str(args[0].Value);
+                var cmdText = SqlType.Str(args[0].Value);
                 var tables = new List<string>();
                 using (var cmd = db.CreateCommand())
                 {
@@ -372,13 +408,14 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
                 foreach (var t in tables)
                 {
                     var text = cmdText.Replace("?", "[dbo].[" + t + "]");
-                    RunScript(Parse(text), new Frame { Sink = sink, InProc = true, Level = level + 1 }, text);
+                    var ff = new Frame { Sink = sink, InProc = true, Level = level + 1, Temps = new() };
+                    try { RunScript(Parse(text), ff, text); } finally { DropTableVars(ff); }
                 }
                 return 0;
             }
             case "sp_tablecollations_100": case "sp_tablecollations_90":
             {
-                var (_, cols) = Table(ParseName(Types.Str(args[0].Value)), null);
+                var (_, cols) = Table(ParseName(SqlType.Str(args[0].Value)), null);
                 sink.Result(new List<Column> { new("colid", SqlType.Int), new("name", SqlType.NVarChar), new("tds_collation", new SqlType(TK.VarBinary, 5)), new("collation_name", SqlType.NVarChar) },
                     cols.Select((c, i) => new object[] { i + 1, c.Name, DBNull.Value, DBNull.Value }).ToList());
                 sink.Done(true, true, cols.Count, false);
@@ -386,11 +423,11 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
             }
             case "sp_rename":
             {
-                string from = ObjectName(Types.Str(args[0].Value)), to = Types.Str(args[1].Value);
-                var kind = args.Count > 2 ? Types.Str(args[2].Value) : "object";
+                string from = ObjectName(SqlType.Str(args[0].Value)), to = SqlType.Str(args[1].Value);
+                var kind = args.Count > 2 ? SqlType.Str(args[2].Value) : "object";
                 if (kind.Equals("column", StringComparison.OrdinalIgnoreCase))
                 {
-                    var parts = Types.Str(args[0].Value).Split('.');
+                    var parts = SqlType.Str(args[0].Value).Split('.');
                     Run(db, $"ALTER TABLE {Translator.Q(ObjectName(string.Join(".", parts[..^1])))} RENAME COLUMN {Translator.Q(ObjectName(parts[^1]))} TO {Translator.Q(to)}");
                 }
                 else Run(db, $"ALTER TABLE {Translator.Q(from)} RENAME TO {Translator.Q(to)}");
@@ -413,7 +450,7 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
 
     int RunBody(IList<ProcedureParameter> ps, IList<TSqlStatement> body, List<Arg> args, ISink sink, int level, string procName, string text)
     {
-        var pf = new Frame { Sink = sink, InProc = true, Level = level + 1, ProcName = procName };
+        var pf = new Frame { Sink = sink, InProc = true, Level = level + 1, ProcName = procName, Temps = new() };
         int pos = 0;
         var bound = new List<(ProcedureParameter p, Arg a)>();
         foreach (var p in ps)
@@ -435,13 +472,14 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
         if (args.Count(a => a.Name == null) > ps.Count)
             throw new SqlError(8144, $"Procedure or function {procName} has too many arguments specified.") { Proc = procName };
         int status = 0;
+        bool noCount = NoCount; // SET NOCOUNT inside a procedure lasts until it returns
         try
         {
             foreach (var st in body) Exec(st, pf, text);
         }
         catch (ReturnSignal r) { status = r.Status ?? 0; }
         catch (SqlError e) { if (e.Proc == "") e.Proc = procName; throw; }
-        finally { DropTableVars(pf); }
+        finally { DropTableVars(pf); NoCount = noCount; }
         foreach (var (p, a) in bound)
             if (a.Output)
             {
@@ -473,6 +511,8 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
 
     static SqlError Map(SqliteException e)
     {
+        var raised = Functions.Raised; Functions.Raised = null;
+        if (raised != null && e.Message.Contains(raised.Message)) return raised;
         var m = e.Message;
         Match x;
         if ((x = Regex.Match(m, @"UNIQUE constraint failed: (\S+)")).Success)
@@ -539,7 +579,7 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
             {
                 var n = ct.SchemaObjectName.BaseIdentifier.Value;
                 Run(db, CreateTableSql(n, ct.Definition, n.StartsWith('#'), f));
-                InvalidateSchema();
+                MadeTemp(n, f); InvalidateSchema();
                 break;
             }
             case DropTableStatement dt:
@@ -602,7 +642,7 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
             case DropProcedureStatement dp: DropObjects(dp.Objects, "P", dp.IsIfExists); break;
             case DropViewStatement dv: DropObjects(dv.Objects, "V", dv.IsIfExists); break;
             case ExecuteStatement ex: Execute(ex.ExecuteSpecification, f, null); break;
-            case PrintStatement p: f.Sink.Message(Types.Str(Eval(p.Expression, f).value) ?? ""); break;
+            case PrintStatement p: f.Sink.Message(SqlType.Str(Eval(p.Expression, f).value) ?? ""); break;
             case RaiseErrorStatement re:
             {
                 var msg = Eval(re.FirstParameter, f).value;
@@ -614,7 +654,7 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
             }
             case ThrowStatement th:
                 if (th.ErrorNumber == null) throw f.CaughtError ?? new SqlError(10704, "To rethrow an error, a THROW statement must be used inside a CATCH block.");
-                throw new SqlError((int)SqlType.Int.Convert(Eval(th.ErrorNumber, f).value), Types.Str(Eval(th.Message, f).value)) { State = (byte)(int)SqlType.Int.Convert(Eval(th.State, f).value) };
+                throw new SqlError((int)SqlType.Int.Convert(Eval(th.ErrorNumber, f).value), SqlType.Str(Eval(th.Message, f).value)) { State = (byte)(int)SqlType.Int.Convert(Eval(th.State, f).value) };
             case BeginTransactionStatement: BeginTran(f.Sink); break;
             case CommitTransactionStatement: if (TranCount > 0) EndTran(true, f.Sink); else throw new SqlError(3902, "The COMMIT TRANSACTION request has no corresponding BEGIN TRANSACTION."); break;
             case RollbackTransactionStatement: if (TranCount > 0) EndTran(false, f.Sink); else throw new SqlError(3903, "The ROLLBACK TRANSACTION request has no corresponding BEGIN TRANSACTION."); break;
@@ -682,7 +722,7 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
             case CloseCursorStatement cc: CursorOf(cc.Cursor, f).Rows = null; break;
             case DeallocateCursorStatement dc: f.Cursors.Remove(dc.Cursor.Name.Value); break;
             case WaitForStatement wf:
-                if (wf.WaitForOption == WaitForOption.Delay && SqlType.TryDate(Types.Str(Eval(wf.Parameter, f).value), -1, out var delay))
+                if (wf.WaitForOption == WaitForOption.Delay && SqlType.TryDate(SqlType.Str(Eval(wf.Parameter, f).value), -1, out var delay))
                     Thread.Sleep(delay.TimeOfDay);
                 break;
             case GoToStatement: case LabelStatement: break;
@@ -693,7 +733,7 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
     static string Format(string msg, List<object> args)
     {
         int i = 0;
-        return Regex.Replace(msg, @"%[-+ 0#]*\d*(?:\.\d+)?[dislouxX]", m => i < args.Count ? Types.Str(args[i++]) ?? "(null)" : m.Value);
+        return Regex.Replace(msg, @"%[-+ 0#]*\d*(?:\.\d+)?[dislouxX]", m => i < args.Count ? SqlType.Str(args[i++]) ?? "(null)" : m.Value);
     }
 
     Cursor CursorOf(CursorId id, Frame f) =>
@@ -737,9 +777,12 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
 
     void DropTableVars(Frame f)
     {
-        foreach (var t in f.TableVars) try { Run(db, $"DROP TABLE IF EXISTS temp.{Translator.Q(t)}"); } catch (SqliteException) { }
-        if (f.TableVars.Count > 0) InvalidateSchema();
+        var all = f.TableVars.Concat(f.Temps ?? new List<string>()).ToList();
+        foreach (var t in all) try { Run(db, $"DROP TABLE IF EXISTS temp.{Translator.Q(t)}"); } catch (SqliteException) { }
+        if (all.Count > 0) InvalidateSchema();
     }
+
+    void MadeTemp(string name, Frame f) { if (name.StartsWith('#')) f.Temps?.Add(name); }
 
     // ---- DDL ---------------------------------------------------------------------------------------
 
@@ -753,7 +796,7 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
         }
         var t = SqlType.From(c.DataType);
         if (c.IdentityOptions != null) return name + " INTEGER PRIMARY KEY AUTOINCREMENT";
-        var sb = new StringBuilder(name + " " + t.Decl());
+        var sb = new StringBuilder(name + " " + t.StoreDecl());
         if (t.IsString || t.Kind == TK.Guid) sb.Append(" COLLATE TSQL");
         foreach (var k in c.Constraints)
         {
@@ -814,7 +857,7 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
         var t = SqlType.From(ac.DataType);
         var col = Regex.Escape(Translator.Q(ac.ColumnIdentifier.Value));
         var re = new Regex(col + @"\s+[\w]+(\([^)]*\))?", RegexOptions.IgnoreCase);
-        var newSql = re.Replace(sql, Translator.Q(ac.ColumnIdentifier.Value) + " " + t.Decl(), 1);
+        var newSql = re.Replace(sql, Translator.Q(ac.ColumnIdentifier.Value) + " " + t.StoreDecl(), 1);
         if (newSql == sql) return;
         var tmp = Translator.Q("__alter_" + table);
         var cols = string.Join(", ", Table(table, null).cols.Select(c => Translator.Q(c.Name)));
@@ -829,14 +872,14 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
     string DevicePath(IList<DeviceInfo> devices, Frame f)
     {
         var d = devices[0];
-        var raw = Types.Str(d.PhysicalDevice != null ? Eval(d.PhysicalDevice, f).value : d.LogicalDevice.Value);
+        var raw = SqlType.Str(d.PhysicalDevice != null ? Eval(d.PhysicalDevice, f).value : d.LogicalDevice.Value);
         var p = raw.Replace('\\', '/');
         if (Regex.IsMatch(p, "^[A-Za-z]:/")) p = p[2..];
         return p;
     }
 
     string DbNameOf(IdentifierOrValueExpression e, Frame f) =>
-        e.ValueExpression != null ? Types.Str(Eval(e.ValueExpression, f).value) : e.Identifier.Value;
+        e.ValueExpression != null ? SqlType.Str(Eval(e.ValueExpression, f).value) : e.Identifier.Value;
 
     void Backup(BackupDatabaseStatement bk, Frame f)
     {
@@ -871,9 +914,4 @@ CREATE TEMP VIEW sys_databases AS SELECT name, dbid AS database_id, {Crdate} AS 
         InvalidateSchema(); objCache.Clear();
         f.Sink.Message("RESTORE DATABASE successfully processed.");
     }
-}
-
-static class Types
-{
-    public static string Str(object v) => v == null || v is DBNull ? null : SqlType.ToText(v);
 }
