@@ -15,11 +15,12 @@ namespace Autodown.Tests
         public MonitorTests(Database db)
         {
             this.db = db;
+            // Today at 08:10, 08:20 and 08:30, and three days ago.
             db.Execute(@"delete from Tran_DeviceAttRec;
                 insert into Tran_DeviceAttRec (Emp_id, Card_Number, Att_PunchRecDate, Att_PunchDownDate, Punch_RawDate, Dev_Id, temperature, Punch_Img)
-                values (1, '101', dateadd(minute, -50, getdate()), getdate(), getdate(), '1', '36.5', 0x" + BitConverter.ToString(Photo()).Replace("-", "") + @"),
-                       (2, '102', dateadd(minute, -40, getdate()), getdate(), getdate(), '1', '38.2', NULL),
-                       (1, '101', dateadd(minute, -30, getdate()), getdate(), getdate(), '3', '37', NULL),
+                values (1, '101', dateadd(minute, 490, dateadd(day, datediff(day, 0, getdate()), 0)), getdate(), getdate(), '1', '36.5', 0x" + BitConverter.ToString(Photo()).Replace("-", "") + @"),
+                       (2, '102', dateadd(minute, 500, dateadd(day, datediff(day, 0, getdate()), 0)), getdate(), getdate(), '1', '38.2', NULL),
+                       (1, '101', dateadd(minute, 510, dateadd(day, datediff(day, 0, getdate()), 0)), getdate(), getdate(), '3', '37', NULL),
                        (2, '102', dateadd(day, -3, getdate()), getdate(), dateadd(day, -3, getdate()), '3', '39.5', NULL);");
             db.WriteStartupIni();
         }
