@@ -47,7 +47,7 @@ sealed class SqlType
     public static SqlType Parse(string decl)
     {
         if (string.IsNullOrWhiteSpace(decl)) return Unknown;
-        var m = Regex.Match(decl.Trim(), @"^\[?(\w+)\]?\s*(?:\(\s*(\w+)\s*(?:,\s*(\d+)\s*)?\))?", RegexOptions.IgnoreCase);
+        var m = Regex.Match(decl.Trim(), @"^\[?(\w+)\]?\s*(?:\(\s*([-\w]+)\s*(?:,\s*(\d+)\s*)?\))?", RegexOptions.IgnoreCase);
         var n = m.Groups[1].Value;
         if (n.Equals("INTEGER", StringComparison.OrdinalIgnoreCase)) return Int;
         if (!names.TryGetValue(n, out var k)) return Unknown;
@@ -96,6 +96,9 @@ sealed class SqlType
     };
 
     public override string ToString() => Decl();
+
+    /// <summary>The declared type of a SQLite column (SQLite takes no "max" in a type name).</summary>
+    public string StoreDecl() => Decl().Replace("(max)", "(-1)");
 
     /// <summary>The type of an expression combining two others (SQL Server's type precedence).</summary>
     public static SqlType Wider(SqlType a, SqlType b)
@@ -233,6 +236,7 @@ sealed class SqlType
             case DateTimeOffset o: return o.DateTime;
             case long or int or double or decimal: return new DateTime(1900, 1, 1).AddDays((double)ToDecimal(v));
             case string s:
+                if (s.Trim() == "") return new System.DateTime(1900, 1, 1);
                 if (TryDate(s, style, out var r)) return r;
                 throw new SqlError(241, "Conversion failed when converting date and/or time from character string.");
             default: throw new SqlError(529, $"Explicit conversion from data type {v.GetType().Name} to datetime is not allowed.");
@@ -258,6 +262,8 @@ sealed class SqlType
         }
         return System.DateTime.TryParse(s, inv, DateTimeStyles.AllowWhiteSpaces, out r);
     }
+
+    public static string Str(object v) => v == null || v is DBNull ? null : ToText(v);
 
     /// <summary>A value as text, the way CAST/CONVERT(varchar, v[, style]) writes it.</summary>
     public static string ToText(object v, int style = -1)
