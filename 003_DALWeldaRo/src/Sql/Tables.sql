@@ -149,6 +149,8 @@ CREATE TABLE Device_Punch_Transfer_Loginfo (
 GO
 CREATE TABLE ERPstatus (from_date datetime NULL, till_date datetime NULL, log_date datetime NULL)
 GO
+CREATE TABLE tbl_FtpConfig (server_ip nvarchar(100) NULL, user_name nvarchar(100) NULL, password nvarchar(100) NULL)
+GO
 CREATE TABLE tbl_log_detail (
     employee_id int NULL, call_type nvarchar(50) NULL, user_name nvarchar(50) NULL, form_name nvarchar(100) NULL,
     status nvarchar(50) NULL, remarks nvarchar(max) NULL, tran_date datetime NULL)
