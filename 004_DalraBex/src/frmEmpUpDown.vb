@@ -2217,7 +2217,7 @@ DBEnd:
                         If vFingerNumber < 50 Then
                             ' GetEnrollData fills an Object here rather than a pinned buffer, so
                             ' no GCHandle is needed.
-                            vReturn = TimeMain.AxFP_CLOCK.GetEnrollData(mMachineNumber, vEnrollNumber, vFingerNumber, mMachineNumber, vPrivilege, vTempData, glngEnrollPData)
+                            vReturn = TimeMain.AxFP_CLOCK.GetEnrollData(mMachineNumber, vEnrollNumber, mMachineNumber, vFingerNumber, vPrivilege, vTempData, glngEnrollPData)
                             Dim myTempRow As DataRow
                             Dim dtRow As DataRow
                             dtRow = Ds_Permission.Tables(0).NewRow

@@ -418,6 +418,117 @@ Partial Public Class frmPunchDownload
         End Try
     End Function
 
+    ''' <summary>
+    ''' Downloads the log of an S-FB5K face terminal: Download_Punch, reading through axCZKEM1.
+    ''' </summary>
+    Private Function Download_ZkeeperPunch() As Boolean
+        strConnType = "FACE"
+        Return Download_Punch()
+    End Function
+
+    ''' <summary>
+    ''' Downloads the log of an S-F1K or S-F2K face terminal: the records of the picked days, asked for
+    ''' with Download_hanvonLog's GetRecord command, each added as one Emp_Punch and one Tbl_Punch
+    ''' row as Download_Punch adds them. Returns False when the terminal does not answer.
+    ''' </summary>
+    Private Function Download_HanvonPunch(ByVal strIpAddress As String, ByVal intPortNum As Integer, ByVal intPassword As String) As Boolean
+        Dim retStr As String = ""
+        Dim retLen As UInt32 = 0
+        Dim Total_cnt As Integer = 0
+        Dim devInfo As String = mHanFace.GetDeviceInfo(strIpAddress, intPortNum, intPassword)
+        Dim cmdStr As String = "GetRecord(start_time= """ & dtpFrom.Value.Date.ToString("yyyy-MM-dd HH:mm:ss") & """end_time=""" & dtpTo.Value.Date.AddDays(1).AddSeconds(-1).ToString("yyyy-MM-dd HH:mm:ss") & """)"
+        Try
+            lblMessage.Visible = True
+            LabelTotal.Visible = True
+            lblMessage.Text = "Waiting..."
+            Application.DoEvents()
+            If mHanFace.HwDev_Execute(devInfo, devInfo.Length, cmdStr, cmdStr.Length, retStr, retLen, Nothing) <> 0 OrElse Not CommonFun.isCmdExecSuccess(retStr) Then
+                lblMessage.Text = m_Variable.gstrNoDevice
+                Return False
+            End If
+            m_BlnMachineOpenStat = True
+            btnDownload.Enabled = False
+            btnExit.Text = "&Cancel"
+            lblMessage.Text = "Getting ..."
+            For Each rec As System.Text.RegularExpressions.Match In System.Text.RegularExpressions.Regex.Matches(retStr, "record=\(id=""(\d+)"" time=""([^""]+)"" verify=""(\d+)""")
+                m_IntSEnrollNumber = rec.Groups(1).Value
+                Dim dtPunch As Date = Date.ParseExact(rec.Groups(2).Value, "yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
+                Select Case rec.Groups(3).Value
+                    Case "1" : strDevVerifyMod = "Fp"
+                    Case "2" : strDevVerifyMod = "Password"
+                    Case "3" : strDevVerifyMod = "Card"
+                    Case "30" : strDevVerifyMod = "Face"
+                    Case Else : strDevVerifyMod = "--"
+                End Select
+                ' Kept to the minute, with Punch_month on day 1 of the punch's month, as in the other downloads.
+                Dim strPunchDate As String = dtPunch.ToString("yyyy/MM/dd HH:mm")
+                Dim strPunchMonth As String = dtPunch.ToString("yyyy/MM") & "/01"
+                Dim PunchImage(gCompressPhotoSize - 1) As Byte
+                Dim Rw_PunchEmp As DataRow = Ds_GridRec.Tables("Emp_Punch").NewRow
+                Dim Rw_PunchTbl As DataRow = Ds_GridRec.Tables("Tbl_Punch").NewRow
+                Ds_Emp.Tables("EmpMst").DefaultView.RowFilter = "CardNo='" & m_IntSEnrollNumber & "'"
+                If Ds_Emp.Tables("EmpMst").DefaultView.ToTable.Rows.Count > 0 Then
+                    Dim rowEmp As DataRow = Ds_Emp.Tables("EmpMst").DefaultView.ToTable.Rows(0)
+                    Dim empId As Integer = rowEmp.Item("employee_id")
+                    strEmpCard = rowEmp.Item("CardNo").ToString
+                    IntCompId = rowEmp.Item("comp_id")
+                    intStartDay = rowEmp.Item("start_day")
+                    Rw_PunchEmp.Item("Employee_Code") = rowEmp.Item("Employee Code").ToString
+                    Rw_PunchEmp.Item("Card_No") = strEmpCard
+                    Rw_PunchEmp.Item("Employee_Name") = rowEmp.Item("Employee Name").ToString
+                    Rw_PunchEmp.Item("Branch") = rowEmp.Item("Branch").ToString
+                    Rw_PunchEmp.Item("Department") = rowEmp.Item("Department").ToString
+                    Rw_PunchEmp.Item("Designation") = rowEmp.Item("Designation").ToString
+                    Rw_PunchEmp.Item("employee_id") = empId
+                    ' The pay period that holds the punch starts on the employee's start_day.
+                    dt_start = New DateTime(CDate(strPunchDate).Year, CDate(strPunchDate).Month, intStartDay)
+                    If CDate(strPunchDate).Day < intStartDay Then dt_start = dt_start.AddMonths(-1)
+                    dt_end = dt_start.AddMonths(1).AddDays(-1)
+                    Rw_PunchEmp.Item("dt_start") = dt_start
+                    Rw_PunchEmp.Item("dt_end") = dt_end
+                    Rw_PunchTbl.Item("Emp_id") = empId
+                    Rw_PunchTbl.Item("Card_Number") = strEmpCard
+                    Rw_PunchTbl.Item("comp_id") = IntCompId
+                Else
+                    Rw_PunchEmp.Item("Employee_Code") = "Not Found"
+                    Rw_PunchEmp.Item("Card_No") = Convert.ToString(m_IntSEnrollNumber)
+                    Rw_PunchEmp.Item("Employee_Name") = "NA"
+                    Rw_PunchEmp.Item("Branch") = "NA"
+                    Rw_PunchEmp.Item("Department") = "NA"
+                    Rw_PunchEmp.Item("Designation") = "NA"
+                    Rw_PunchTbl.Item("Emp_id") = 0
+                    Rw_PunchTbl.Item("Card_Number") = Convert.ToString(m_IntSEnrollNumber)
+                    Rw_PunchTbl.Item("comp_id") = 0
+                End If
+                Rw_PunchEmp.Item("Punch_Time") = CDate(strPunchDate)
+                Rw_PunchEmp.Item("Company_Nm") = strCompNm
+                Rw_PunchTbl.Item("Punch_month") = strPunchMonth
+                Rw_PunchTbl.Item("Att_PunchDownDate") = GetISODateTime()
+                Rw_PunchTbl.Item("Att_PunchRecDate") = CDate(strPunchDate)
+                Rw_PunchTbl.Item("Dev_Id") = strDevCode
+                Rw_PunchTbl.Item("Dev_Location") = intDevLocation
+                Rw_PunchTbl.Item("Dev_Direction") = strDevDirection
+                Rw_PunchTbl.Item("Punch_RawDate") = CDate(strPunchDate)
+                Rw_PunchTbl.Item("Dev_Verify") = strDevVerifyMod
+                Rw_PunchTbl.Item("Punch_Tag") = "Device"
+                Rw_PunchTbl.Item("Aprved_Tag") = "D"
+                Rw_PunchTbl.Item("Apl_userid") = 0
+                Rw_PunchTbl.Item("Punch_Img") = PunchImage
+                Total_cnt += 1
+                LabelTotal.Text = "Total : " & Total_cnt
+                Application.DoEvents()
+                Ds_GridRec.Tables("Emp_Punch").Rows.Add(Rw_PunchEmp)
+                Ds_GridRec.Tables("Tbl_Punch").Rows.Add(Rw_PunchTbl)
+            Next
+            Ds_GridRec.AcceptChanges()
+            pbDisp.Value = 100
+            Return True
+        Catch ex As Exception
+            ShowErrorMessage(ex)
+            Return False
+        End Try
+    End Function
+
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
         Try
             ' The button caption works as the state flag. Download_Punch sets "&Cancel" once a

@@ -34,7 +34,7 @@ Module mHanFace
     '*@reference API:HwDev_Finish
     '*/
 
-    <DllImport("HwDevComm.dll", CharSet:=CharSet.Ansi, SetLastError:=True, ExactSpelling:=True, EntryPoint:="HwDev_Execute")> Public Function HwDev_Execute(<MarshalAs(UnmanagedType.VBByRefStr)> ByRef pDevInfoBuf As String, ByVal nDevInfoLen As Integer, ByVal pSendBuf As IntPtr, ByVal nSendLen As Integer, ByRef pRecvBuf As IntPtr, ByRef pRecvLen As UInteger, ByVal pFuncTotalDone As CallBack) As Integer
+    <DllImport("HwDevComm.dll", CharSet:=CharSet.Ansi, SetLastError:=True, ExactSpelling:=True, EntryPoint:="HwDev_Execute")> Public Function HwDev_Execute(ByVal pDevInfoBuf As String, ByVal nDevInfoLen As Integer, ByVal pSendBuf As IntPtr, ByVal nSendLen As Integer, ByRef pRecvBuf As IntPtr, ByRef pRecvLen As UInteger, ByVal pFuncTotalDone As CallBack) As Integer
 
     End Function
 

@@ -972,6 +972,353 @@ int _GeneralOperationXML(int dev, char **xml)
     return sbx(1, 0);
 }
 
+/* ---------------------------------------------------------------- records for the control stand-ins */
+
+/* Connects by network address alone (terminals whose SDK passes no machine number). */
+int T_ConnectNet(const char *ip, int port) { return sbx(attach(BY_NET, ip, port, -1), 1); }
+
+/* Copies at most cap bytes of a record and returns its length (-1 when missing); password
+ * (10) and card (11) come back in pwd. */
+int T_GetEnroll(int enroll, int idx, int *priv, unsigned char *buf, int cap, int *pwd)
+{
+    User *u = user(enroll, 0);
+    Tmpl *t = tmpl(enroll, idx);
+    if (!cur[0]) return sbx(0, 1) - 1;
+    *priv = (int)privof(enroll);
+    if ((idx == 10 || idx == 11) && u && *(idx == 10 ? u->pwd : u->card)) { *pwd = atoi(idx == 10 ? u->pwd : u->card); return sbx(1, 0) - 1; }
+    if (!t) return sbx(0, 4) - 1;
+    memcpy(buf, t->d, t->len < cap ? t->len : cap);
+    *pwd = 0;
+    sbx(1, 0);
+    return t->len;
+}
+
+/* Stores a record (password and card: pwd); a privilege below 0 leaves the user's as it is. */
+int T_PutEnroll(int enroll, int idx, int priv, const unsigned char *buf, int len, int pwd)
+{
+    if (!cur[0]) return sbx(0, 1);
+    User *u = user(enroll, 1);
+    if (priv >= 0) u->priv = priv;
+    if (idx == 10 || idx == 11) snprintf(idx == 10 ? u->pwd : u->card, 32, "%d", pwd);
+    else puttmpl(enroll, idx, buf, len);
+    saveusers();
+    savetmpl();
+    slog("enroll", enroll, idx);
+    return sbx(1, 0);
+}
+
+int T_UserCount(void) { loadusers(); loadtmpl(); return cur[0] ? nus : 0; }
+
+int T_GetUser(int i, int *enroll, char **name, char **card, char **pwd, int *priv, int *en)
+{
+    if (!cur[0] || i < 0 || i >= nus) return sbx(0, 6);
+    *enroll = (int)us[i].id;
+    outstr(name, us[i].name);
+    outstr(card, us[i].card);
+    outstr(pwd, us[i].pwd);
+    *priv = (int)us[i].priv;
+    *en = (int)us[i].en;
+    return sbx(1, 0);
+}
+
+/* Adds or changes a user; a NULL card keeps the user's card. */
+int T_SetUser(int enroll, const char *name, const char *card, const char *pwd, int priv, int en)
+{
+    if (!cur[0]) return sbx(0, 1);
+    loadusers();
+    User *u = user(enroll, 1);
+    snprintf(u->name, sizeof u->name, "%s", name ? name : "");
+    if (card) snprintf(u->card, sizeof u->card, "%s", card);
+    snprintf(u->pwd, sizeof u->pwd, "%s", pwd ? pwd : "");
+    u->priv = priv;
+    u->en = en;
+    saveusers();
+    slog("enroll", enroll, -1);
+    return sbx(1, 0);
+}
+
+/* ---------------------------------------------------------------- the H_Bio library (H-series) */
+
+/* Results: 0 success, 1 failure. Fingers are numbered from 1 (templates.txt index + 1); a log
+ * type byte holds verify + 8 * inout, a record time (year - 2000) << 26 | month << 22 |
+ * day << 17 | hour << 12 | minute << 6 | second. */
+#pragma pack(push, 1)
+typedef struct { int IsTCP, port; unsigned char ip[4]; } HbNet;
+typedef struct { unsigned short id; unsigned char type; unsigned int time; } HbLog;
+typedef struct {
+    unsigned int card, pws;
+    unsigned short id; char name[32]; unsigned char type; unsigned short mb[5]; unsigned char valid[3], verify, status;
+} HbUser;
+typedef struct {
+    char dev[8], manu[16], firmware[24], alg[16], serial[13];
+    unsigned short users, fps, pwds, cards, admins, logs, attlogs;
+} HbSys;
+#pragma pack(pop)
+
+static int hb(int ok) { return ok ? 0 : 1; }
+
+int CmdOpenDevice(int mode, const HbNet *net, int devno, unsigned int pwd, int flag)
+{
+    char ip[32];
+    snprintf(ip, sizeof ip, "%d.%d.%d.%d", net->ip[0], net->ip[1], net->ip[2], net->ip[3]);
+    return hb(attach(BY_NET, ip, net->port, devno));
+}
+
+int CmdOpenDeviceByUsb(const char *name, int devno, unsigned int pwd, int flag) { return hb(attach(BY_USB, NULL, 0, devno)); }
+int OpenCom(const char *port, int devno, int baud) { return attach(BY_COM, NULL, port ? atoi(port) : 0, devno); }
+void CloseCom(void) { cur[0] = 0; }
+int CmdTestConn2Device(void) { return hb(cur[0] != 0); }
+void CmdLockDevice(void) { }
+void CmdUnLockDevice(void) { }
+
+int CmdGetCountOfValidDailyEntryRecord(int *total, int *valid)
+{
+    if (!cur[0]) return 1;
+    *total = (int)devstatus(8);
+    *valid = (int)kvl(cur, "readmark", 0);
+    return 0;
+}
+
+int CmdGetValidDailyEntryRecord(HbLog *recs, int index, unsigned char count)
+{
+    struct tm tm;
+    if (!cur[0]) return 1;
+    loadlogs(0);
+    for (int i = 0; i < count; i++) {
+        memset(&recs[i], 0, sizeof *recs);
+        if (index + i >= nls) continue;
+        Log *l = &ls[index + i];
+        localtime_r(&l->t, &tm);
+        recs[i].id = (unsigned short)l->id;
+        recs[i].type = (unsigned char)((l->verify & 7) | l->inout << 3);
+        recs[i].time = (unsigned)(tm.tm_year - 100) << 26 | (unsigned)(tm.tm_mon + 1) << 22 | (unsigned)tm.tm_mday << 17 |
+                       (unsigned)tm.tm_hour << 12 | (unsigned)tm.tm_min << 6 | (unsigned)tm.tm_sec;
+    }
+    return 0;
+}
+
+int CmdClearAllDailyEntry(void) { if (!cur[0]) return 1; clearlogs(); return 0; }
+int CmdClearAllUser(void) { if (!cur[0]) return 1; clearusers(); return 0; }
+
+int CmdGetCount(unsigned short *n) { if (!cur[0]) return 1; loadusers(); *n = (unsigned short)nus; return 0; }
+
+int CmdGetAllValidUserID(unsigned short *ids, unsigned short n)
+{
+    if (!cur[0]) return 1;
+    loadusers();
+    for (int i = 0; i < n && i < nus; i++) ids[i] = (unsigned short)us[i].id;
+    return 0;
+}
+
+int CmdGetUserInfo(HbUser *h, unsigned short id)
+{
+    if (!cur[0]) return 1;
+    loadusers();
+    loadtmpl();
+    User *u = user(id, 0);
+    if (!u) return 1;
+    memset(h, 0, sizeof *h);
+    h->card = (unsigned)strtoul(u->card, NULL, 10);
+    h->pws = (unsigned)strtoul(u->pwd, NULL, 10);
+    h->id = id;
+    snprintf(h->name, sizeof h->name, "%s", u->name);
+    h->type = (unsigned char)u->priv;
+    for (int j = 0; j < 5; j++) h->mb[j] = tmpl(id, j) != NULL;
+    return 0;
+}
+
+int CmdSetUserInfo(const HbUser *h, unsigned short id)
+{
+    char card[16], pwd[16], name[33];
+    snprintf(card, sizeof card, "%u", h->card);
+    snprintf(pwd, sizeof pwd, "%u", h->pws);
+    snprintf(name, sizeof name, "%.32s", h->name);
+    return hb(T_SetUser(id, name, h->card ? card : "", h->pws ? pwd : "", h->type, 1));
+}
+
+int CmdReg(const HbUser *h, unsigned char flag) { return CmdSetUserInfo(h, h->id); }
+
+int CmdDeleteUserInfo(int id, int flag)
+{
+    if (!cur[0]) return 1;
+    loadusers();
+    loadtmpl();
+    for (int i = 0; i < nus; i++) if (us[i].id == id) us[i--] = us[--nus];
+    deltmpl(id, -1);
+    saveusers();
+    savetmpl();
+    slog("delete", id, -1);
+    return 0;
+}
+
+static int hbfinger(unsigned char *data, int size, unsigned short id, int idx)
+{
+    if (!cur[0]) return 1;
+    loadtmpl();
+    Tmpl *t = tmpl(id, idx - 1);
+    if (!t) return 1;
+    memset(data, 0, size);
+    memcpy(data, t->d, t->len < size ? t->len : size);
+    return 0;
+}
+
+int CmdGetUserFingerPrint(unsigned char *data, unsigned short id, int idx) { return hbfinger(data, 512, id, idx); }
+int CmdGetUserFingerPrintEx(unsigned char *data, unsigned short id, int idx) { return hbfinger(data, 768, id, idx); }
+
+int CmdSetUserFingerPrint(const unsigned char *data, unsigned short id, int idx)
+{
+    int n = 512;
+    if (!cur[0]) return 1;
+    while (n > 0 && !data[n - 1]) n--;
+    loadusers();
+    loadtmpl();
+    return hb(T_PutEnroll(id, idx - 1, -1, data, n, 0));
+}
+
+int CmdSetCountOfUserFingerPrint(unsigned short id, int n) { return hb(cur[0] != 0); }
+
+int CmdGetSystemInfo(HbSys *s)
+{
+    char v[64] = "";
+    if (!cur[0]) return 1;
+    memset(s, 0, sizeof *s);
+    kv(cur, "product", v, sizeof v); memcpy(s->dev, v, strnlen(v, sizeof s->dev));
+    kv(cur, "serial", v, sizeof v); memcpy(s->serial, v, strnlen(v, sizeof s->serial));
+    s->admins = (unsigned short)devstatus(1);
+    s->users = (unsigned short)devstatus(2);
+    s->fps = (unsigned short)devstatus(3);
+    s->pwds = (unsigned short)devstatus(4);
+    s->logs = (unsigned short)devstatus(6);
+    s->attlogs = (unsigned short)devstatus(8);
+    s->cards = (unsigned short)devstatus(9);
+    return 0;
+}
+
+int CmdGetTime(int *y, unsigned char *mo, unsigned char *d, unsigned char *h, unsigned char *mi, unsigned char *s)
+{
+    struct tm tm;
+    time_t t = devnow();
+    if (!cur[0]) return 1;
+    localtime_r(&t, &tm);
+    *y = tm.tm_year + 1900; *mo = tm.tm_mon + 1; *d = tm.tm_mday; *h = tm.tm_hour; *mi = tm.tm_min; *s = tm.tm_sec;
+    return 0;
+}
+
+int CmdSetDeviceTime(unsigned short y, unsigned char mo, unsigned char d, unsigned char wday, unsigned char h, unsigned char mi, unsigned char s)
+{
+    if (!cur[0]) return 1;
+    setclock(mktm(y, mo, d, h, mi, s));
+    slog("time", 0, 0);
+    return 0;
+}
+
+/* ---------------------------------------------------------------- HwDevComm.dll (Hanvon face terminals) */
+
+/* The value of key="value" in s (key at the start of a word), or NULL. */
+static const char *hval(const char *s, const char *key, char *out, int n)
+{
+    size_t k = strlen(key);
+    for (const char *p = s; p && (p = strstr(p, key)); p += k) {
+        if (p > s && p[-1] != ' ' && p[-1] != '(' && p[-1] != '"') continue;
+        const char *q = p + k;
+        while (*q == ' ') q++;
+        if (*q++ != '=') continue;
+        while (*q == ' ') q++;
+        if (*q++ != '"') continue;
+        const char *e = strchr(q, '"');
+        if (!e) return NULL;
+        snprintf(out, n, "%.*s", (int)(e - q), q);
+        return out;
+    }
+    return NULL;
+}
+
+static char *reply;
+static size_t rlen, rcap;
+
+static void rput(const char *fmt, const char *a, const char *b)
+{
+    size_t need = rlen + strlen(fmt) + strlen(a) + (b ? strlen(b) : 0) + 1;
+    if (need > rcap) reply = realloc(reply, rcap = need * 2);
+    rlen += sprintf(reply + rlen, fmt, a, b);
+}
+
+/* Answers one text command: GetDeviceInfo(), GetEmployeeID(), GetEmployee(id=""),
+ * SetEmployee(...), SetNameTable(id="name" ...), InitDeviceAdmin(), GetRecord(start_time=""
+ * end_time=""). The answer is Return(result="success" ...) or Return(result="failed"). */
+int HwDev_Execute(const char *devinfo, int devlen, const char *send, int sendlen, char **recv, unsigned int *recvlen, void *done)
+{
+    char ip[64] = "", port[16] = "", v[256], cmd[65536], *face = NULL;
+    int ok = 1, n;
+    snprintf(cmd, sizeof cmd, "%.*s", sendlen, send);
+    if (!hval(devinfo, "ip_address", ip, sizeof ip) || !hval(devinfo, "port_number", port, sizeof port) || !attach(BY_NET, ip, atoi(port), -1)) {
+        *recv = NULL; *recvlen = 0;
+        return -1;
+    }
+    reply = NULL; rlen = rcap = 0;
+    rput("Return(result=%s", "\"success\"", NULL);
+    if (!strncmp(cmd, "GetDeviceInfo(", 14)) {
+        kv(cur, "serial", v, sizeof v);
+        rput(" dev_id=\"%s\" serial_number=\"%s\"", (kv(cur, "machine", ip, sizeof ip), ip), v);
+    } else if (!strncmp(cmd, "GetEmployeeID(", 14)) {
+        for (int i = 0; i < nus; i++) { snprintf(v, sizeof v, "%ld", us[i].id); rput(" id=\"%s\"%s", v, ""); }
+    } else if (!strncmp(cmd, "GetEmployee(", 12) && hval(cmd, "id", v, sizeof v) && user(atol(v), 0)) {
+        User *u = user(atol(v), 0);
+        Tmpl *t = tmpl(u->id, 12);
+        rput(" id=\"%s\" name=\"%s\"", v, u->name);
+        rput(" card_num=\"%s\" password=\"%s\"", u->card, u->pwd);
+        snprintf(v, sizeof v, "%ld", u->priv);
+        face = t ? tohex(t->d, t->len) : dupstr("");
+        rput(" authority=\"%s\" face_data=\"%s\"", v, face);
+    } else if (!strncmp(cmd, "SetEmployee(", 12) && hval(cmd, "id", v, sizeof v)) {
+        char name[96] = "", card[32] = "", pwd[32] = "", auth[16] = "0";
+        long id = atol(v);
+        hval(cmd, "name", name, sizeof name); hval(cmd, "card_num", card, sizeof card);
+        hval(cmd, "password", pwd, sizeof pwd); hval(cmd, "authority", auth, sizeof auth);
+        T_SetUser((int)id, name, card, pwd, atoi(auth), 1);
+        const char *f = strstr(cmd, "face_data=\"");
+        if (f && (n = (int)(strchr(f + 11, '"') - (f + 11))) > 0) {
+            unsigned char *d = malloc(n / 2 + 1);
+            for (int i = 0; i < n / 2; i++) d[i] = (unsigned char)(hexval(f[11 + 2 * i]) * 16 + hexval(f[12 + 2 * i]));
+            loadtmpl();
+            T_PutEnroll((int)id, 12, -1, d, n / 2, 0);
+            free(d);
+        }
+    } else if (!strncmp(cmd, "SetNameTable(", 13)) {
+        for (int i = 0; i < nus; i++) {
+            snprintf(ip, sizeof ip, "%ld", us[i].id);
+            if (hval(cmd, ip, v, sizeof v)) { snprintf(us[i].name, sizeof us[i].name, "%s", v); slog("name", us[i].id, 0); }
+        }
+        saveusers();
+    } else if (!strncmp(cmd, "InitDeviceAdmin(", 16)) {
+        for (int i = 0; i < nus; i++) us[i].priv = 0;
+        saveusers();
+        slog("privilege", 0, 0);
+    } else if (!strncmp(cmd, "GetRecord(", 10)) {
+        char from[32] = "", to[32] = "", t[32];
+        hval(cmd, "start_time", from, sizeof from);
+        hval(cmd, "end_time", to, sizeof to);
+        loadlogs(0);
+        for (int i = 0; i < nls; i++) {
+            fmttime(ls[i].t, t, sizeof t);
+            if ((*from && strcmp(t, from) < 0) || (*to && strcmp(t, to) > 0)) continue;
+            snprintf(v, sizeof v, "%ld", ls[i].id);
+            rput(" record=(id=\"%s\" time=\"%s\"", v, t);
+            snprintf(v, sizeof v, "%ld", ls[i].verify);
+            snprintf(ip, sizeof ip, "%ld", ls[i].inout);
+            rput(" verify=\"%s\" io=\"%s\")", v, ip);
+        }
+    } else ok = 0;
+    if (!ok) { rlen = 0; rput("Return(result=%s", "\"failed\"", NULL); }
+    rput(")%s", "", NULL);
+    free(face);
+    *recv = reply;
+    *recvlen = (unsigned int)rlen;
+    return ok ? 0 : -1;
+}
+
+int HwDev_Finish(char **recv) { free(*recv); *recv = NULL; return 0; }
+
 /* ---------------------------------------------------------------- kernel32 Global* */
 
 void *GlobalAlloc(int flags, int bytes) { return calloc(1, bytes > 0 ? bytes : 1); }
