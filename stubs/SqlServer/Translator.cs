@@ -10,7 +10,7 @@ namespace SqlServerStandIn;
 /// <summary>A table, view or derived table in a FROM clause.</summary>
 sealed class Src
 {
-    public string Alias, Table; public List<Column> Cols; public bool Rowid;
+    public string Alias, Table, Ref; public List<Column> Cols; public bool Rowid;
 }
 
 sealed class Scope
@@ -62,15 +62,15 @@ sealed class Translator
     public (string sql, List<Column> cols) Select(SelectStatement st, Scope outer = null, bool positional = false)
     {
         var scope = new Scope { Parent = outer };
-        var with = Ctes(st.WithCtesAndXmlNamespaces, scope, out var prefix);
+        Ctes(st.WithCtesAndXmlNamespaces, scope, out var prefix);
         var (sql, cols) = Query(st.QueryExpression, scope, positional);
         return (prefix + sql, cols);
     }
 
-    public string Ctes(WithCtesAndXmlNamespaces w, Scope scope, out string prefix)
+    public void Ctes(WithCtesAndXmlNamespaces w, Scope scope, out string prefix)
     {
         prefix = "";
-        if (w == null || w.CommonTableExpressions.Count == 0) return "";
+        if (w == null || w.CommonTableExpressions.Count == 0) return;
         scope.Ctes = new(StringComparer.OrdinalIgnoreCase);
         var parts = new List<string>();
         bool recursive = false;
@@ -90,7 +90,6 @@ sealed class Translator
             parts.Add(Q(name) + "(" + string.Join(", ", cols.Select(c => Q(c.Name))) + ") AS (" + sql + ")");
         }
         prefix = "WITH " + (recursive ? "RECURSIVE " : "") + string.Join(", ", parts) + " ";
-        return prefix;
     }
 
     static bool References(TSqlFragment q, string name)
@@ -165,7 +164,7 @@ sealed class Translator
                     var (e, t) = Expr(se.Expression, scope);
                     string name = se.ColumnName?.Value ?? (se.Expression is ColumnReferenceExpression cr && cr.ColumnType == ColumnType.Regular
                         ? cr.MultiPartIdentifier.Identifiers[^1].Value : "");
-                    bool ident = se.ColumnName == null && se.Expression is ColumnReferenceExpression cr2 && IsIdentityRef(cr2, scope);
+                    bool ident = se.Expression is IdentityFunctionCall || se.ColumnName == null && se.Expression is ColumnReferenceExpression cr2 && IsIdentityRef(cr2, scope);
                     items.Add(e); cols.Add(new Column(name, t, ident));
                     break;
                 }
@@ -272,15 +271,15 @@ sealed class Translator
                     return "(" + vsql + ") AS " + Q(alias);
                 }
                 var (table, info) = s.Table(name, this);
-                scope.Srcs.Add(new Src { Alias = alias, Table = name.BaseIdentifier.Value, Cols = info, Rowid = true });
+                scope.Srcs.Add(new Src { Alias = alias, Table = name.BaseIdentifier.Value, Cols = info, Rowid = true, Ref = table });
                 return table + " AS " + Q(alias);
             }
             case VariableTableReference vt:
             {
-                var tname = Session.TableVarName(vt.Variable.Name);
+                var tname = vt.Variable.Name;
                 var (table, info) = s.Table(tname, this);
                 var alias = vt.Alias?.Value ?? vt.Variable.Name;
-                scope.Srcs.Add(new Src { Alias = alias, Table = tname, Cols = info, Rowid = true });
+                scope.Srcs.Add(new Src { Alias = alias, Table = tname, Cols = info, Rowid = true, Ref = table });
                 return table + " AS " + Q(alias);
             }
             case QueryDerivedTable dt:
@@ -306,6 +305,40 @@ sealed class Translator
                 return Table(u.FirstTableReference, scope) + " CROSS JOIN " + Table(u.SecondTableReference, scope);
             }
             case JoinParenthesisTableReference jp: return "(" + Table(jp.Join, scope) + ")";
+            case PivotedTableReference pv:
+            {
+                // GROUP BY the other columns, one aggregate of CASE per listed value
+                var inner = new Scope { Parent = scope.Parent };
+                var srcSql = Table(pv.TableReference, inner);
+                var src = inner.Srcs[0];
+                string piv = pv.PivotColumn.MultiPartIdentifier.Identifiers[^1].Value, val = pv.ValueColumns[0].MultiPartIdentifier.Identifiers[^1].Value;
+                var pivCol = src.Cols.First(c => c.Name.Equals(piv, StringComparison.OrdinalIgnoreCase));
+                var valCol = src.Cols.First(c => c.Name.Equals(val, StringComparison.OrdinalIgnoreCase));
+                var keep = src.Cols.Where(c => c != pivCol && c != valCol).ToList();
+                var agg = pv.AggregateFunctionIdentifier.Identifiers[^1].Value.ToLowerInvariant();
+                var aggType = agg is "count" or "count_big" ? SqlType.Int : valCol.Type;
+                var items = keep.Select(c => Q(src.Alias) + "." + Q(c.Name) + " AS " + Q(c.Name)).Concat(pv.InColumns.Select(v =>
+                    agg + "(CASE WHEN " + Compare(Q(src.Alias) + "." + Q(pivCol.Name), pivCol.Type, "=", Lit(v.Value), SqlType.VarChar) + " THEN " + Q(src.Alias) + "." + Q(valCol.Name) + " END) AS " + Q(v.Value)));
+                var sql = "(SELECT " + string.Join(", ", items) + " FROM " + srcSql + (keep.Count > 0 ? " GROUP BY " + string.Join(", ", keep.Select(c => Q(src.Alias) + "." + Q(c.Name))) : "") + ") AS " + Q(pv.Alias.Value);
+                scope.Srcs.Add(new Src { Alias = pv.Alias.Value, Table = pv.Alias.Value, Cols = keep.Select(c => new Column(c.Name, c.Type)).Concat(pv.InColumns.Select(v => new Column(v.Value, aggType))).ToList() });
+                return sql;
+            }
+            case UnpivotedTableReference up:
+            {
+                // one SELECT per folded column, NULL values left out, the other columns carried along
+                var inner = new Scope { Parent = scope.Parent };
+                var srcSql = Table(up.TableReference, inner);
+                var src = inner.Srcs[0];
+                var folded = up.InColumns.Select(c => c.MultiPartIdentifier.Identifiers[^1].Value).ToList();
+                var keep = src.Cols.Where(c => !folded.Contains(c.Name, StringComparer.OrdinalIgnoreCase)).ToList();
+                var vt = folded.Select(n => src.Cols.FirstOrDefault(c => c.Name.Equals(n, StringComparison.OrdinalIgnoreCase))?.Type ?? SqlType.Unknown).Aggregate(SqlType.Unknown, SqlType.Wider);
+                var parts = folded.Select(n => "SELECT " + string.Join("", keep.Select(c => Q(src.Alias) + "." + Q(c.Name) + " AS " + Q(c.Name) + ", "))
+                    + Lit(n) + " AS " + Q(up.PivotColumn.Value) + ", " + Q(src.Alias) + "." + Q(n) + " AS " + Q(up.ValueColumn.Value)
+                    + " FROM " + srcSql + " WHERE " + Q(src.Alias) + "." + Q(n) + " IS NOT NULL");
+                var cols = keep.Select(c => new Column(c.Name, c.Type)).Append(new Column(up.PivotColumn.Value, new SqlType(TK.NVarChar, 128))).Append(new Column(up.ValueColumn.Value, vt)).ToList();
+                scope.Srcs.Add(new Src { Alias = up.Alias.Value, Table = up.Alias.Value, Cols = cols });
+                return "(" + string.Join(" UNION ALL ", parts) + ") AS " + Q(up.Alias.Value);
+            }
             case InlineDerivedTable idt:
             {
                 var rows = idt.RowValues.Select(rv => "SELECT " + string.Join(", ", rv.ColumnValues.Select((v, i) => Expr(v, scope).sql + " AS " + Q(idt.Columns[i].Value))));
@@ -394,7 +427,7 @@ sealed class Translator
                 var sb = new StringBuilder("CASE"); SqlType t = SqlType.Unknown;
                 foreach (var w in sc.WhenClauses) { var (x, xt) = Expr(w.ThenExpression, scope); t = SqlType.Wider(t, xt); sb.Append(" WHEN ").Append(Bool(w.WhenExpression, scope)).Append(" THEN ").Append(x); }
                 if (sc.ElseExpression != null) { var (x, xt) = Expr(sc.ElseExpression, scope); t = SqlType.Wider(t, xt); sb.Append(" ELSE ").Append(x); }
-                return (CaseConvert(sb.Append(" END").ToString(), t), t);
+                return (sb.Append(" END").ToString(), t);
             }
             case SimpleCaseExpression sc:
             {
@@ -406,7 +439,7 @@ sealed class Translator
                     sb.Append(" WHEN ").Append(Compare(input, it, "=", wv, wt)).Append(" THEN ").Append(x);
                 }
                 if (sc.ElseExpression != null) { var (x, xt) = Expr(sc.ElseExpression, scope); t = SqlType.Wider(t, xt); sb.Append(" ELSE ").Append(x); }
-                return (CaseConvert(sb.Append(" END").ToString(), t), t);
+                return (sb.Append(" END").ToString(), t);
             }
             case IIfCall ii:
             {
@@ -424,6 +457,12 @@ sealed class Translator
                 var (a, at) = Expr(ni.FirstExpression, scope); var (b, bt) = Expr(ni.SecondExpression, scope);
                 return ("nullif(" + a + ", " + ConvertTo(b, bt, at) + ")", at);
             }
+            case ScalarSubquery sq when sq.QueryExpression.ForClause is XmlForClause:
+            {
+                // (SELECT ',' + x FROM ... FOR XML PATH('')): the rows' text joined together
+                var (sql, cols) = Query(sq.QueryExpression, new Scope { Parent = scope }, true);
+                return ("(SELECT group_concat(\"c0\", '') FROM (" + sql + "))", new SqlType(TK.NVarChar, -1));
+            }
             case ScalarSubquery sq:
             {
                 var (sql, cols) = Query(sq.QueryExpression, new Scope { Parent = scope });
@@ -438,13 +477,13 @@ sealed class Translator
                     ParameterlessCallType.CurrentDate => ("substr(tsql_getdate(), 1, 10) || ' 00:00:00.000'", new SqlType(TK.Date)),
                     _ => (Lit("dbo"), SqlType.NVarChar),
                 };
+            case FunctionCall { CallTarget: ExpressionCallTarget et } xv when xv.FunctionName.Value.Equals("value", StringComparison.OrdinalIgnoreCase):
+                return Expr(et.Expression, scope); // (... FOR XML PATH(''), TYPE).value('.', 'nvarchar(max)')
             case FunctionCall fc: return Func(fc.FunctionName.Value.ToLowerInvariant(), fc.Parameters, scope, fc);
+            case IdentityFunctionCall: return ("NULL", SqlType.Int); // SELECT IDENTITY(int, 1, 1) AS x INTO ...: numbered by the new table
             default: throw new SqlError(50000, "Unsupported expression: " + e.GetType().Name);
         }
     }
-
-    /// <summary>CASE yielding dates, bits or decimals keeps its branches in storage form; nothing to do but keep the text.</summary>
-    static string CaseConvert(string sql, SqlType t) => sql;
 
     (string, SqlType) Global(string name)
     {
@@ -477,7 +516,7 @@ sealed class Translator
     {
         if (to == null || to.Kind == TK.Unknown || sql == "NULL" || sql == "DEFAULT") return sql;
         if (from.Kind == to.Kind && !to.IsString && to.Kind != TK.Decimal) return sql;
-        if (to.IsString && from.IsString && (to.Length < 0 || from.Length > 0 && from.Length <= to.Length)) return sql;
+        if (to.IsString && from.IsString) return sql;
         if (to.IsInteger && to.Kind != TK.Bit && from.IsInteger && from.Kind != TK.Bit) return sql;
         if ((to.Kind is TK.Float or TK.Real) && from.IsNumeric) return sql;
         if (to.Kind == TK.Decimal && from.IsInteger && from.Kind != TK.Bit) return sql;
@@ -567,6 +606,7 @@ sealed class Translator
     static string DatePartName(ScalarExpression e) => e switch
     {
         ColumnReferenceExpression c => c.MultiPartIdentifier.Identifiers[^1].Value,
+        IdentifierLiteral i => i.Value,
         StringLiteral s => s.Value,
         _ => throw new SqlError(155, "Invalid date part"),
     };
@@ -575,7 +615,7 @@ sealed class Translator
     {
         List<(string sql, SqlType type)> A() => ps.Select(p => Expr(p, scope)).ToList();
         string Call(string fn, List<(string sql, SqlType type)> a) => fn + "(" + string.Join(", ", a.Select(x => x.sql)) + ")";
-        string Opt(List<(string sql, SqlType type)> a, int n) { while (a.Count < n) a.Add(("NULL", SqlType.Unknown)); return ""; }
+        void Opt(List<(string sql, SqlType type)> a, int n) { while (a.Count < n) a.Add(("NULL", SqlType.Unknown)); }
         if (fc?.OverClause != null) return Window(name, ps, scope, fc);
         if (fc?.CallTarget != null && fc.CallTarget is MultiPartIdentifierCallTarget mt && mt.MultiPartIdentifier.Identifiers[^1].Value.Equals("dbo", StringComparison.OrdinalIgnoreCase) == false)
             throw new SqlError(4121, $"Cannot find either column or the user-defined function \"{name}\".");
@@ -602,16 +642,16 @@ sealed class Translator
             case "eomonth": return ("tsql_eomonth(" + Expr(ps[0], scope).sql + ")", new SqlType(TK.Date));
             case "datefromparts": return (Call("tsql_datefromparts", A()), new SqlType(TK.Date));
             case "isdate": return (Call("tsql_isdate", A()), SqlType.Int);
-            case "len": return (Call("tsql_len", A()), SqlType.Int);
+            case "len": { var a = A(); Txt(a); return (Call("tsql_len", a), SqlType.Int); }
             case "datalength": { var a = A(); return ("tsql_datalength(" + a[0].sql + ", " + (a[0].type.IsUnicode ? 1 : 0) + ")", SqlType.Int); }
             case "space": return (Call("tsql_space", A()), SqlType.VarChar);
             case "replicate": { var a = A(); return (Call("tsql_replicate", a), new SqlType(a[0].type.IsUnicode ? TK.NVarChar : TK.VarChar, -1)); }
-            case "charindex": { var a = A(); Opt(a, 3); return (Call("tsql_charindex", a), SqlType.Int); }
+            case "charindex": { var a = A(); Txt(a); Opt(a, 3); return (Call("tsql_charindex", a), SqlType.Int); }
             case "patindex": return (Call("tsql_patindex", A()), SqlType.Int);
-            case "substring": { var a = A(); return (Call("tsql_substring", a), a[0].type.IsString || a[0].type.IsBinary ? a[0].type : SqlType.VarChar); }
+            case "substring": { var a = A(); Txt(a); return (Call("tsql_substring", a), a[0].type.IsString || a[0].type.IsBinary ? a[0].type : SqlType.VarChar); }
             case "left": case "right": case "ltrim": case "rtrim": case "trim": case "upper": case "lower": case "reverse": case "replace": case "stuff":
             {
-                var a = A();
+                var a = A(); Txt(a);
                 return (Call("tsql_" + name, a), a[0].type.IsString ? a[0].type : SqlType.VarChar);
             }
             case "concat": return (Call("tsql_concat", A()), new SqlType(TK.NVarChar, -1));
@@ -650,28 +690,28 @@ sealed class Translator
             case "stdev": return ("NULL", SqlType.Float);
             case "string_agg": { var a = A(); return ("group_concat(" + a[0].sql + ", " + a[1].sql + ")", new SqlType(TK.NVarChar, -1)); }
             case "object_id":
-                return ("(SELECT id FROM sysobjects WHERE name = tsql_objname(" + Expr(ps[0], scope).sql + ") COLLATE TSQL)", SqlType.Int);
+                return ("(SELECT \"__o\".id FROM sysobjects AS \"__o\" WHERE \"__o\".name = tsql_objname(" + Expr(ps[0], scope).sql + ") COLLATE TSQL)", SqlType.Int);
             case "object_name":
-                return ("(SELECT name FROM sysobjects WHERE id = " + Expr(ps[0], scope).sql + ")", SqlType.NVarChar);
+                return ("(SELECT \"__o\".name FROM sysobjects AS \"__o\" WHERE \"__o\".id = " + Expr(ps[0], scope).sql + ")", SqlType.NVarChar);
             case "objectproperty":
             {
                 var id = Expr(ps[0], scope).sql; var prop = Expr(ps[1], scope).sql;
-                return ("(SELECT CASE lower(" + prop + ") WHEN 'isprocedure' THEN xtype = 'P' WHEN 'isusertable' THEN xtype = 'U' WHEN 'isview' THEN xtype = 'V' " +
-                        "WHEN 'istable' THEN xtype = 'U' ELSE 0 END FROM sysobjects WHERE id = " + id + ")", SqlType.Int);
+                return ("(SELECT CASE lower(" + prop + ") WHEN 'isprocedure' THEN \"__o\".xtype = 'P' WHEN 'isusertable' THEN \"__o\".xtype = 'U' WHEN 'isview' THEN \"__o\".xtype = 'V' " +
+                        "WHEN 'istable' THEN \"__o\".xtype = 'U' ELSE 0 END FROM sysobjects AS \"__o\" WHERE \"__o\".id = " + id + ")", SqlType.Int);
             }
             case "col_length":
             {
                 var a = A();
                 return ("(SELECT tsql_typelen(type) * (CASE WHEN lower(type) LIKE 'n%' THEN 2 ELSE 1 END) FROM pragma_table_info(tsql_objname(" + a[0].sql + ")) WHERE name = " + a[1].sql + " COLLATE TSQL)", SqlType.SmallInt);
             }
-            case "db_name": UsesDatabases |= ps.Count > 0; return (ps.Count == 0 ? "tsql_dbname()" : "(SELECT name FROM sysdatabases WHERE dbid = " + Expr(ps[0], scope).sql + ")", SqlType.NVarChar);
-            case "db_id": UsesDatabases = true; return (ps.Count == 0 ? "(SELECT dbid FROM sysdatabases WHERE name = tsql_dbname())" : "(SELECT dbid FROM sysdatabases WHERE name = " + Expr(ps[0], scope).sql + " COLLATE TSQL)", SqlType.SmallInt);
+            case "db_name": UsesDatabases |= ps.Count > 0; return (ps.Count == 0 ? "tsql_dbname()" : "(SELECT \"__d\".name FROM sysdatabases AS \"__d\" WHERE \"__d\".dbid = " + Expr(ps[0], scope).sql + ")", SqlType.NVarChar);
+            case "db_id": UsesDatabases = true; return (ps.Count == 0 ? "(SELECT \"__d\".dbid FROM sysdatabases AS \"__d\" WHERE \"__d\".name = tsql_dbname())" : "(SELECT \"__d\".dbid FROM sysdatabases AS \"__d\" WHERE \"__d\".name = " + Expr(ps[0], scope).sql + " COLLATE TSQL)", SqlType.SmallInt);
             case "user_name": case "suser_name": case "suser_sname": case "current_user": case "system_user": return (Lit(s.User), SqlType.NVarChar);
             case "host_name": return (Lit(Environment.MachineName), SqlType.NVarChar);
             case "app_name": return (Lit(""), SqlType.NVarChar);
             case "scope_identity": return (Param(s.LastIdentity), SqlType.Identity);
             case "ident_current":
-                return ("(SELECT seq FROM sqlite_sequence WHERE name = tsql_objname(" + Expr(ps[0], scope).sql + ") COLLATE TSQL)", SqlType.Identity);
+                return ("(SELECT \"__s\".seq FROM sqlite_sequence AS \"__s\" WHERE \"__s\".name = tsql_objname(" + Expr(ps[0], scope).sql + ") COLLATE TSQL)", SqlType.Identity);
             case "error_message": return (Param(f.CaughtError?.Message), SqlType.NVarChar);
             case "error_number": return (Param(f.CaughtError?.Number), SqlType.Int);
             case "error_severity": return (Param(f.CaughtError == null ? null : (object)(int)f.CaughtError.Class), SqlType.Int);
@@ -687,6 +727,13 @@ sealed class Translator
             }
             default: throw new SqlError(195, $"'{name}' is not a recognized built-in function name.");
         }
+    }
+
+    /// <summary>A date handed to a string function is first written as text, as SQL Server converts it (style 0).</summary>
+    static void Txt(List<(string sql, SqlType type)> a)
+    {
+        for (int i = 0; i < a.Count; i++)
+            if (a[i].type.IsDate) a[i] = (ConvertTo(a[i].sql, a[i].type, SqlType.VarChar), SqlType.VarChar);
     }
 
     (string, SqlType) Window(string name, IList<ScalarExpression> ps, Scope scope, FunctionCall fc)
