@@ -14,13 +14,15 @@ Public Class PunchReportTests
 
     ''' <summary>
     ''' Employee 801 (chosen) punches on 1 April at 09:20, 13:00 and 17:30 on device 81 and on 2 April
-    ''' by hand at 09:10 on device 82; 802 (not chosen) punches on 1 April; card 8999 is no employee's.
+    ''' by hand at 09:10 on device 82, and is on duty on 3 April; 802 (not chosen) punches on 1 April;
+    ''' card 8999 is no employee's.
     ''' </summary>
     Public Sub New(ByVal db As Database)
         Me.db = db
         If db.Query("select employee_id from employees where employee_id=801").Rows.Count = 0 Then
             db.Execute("insert into shift_master (id,name,shift_start,shift_end) values (801,'General','1900-01-01 09:00','1900-01-01 18:00')")
-            db.Execute("insert into employees (employee_id,employee_code,employee_fname,employee_lname,gender,card_no,branch_id,shift_id) values (801,'801','Asha','Rao','F','8001',1,801),(802,'802','Ben',null,'M','8002',1,801)")
+            db.Execute("insert into employees (employee_id,employee_code,employee_fname,employee_lname,gender,card_no,branch_id,shift_id,left_date) values (801,'801','Asha','Rao','F','8001',1,801,'1900-01-01'),(802,'802','Ben',null,'M','8002',1,801,null)")
+            db.Execute("insert into emp_leave_entry (employee_id,leave_id,leave_from,leave_till,is_approved) values (801,1006,'2024-04-03','2024-04-03','A')")
             db.Execute("insert into Device_info (Dev_Id,Dev_Code,Dev_Name,Dev_Location) values (81,'81','Main Gate',1)")
             db.Execute("insert into Tran_DeviceAttRec (Emp_id,Card_Number,Att_PunchRecDate,Punch_RawDate,Dev_Id,Punch_Tag,Aprved_Tag,Dev_Direction,temperature,Punch_Img) values " &
                        "(801,'8001','2024-04-01 09:20','2024-04-01 09:20','81','Device','D','IN','36.5',0x0801)," &
@@ -39,6 +41,21 @@ Public Class PunchReportTests
             Return dev.GetReport_DataSet(2, strSelected, dtFrom, dtTo, "0", strReport, strFrom, strDevice, strTemp, "SQL").Tables("Present_Absent")
         End Using
     End Function
+
+    <Fact>
+    Public Sub PresentAbsentReports_SplitTheChosenEmployeesDays()
+        Using dev As New BCLDevice(db.ConString(), 1, "SQL")
+            Dim fnDays = Function(strKind As String, dtFrom As Date, dtTo As Date) dev.GetReport_DataSet(1, strSelected, dtFrom, dtTo, strKind, , , , , "SQL").Tables("Present_Absent").Rows.Cast(Of DataRow).Select(Function(r) CDate(r("Punch_Date")).Day).ToArray()
+            Assert.Equal({1, 2}, fnDays("PRESENT", dtApril, dtApril.AddDays(3)))
+            Assert.Equal({3}, fnDays("ONDUTY", dtApril, dtApril.AddDays(3)))
+            Assert.Equal({4}, fnDays("ABSENT", dtApril, dtApril.AddDays(3)))
+            Assert.Empty(fnDays("PRESENT", dtMay, dtMay.AddDays(1)))
+            Assert.Equal({1, 2}, fnDays("ABSENT", dtMay, dtMay.AddDays(1)))
+            Dim dr As DataRow = dev.GetReport_DataSet(1, strSelected, dtApril, dtApril, "PRESENT", , , , , "SQL").Tables("Present_Absent").Rows(0)
+            Assert.Equal("09:20", dr("in_time"))
+            Assert.Equal("17:30", dr("out_time"))
+        End Using
+    End Sub
 
     <Fact>
     Public Sub PunchListReports_ListEachPunchOfTheChosenEmployeesInThePeriod()

@@ -2,7 +2,7 @@
 -- employee listed in the table named @strEmpID and each day of the period, @intWork_id 1005 lists the
 -- days with punches (first punch in_time, last out_time), 1006 the days of approved On Duty
 -- (emp_leave_entry leave_id 1006) and 1004 the days without punches and without approved leave
--- between the employee's joining and leaving.
+-- between the employee's joining and leaving (a left_date of 1900-01-01: not left).
 CREATE PROCEDURE MySP_PresentAbsent
     @strEmpID nvarchar(128), @strFrom datetime, @strTo datetime, @intWork_id int
 AS
@@ -41,6 +41,6 @@ BEGIN
         OR (@intWork_id NOT IN (1005, 1006) AND p.Emp_id IS NULL
             AND NOT EXISTS (SELECT 1 FROM emp_leave_entry l WHERE l.employee_id = e.employee_id AND l.is_approved = 'A'
                 AND d.att_date BETWEEN l.leave_from AND l.leave_till)
-            AND (e.join_date IS NULL OR e.join_date <= d.att_date) AND (e.left_date IS NULL OR e.left_date >= d.att_date))
+            AND (e.join_date IS NULL OR e.join_date <= d.att_date) AND (isnull(e.left_date, '1900-01-01') = '1900-01-01' OR e.left_date >= d.att_date))
     ORDER BY row_num, d.att_date
 END
