@@ -1,8 +1,8 @@
 -- Employee image report (GetReport_DataSet caller 25; table Present_Absent, shown by rpt_emp_image): the
 -- employees listed in the table named @strEmpID with their photo (emp_img, from emp_image):
--- @strType IMAGEDATA those with a photo, WITHOUTIMAGE those without, ALL every one.
+-- @Cond1 IMAGEDATA those with a photo, WITHOUTIMAGE those without, ALL every one.
 CREATE PROCEDURE GetImageData
-    @strEmpID nvarchar(128), @strType nvarchar(20)
+    @strEmpID nvarchar(128), @Cond1 nvarchar(20)
 AS
 BEGIN
     CREATE TABLE #emp (employee_id int)
@@ -14,7 +14,7 @@ BEGIN
     FROM #emp x INNER JOIN View_Employees v ON v.employee_id = x.employee_id
         INNER JOIN employees e ON e.employee_id = x.employee_id LEFT JOIN company_detail c ON c.id = e.comp_id
         LEFT JOIN emp_image i ON i.employee_id = x.employee_id
-    WHERE @strType = 'ALL' OR (@strType = 'IMAGEDATA' AND i.img_data IS NOT NULL)
-        OR (@strType = 'WITHOUTIMAGE' AND i.img_data IS NULL)
+    WHERE @Cond1 = 'ALL' OR (@Cond1 = 'IMAGEDATA' AND i.img_data IS NOT NULL)
+        OR (@Cond1 = 'WITHOUTIMAGE' AND i.img_data IS NULL)
     ORDER BY row_num
 END

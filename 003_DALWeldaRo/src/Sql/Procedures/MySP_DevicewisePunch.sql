@@ -2,10 +2,11 @@
 -- every punch in the period of the employees listed in the table named @strEmpID, by device, with the
 -- device's code and name (Dev_Id, Dev_Name) and the employee's header. @Cond3 keeps the punches of
 -- one source (Punch_Tag) and @Cond4 those of one device (Dev_Id); empty or ALL keeps all. @Cond5 F
--- gives the temperature in Fahrenheit.
+-- gives the temperature in Fahrenheit. @Cond1 (the caller's grouping, by name on the Oracle path)
+-- leaves the rows as they are.
 CREATE PROCEDURE MySP_DevicewisePunch
     @strFrom datetime, @strTo datetime, @strEmpID nvarchar(128), @Cond3 nvarchar(20), @Cond4 nvarchar(50),
-    @Cond5 nvarchar(20)
+    @Cond5 nvarchar(20) = '', @Cond1 int = 0
 AS
 BEGIN
     CREATE TABLE #emp (employee_id int)

@@ -5,7 +5,7 @@
 -- Fahrenheit. @Cond1 (the caller's grouping) leaves the rows as they are; the report groups them.
 CREATE PROCEDURE MySP_PunchDetail
     @Cond1 int, @strFrom datetime, @strTo datetime, @strEmpID nvarchar(128), @Cond3 nvarchar(20), @Cond4 nvarchar(50),
-    @Cond5 nvarchar(20)
+    @Cond5 nvarchar(20) = ''
 AS
 BEGIN
     CREATE TABLE #emp (employee_id int)

@@ -6,7 +6,7 @@
 -- rows as they are; the report groups them.
 CREATE PROCEDURE MySP_PunchDetail_WithImage
     @Cond1 int, @strFrom datetime, @strTo datetime, @strEmpID nvarchar(128), @Cond3 nvarchar(20), @Cond4 nvarchar(50),
-    @Cond5 nvarchar(20)
+    @Cond5 nvarchar(20) = ''
 AS
 BEGIN
     CREATE TABLE #emp (employee_id int)

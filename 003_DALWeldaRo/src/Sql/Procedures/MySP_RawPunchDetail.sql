@@ -2,10 +2,11 @@
 -- images): every punch whose device time (Punch_RawDate) falls in the period, of the employees listed
 -- in the table named @strEmpID, with the employee's header and the punch photo. @Cond3 keeps the
 -- punches of one source (Punch_Tag) and @Cond4 those of one device (Dev_Id); empty or ALL keeps all.
--- @Cond5 F gives the temperature in Fahrenheit.
+-- @Cond5 F gives the temperature in Fahrenheit. @Cond1 (the caller's grouping, by name on the Oracle
+-- path) leaves the rows as they are.
 CREATE PROCEDURE MySP_RawPunchDetail
     @strFrom datetime, @strTo datetime, @strEmpID nvarchar(128), @Cond3 nvarchar(20), @Cond4 nvarchar(50),
-    @Cond5 nvarchar(20)
+    @Cond5 nvarchar(20) = '', @Cond1 int = 0
 AS
 BEGIN
     CREATE TABLE #emp (employee_id int)

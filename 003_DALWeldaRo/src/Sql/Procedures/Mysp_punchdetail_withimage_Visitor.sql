@@ -5,7 +5,7 @@
 -- (Dev_Id); empty or ALL keeps all. @Cond5 F gives the temperature in Fahrenheit.
 CREATE PROCEDURE Mysp_punchdetail_withimage_Visitor
     @Cond1 int, @strFrom datetime, @strTo datetime, @strEmpID nvarchar(128), @Cond3 nvarchar(20), @Cond4 nvarchar(50),
-    @Cond5 nvarchar(20)
+    @Cond5 nvarchar(20) = ''
 AS
 BEGIN
     SELECT t.Card_Number AS [Employee Code], 'Visitor' AS [Employee Name], b.name AS Branch, t.Card_Number AS [Card No],
