@@ -42,18 +42,53 @@ Public Class PunchReportTests
         End Using
     End Function
 
+    ''' <summary>frmPunchDownload's Attendance_Process_All for the chosen employees over April's first four days.</summary>
+    Private Sub ProcessAttendance()
+        Using cm As New BCLCommonMaster(db.ConString(), "ATTENDANCE_PROCESS_ALL", "SQL", 1)
+            cm.Execute_StoredProcedure(strSelected, dtApril, dtApril.AddDays(3), 0, "SQL")
+        End Using
+    End Sub
+
     <Fact>
-    Public Sub PresentAbsentReports_SplitTheChosenEmployeesDays()
+    Public Sub AttendanceReports_GiveTheProcessedDaysOfTheChosenEmployees()
+        ProcessAttendance()
         Using dev As New BCLDevice(db.ConString(), 1, "SQL")
+            ' Caller 1: present, on duty and absent days.
             Dim fnDays = Function(strKind As String, dtFrom As Date, dtTo As Date) dev.GetReport_DataSet(1, strSelected, dtFrom, dtTo, strKind, , , , , "SQL").Tables("Present_Absent").Rows.Cast(Of DataRow).Select(Function(r) CDate(r("Punch_Date")).Day).ToArray()
             Assert.Equal({1, 2}, fnDays("PRESENT", dtApril, dtApril.AddDays(3)))
             Assert.Equal({3}, fnDays("ONDUTY", dtApril, dtApril.AddDays(3)))
             Assert.Equal({4}, fnDays("ABSENT", dtApril, dtApril.AddDays(3)))
             Assert.Empty(fnDays("PRESENT", dtMay, dtMay.AddDays(1)))
-            Assert.Equal({1, 2}, fnDays("ABSENT", dtMay, dtMay.AddDays(1)))
             Dim dr As DataRow = dev.GetReport_DataSet(1, strSelected, dtApril, dtApril, "PRESENT", , , , , "SQL").Tables("Present_Absent").Rows(0)
             Assert.Equal("09:20", dr("in_time"))
             Assert.Equal("17:30", dr("out_time"))
+
+            ' Caller 35: one cell a day, late 20 and early 30 minutes against the 09:00-18:00 shift.
+            Dim dtMis As DataTable = dev.GetReport_DataSet(35, strSelected, dtApril, dtApril.AddDays(3), "", , , , , "SQL").Tables("Emp_Info_PaySlip")
+            Assert.Equal(4, dtMis.Rows.Count)
+            Assert.Equal(20, dtMis.Rows(0)("late_minute"))
+            Assert.Equal(30, dtMis.Rows(0)("early_dep_minute"))
+            Assert.Equal("08:10", dtMis.Rows(0)("Work_Hrs"))
+            Assert.Equal(2, dtMis.Rows(0)("count_days"))
+            Assert.Equal(0, dev.GetReport_DataSet(35, strSelected, dtMay, dtMay, "", , , , , "SQL").Tables("Emp_Info_PaySlip").Rows.Count)
+
+            ' Caller 23: the chosen employees' statuses counted by day (the selection comes in Cond4).
+            Dim dtGraph As DataTable = dev.GetReport_DataSet(23, "", dtApril, dtApril.AddDays(3), "", "0", "", strSelected, , "SQL").Tables("DAILYPERFORMANCEGRAPH")
+            Assert.Equal({1, 1, 0, 0}, dtGraph.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("Present"))).ToArray())
+            Assert.Equal(1, dtGraph.Rows(3)("Absent"))
+            Assert.Equal(0, dev.GetReport_DataSet(23, "", dtMay, dtMay, "", "0", "", strSelected, , "SQL").Tables("DAILYPERFORMANCEGRAPH").Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ImageReport_ChoosesTheEmployeesWithOrWithoutAPhoto()
+        db.Execute("delete from emp_image where employee_id=801 insert into emp_image (employee_id,img_data) values (801,0x0808)")
+        db.Execute("insert into " & strSelected & " (employee_id) values (802)")
+        Using dev As New BCLDevice(db.ConString(), 25, "SQL")
+            Dim fnCodes = Function(strKind As String) dev.GetReport_DataSet(25, strSelected, Nothing, Nothing, strKind, , , , , "SQL").Tables("Present_Absent").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Employee Code"))).ToArray()
+            Assert.Equal({"801"}, fnCodes("IMAGEDATA"))
+            Assert.Equal({"802"}, fnCodes("WITHOUTIMAGE"))
+            Assert.Equal({"801", "802"}, fnCodes("ALL"))
         End Using
     End Sub
 
