@@ -46,7 +46,7 @@ namespace AxFP_CLOCKLib
 
         public void CloseCommPort() => N._Disconnect(0);
         public bool EnableDevice(int dwMachineNumber, int bFlag) => N._EnableDevice(dwMachineNumber, bFlag);
-        public void GetLastError(ref int dwErrorCode) => N._GetLastError(ref dwErrorCode, 0);
+        public bool GetLastError(ref int dwErrorCode) { N._GetLastError(ref dwErrorCode, 0); return true; }
 
         public bool ReadGeneralLogData(int dwMachineNumber) => N._ReadGeneralLogData(dwMachineNumber);
         public bool ReadAllGLogData(int dwMachineNumber) => N._ReadAllGLogData(dwMachineNumber);

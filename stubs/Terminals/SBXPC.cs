@@ -24,7 +24,7 @@ namespace AxSBXPCLib
         public int ConnectP2p(string lpszDeviceID, string lpszIPAddress, int dwPortNumber, int dwPassWord, ref int dwErrorCode) => N._ConnectP2p(lpszDeviceID, lpszIPAddress, dwPortNumber, dwPassWord, ref dwErrorCode);
         public void Disconnect() => N._Disconnect(0);
         public bool EnableDevice(int dwMachineNumber, int bFlag) => N._EnableDevice(dwMachineNumber, bFlag);
-        public void GetLastError(ref int dwErrorCode) => N._GetLastError(ref dwErrorCode, 0);
+        public bool GetLastError(ref int dwErrorCode) { N._GetLastError(ref dwErrorCode, 0); return true; }
 
         public bool ReadGeneralLogData(int dwMachineNumber) => N._ReadGeneralLogData(dwMachineNumber);
         public bool ReadAllGLogData(int dwMachineNumber) => N._ReadAllGLogData(dwMachineNumber);
