@@ -195,3 +195,42 @@ FROM employees a
     LEFT JOIN (SELECT DISTINCT id, name FROM category_master_tra) g ON a.category_id = g.id
     LEFT JOIN shift_master s ON a.shift_id = s.id
 GO
+-- Tables of BCLCommonMaster's keys (DALCommonMaster).
+CREATE TABLE release_info (rel_id int NOT NULL, rel_version nvarchar(50) NULL, rel_date datetime NULL, remarks nvarchar(200) NULL)
+GO
+CREATE TABLE holiday_master (id int NOT NULL PRIMARY KEY, name nvarchar(100) NOT NULL, holiday_date datetime NOT NULL, grp_id int NULL, remarks nvarchar(200) NULL)
+GO
+CREATE TABLE emp_qualification (
+    sno int NOT NULL, employee_id int NOT NULL, class_name nvarchar(100) NULL, college_name nvarchar(200) NULL,
+    marks_obtained nvarchar(20) NULL, grade_obtained nvarchar(20) NULL, passing_year nvarchar(10) NULL)
+GO
+CREATE TABLE emp_experience (
+    sno int NOT NULL, employee_id int NOT NULL, previous_company nvarchar(100) NULL, designation nvarchar(100) NULL,
+    total_exp nvarchar(20) NULL, annual_salary nvarchar(20) NULL, reason_resign nvarchar(200) NULL)
+GO
+CREATE TABLE emp_image (employee_id int NOT NULL PRIMARY KEY, img_data varbinary(max) NULL)
+GO
+CREATE TABLE report_template (
+    ReportId int NOT NULL PRIMARY KEY, Name nvarchar(100) NOT NULL, ReqTag nvarchar(50) NOT NULL, ReportTitle nvarchar(200) NULL,
+    user_id int NULL, user_type nvarchar(50) NULL)
+GO
+CREATE TABLE report_template_dtl (
+    ReportId int NOT NULL, sno int NOT NULL, SelCol int NULL, FieldName nvarchar(100) NULL, DisplayCol nvarchar(100) NULL,
+    ColName nvarchar(100) NULL, GroupBy nvarchar(10) NULL, SortBy nvarchar(10) NULL)
+GO
+-- The attendance of each employee and day over a processed period (ATTENDANCE_PROCESS_ALL): the
+-- day's shift, first and last punch, minutes worked, late, early and overtime minutes, and the
+-- day's status: day_status P present, A absent, WO weekly off, H holiday, L leave, OD on duty;
+-- work_status the same in words; work_id 1005 present, 1004 absent, 1006 on duty, the leave type
+-- of a leave, 101 weekly off, 102 holiday.
+CREATE TABLE emp_attendance_tra (
+    att_month datetime NOT NULL, emp_id int NOT NULL, card_number nvarchar(50) NULL, shiftgroup_id int NULL, shift_id int NULL,
+    shift_start datetime NULL, shift_end datetime NULL, in_time datetime NULL, out_time datetime NULL, dev_id nvarchar(50) NULL,
+    punch_count int NULL, tot_min int NULL, ot_minute int NULL, shift_late_minute int NULL, early_dep_minute int NULL,
+    work_id int NULL, day_status nvarchar(5) NULL, work_status nvarchar(30) NULL, remarks nvarchar(200) NULL)
+GO
+-- Shift 101 marks a weekly off in emp_shift_schedule (roster and week-off import), 102 a holiday.
+INSERT INTO shift_master (id, name, disp_name, shift_status) VALUES (101, 'WO', 'Weekly Off', 'D')
+GO
+INSERT INTO shift_master (id, name, disp_name, shift_status) VALUES (102, 'HL', 'Holiday', 'D')
+GO
