@@ -181,4 +181,24 @@ Public Class AttendanceTests
             Assert.Contains("no_such_table", strError)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub MastersAndProcessing_WorkInOracleMode()
+        Dim intId As Integer
+        Using m As New BCLCommonMaster(db.OracleConString(), "DEPARTMENT", "ORACLE", 1)
+            intId = m.GetMaxMasterID("ORACLE")
+            Assert.True(m.AddMaster(CommonMasterTests.NewRows(m, {"id", intId, "name", "Oracle Dept"}), "ORACLE"))
+            Assert.True(m.IsAlreadyMasterName("Oracle Dept", 0, 0, "ORACLE"))
+            Assert.Contains(m.GetMaster(0, "ORACLE").Tables("Master_info").AsEnumerable, Function(r) CInt(r("id")) = intId)
+        End Using
+        db.Execute("insert into employees (employee_id,employee_code,employee_fname,gender,branch_id,card_no) values (9801,'O9801','Ora','M',1,'9801')")
+        db.Execute("insert into Tran_DeviceAttRec (Card_Number,Att_PunchRecDate,Dev_Id) values ('9801','20240502 08:00','98')")
+        db.Execute("insert into Tran_DeviceAttRec (Card_Number,Att_PunchRecDate,Dev_Id) values ('9801','20240502 16:30','98')")
+        SelectEmployees("EMP_SELECTED_ORA98", 9801)
+        Using proc As New BCLCommonMaster(db.OracleConString(), "ATTENDANCE_PROCESS_ALL", "ORACLE", 1)
+            Dim row As DataRow = proc.Execute_StoredProcedure("EMP_SELECTED_ORA98", #5/2/2024#, #5/2/2024#, 0, "ORACLE").Tables("Attendance_info").Rows(0)
+            Assert.Equal("P", row("day_status"))
+            Assert.Equal(510, CInt(row("tot_min")))
+        End Using
+    End Sub
 End Class
