@@ -38,7 +38,7 @@ Partial Public Class DALCommonMaster
                     If strDbType.Trim.ToUpper = "SQL" Then
                         SQL = "exec [" & strMasterType & "] @emp_table,@from_date,@till_date,@param"
                         InitializeCommand(strDbType)
-                        AddParameter("@emp_table", SqlDbType.NVarChar, 200, If(strParam, ""))
+                        AddParameter("@emp_table", SqlDbType.NVarChar, -1, If(strParam, ""))
                         AddParameter("@from_date", SqlDbType.DateTime, 8, dtFrom)
                         AddParameter("@till_date", SqlDbType.DateTime, 8, dtTo)
                         AddParameter("@param", SqlDbType.Int, 32, intParam)

@@ -201,4 +201,52 @@ Public Class AttendanceTests
             Assert.Equal(510, CInt(row("tot_min")))
         End Using
     End Sub
+
+    ''' <summary>The customers' export keys over two processed days of one employee.</summary>
+    <Theory>
+    <InlineData("ATTAMC", "T", 0, 2, "Emp_Id,row_num", "Status=Present")>
+    <InlineData("DAILY_ATT_IDS", "T", 0, 2, "card_no", "in_time=09:10")>
+    <InlineData("DAILY_ATT_LORVALIN", "T", 0, 2, "Employee Code", "Late (Min)=10")>
+    <InlineData("DAILY_ATT_MELMEVO", "T", 0, 2, "Branch", "Work Hrs=07:50")>
+    <InlineData("PRILAREX_PRINT", "T", 0, 2, "Designation", "Out Time=17:00")>
+    <InlineData("ZALVAVIO_ENG", "T", 0, 2, "OT (Min)", "Early (Min)=0")>
+    <InlineData("IIRM", "XML", 0, 2, "Emp_Id,row_num,PunchDate", "PunchDate=03/06/2024")>
+    <InlineData("Monthly_Kenya_Bat", "T", 0, 2, "employee_code", "work_hrs=07:50")>
+    <InlineData("SELVETOR_CUS", "T", 0, 2, "Card No", "In Time=09:10")>
+    <InlineData("SELVETOR_CUS_1", "T", 0, 2, "Employee_id,row_num", "Status=Present")>
+    <InlineData("SELVETOR_CUS_2", "T", 0, 1, "Employee_Code,employee_name,employee_id", "employee_name=Cus Tomer")>
+    <InlineData("SELVETOR_CUS_SPD", "T", 0, 2, "Shift", "Shift=C99")>
+    <InlineData("SELVETOR_CUS_1_WITHBREAKTIMEEXCEL", "T", 0, 2, "row_num,status_seq,emp_id,Emp_code,Card_number,employee_name", "Break (Min)=30")>
+    <InlineData("SELVETOR_CUS_1_WITHBREAKTIME1", "T", 0, 2, "row_num,status_seq,emp_id,Emp_code,Card_number,employee_name", "status_seq=1")>
+    <InlineData("SELVETOR_CUS_2_WITHBREAKTIMEEXCEL", "T", 0, 1, "Emp_code", "Present=2")>
+    <InlineData("SELVETOR_CUS_2_WITHBREAKTIME1", "T", 0, 1, "Emp_code", "Work Hrs=07:50")>
+    <InlineData("EMP_OT_WORK_HRS", "T", 0, 1, "Employee_id,row_num", "Present Days=2")>
+    <InlineData("EMP_WRK_DATA", "T", 0, 1, "Emp Code,Card No,Emp Name,Shift Hrs,Work Hrs", "Shift Hrs=16:00")>
+    <InlineData("EMP_WRK_DATA", "T", 8, 0, "", "")>
+    <InlineData("FENRIVO", "MISS_PUNCH~T", 0, 1, "row_num,emp_id,OrderDate", "Date=04/06/2024")>
+    Public Sub CustomerExport_ReturnsTheProcessedDaysOfTheSelectedEmployees(ByVal strKey As String, ByVal strEmployees As String, ByVal intParam As Integer, ByVal intRows As Integer, ByVal strColumns As String, ByVal strCheck As String)
+        If db.Query("select * from employees where employee_id=9901").Rows.Count = 0 Then
+            db.Execute("insert into shift_master (id,name,shift_start,shift_end) values (9901,'C99','19000101 09:00','19000101 17:00')")
+            db.Execute("insert into employees (employee_id,employee_code,employee_fname,employee_lname,gender,branch_id,card_no,shift_id,left_date) values (9901,'C9901','Cus','Tomer','F',1,'9901',9901,'19000101')")
+            For Each strTime As String In {"20240603 09:10", "20240603 12:00", "20240603 12:30", "20240603 17:00", "20240604 09:00"}
+                db.Execute("insert into Tran_DeviceAttRec (Card_Number,Att_PunchRecDate,Dev_Id) values ('9901','" & strTime & "','99')")
+            Next
+            SelectEmployees("EMP_SELECTED_CUS99", 9901)
+            Using proc As New BCLCommonMaster(db.ConString(), "ATTENDANCE_PROCESS_ALL", "SQL", 1)
+                proc.Execute_StoredProcedure("EMP_SELECTED_CUS99", #6/3/2024#, #6/4/2024#, 0, "SQL")
+            End Using
+        End If
+        SelectEmployees("EMP_SELECTED_CUS99", 9901)
+        Dim strParam As String = strEmployees.Replace("T", "EMP_SELECTED_CUS99")
+        If strEmployees = "XML" Then strParam = "<DocumentElement><Emp><employee_id>9901</employee_id></Emp></DocumentElement>"
+        Dim dt As DataTable
+        Using m As New BCLCommonMaster(db.ConString(), strKey, "SQL", 1)
+            dt = m.Execute_StoredProcedure(strParam, #6/3/2024#, #6/4/2024#, intParam, "SQL").Tables("Attendance_info")
+        End Using
+        Assert.Equal(intRows, dt.Rows.Count)
+        For Each strColumn As String In strColumns.Split({","c}, StringSplitOptions.RemoveEmptyEntries)
+            Assert.True(dt.Columns.Contains(strColumn), strColumn)
+        Next
+        If strCheck <> "" Then Assert.Equal(strCheck.Split("="c)(1), dt.Rows(0)(strCheck.Split("="c)(0)).ToString)
+    End Sub
 End Class

@@ -236,3 +236,18 @@ INSERT INTO shift_master (id, name, disp_name, shift_status) VALUES (101, 'WO', 
 GO
 INSERT INTO shift_master (id, name, disp_name, shift_status) VALUES (102, 'HL', 'Holiday', 'D')
 GO
+-- The processed days with the employee's code, name, branch, department, designation and shift,
+-- for the customers' attendance exports (BCLCommonMaster's report keys).
+CREATE VIEW View_EmpAttendance AS
+SELECT a.emp_id, e.employee_code, e.card_no, ISNULL(e.employee_fname, '') + ' ' + ISNULL(e.employee_lname, '') AS employee_name,
+    b.name AS branch, c.name AS department, d.name AS designation, a.att_month, s.name AS shift, a.shift_start, a.shift_end,
+    a.in_time, a.out_time, a.punch_count, a.tot_min, a.ot_minute, a.shift_late_minute, a.early_dep_minute, a.day_status,
+    a.work_status, a.remarks, a.dev_id,
+    CASE WHEN ISNUMERIC(e.employee_code) = 1 THEN RIGHT(REPLICATE('0', 49) + e.employee_code, 49) ELSE e.employee_code END AS row_num
+FROM emp_attendance_tra a
+    INNER JOIN employees e ON e.employee_id = a.emp_id
+    LEFT JOIN branch_master b ON b.id = e.branch_id
+    LEFT JOIN emp_common_master c ON c.id = e.department_id
+    LEFT JOIN emp_common_master d ON d.id = e.designation_id
+    LEFT JOIN shift_master s ON s.id = a.shift_id
+GO
