@@ -249,4 +249,29 @@ Public Class AttendanceTests
         Next
         If strCheck <> "" Then Assert.Equal(strCheck.Split("="c)(1), dt.Rows(0)(strCheck.Split("="c)(0)).ToString)
     End Sub
+
+    <Fact>
+    Public Sub ErpPunches_AreReadForThePeriodAndPushedToTheErpTable()
+        db.Execute("insert into employees (employee_id,employee_code,employee_fname,gender,branch_id,card_no) values (9902,'R9902','Erp','M',1,'9902')")
+        For Each strTime As String In {"20240701 08:55", "20240701 17:05", "20240702 09:00"}
+            db.Execute("insert into Tran_DeviceAttRec (Card_Number,Att_PunchRecDate,Dev_Id) values ('9902','" & strTime & "','E1')")
+        Next
+        SelectEmployees("EMP_SELECTED_ERP99", 9902)
+        Dim dt As DataTable
+        Using sail As New BCLCommonMaster(db.ConString(), "SAIL", "SQL", 1)
+            Dim row As DataRow = sail.GetERPDataFromSQL(#7/1/2024#, #7/1/2024 11:59:59 PM#, "SQL", "EMP_SELECTED_ERP99").Tables("Master_info").Rows.Cast(Of DataRow).Single
+            Assert.Equal({"R9902", "E1", "E1"}, {row("employee_code").ToString, row("dev_in").ToString, row("dev_out").ToString})
+            Assert.Equal(#7/1/2024 5:05:00 PM#, row("out_time"))
+        End Using
+        Using gar As New BCLCommonMaster(db.ConString(), "GARTETRO", "SQL", 1)
+            dt = gar.GetERPDataFromSQL(#7/1/2024#, #7/2/2024 11:59:59 PM#, "SQL", "EMP_SELECTED_ERP99").Tables("Master_info")
+        End Using
+        Assert.Equal(3, dt.Rows.Count)
+        ' The customer's ERP table, reached through the Oracle client.
+        db.Execute("create table ERP_PUNCH_99 (Card_Number nvarchar(50), Punch_Date datetime, Device_Id nvarchar(50))")
+        Using erp As New BCLCommonMaster(db.ConString(), "", "SQL", 1)
+            Assert.True(erp.BulkInsert_ERP_ORACLE(dt, "ERP_PUNCH_99", "", db.OracleConString()))
+        End Using
+        Assert.Equal(3, db.Query("select * from ERP_PUNCH_99 where Card_Number='9902'").Rows.Count)
+    End Sub
 End Class
