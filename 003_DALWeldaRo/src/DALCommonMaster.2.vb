@@ -48,6 +48,8 @@ Partial Public Class DALCommonMaster
                         Select Case strKey
                             Case "ATTENDANCE_PROCESS_ALL"
                                 dtAccess = DalModuleFunction.ATTENDANCE_PROCESS_ALL(strConstring, strParam, dtFrom, dtTo, intParam)
+                            Case "EMP_WRK_DATA"
+                                dtAccess = DalModuleFunction.EMP_WRK_DATA(strConstring, strParam, dtFrom, dtTo, intParam)
                             Case Else
                                 Throw New Exception("The report " & strMasterType & " is made on SQL Server only.")
                         End Select
