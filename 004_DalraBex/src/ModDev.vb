@@ -14,6 +14,35 @@ Partial Module ModDev
     Public intDeviceCode As Integer
     Public axCZKEM1 As zkemkeeper.CZKEM
     Public mActiveDevice As String
+    ''' <summary>The progress window of ShowWorking, shared by the forms that run device jobs.</summary>
+    Private objShow As MyProgress
+    ''' <summary>
+    ''' Each call creates a new progress window, and HideWorking disposes only the latest one, so
+    ''' calls must pair one to one.
+    ''' </summary>
+    Public Sub ShowWorking()
+        Try
+            objShow = New MyProgress
+            objShow.show_data("Working in Progress.......")
+
+        Catch ex As Exception
+            ShowErrorMessage(ex)
+
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' objShow is Nothing until ShowWorking has run once. A Catch that runs before that gets a
+    ''' NullReferenceException here, which is shown as an error.
+    ''' </summary>
+    Public Sub HideWorking()
+        Try
+            objShow.Dispose()
+        Catch ex As Exception
+            ShowErrorMessage(ex)
+        End Try
+    End Sub
+
     ''' <summary>
     ''' Maps codes 0 to 8 to names. Any other code returns an empty string.
     ''' </summary>

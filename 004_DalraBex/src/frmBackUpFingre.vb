@@ -66,7 +66,6 @@ Public Class frmBackUpFingre
     Private strCardNo As String
     Private strFieldNm As String
     Private DtBackupFailedDevice As New DataTable
-    Private objShow As MyProgress
     Public axCZKEM1 As zkemkeeper.CZKEM
     Private dbFaceEnrollTble As DataTable
 
@@ -1451,33 +1450,6 @@ tagEnd:
             Btn_Status(True)
         End Try
     End Sub
-    ''' <summary>
-    ''' Each call creates a new progress window, and HideWorking disposes only the latest one, so
-    ''' calls must pair one to one.
-    ''' </summary>
-    Private Sub ShowWorking()
-        Try
-            objShow = New MyProgress
-            objShow.show_data("Working in Progress.......")
-
-        Catch ex As Exception
-            ShowErrorMessage(ex)
-
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' objShow is Nothing until ShowWorking has run once. A Catch that runs before that gets a
-    ''' NullReferenceException here, which is shown as an error.
-    ''' </summary>
-    Private Sub HideWorking()
-        Try
-            objShow.Dispose()
-        Catch ex As Exception
-            ShowErrorMessage(ex)
-        End Try
-    End Sub
-
     ''' <summary>
     ''' Sends DeleteEnrollData with the entered card number to every checked device. Reached only
     ''' from btnDeleteAdminPassword, which the designer hides.

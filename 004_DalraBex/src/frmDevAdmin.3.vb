@@ -12,7 +12,7 @@ Partial Public Class frmDevAdmin
     Inherits System.Windows.Forms.Form
 
     'Connect device 
-    Private Sub btnConnect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnConnect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConnect.Click
         Dim blnConction As Boolean = True
         Try
 
@@ -279,7 +279,7 @@ Partial Public Class frmDevAdmin
     ''' This handler opens and closes its own connection for each click and does not rely on the
     ''' connection made by the Connect button.
     ''' </summary>
-    Private Sub btnGetDevTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnGetDevTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGetDevTime.Click
         Dim blnConction As Boolean = True
         Try
 

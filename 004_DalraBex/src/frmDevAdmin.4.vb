@@ -275,7 +275,7 @@ Partial Public Class frmDevAdmin
 
 #End Region
 
-    Private Sub btnUpdateDevTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnUpdateDevTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdateDevTime.Click
         Dim blnRet As Boolean = True
         Try
             ' Only ONLINE terminals, in any case, are contacted. EnableDisable(False) locks the

@@ -11,7 +11,7 @@ Partial Public Class frmDevAdmin
     ''' Writes the name from txtComp to an online terminal, then reads it back into txtCompDisp. The
     ''' connection method depends on strBrand, and for "Face" also on strProduct.
     ''' </summary>
-    Private Sub btnSetCompany_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSetCompany_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSetCompany.Click
 
         Dim blnEssInUse As Boolean = True
 
@@ -231,7 +231,7 @@ Partial Public Class frmDevAdmin
     ''' Reads the organisation name from an online terminal into txtCompDisp without writing it. It
     ''' uses the same model and brand rules as btnSetCompany_Click.
     ''' </summary>
-    Private Sub btnGetCompany_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnGetCompany_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGetCompany.Click
 
         Dim blnEssInUse As Boolean
 
@@ -691,7 +691,7 @@ Partial Public Class frmDevAdmin
     ''' Opens the employee dialog in "BACKUP" mode, using the connection settings of the selected
     ''' terminal. The terminal status is passed on and not checked here.
     ''' </summary>
-    Private Sub btnDownloadEmp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnDownloadEmp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDownloadEmp.Click
 
         Try
 
@@ -713,7 +713,7 @@ Partial Public Class frmDevAdmin
     ''' <summary>
     ''' Same dialog in "RESTORE" mode. Errors here go to MsgBox rather than ShowErrorMessage.
     ''' </summary>
-    Private Sub btnUploadEmp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnUploadEmp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUploadEmp.Click
         Try
 
             EnableDisable(False)
@@ -733,7 +733,7 @@ Partial Public Class frmDevAdmin
     ''' Same dialog in "DELETE" mode. The mode string is the only difference from the backup and
     ''' restore handlers.
     ''' </summary>
-    Private Sub btnDelEmp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnDelEmp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelEmp.Click
         Try
             EnableDisable(False)
 

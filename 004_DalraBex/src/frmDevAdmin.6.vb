@@ -6,7 +6,7 @@ Imports System.Net.Sockets
 Partial Public Class frmDevAdmin
     Inherits System.Windows.Forms.Form
 
-    Private Sub btnClearPunch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnClearPunch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClearPunch.Click
         Try
             ' This handler erases fingerprints together with card and user data.
             ' btnEmptyUser_Click erases fingerprints only.
@@ -290,7 +290,7 @@ endoffunc:
     ''' Erases only the fingerprint templates on the connected device. It uses the same
     ''' product-then-brand dispatch as btnClearPunch_Click.
     ''' </summary>
-    Private Sub btnEmptyUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnEmptyUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEmptyUser.Click
         Try
             If MessageBox.Show("Are you sure you want to clear all Fingerprint..?", "Confirm", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 ' Here the controls are disabled before the status check. The offline branch below
@@ -541,7 +541,7 @@ endoffunc:
     ''' Opens the shared employee dialog in UPLOAD mode with the current connection settings.
     ''' ShowDialog is modal, so the controls are re-enabled only after it closes.
     ''' </summary>
-    Private Sub btnUploadName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnUploadName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUploadName.Click
         Try
             EnableDisable(False)
             ' strDevCode may already hold the unique id if a Cloud clear or empty ran earlier on
@@ -560,7 +560,7 @@ endoffunc:
     ''' Opens the same employee dialog in ADMIN mode for setting device administrator rights. The
     ''' controls stay disabled until the modal dialog closes.
     ''' </summary>
-    Private Sub btnPermission_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnPermission_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPermission.Click
         Try
             EnableDisable(False)
             Dim obj As New frmEmpUpDown(strDevCode, strCommunication, strIpAddress, intPortNum, intPassword, intCommPort, intbaudRate, strDevStatus, strBrand, strProduct, "ADMIN", strUniqueId, strDatatbaseType)

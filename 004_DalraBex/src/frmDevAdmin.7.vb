@@ -15,7 +15,7 @@ Partial Public Class frmDevAdmin
     'Common variables
 
 
-    Private Sub btn_Exit_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btn_Exit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_Exit.Click
         ' Only these product families are explicitly disconnected, and only while the button
         ' caption shows a live connection.
         If (strProduct = "S-B8CB" Or strProduct = "S-B251CB" Or strProduct = "S-B20CB" Or strProduct = "S-B25CB" Or strProduct = "F7" Or strProduct = "F30") And btnConnect.Text = "&Dis-Connect" Then
@@ -45,10 +45,10 @@ Partial Public Class frmDevAdmin
     End Sub
 
     Private Sub Invalidate(ByVal sender As Object, ByVal e As System.EventArgs)
-        Invalidate(sender, e)
+        MyBase.Invalidate()
     End Sub
  
-    Private Sub lbl_Header_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub lbl_Header_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pnl_Header.MouseDown, lbl_Header.MouseDown
         ReleaseCapture()
         ' Sending WM_NCLBUTTONDOWN with HTCAPTION (2) after releasing capture lets the header drag
         ' the form like a title bar.
@@ -68,7 +68,7 @@ Partial Public Class frmDevAdmin
         Return xml
     End Function
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
         Dim Param1 As Long = 1
         Dim Param2 As Long = 1
@@ -161,13 +161,13 @@ Partial Public Class frmDevAdmin
     End Sub
 
 
-    Private Sub btn_VideoHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btn_VideoHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_VideoHelp.Click
         Dim fobj As New frmVideo("DEVICE_ADMIN")
         fobj.ShowInTaskbar = True
         fobj.ShowDialog()
     End Sub
 
-    Private Sub Timer_VidoHelp_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Timer_VidoHelp_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer_VidoHelp.Tick
         Try
             ' Each tick swaps between yellow/black and red/white, making the help button flash.
             If btn_VideoHelp.BackColor = Color.Yellow Then
@@ -181,7 +181,7 @@ Partial Public Class frmDevAdmin
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub ddl_Branch_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ddl_Branch_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ddl_Branch.SelectedIndexChanged
         Try
             If ddl_Branch.Text.Trim.Length = 0 Then Exit Sub
             ' Single quotes are doubled so branch names containing an apostrophe still form a
@@ -222,7 +222,7 @@ Partial Public Class frmDevAdmin
     ''' EnableDisable(True). The exceptions are the offline device, where controls stay disabled
     ''' except cboDeviceName, and a failed connect, which returns quietly after re-enabling.
     ''' </summary>
-    Private Sub btn_ClearLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btn_ClearLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_ClearLog.Click
         Try
             If MessageBox.Show("Are you sure you want to Clear All Attendance Log..?", "Confirm", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 ' Controls stay disabled for the whole device operation so a second click cannot

@@ -118,7 +118,7 @@ Partial Public Class frmDevAdmin
         txt_DevSno.Text = "-"
     End Sub
 
-    Private Sub Btnsetduration_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Btnsetduration_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btnsetduration.Click
         Try
             EnableDisable(False)
             ' CInt throws on a password outside Integer range, and the catch then re-enables the

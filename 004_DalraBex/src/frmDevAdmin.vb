@@ -155,6 +155,106 @@ Partial Public Class frmDevAdmin
    Public Shared Function ReleaseCapture() As Boolean
    End Function
 
+    ''' <summary>
+    ''' Fills the branch list (with "All" first) and the device list; the device fields follow the
+    ''' device chosen in cboDeviceName, and the device buttons wait for a connect.
+    ''' </summary>
+    Private Sub frmDevAdmin_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+        Try
+            lblMessage.Text = ""
+            ClearDataLabels()
+            EnableDisable(False)
+            Using db As New BCLWeldaRo.BCLDevice(m_Variable.G_ConString, 0, strDatatbaseType)
+                Dt_Device = db.GetDevice(strDatatbaseType).Tables("Device")
+            End Using
+            Using aObjBcl As New BCLWeldaRo.BCLCommonMaster(m_Variable.G_ConString, "SELECT_BRANCH", strDatatbaseType, m_Variable.intGlobalUserID)
+                Dt_Branch = aObjBcl.GetMaster(0, strDatatbaseType).Tables("Master_info")
+            End Using
+            Dim dr As DataRow = Dt_Branch.NewRow
+            dr("id") = 0
+            dr("name") = "All"
+            Dt_Branch.Rows.Add(dr)
+            ModGeneral.SortTable(Dt_Branch, "id")
+            ddl_Branch.Items.Clear()
+            ddl_Branch.LoadingType = CustomComboBox.CaricamentoCombo.Da_DataTable
+            ddl_Branch.SourceDataString = New String(1) {"name", "id"}
+            ddl_Branch.SourceDataTable = Dt_Branch
+            ' Choosing "All" fills cboDeviceName through ddl_Branch_SelectedIndexChanged.
+            ddl_Branch.SelectedIndex = 0
+            AddHandler Me.Paint, AddressOf BorderPaint
+            AddHandler Me.Resize, AddressOf Invalidate
+        Catch ex As Exception
+            ShowErrorMessage(ex)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Reads the chosen device's record into the fields every device button works with. A new
+    ''' device starts disconnected.
+    ''' </summary>
+    Private Sub cboDeviceName_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboDeviceName.SelectedIndexChanged
+        Try
+            If cboDeviceName.SelectedIndex < 0 Then Exit Sub
+            intDevId = cboDeviceName.SelectedItem.Col3
+            Dim row() As DataRow = Dt_Device.Select("Dev_Id=" & intDevId.ToString)
+            If row.Length = 0 Then Exit Sub
+            strDevCode = row(0)("Dev_Code").ToString.Trim
+            strDevSortNm = row(0)("Dev_SortName").ToString.Trim
+            strDevLocation = row(0)("Dev_Location").ToString.Trim
+            strDevDirection = row(0)("Dev_Direction").ToString.Trim
+            strDevCate = row(0)("Dev_Type").ToString.Trim
+            strBrand = row(0)("Dev_Type").ToString.Trim
+            strProduct = row(0)("Product").ToString.Trim
+            strCommunication = row(0)("Dev_ConType").ToString.Trim
+            strConnType = strCommunication
+            strIpAddress = row(0)("Dev_Ip").ToString.Trim
+            intPortNum = Val(row(0)("Dev_PortNum").ToString)
+            intPassword = Val(row(0)("Dev_Pwd").ToString)
+            intCommPort = Val(row(0)("Dev_ComPort").ToString)
+            intbaudRate = Val(row(0)("Dev_BaudRate").ToString)
+            strDevStatus = row(0)("Dev_WorkingStat").ToString.Trim
+            strUniqueId = row(0)("UniqueId").ToString.Trim
+            strDevSerial = row(0)("dev_sno").ToString.Trim
+            btnConnect.Text = "&Connect"
+            lblMessage.Text = ""
+            ClearDataLabels()
+            EnableDisable(False)
+        Catch ex As Exception
+            ShowErrorMessage(ex)
+        End Try
+    End Sub
+
+    Private Sub btnGetDevInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGetDevInfo.Click
+        Try
+            EnableDisable(False)
+            If Get_DeviceInfo() Then
+                lblMessage.Text = "Success!"
+            Else
+                MessageBox.Show("Sorry... Operation Fail", "Try Again", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            End If
+            EnableDisable(True)
+        Catch ex As Exception
+            EnableDisable(True)
+            ShowErrorMessage(ex)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Closing or disposing the window releases a terminal still connected, as the Connect
+    ''' button's disconnect does.
+    ''' </summary>
+    Private Sub frmDevAdmin_FormClosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosed, Me.Disposed
+        If btnConnect.Text <> "&Dis-Connect" Then Exit Sub
+        btnConnect.Text = "&Connect"
+        If strProduct = "S-B8CB" Or strProduct = "S-B251CB" Or strProduct = "S-B20CB" Or strProduct = "S-B25CB" Or strProduct = "F7" Or strProduct = "F30" Then
+            FK_DisConnect(1)
+        ElseIf strProduct = "S-BC70" Then
+            FK_DisConnect(CInt(strDevCode))
+        ElseIf strProduct = "S-B7C" Or strProduct = "S-B10CB" Then
+            H_Bio.CloseCom()
+        End If
+    End Sub
+
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)

@@ -681,4 +681,64 @@ Partial Public Class frmPunchDownload
         strFieldNm = Me.dgvData.Columns.Item(e.ColumnIndex).Name
     End Sub
 
+    ''' <summary>
+    ''' Typing in the punch grid goes on to its search box, as dgvDev does with txt_Search.
+    ''' </summary>
+    Private Sub dgvData_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles dgvData.KeyPress
+        Dim iLen As Integer = txt_Search1.Text.Length
+        Try
+            If e.KeyChar = Chr(Keys.Tab) Or e.KeyChar = Chr(Keys.Escape) Or e.KeyChar = Chr(Keys.Enter) Then
+                Exit Sub
+            End If
+            If e.KeyChar = Chr(8) Then
+                If iLen > 0 Then
+                    txt_Search1.Text = txt_Search1.Text.Substring(0, iLen - 1)
+                End If
+            Else
+                txt_Search1.Text = txt_Search1.Text & e.KeyChar
+            End If
+        Catch ex As Exception
+            ShowErrorMessage(ex)
+        End Try
+    End Sub
+
+    Private Sub txt_Search1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txt_Search1.KeyDown
+        Try
+            If e.KeyCode <> Keys.Right And e.KeyCode <> Keys.Left And e.KeyCode <> Keys.Up And e.KeyCode <> Keys.Down Then
+                Exit Sub
+            End If
+            GridCol_TextSerch(sender, dgvData, e)
+        Catch ex As Exception
+            ShowErrorMessage(ex)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Filters the downloaded punches (Emp_Punch) on the column last entered in dgvData.
+    ''' </summary>
+    Private Sub txt_Search1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_Search1.TextChanged
+        Try
+            If Ds_GridRec Is Nothing Then Exit Sub
+            If Me.dgvData.RowCount - 1 >= 0 Then
+                vCurCelId = Me.dgvData.CurrentCell.ColumnIndex
+            End If
+            If txt_Search1.Text.Trim.Length > 0 Then
+                Ds_GridRec.Tables("Emp_Punch").DefaultView.RowFilter = " Convert([" & strFieldNm & "],'System.String') Like '" & Replace(Me.txt_Search1.Text.Trim, "'", " ") & "%'  "
+            Else
+                Ds_GridRec.Tables("Emp_Punch").DefaultView.RowFilter = ""
+            End If
+            LabelTotal.Text = "Total : " & Ds_GridRec.Tables("Emp_Punch").DefaultView.Count
+            If Me.dgvData.RowCount - 1 < 0 Then
+                Exit Sub
+            End If
+            Me.dgvData.CurrentCell = Me.dgvData.Item(vCurCelId, 0)
+        Catch ex As Exception
+            ShowErrorMessage(ex)
+        End Try
+    End Sub
+
+    Private Sub btn_Clear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Clear.Click
+        txt_Search1.Clear()
+    End Sub
+
 End Class

@@ -594,7 +594,7 @@ NextRecord:
 
     End Sub
 
-    Private Sub chk_All_ToDevice_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chk_All_ToDevice_CheckedChanged(sender As Object, e As EventArgs) Handles chk_All_ToDevice.CheckedChanged
         Try
             For Each vRow As DataGridViewRow In dgv_ToDevice.Rows
                 ' This sets every row, including rows the user cannot see.
@@ -605,7 +605,7 @@ NextRecord:
         End Try
     End Sub
 
-    Private Sub chk_AllEmp_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chk_AllEmp_CheckedChanged(sender As Object, e As EventArgs) Handles chk_AllEmp.CheckedChanged
         Try
             For Each vRow As DataGridViewRow In dgv_Employee.Rows
                 ' Cells(0) is the "chk" checkbox column because Fill_grid creates it first.

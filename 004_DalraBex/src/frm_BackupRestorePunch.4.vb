@@ -9,7 +9,7 @@ Partial Public Class frm_BackupRestorePunch
 #End Region
 
 
-    Private Sub dgv_Device_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dgv_Device_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgv_Device.CellContentClick
         Try
             If dgv_Device.Columns(e.ColumnIndex).Name = "chk" Then
                 ' A row with no value in the checkbox cell clears the employee list and loads no
@@ -107,7 +107,7 @@ Partial Public Class frm_BackupRestorePunch
     ''' Commits the tick at once, so the content-click handler reads the new value and not the old
     ''' one.
     ''' </summary>
-    Private Sub dgv_Device_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dgv_Device_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgv_Device.CurrentCellDirtyStateChanged
         Try
             If dgv_Device.IsCurrentCellDirty = True Then
 
@@ -194,7 +194,7 @@ Partial Public Class frm_BackupRestorePunch
     End Sub
 
 
-    Private Sub dgv_ToDevice_CellValueChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dgv_ToDevice_CellValueChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgv_ToDevice.CellValueChanged
         Try
             If dgv_ToDevice.IsCurrentCellDirty = True Then
                 dgv_ToDevice.CommitEdit(DataGridViewDataErrorContexts.Commit)
@@ -205,7 +205,7 @@ Partial Public Class frm_BackupRestorePunch
 
     End Sub
 
-    Private Sub dgv_ToDevice_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dgv_ToDevice_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgv_ToDevice.CurrentCellDirtyStateChanged
         Try
             If dgv_ToDevice.IsCurrentCellDirty = True Then
 
@@ -254,7 +254,7 @@ Partial Public Class frm_BackupRestorePunch
         End Try
     End Sub
 
-    Private Sub btnLoadData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnLoadData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLoadData.Click
         Try
 
             dgv_ToDevice.ReadOnly = False
@@ -349,7 +349,7 @@ Partial Public Class frm_BackupRestorePunch
     End Sub
 
 
-    Private Sub dgv_Employee_CellEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dgv_Employee_CellEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgv_Employee.CellEnter
         'get the Column Name of Current Cell Focused
         strFieldNm = dgv_Employee.Columns(e.ColumnIndex).Name
         lbl_Search.Text = "Search On " + dgv_Employee.Columns(e.ColumnIndex).HeaderText
@@ -358,7 +358,7 @@ Partial Public Class frm_BackupRestorePunch
     ''' Typing in the grid builds the search text. Tab, Escape and Enter are ignored, and Backspace
     ''' drops the last character, so "AB" becomes "A".
     ''' </summary>
-    Private Sub dgv_Employee_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub dgv_Employee_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles dgv_Employee.KeyPress
         Try
             Dim textlength As Integer = txt_Search.Text.Length
 
@@ -380,7 +380,7 @@ Partial Public Class frm_BackupRestorePunch
         End Try
     End Sub
 
-    Private Sub txt_Search_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txt_Search_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_Search.TextChanged
         Try
             Dim lngRowCount As Long
             Dim blnResult As Boolean
@@ -485,7 +485,7 @@ Partial Public Class frm_BackupRestorePunch
     ''' Enters edit state, then turns Load back on and Save off, so the admin list must be loaded
     ''' before anything can be saved.
     ''' </summary>
-    Private Sub rdDeleteDeviceAdmin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub rdDeleteDeviceAdmin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdDeleteDeviceAdmin.Click
         If rdDeleteDeviceAdmin.Checked Then
             Call EnableFalse()
             Call FillGrid_ToDevice("-1")

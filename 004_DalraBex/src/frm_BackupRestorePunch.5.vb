@@ -274,7 +274,7 @@ Partial Public Class frm_BackupRestorePunch
     End Function
 
 
-    Private Sub dgv_Employee_ColumnHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
+    Private Sub dgv_Employee_ColumnHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgv_Employee.ColumnHeaderMouseClick
 
         Try
             If dgv_Employee.Columns(e.ColumnIndex).HeaderText.ToUpper = "EMPLOYEE CODE" Then
@@ -295,13 +295,13 @@ Partial Public Class frm_BackupRestorePunch
         End Try
     End Sub
 
-    Private Sub btn_VideoHelp_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btn_VideoHelp_Click(sender As System.Object, e As System.EventArgs) Handles btn_VideoHelp.Click
         Dim ViodFrm As New frmVideo("DEVICE_RESTORE")
         ViodFrm.ShowInTaskbar = True
         ViodFrm.ShowDialog()
 
     End Sub
-    Private Sub Timer_VidoHelp_Tick(sender As System.Object, e As System.EventArgs)
+    Private Sub Timer_VidoHelp_Tick(sender As System.Object, e As System.EventArgs) Handles Timer_VidoHelp.Tick
         Try
             ' Alternates the button between yellow and red. Any other starting colour becomes
             ' yellow.
@@ -317,12 +317,12 @@ Partial Public Class frm_BackupRestorePunch
         End Try
     End Sub
 
-    Private Sub dgv_Device_CellEnter(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dgv_Device_CellEnter(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgv_Device.CellEnter
         strFieldNm = dgv_Device.Columns(e.ColumnIndex).Name
         lbl_backup.Text = "Search On " + dgv_Device.Columns(e.ColumnIndex).HeaderText
     End Sub
 
-    Private Sub btn_ClearBranch_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btn_ClearBranch_Click(sender As System.Object, e As System.EventArgs) Handles btn_ClearBakDev.Click
         txt_backupdev.Text = String.Empty
     End Sub
 
@@ -330,7 +330,7 @@ Partial Public Class frm_BackupRestorePunch
     ''' Typing while the grid has focus is redirected into the search box. Backspace removes the
     ''' last character, and Tab, Escape and Enter are ignored.
     ''' </summary>
-    Private Sub dgv_Device_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub dgv_Device_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles dgv_Device.KeyPress
         Try
             Dim intLen As Integer = txt_backupdev.Text.Length
             If e.KeyChar = Chr(Keys.Tab) Or e.KeyChar = Chr(Keys.Escape) Then Exit Sub
@@ -348,7 +348,7 @@ Partial Public Class frm_BackupRestorePunch
     End Sub
 
 
-    Private Sub txt_SearchBakDev_TextChanged(sender As Object, e As System.EventArgs)
+    Private Sub txt_SearchBakDev_TextChanged(sender As Object, e As System.EventArgs) Handles txt_backupdev.TextChanged
         Try
             If dgv_Device.DataSource Is Nothing Then Exit Sub
 
@@ -384,16 +384,16 @@ Partial Public Class frm_BackupRestorePunch
     ''' entered in either device grid. The next filter on the other grid uses that name and may fail
     ''' if its table lacks the column.
     ''' </summary>
-    Private Sub dgv_ToDevice_CellEnter(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dgv_ToDevice_CellEnter(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgv_ToDevice.CellEnter
         strFieldNm = dgv_ToDevice.Columns(e.ColumnIndex).Name
         lbl_restore.Text = "Search On " + dgv_ToDevice.Columns(e.ColumnIndex).HeaderText
     End Sub
 
-    Private Sub btn_ClearResDev_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btn_ClearResDev_Click(sender As System.Object, e As System.EventArgs) Handles btn_ClearResDev.Click
         txt_restoredev.Text = String.Empty
     End Sub
 
-    Private Sub dgv_ToDevice_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub dgv_ToDevice_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles dgv_ToDevice.KeyPress
         Try
             Dim intLen As Integer = txt_restoredev.Text.Length
             If e.KeyChar = Chr(Keys.Tab) Or e.KeyChar = Chr(Keys.Escape) Then Exit Sub
@@ -411,7 +411,7 @@ Partial Public Class frm_BackupRestorePunch
     End Sub
 
 
-    Private Sub txt_SearchResDev_TextChanged(sender As Object, e As System.EventArgs)
+    Private Sub txt_SearchResDev_TextChanged(sender As Object, e As System.EventArgs) Handles txt_restoredev.TextChanged
         Try
             If dgv_ToDevice.DataSource Is Nothing Then Exit Sub
             If dgv_ToDevice.RowCount - 1 < 0 Then
@@ -434,7 +434,7 @@ Partial Public Class frm_BackupRestorePunch
         End Try
     End Sub
 
-    Private Sub txt_clearEmp_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub txt_clearEmp_Click(sender As System.Object, e As System.EventArgs) Handles txt_clearEmp.Click
         txt_Search.Text = String.Empty
     End Sub
 
@@ -476,7 +476,7 @@ Partial Public Class frm_BackupRestorePunch
 
     End Sub
 
-    Private Sub grp_ToDevice_Enter(sender As Object, e As System.EventArgs)
+    Private Sub grp_ToDevice_Enter(sender As Object, e As System.EventArgs) Handles grp_ToDevice.Enter
     End Sub
 
 

@@ -1,19 +1,34 @@
 Partial Public Class frm_BackupRestorePunch
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>Shows the progress window; HideWorking closes it (as in frmBackUpFingre).</summary>
-    Private Sub ShowWorking()
+    ''' <summary>strDbtype is SQL, ACCESS or ORACLE, as the callers compare it.</summary>
+    Public Sub New(Optional ByVal strDbtype As String = "SQL")
+        strDatabaseType = strDbtype
+        InitializeComponent()
+    End Sub
+
+    ''' <summary>The idle state: an option is chosen, then Load fills the grids.</summary>
+    Private Sub frm_BackupRestorePunch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
-            objShow = New MyProgress
-            objShow.show_data("Working in Progress.......")
+            Dt_Emp = New DataTable
+            Dt_Emp_Failed = New DataTable
+            Call EnableTrue()
         Catch ex As Exception
             ShowErrorMessage(ex)
         End Try
     End Sub
 
-    Private Sub HideWorking()
+    ''' <summary>While an option is loaded the button reads Cancel and goes back to the options.</summary>
+    Private Sub btn_Exit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Exit.Click
         Try
-            objShow.Dispose()
+            If btn_Exit.Text = "&Cancel" Then
+                dgv_Employee.DataSource = Nothing
+                dgv_Device.DataSource = Nothing
+                dgv_ToDevice.DataSource = Nothing
+                Call EnableTrue()
+            Else
+                Me.Dispose()
+            End If
         Catch ex As Exception
             ShowErrorMessage(ex)
         End Try
@@ -42,20 +57,15 @@ Partial Public Class frm_BackupRestorePunch
         End Try
     End Sub
 
-    ''' <summary>The device master (the list of frmBackUpFingre) without strDevCode, with a chk column to tick.</summary>
+    ''' <summary>The device master (the list of frmBackUpFingre) without strDevCode; its chk column starts at 0.</summary>
     Private Function LoadDevices(ByVal strDevCode As String) As DataTable
         Dim dt As DataTable
         Using ObjDev = New BCLWeldaRo.BCLCommonMaster(G_ConString, "FRMBACKUPFINGRE", strDatabaseType, 1)
             dt = ObjDev.GetMaster(0, strDatabaseType).Tables("Master_info")
         End Using
         If DtBackupFailedDevice Is Nothing Then DtBackupFailedDevice = dt.Clone
-        If dt.Columns.Contains("chk") Then dt.Columns.Remove("chk")
-        dt.Columns.Add("chk", GetType(Boolean)).SetOrdinal(0)
         For Each dr As DataRow In dt.Select("Dev_Code='" & strDevCode.Replace("'", "''") & "'")
             dt.Rows.Remove(dr)
-        Next
-        For Each dr As DataRow In dt.Rows
-            dr("chk") = False
         Next
         dt.AcceptChanges()
         Return dt
