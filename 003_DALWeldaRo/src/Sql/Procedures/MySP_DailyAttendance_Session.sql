@@ -1,0 +1,30 @@
+-- Half-day status report (GetReport_DataSet caller 3, HALFDAY; table Daily_Attendance): the
+-- processed attendance of each employee listed in the table named @strEmpID and each day of the
+-- period, with the status of each half of the shift: on a present day I_Half is P when the first
+-- punch came before the middle of the shift and II_Half is P when the last punch came after it
+-- (A otherwise); on other days both halves carry the day's status. @Cond1 to @Cond3 (the caller's
+-- grouping and filters) leave the rows as they are.
+CREATE PROCEDURE MySP_DailyAttendance_Session
+    @strEmpID nvarchar(128), @strFrom datetime, @strTo datetime, @Cond1 nvarchar(50) = '', @Cond2 nvarchar(50) = '',
+    @Cond3 nvarchar(50) = ''
+AS
+BEGIN
+    CREATE TABLE #emp (employee_id int)
+    EXEC ('INSERT INTO #emp SELECT employee_id FROM ' + @strEmpID)
+    SELECT v.[Employee Code], v.[Employee Name], v.Branch, v.Department, v.Designation, v.[Machine No], e.gender AS Gender,
+        co.company_nm AS [Company Name], isnull(co.addressL1, '') + ' ' + isnull(co.addressL2, '') AS Comp_Address,
+        a.att_month, a.att_month AS Att_Date, a.emp_id, a.card_number, a.dev_id, a.shift_id, s.name AS shift,
+        a.shift_start, a.shift_end, a.in_time, a.out_time, a.tot_min, a.ot_minute, a.shift_late_minute, a.early_dep_minute,
+        a.work_id, a.day_status, a.work_status, a.remarks,
+        right('0' + convert(varchar(10), a.tot_min / 60), 2) + ':' + right('0' + convert(varchar(10), a.tot_min % 60), 2) AS tot_hrs,
+        CASE WHEN a.day_status <> 'P' THEN a.day_status
+            WHEN a.in_time < dateadd(minute, datediff(minute, a.shift_start, a.shift_end) / 2, a.shift_start) THEN 'P' ELSE 'A' END AS I_Half,
+        CASE WHEN a.day_status <> 'P' THEN a.day_status
+            WHEN a.out_time > dateadd(minute, datediff(minute, a.shift_start, a.shift_end) / 2, a.shift_start) THEN 'P' ELSE 'A' END AS II_Half,
+        CASE WHEN isnumeric(v.[Employee Code]) = 1 THEN right(replicate('0', 50) + v.[Employee Code], 49) ELSE v.[Employee Code] END AS row_num
+    FROM emp_attendance_tra a INNER JOIN #emp x ON x.employee_id = a.emp_id
+        INNER JOIN View_Employees v ON v.employee_id = a.emp_id INNER JOIN employees e ON e.employee_id = a.emp_id
+        LEFT JOIN company_detail co ON co.id = e.comp_id LEFT JOIN shift_master s ON s.id = a.shift_id
+    WHERE a.att_month >= @strFrom AND a.att_month <= @strTo
+    ORDER BY row_num, a.att_month
+END
