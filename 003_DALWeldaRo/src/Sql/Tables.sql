@@ -195,3 +195,9 @@ FROM employees a
     LEFT JOIN (SELECT DISTINCT id, name FROM category_master_tra) g ON a.category_id = g.id
     LEFT JOIN shift_master s ON a.shift_id = s.id
 GO
+-- Each employee's leave of a type (emp_common_master LEAVETYPE) in a year: the opening balance and
+-- the days encashed; the leave registers take the days taken from emp_leave_entry.
+CREATE TABLE emp_leave_tra (
+    employee_id int NOT NULL, leave_id int NOT NULL, leave_year int NOT NULL, opening decimal(10, 2) NULL,
+    encash decimal(10, 2) NULL)
+GO
