@@ -12,15 +12,8 @@ CREATE PROCEDURE Sp_CustomReport_EmpAttWin
     @Cond2 nvarchar(50), @Fields nvarchar(max), @Cond3 nvarchar(50), @OrderBy nvarchar(20)
 AS
 BEGIN
-    DECLARE @p int, @q int
     CREATE TABLE #emp (employee_id int)
-    SET @p = charindex('<employee_id>', @EmpList)
-    WHILE @p > 0
-    BEGIN
-        SET @q = charindex('</employee_id>', @EmpList, @p)
-        INSERT INTO #emp (employee_id) VALUES (cast(substring(@EmpList, @p + 13, @q - @p - 13) AS int))
-        SET @p = charindex('<employee_id>', @EmpList, @q)
-    END
+    EXEC sp_SelectedEmployees @EmpList
     SELECT v.employee_id, v.[Employee Code] AS EmployeeCode, v.[Employee Name] AS EmployeeName, v.Department, v.Designation,
         v.Branch, v.[Card No] AS card_number, v.Grade, v.[Birth Date] AS BirthDate, v.[Joining Date] AS JoiningDate, e.left_date,
         v.[Marital Status] AS MaritalStatus, v.[Blood Group] AS BloodGroup, v.[Employment Type] AS EmploymentType,
