@@ -754,7 +754,7 @@ Public Module DalModuleFunction
         For Each row As DataRow In dt.Rows
             Dim dblDays As Double = getDays(row)
             For i As Integer = 0 To aryCols.GetUpperBound(0)
-                row(aryCols(i, 1)) = If(dblDays = 0, 0D, Math.Round(CDec(Val(row(aryCols(i, 0)).ToString) * 100 / dblDays), 2))
+                row(aryCols(i, 1)) = If(dblDays = 0 OrElse IsDBNull(row(aryCols(i, 0))), 0D, Math.Round(CDec(CDbl(row(aryCols(i, 0))) * 100 / dblDays), 2))
             Next
         Next
         Return dt
