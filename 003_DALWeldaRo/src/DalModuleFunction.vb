@@ -22,7 +22,7 @@ Public Module DalModuleFunction
     ''' <summary>The employee columns of Present_Absent, over the aliases of EmpFrom.</summary>
     Private Const EMP_HEAD As String = "a.employee_id,trim(a.employee_code) as [Employee Code]," & EMP_NAME & " as [Employee Name],b.name as Branch,c.name as Department,d.name as Designation,g.name as Grade,a.card_no as [Card No],a.machine_no as [Machine No],f.company_nm as [Company Name]," & COMP_ADDRESS & " as Comp_Address," & ROW_NUM & " as row_num"
     ''' <summary>The employee columns of Salary_Report.</summary>
-    Private Const SAL_HEAD As String = "a.employee_id,trim(a.employee_code) as employee_code,trim(a.employee_code) as [Employee Code]," & EMP_NAME & " as [Employee Name],b.name as Branch,c.name as Department,d.name as Designation,a.machine_no as [Machine No],a.card_no,trim(a.father_fname & ' ' & a.father_lname) as father_name,f.company_nm as [Company Name]," & COMP_ADDRESS & " as Comp_Address," & ROW_NUM & " as row_num"
+    Private Const SAL_HEAD As String = "a.employee_id,trim(a.employee_code) as employee_code,trim(a.employee_code) as [Employee Code]," & EMP_NAME & " as [Employee Name],b.name as Branch,c.name as Department,d.name as Designation,a.machine_no as [Machine No],a.card_no,trim(a.father_fname & ' ' & a.father_lname) as father_name,b.name as VBranch,c.name as VDepartment,d.name as VDesignation,a.machine_no as [VMachine No],f.company_nm as [Company Name]," & COMP_ADDRESS & " as Comp_Address," & ROW_NUM & " as row_num"
     ''' <summary>The employee columns of Emp_Info_PaySlip.</summary>
     Private Const EMP_INFO As String = "a.employee_id,trim(a.employee_code) as Employee_Code,a.card_no as [Card No]," & EMP_NAME & " as [Employee Name],trim(a.father_fname & ' ' & a.father_lname) as [Father Name],b.name as Location,c.name as Department,d.name as Designation,format(a.join_date,'dd/mm/yyyy') as [Joining Date],a.bank_account,trim(a.res_address1 & ' ' & a.res_address2) as Address,a.res_mobile_no as [Mobile No],a.birth_date as dob,a.email,a.comp_id as Comp_ID,f.company_nm as [Company Name]," & COMP_ADDRESS & " as Comp_Address,format(a.left_date,'dd/mm/yyyy') as [Left Date],a.gender,format(a.confirm_date,'dd/mm/yyyy') as [Confirm Date],format(a.retire_date,'dd/mm/yyyy') as [Retire Date],a.employment_type as [Employeement Type],a.birth_Place as Birth_Place,trim(a.per_address1 & ' ' & a.per_address2) as [Permanent Address],trim(a.monther_fname & ' ' & a.monther_lname) as [Mother Name],(select first(name) from category_master_tra where id=a.category_id) as [Emp Group],g.name as Grade,iif(isnull(a.confirm_date),0,1) as Permanent,iif(isnull(a.confirm_date),1,0) as Probation," & ROW_NUM & " as row_num"
     ''' <summary>The employee columns of Emp_Leave.</summary>
@@ -253,62 +253,22 @@ Public Module DalModuleFunction
 
 #Region "Punch reports"
     ''' <summary>
-    ''' Present / On Duty / Absent reports (caller 1, table Present_Absent): for each employee of
-    ''' strEmpID and each day from dtFrom to dtTo, PRESENT lists the days with punches (first punch
-    ''' in_time, last out_time), ONDUTY the days of approved On Duty (leave 1006) and any other Cond1
-    ''' the days without punches and without approved leave between the employee's joining and leaving.
+    ''' Present / On Duty / Absent reports (caller 1, table Present_Absent): the processed days
+    ''' (emp_attendance_tra) of the period of work_id 1005 (Cond1 PRESENT), 1006 (ONDUTY) or 1004
+    ''' (any other), of the employees of strEmpID, with the day's first and last punch and shift.
     ''' </summary>
     Public Function MySP_PresentAbsent(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal Cond1 As String, Optional ByVal strDbtype As String = "ACCESS") As DataSet
         Dim intWorkId As Integer = If(Cond1.ToUpper = "PRESENT", 1005, If(Cond1.ToUpper = "ONDUTY", 1006, 1004))
-        Dim dtEmp As DataTable = JetTable(strConstring, "Present_Absent", "select " & EMP_HEAD & ",a.join_date,a.left_date from " & EmpFrom() & " where " & EmpIn("a.employee_id", strEmpID) & " order by " & ROW_NUM)
-        Dim dtPunch As DataTable = JetTable(strConstring, "Punch", "select Emp_id,datevalue(Att_PunchRecDate) as att_date,min(Att_PunchRecDate) as first_punch,max(Att_PunchRecDate) as last_punch,count(*) as punches from Tran_DeviceAttRec where " & EmpIn("Emp_id", strEmpID) & " and Att_PunchRecDate>=? and Att_PunchRecDate<? group by Emp_id,datevalue(Att_PunchRecDate)", dtFrom.Date, Until(dtTo))
-        Dim dtLeave As DataTable = JetTable(strConstring, "Leave", "select employee_id,leave_id,leave_from,leave_till from emp_leave_entry where is_approved='A' and " & EmpIn("employee_id", strEmpID) & " and leave_from<? and leave_till>=?", Until(dtTo), dtFrom.Date)
-        Dim dicPunch As New Dictionary(Of String, DataRow)
-        For Each row As DataRow In dtPunch.Rows
-            If Not IsDBNull(row("Emp_id")) Then dicPunch(row("Emp_id").ToString & "|" & CDate(row("att_date")).ToString("yyyyMMdd")) = row
-        Next
-        Dim dt As DataTable = AddColumns(dtEmp.Clone, "Punch_Date", GetType(Date), "att_punchrecdate", GetType(Date), "Sr_NO", GetType(Integer), "InOut", GetType(String), "remarks", GetType(String), "in_time", GetType(String), "out_time", GetType(String))
-        For Each rowEmp As DataRow In dtEmp.Rows
-            Dim intNo As Integer = 0
-            Dim dtDay As Date = dtFrom.Date
-            While dtDay <= dtTo.Date
-                Dim rowPunch As DataRow = Nothing
-                dicPunch.TryGetValue(rowEmp("employee_id").ToString & "|" & dtDay.ToString("yyyyMMdd"), rowPunch)
-                Dim blnKeep As Boolean
-                If intWorkId = 1005 Then
-                    blnKeep = rowPunch IsNot Nothing
-                ElseIf intWorkId = 1006 Then
-                    blnKeep = OnLeave(dtLeave, rowEmp("employee_id"), dtDay, 1006)
-                Else
-                    blnKeep = rowPunch Is Nothing AndAlso Not OnLeave(dtLeave, rowEmp("employee_id"), dtDay, 0) AndAlso
-                        (IsDBNull(rowEmp("join_date")) OrElse CDate(rowEmp("join_date")) <= dtDay) AndAlso (IsDBNull(rowEmp("left_date")) OrElse CDate(rowEmp("left_date")) >= dtDay)
-                End If
-                If blnKeep Then
-                    intNo += 1
-                    Dim rowOut As DataRow = dt.Rows.Add(rowEmp.ItemArray)
-                    rowOut("Punch_Date") = dtDay
-                    rowOut("Sr_NO") = intNo
-                    rowOut("InOut") = If(intWorkId = 1005, "P", If(intWorkId = 1006, "OD", "A"))
-                    rowOut("remarks") = If(intWorkId = 1005, "Present", If(intWorkId = 1006, "On Duty", "Absent"))
-                    rowOut("out_time") = ""
-                    If rowPunch IsNot Nothing Then
-                        rowOut("att_punchrecdate") = rowPunch("first_punch")
-                        rowOut("in_time") = CDate(rowPunch("first_punch")).ToString("HH:mm")
-                        If CInt(rowPunch("punches")) > 1 Then rowOut("out_time") = CDate(rowPunch("last_punch")).ToString("HH:mm")
-                    End If
-                End If
-                dtDay = dtDay.AddDays(1)
-            End While
+        Dim dt As DataTable = JetTable(strConstring, "Present_Absent", "select " & EMP_HEAD & ",t.att_month as Punch_Date,t.in_time as att_punchrecdate,t.day_status as InOut,iif(isnull(t.remarks),t.work_status,t.remarks) as remarks,s.name as shift," &
+            "iif(isnull(t.in_time),'',format(t.in_time,'hh:nn')) as in_time,iif(isnull(t.out_time),'',format(t.out_time,'hh:nn')) as out_time from (" & EmpFrom("emp_attendance_tra t", "t.emp_id=a.employee_id") & ") left join shift_master s on s.id=t.shift_id" &
+            " where " & EmpIn("t.emp_id", strEmpID) & " and t.att_month>=? and t.att_month<? and t.work_id=? order by " & ROW_NUM & ",t.att_month", dtFrom.Date, Until(dtTo), intWorkId)
+        dt.Columns.Add("Sr_NO", GetType(Integer))
+        For Each lstDays As List(Of DataRow) In ByEmployee(dt)
+            For i As Integer = 0 To lstDays.Count - 1
+                lstDays(i)("Sr_NO") = i + 1
+            Next
         Next
         Return InSet(dt)
-    End Function
-
-    ''' <summary>True when dtLeave holds an approved leave of the employee over dtDay (of leave intLeaveId, any when 0).</summary>
-    Private Function OnLeave(ByVal dtLeave As DataTable, ByVal objEmpId As Object, ByVal dtDay As Date, ByVal intLeaveId As Integer) As Boolean
-        For Each row As DataRow In dtLeave.Select("employee_id=" & CInt(objEmpId))
-            If (intLeaveId = 0 OrElse CInt(row("leave_id")) = intLeaveId) AndAlso CDate(row("leave_from")) <= dtDay AndAlso CDate(row("leave_till")) >= dtDay Then Return True
-        Next
-        Return False
     End Function
 
     ''' <summary>
@@ -415,31 +375,17 @@ Public Module DalModuleFunction
     End Function
 
     ''' <summary>
-    ''' Attendance Report With Graph (caller 23, table DAILYPERFORMANCEGRAPH): for employee intEmpId
-    ''' and each day of the period, the first and last punch and the hours between them (work_hours,
-    ''' 0 on a day without two punches). Cond4 and Cond1 are the caller's layout.
+    ''' Attendance Report With Graph (caller 23, table DAILYPERFORMANCEGRAPH): for each day of the
+    ''' period, how many of the employees of Cond4 were present, absent, on leave, on duty, on weekly
+    ''' off and on holiday in their processed attendance. Cond2 and Cond1 are the caller's layout.
     ''' </summary>
-    Public Function SP_DailyAttendanceGraph(ByVal strConstring As String, ByVal intEmpId As Integer, ByVal Cond4 As String, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal Cond1 As String, Optional ByVal strDbtype As String = "ACCESS") As DataSet
-        Dim dtEmp As DataTable = JetTable(strConstring, "DAILYPERFORMANCEGRAPH", "select a.employee_id,trim(a.employee_code) as [Employee Code]," & EMP_NAME & " as [Employee Name],b.name as Branch,c.name as Department,d.name as Designation from " & EmpFrom() & " where a.employee_id=?", intEmpId)
-        Dim dtPunch As DataTable = JetTable(strConstring, "Punch", "select datevalue(Att_PunchRecDate) as att_date,min(Att_PunchRecDate) as first_punch,max(Att_PunchRecDate) as last_punch,count(*) as punches from Tran_DeviceAttRec where Emp_id=? and Att_PunchRecDate>=? and Att_PunchRecDate<? group by datevalue(Att_PunchRecDate)", intEmpId, dtFrom.Date, Until(dtTo))
-        Dim dt As DataTable = AddColumns(dtEmp.Clone, "Att_Date", GetType(Date), "day_name", GetType(String), "in_time", GetType(Date), "out_time", GetType(Date), "work_hours", GetType(Decimal))
-        For Each rowEmp As DataRow In dtEmp.Rows
-            Dim dtDay As Date = dtFrom.Date
-            While dtDay <= dtTo.Date
-                Dim rowOut As DataRow = dt.Rows.Add(rowEmp.ItemArray)
-                rowOut("Att_Date") = dtDay
-                rowOut("day_name") = dtDay.ToString("dddd", CultureInfo.InvariantCulture)
-                rowOut("work_hours") = 0D
-                For Each rowPunch As DataRow In dtPunch.Rows
-                    If CDate(rowPunch("att_date")) <> dtDay Then Continue For
-                    rowOut("in_time") = rowPunch("first_punch")
-                    If CInt(rowPunch("punches")) > 1 Then
-                        rowOut("out_time") = rowPunch("last_punch")
-                        rowOut("work_hours") = Math.Round(CDec((CDate(rowPunch("last_punch")) - CDate(rowPunch("first_punch"))).TotalMinutes) / 60D, 2)
-                    End If
-                Next
-                dtDay = dtDay.AddDays(1)
-            End While
+    Public Function SP_DailyAttendanceGraph(ByVal strConstring As String, ByVal Cond2 As Integer, ByVal Cond4 As String, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal Cond1 As String, Optional ByVal strDbtype As String = "ACCESS") As DataSet
+        Dim dt As DataTable = JetTable(strConstring, "DAILYPERFORMANCEGRAPH", "select t.att_month as Att_Date,count(*) as Total,sum(iif(t.day_status='P',1,0)) as Present,sum(iif(t.day_status='A',1,0)) as Absent,sum(iif(t.day_status='L',1,0)) as [Leave]," &
+            "sum(iif(t.day_status='OD',1,0)) as On_Duty,sum(iif(t.day_status='WO',1,0)) as Weekly_Off,sum(iif(t.day_status='H',1,0)) as Holiday from emp_attendance_tra t where " & EmpIn("t.emp_id", Cond4) &
+            " and t.att_month>=? and t.att_month<? group by t.att_month order by t.att_month", dtFrom.Date, Until(dtTo))
+        dt.Columns.Add("day_name", GetType(String))
+        For Each row As DataRow In dt.Rows
+            row("day_name") = CDate(row("Att_Date")).ToString("dddd", CultureInfo.InvariantCulture)
         Next
         Return InSet(dt)
     End Function
@@ -449,46 +395,63 @@ Public Module DalModuleFunction
     ''' <summary>
     ''' The processed attendance (emp_attendance_tra, written by attendance processing) of the
     ''' employees of strEmpID from dtFrom to dtTo, one row a day in the columns of Daily_Attendance,
-    ''' with the temperatures of the day's first and last punch (Temp_in, Temp_out; Fahrenheit when
-    ''' strCond5 is F). strWhere narrows the days (over t).
+    ''' with the source and approval of the day's first punch (punch_tag, punch_from, aprved_tag) and
+    ''' the temperatures of its first and last punch (Temp_in, Temp_out; Fahrenheit when strCond5 is
+    ''' F). strWhere narrows the days (over t); strOrder sorts before the employee.
     ''' </summary>
-    Private Function AttendanceRows(ByVal strConstring As String, ByVal strTable As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal strCond5 As String, Optional ByVal strWhere As String = "") As DataTable
+    Private Function AttendanceRows(ByVal strConstring As String, ByVal strTable As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal strCond5 As String, Optional ByVal strWhere As String = "", Optional ByVal strOrder As String = "") As DataTable
+        Const strFirst As String = " from Tran_DeviceAttRec r where r.Card_Number=t.card_number and r.Att_PunchRecDate=t.in_time)"
         Dim dt As DataTable = JetTable(strConstring, strTable, "select trim(a.employee_code) as [Employee Code]," & EMP_NAME & " as [Employee Name],b.name as Branch,c.name as Department,d.name as Designation,a.machine_no as [Machine No],t.att_month,t.emp_id,t.in_time,t.out_time,t.dev_id,t.shiftgroup_id,t.shift_id," &
             "t.tot_min,t.ot_minute,t.shift_late_minute,t.early_dep_minute,t.work_id,t.day_status,s.name as shift,t.shift_start,t.shift_end,t.work_status,sg.name as Shift_Group,t.card_number,t.att_month as Att_Date,t.remarks," & HhMm("t.tot_min") & " as tot_hrs," &
-            "f.company_nm as [Company Name]," & COMP_ADDRESS & " as Comp_Address,(select first(r.temperature) from Tran_DeviceAttRec r where r.Card_Number=t.card_number and r.Att_PunchRecDate=t.in_time) as Temp_in," &
-            "(select first(r.temperature) from Tran_DeviceAttRec r where r.Card_Number=t.card_number and r.Att_PunchRecDate=t.out_time) as Temp_out,a.gender as Gender," & ROW_NUM & " as row_num" &
+            "f.company_nm as [Company Name]," & COMP_ADDRESS & " as Comp_Address,(select max(r.Punch_Tag)" & strFirst & " as punch_tag,(select max(r.Punch_Tag)" & strFirst & " as punch_from,(select max(r.Aprved_Tag)" & strFirst & " as aprved_tag," &
+            "(select max(r.temperature)" & strFirst & " as Temp_in,(select max(r.temperature) from Tran_DeviceAttRec r where r.Card_Number=t.card_number and r.Att_PunchRecDate=t.out_time) as Temp_out,a.gender as Gender," & ROW_NUM & " as row_num" &
             " from ((" & EmpFrom("emp_attendance_tra t", "t.emp_id=a.employee_id") & ") left join shift_master s on s.id=t.shift_id) left join emp_common_master sg on sg.id=t.shiftgroup_id" &
-            " where " & EmpIn("t.emp_id", strEmpID) & " and t.att_month>=? and t.att_month<?" & strWhere & " order by " & ROW_NUM & ",t.att_month", dtFrom.Date, Until(dtTo))
+            " where " & EmpIn("t.emp_id", strEmpID) & " and t.att_month>=? and t.att_month<?" & strWhere & " order by " & strOrder & ROW_NUM & ",t.att_month", dtFrom.Date, Until(dtTo))
         ToFahrenheit(dt, strCond5, "Temp_in", "Temp_out")
         Return dt
     End Function
 
     ''' <summary>
-    ''' Daily Attendance reports (caller 3, table Daily_Attendance): the processed days of the
-    ''' period. Cond4 is the layout (DETAIL, SUMMARY, CARDWISE, ...) and Cond1 to Cond3 its headings,
-    ''' which the report applies; Cond5 F gives the temperatures in Fahrenheit.
+    ''' Daily Attendance reports (caller 3, table Daily_Attendance): the processed days of the period.
+    ''' Cond4 is the report: PRESENT, ABSENT, ONDUTY, LEAVE and WO_H (worked on a weekly off or
+    ''' holiday) keep the days of that status, LATE_ARR, EARLY_ARR, EARLY_DEP, LATE_DEP and OVERTIME
+    ''' the days late, early, staying on or with overtime; any other (DETAIL, SUMMARY, CARDWISE, ...)
+    ''' keeps every day, CARDWISE in order of card. Cond5 F gives the temperatures in Fahrenheit;
+    ''' Cond1 to Cond3 are the caller's grouping, which the report applies.
     ''' </summary>
     Public Function MySP_DailyAttendance(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal Cond1 As String, ByVal Cond2 As String, ByVal Cond3 As String, ByVal Cond4 As String, ByVal strDbtype As String, Optional ByVal Cond5 As String = "") As DataSet
-        Return InSet(AttendanceRows(strConstring, "Daily_Attendance", strEmpID, dtFrom, dtTo, Cond5))
+        Dim strWhere As String = ""
+        Select Case Cond4
+            Case "PRESENT" : strWhere = " and t.day_status='P'"
+            Case "ABSENT" : strWhere = " and t.day_status='A'"
+            Case "ONDUTY" : strWhere = " and t.day_status='OD'"
+            Case "LEAVE" : strWhere = " and t.day_status='L'"
+            Case "WO_H" : strWhere = " and t.day_status in ('WO','H') and t.in_time is not null"
+            Case "LATE_ARR" : strWhere = " and t.shift_late_minute>0"
+            Case "EARLY_DEP" : strWhere = " and t.early_dep_minute>0"
+            Case "EARLY_ARR" : strWhere = " and t.in_time<t.shift_start"
+            Case "LATE_DEP" : strWhere = " and t.out_time>t.shift_end"
+            Case "OVERTIME" : strWhere = " and t.ot_minute>0"
+        End Select
+        Return InSet(AttendanceRows(strConstring, "Daily_Attendance", strEmpID, dtFrom, dtTo, Cond5, strWhere, If(Cond4 = "CARDWISE", "t.card_number,", "")))
     End Function
 
     ''' <summary>
     ''' I-Half / II-Half status (caller 3 HALFDAY, table Daily_Attendance): the processed days with the
-    ''' status of each half of the shift, split at its middle (I_Half, II_Half): a present day is P in
-    ''' the first half when its first punch is before the middle, in the second when its last punch is
-    ''' after it, A otherwise; other days carry their status in both halves.
+    ''' status of each half of the shift, split at its middle: on a present day I_Half is P when the
+    ''' first punch came before the middle and II_Half is P when the last punch came after it (A
+    ''' otherwise); other days carry their status in both halves.
     ''' </summary>
     Public Function MySP_DailyAttendance_Session(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal Cond1 As String, ByVal Cond2 As String, ByVal Cond3 As String, ByVal Cond4 As String, Optional ByVal strDbtype As String = "ACCESS") As DataSet
         Dim dt As DataTable = AddColumns(AttendanceRows(strConstring, "Daily_Attendance", strEmpID, dtFrom, dtTo, ""), "I_Half", GetType(String), "II_Half", GetType(String))
         For Each row As DataRow In dt.Rows
             Dim strFirst As String = row("day_status").ToString, strSecond As String = strFirst
-            If strFirst = "P" AndAlso Not IsDBNull(row("shift_start")) AndAlso Not IsDBNull(row("shift_end")) Then
-                Dim dtStart As Date = CDate(row("shift_start"))
-                Dim dtMiddle As Date = dtStart.AddTicks((CDate(row("shift_end")) - dtStart).Ticks \ 2)
-                Dim dtIn As Date = CDate(row("in_time"))
-                Dim dtOut As Date = If(IsDBNull(row("out_time")), dtIn, CDate(row("out_time")))
-                strFirst = If(dtIn < dtMiddle, "P", "A")
-                strSecond = If(dtOut > dtMiddle, "P", "A")
+            If strFirst = "P" Then
+                Dim blnShift As Boolean = Not IsDBNull(row("shift_start")) AndAlso Not IsDBNull(row("shift_end"))
+                Dim dtMiddle As Date
+                If blnShift Then dtMiddle = CDate(row("shift_start")).AddMinutes(Math.Floor((CDate(row("shift_end")) - CDate(row("shift_start"))).TotalMinutes / 2))
+                strFirst = If(blnShift AndAlso Not IsDBNull(row("in_time")) AndAlso CDate(row("in_time")) < dtMiddle, "P", "A")
+                strSecond = If(blnShift AndAlso Not IsDBNull(row("out_time")) AndAlso CDate(row("out_time")) > dtMiddle, "P", "A")
             End If
             row("I_Half") = strFirst
             row("II_Half") = strSecond
@@ -591,133 +554,169 @@ Public Module DalModuleFunction
 
 #Region "Monthly registers and performance"
     ''' <summary>
-    ''' The totals (alias w, key w.emp_id) of the processed days from dtFrom to dtTo of the employees
-    ''' of strEmpID: days present, absent, on leave, holidays, weekly offs, on duty and attended (not
-    ''' absent); minutes worked and of overtime; days and minutes of late arrival, early departure,
-    ''' early arrival and late departure. Its values are added to values.
+    ''' The processed days of the period (emp_attendance_tra) of the employees of strEmpID in the
+    ''' columns of Salary_Report (month_date the day), in order of employee and day, each carrying the
+    ''' employee's totals over the period: days present (tot_present), absent, on leave, holiday,
+    ''' weekly off, on duty and attended (tot_att_days, not absent), overtime minutes (tot_ot) and
+    ''' hours (total_ot), minutes worked (tot_minute) and their h:mm (tot_hour).
     ''' </summary>
-    Private Function Totals(ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal values As List(Of Object)) As String
-        values.Add(dtFrom.Date)
-        values.Add(Until(dtTo))
-        Return "(select x.emp_id,sum(iif(x.day_status='P',1,0)) as tot_present,sum(iif(x.day_status='A',1,0)) as tot_absent,sum(iif(x.day_status='L',1,0)) as tot_leave,sum(iif(x.day_status='H',1,0)) as tot_holiday,sum(iif(x.day_status='WO',1,0)) as tot_weeklyoff," &
-            "sum(iif(x.day_status='OD',1,0)) as total_od,sum(iif(x.day_status='A',0,1)) as tot_att_days,count(*) as tot_days,sum(x.tot_min) as tot_minute,sum(x.ot_minute) as ot_minutes,sum(iif(x.ot_minute>0,1,0)) as ot_days," &
-            "sum(iif(x.shift_late_minute>0,1,0)) as late_days,sum(x.shift_late_minute) as late_minutes,sum(iif(x.early_dep_minute>0,1,0)) as early_days,sum(x.early_dep_minute) as early_minutes," &
-            "sum(iif(x.in_time<x.shift_start,1,0)) as early_arr_days,sum(iif(x.in_time<x.shift_start,datediff('n',x.in_time,x.shift_start),0)) as early_arr_minutes," &
-            "sum(iif(x.out_time>x.shift_end,1,0)) as late_dep_days,sum(iif(x.out_time>x.shift_end,datediff('n',x.shift_end,x.out_time),0)) as late_dep_minutes" &
-            " from emp_attendance_tra x where " & EmpIn("x.emp_id", strEmpID) & " and x.att_month>=? and x.att_month<? group by x.emp_id) w"
-    End Function
-
-    ''' <summary>The period's totals of each employee (Totals) in the columns of Salary_Report, month_date the period's first day.</summary>
-    Private Function MonthTotals(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date) As DataTable
-        Dim values As New List(Of Object)
-        Dim dt As DataTable = JetTable(strConstring, "Salary_Report", "select " & SAL_HEAD & ",w.*," & HhMm("w.tot_minute") & " as tot_hour,round(w.ot_minutes/60,2) as tot_ot,round(w.ot_minutes/60,2) as total_ot from " &
-            EmpFrom(Totals(strEmpID, dtFrom, dtTo, values), "w.emp_id=a.employee_id") & " order by " & ROW_NUM, values.ToArray)
-        dt.Columns.Add("month_date", GetType(Date))
-        For Each row As DataRow In dt.Rows
-            row("month_date") = dtFrom.Date
-        Next
-        Return dt
-    End Function
-
-    ''' <summary>
-    ''' The processed days of the period in the columns of Salary_Report: month_date, day_status,
-    ''' the minutes worked (tot_minute, tot_hour; strMinutes gives other minutes instead), the day's
-    ''' overtime hours (total_ot), the in and out times (Field_Name, Field_Value) and the employee's
-    ''' totals of the period (tot_present ... tot_att_days, tot_ot). strWhere narrows the days (over t).
-    ''' </summary>
-    Private Function MonthDays(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, Optional ByVal strWhere As String = "", Optional ByVal strMinutes As String = "t.tot_min") As DataTable
-        Dim values As New List(Of Object)
-        Dim strTotals As String = Totals(strEmpID, dtFrom, dtTo, values)
-        values.Add(dtFrom.Date)
-        values.Add(Until(dtTo))
-        Return JetTable(strConstring, "Salary_Report", "select " & SAL_HEAD & ",t.att_month as month_date,t.day_status,t.work_status,t.in_time,t.out_time,t.shift_start,t.shift_end,t.shift_late_minute,t.early_dep_minute,t.ot_minute," &
-            strMinutes & " as tot_minute," & HhMm(strMinutes) & " as tot_hour,round(t.ot_minute/60,2) as total_ot,format(t.in_time,'hh:nn') as Field_Name,format(t.out_time,'hh:nn') as Field_Value," &
-            "w.tot_present,w.tot_absent,w.tot_leave,w.tot_holiday,w.tot_weeklyoff,w.total_od,w.tot_att_days,round(w.ot_minutes/60,2) as tot_ot from " &
-            EmpFrom("(emp_attendance_tra t inner join " & strTotals & " on w.emp_id=t.emp_id)", "t.emp_id=a.employee_id") &
-            " where " & EmpIn("t.emp_id", strEmpID) & " and t.att_month>=? and t.att_month<?" & strWhere & " order by " & ROW_NUM & ",t.att_month", values.ToArray)
-    End Function
-
-    ''' <summary>Minutes as hh:mm text; "" for none.</summary>
-    Private Function MinuteText(ByVal objMinutes As Object) As String
-        If IsDBNull(objMinutes) OrElse CInt(objMinutes) = 0 Then Return ""
-        Return String.Format("{0:00}:{1:00}", CInt(objMinutes) \ 60, CInt(objMinutes) Mod 60)
-    End Function
-
-    ''' <summary>One row of dtSource's rows for each pair (Field_Name, Field_Value) of aryFields, numbered in sno.</summary>
-    Private Function FieldRows(ByVal dtSource As DataTable, ByVal aryFields() As String, ByVal getValues As Func(Of DataRow, String())) As DataTable
-        Dim dt As DataTable = dtSource.Clone
-        If Not dt.Columns.Contains("Field_Name") Then AddColumns(dt, "Field_Name", GetType(String), "Field_Value", GetType(String))
-        dt.Columns.Add("sno", GetType(Integer))
-        For Each row As DataRow In dtSource.Rows
-            Dim aryValues() As String = getValues(row)
-            For i As Integer = 0 To aryFields.Length - 1
-                Dim rowOut As DataRow = dt.Rows.Add(row.ItemArray)
-                rowOut("sno") = i + 1
-                rowOut("Field_Name") = aryFields(i)
-                rowOut("Field_Value") = aryValues(i)
+    Private Function MonthDays(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date) As DataTable
+        Dim dt As DataTable = JetTable(strConstring, "Salary_Report", "select " & SAL_HEAD & ",t.att_month as month_date,t.day_status,t.in_time,t.out_time,t.shift_start,t.shift_end,t.tot_min,t.ot_minute,t.shift_late_minute,t.early_dep_minute from " &
+            EmpFrom("emp_attendance_tra t", "t.emp_id=a.employee_id") & " where " & EmpIn("t.emp_id", strEmpID) & " and t.att_month>=? and t.att_month<? order by " & ROW_NUM & ",t.att_month", dtFrom.Date, Until(dtTo))
+        AddColumns(dt, "tot_present", GetType(Integer), "tot_absent", GetType(Integer), "tot_leave", GetType(Integer), "tot_holiday", GetType(Integer), "tot_weeklyoff", GetType(Integer), "total_od", GetType(Integer),
+                   "tot_att_days", GetType(Integer), "tot_ot", GetType(Integer), "total_ot", GetType(Decimal), "tot_minute", GetType(Integer), "tot_hour", GetType(String))
+        For Each lstDays As List(Of DataRow) In ByEmployee(dt)
+            Dim count As Func(Of String, Integer) = Function(strStatus) lstDays.Where(Function(row) row("day_status").ToString = strStatus).Count
+            Dim intOt As Integer = lstDays.Sum(Function(row) Minutes(row("ot_minute"))), intWork As Integer = lstDays.Sum(Function(row) Minutes(row("tot_min")))
+            For Each row As DataRow In lstDays
+                row("tot_present") = count("P") : row("tot_absent") = count("A") : row("tot_leave") = count("L")
+                row("tot_holiday") = count("H") : row("tot_weeklyoff") = count("WO") : row("total_od") = count("OD")
+                row("tot_att_days") = lstDays.Count - count("A")
+                row("tot_ot") = intOt : row("total_ot") = Math.Round(intOt / 60D, 2)
+                row("tot_minute") = intWork : row("tot_hour") = (intWork \ 60).ToString & ":" & (intWork Mod 60).ToString("00")
             Next
         Next
         Return dt
     End Function
 
-    ''' <summary>Monthly Attendance Summary (caller 6 SUMMARY, table Salary_Report): each employee's totals of the period.</summary>
+    ''' <summary>The minutes in objMinutes, 0 for none.</summary>
+    Private Function Minutes(ByVal objMinutes As Object) As Integer
+        If IsDBNull(objMinutes) Then Return 0
+        Return CInt(objMinutes)
+    End Function
+
+    ''' <summary>Positive minutes as hh:mm; Nothing otherwise.</summary>
+    Private Function HourText(ByVal objMinutes As Object) As String
+        If Minutes(objMinutes) <= 0 Then Return Nothing
+        Return (Minutes(objMinutes) \ 60).ToString("00") & ":" & (Minutes(objMinutes) Mod 60).ToString("00")
+    End Function
+
+    ''' <summary>Positive minutes as a number; Nothing otherwise.</summary>
+    Private Function MinuteCount(ByVal intMinutes As Integer) As String
+        If intMinutes <= 0 Then Return Nothing
+        Return intMinutes.ToString
+    End Function
+
+    ''' <summary>
+    ''' The value of field strField of a processed day: In and Out its first and last punch (hh:mm),
+    ''' Work Hrs and OT / Over Time the hours worked and of overtime, Late / Late Arrival, Early /
+    ''' Early Departure, Early Arrival and Late Departure those minutes, Absent an A on a day absent,
+    ''' Status the day's status.
+    ''' </summary>
+    Private Function DayField(ByVal row As DataRow, ByVal strField As String) As String
+        Dim blnIn As Boolean = Not IsDBNull(row("in_time")), blnOut As Boolean = Not IsDBNull(row("out_time"))
+        Select Case strField
+            Case "In" : Return If(blnIn, CDate(row("in_time")).ToString("HH:mm"), Nothing)
+            Case "Out" : Return If(blnOut, CDate(row("out_time")).ToString("HH:mm"), Nothing)
+            Case "Work Hrs" : Return HourText(row("tot_min"))
+            Case "OT", "Over Time" : Return HourText(row("ot_minute"))
+            Case "Late", "Late Arrival" : Return MinuteCount(Minutes(row("shift_late_minute")))
+            Case "Early", "Early Departure" : Return MinuteCount(Minutes(row("early_dep_minute")))
+            Case "Early Arrival"
+                If blnIn AndAlso Not IsDBNull(row("shift_start")) Then Return MinuteCount(CInt(Math.Floor((CDate(row("shift_start")) - CDate(row("in_time"))).TotalMinutes)))
+                Return Nothing
+            Case "Late Departure"
+                If blnOut AndAlso Not IsDBNull(row("shift_end")) Then Return MinuteCount(CInt(Math.Floor((CDate(row("out_time")) - CDate(row("shift_end"))).TotalMinutes)))
+                Return Nothing
+            Case "Absent" : Return If(row("day_status").ToString = "A", "A", Nothing)
+            Case Else : Return row("day_status").ToString
+        End Select
+    End Function
+
+    ''' <summary>One row of each row of dtSource for each field of aryFields (sno, Field_Name, Field_Value), the value given by getValue.</summary>
+    Private Function FieldRows(ByVal dtSource As DataTable, ByVal aryFields() As String, ByVal getValue As Func(Of DataRow, String, String)) As DataTable
+        Dim dt As DataTable = AddColumns(dtSource.Clone, "sno", GetType(Integer), "Field_Name", GetType(String), "Field_Value", GetType(String))
+        For Each row As DataRow In dtSource.Rows
+            For i As Integer = 0 To aryFields.Length - 1
+                Dim rowOut As DataRow = dt.Rows.Add(row.ItemArray)
+                rowOut("sno") = i + 1
+                rowOut("Field_Name") = aryFields(i)
+                rowOut("Field_Value") = If(CObj(getValue(row, aryFields(i))), DBNull.Value)
+            Next
+        Next
+        Return dt
+    End Function
+
+    ''' <summary>The processed days of the period (MonthDays), one row a day and field of aryFields (DayField).</summary>
+    Private Function MonthFields(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal ParamArray aryFields() As String) As DataSet
+        Return InSet(FieldRows(MonthDays(strConstring, strEmpID, dtFrom, dtTo), aryFields, AddressOf DayField))
+    End Function
+
+    ''' <summary>Monthly Attendance summary (caller 6 SUMMARY, table Salary_Report): each processed day's status (field Status), with the employee's totals.</summary>
     Public Function MySP_MonthlySummary(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, Optional ByVal strDbtype As String = "ACCESS") As DataSet
-        Return InSet(MonthTotals(strConstring, strEmpID, dtFrom, dtTo))
+        Return MonthFields(strConstring, strEmpID, dtFrom, dtTo, "Status")
     End Function
 
-    ''' <summary>Monthly Attendance Detail (caller 6 DETAIL, table Salary_Report): each processed day with the employee's totals.</summary>
+    ''' <summary>Monthly Attendance with In/Out time (caller 6 DETAIL, table Salary_Report): fields In, Out, Work Hrs and Status of each processed day.</summary>
     Public Function MySP_MonthlyDetail(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, Optional ByVal strDbtype As String = "ACCESS") As DataSet
-        Return InSet(MonthDays(strConstring, strEmpID, dtFrom, dtTo))
+        Return MonthFields(strConstring, strEmpID, dtFrom, dtTo, "In", "Out", "Work Hrs", "Status")
     End Function
 
-    ''' <summary>Muster Roll (caller 6 MROLL, table Salary_Report): each day's status of each employee, with the totals.</summary>
+    ''' <summary>Muster Roll (caller 6 MROLL, table Salary_Report): each processed day's status (field Status), with the employee's totals.</summary>
     Public Function MySP_MusterRoll(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, Optional ByVal strDbtype As String = "ACCESS") As DataSet
-        Return InSet(MonthDays(strConstring, strEmpID, dtFrom, dtTo))
+        Return MonthFields(strConstring, strEmpID, dtFrom, dtTo, "Status")
     End Function
 
-    ''' <summary>Form 25 muster (caller 6 FORM25, table Salary_Report): the muster roll's days in the statutory layout.</summary>
+    ''' <summary>Attendance Register Form 25 (caller 6 FORM25, table Salary_Report): fields In, Out, Work Hrs and Status of each processed day.</summary>
     Public Function MySP_MusterForm_25(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, Optional ByVal strDbtype As String = "ACCESS") As DataSet
-        Return InSet(MonthDays(strConstring, strEmpID, dtFrom, dtTo))
+        Return MonthFields(strConstring, strEmpID, dtFrom, dtTo, "In", "Out", "Work Hrs", "Status")
     End Function
 
-    ''' <summary>
-    ''' Performance Register (caller 6 PR, table Salary_Report): for each processed day seven rows
-    ''' (sno, Field_Name, Field_Value): in time, out time, hours worked, late arrival, early
-    ''' departure, overtime and status.
-    ''' </summary>
+    ''' <summary>Performance Register (caller 6 PR, table Salary_Report): fields In, Out, Late, Early, Work Hrs, OT and Status of each processed day.</summary>
     Public Function MySP_PerformanceReg(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, Optional ByVal strDbtype As String = "ACCESS") As DataSet
-        Return InSet(FieldRows(MonthDays(strConstring, strEmpID, dtFrom, dtTo), {"In Time", "Out Time", "Work Hrs", "Late Arrival", "Early Departure", "Over Time", "Status"},
-            Function(row) {row("Field_Name").ToString, row("Field_Value").ToString, row("tot_hour").ToString, MinuteText(row("shift_late_minute")), MinuteText(row("early_dep_minute")), MinuteText(row("ot_minute")), row("day_status").ToString}))
+        Return MonthFields(strConstring, strEmpID, dtFrom, dtTo, "In", "Out", "Late", "Early", "Work Hrs", "OT", "Status")
+    End Function
+
+    ''' <summary>Form 12 detail (caller 6 FORM12, table Salary_Report): fields In, Out and Status of each processed day.</summary>
+    Public Function MySP_Form_12_Detail(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, Optional ByVal strDbtype As String = "ACCESS") As DataSet
+        Return MonthFields(strConstring, strEmpID, dtFrom, dtTo, "In", "Out", "Status")
     End Function
 
     ''' <summary>
-    ''' Performance Register Summary (caller 6 PRS, table Salary_Report): each employee's totals of the
-    ''' period, and one row (sno, Field_Name, Field_Value) for each: days present, absent, on leave,
-    ''' holidays, weekly offs, on duty, late arrivals and their hours, early departures and their
-    ''' hours, hours of overtime and hours worked.
-    ''' </summary>
-    Public Function MySP_PerformanceReg_Summary(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, Optional ByVal strDbtype As String = "ACCESS") As DataSet
-        Return InSet(FieldRows(MonthTotals(strConstring, strEmpID, dtFrom, dtTo), {"Present", "Absent", "Leave", "Holiday", "Weekly Off", "On Duty", "Late Arrivals", "Late Hrs", "Early Departures", "Early Hrs", "Over Time", "Work Hrs"},
-            Function(row) {row("tot_present").ToString, row("tot_absent").ToString, row("tot_leave").ToString, row("tot_holiday").ToString, row("tot_weeklyoff").ToString, row("total_od").ToString,
-                           row("late_days").ToString, MinuteText(row("late_minutes")), row("early_days").ToString, MinuteText(row("early_minutes")), MinuteText(row("ot_minutes")), row("tot_hour").ToString}))
-    End Function
-
-    ''' <summary>
-    ''' Timing exceptions (caller 6, table Salary_Report): the processed days on which the employee
-    ''' arrived early (Cond1 EARLY_ARR), arrived late (LATE_ARR), left early (EARLY_DEP), left late
-    ''' (LATE_DEP), worked overtime (OVERTIME) or was absent (ABSENT), with those minutes in
-    ''' tot_minute and tot_hour.
+    ''' Timing registers (caller 6, table Salary_Report): one field of each processed day, as Cond1
+    ''' names it: EARLY_ARR the minutes arrived before the shift, LATE_ARR those late, EARLY_DEP those
+    ''' left early, LATE_DEP those stayed after the shift, OVERTIME the overtime hours, ABSENT an A on
+    ''' the days absent; INDIVIDUAL the fields In, Out, Work Hrs and Status.
     ''' </summary>
     Public Function MySP_PerformanceReg_Timing(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal Cond1 As String, Optional ByVal strDbtype As String = "ACCESS") As DataSet
-        Select Case Cond1
-            Case "EARLY_ARR" : Return InSet(MonthDays(strConstring, strEmpID, dtFrom, dtTo, " and t.in_time<t.shift_start", "datediff('n',t.in_time,t.shift_start)"))
-            Case "LATE_ARR" : Return InSet(MonthDays(strConstring, strEmpID, dtFrom, dtTo, " and t.shift_late_minute>0", "t.shift_late_minute"))
-            Case "EARLY_DEP" : Return InSet(MonthDays(strConstring, strEmpID, dtFrom, dtTo, " and t.early_dep_minute>0", "t.early_dep_minute"))
-            Case "LATE_DEP" : Return InSet(MonthDays(strConstring, strEmpID, dtFrom, dtTo, " and t.out_time>t.shift_end", "datediff('n',t.shift_end,t.out_time)"))
-            Case "OVERTIME" : Return InSet(MonthDays(strConstring, strEmpID, dtFrom, dtTo, " and t.ot_minute>0", "t.ot_minute"))
-            Case "ABSENT" : Return InSet(MonthDays(strConstring, strEmpID, dtFrom, dtTo, " and t.day_status='A'", "0"))
-            Case Else : Return InSet(MonthDays(strConstring, strEmpID, dtFrom, dtTo))
-        End Select
+        Dim dicFields As New Dictionary(Of String, String()) From {{"EARLY_ARR", {"Early Arrival"}}, {"LATE_ARR", {"Late Arrival"}}, {"EARLY_DEP", {"Early Departure"}}, {"LATE_DEP", {"Late Departure"}},
+                                                                   {"OVERTIME", {"Over Time"}}, {"ABSENT", {"Absent"}}, {"INDIVIDUAL", {"In", "Out", "Work Hrs", "Status"}}}
+        Dim aryFields() As String = {}
+        dicFields.TryGetValue(Cond1, aryFields)
+        Return MonthFields(strConstring, strEmpID, dtFrom, dtTo, If(aryFields, {}))
+    End Function
+
+    ''' <summary>The first processed day of each employee (MonthDays) with the days and minutes late and left early (late_days, late_min, early_days, early_min).</summary>
+    Private Function MonthTotals(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date) As DataTable
+        Dim dtDays As DataTable = MonthDays(strConstring, strEmpID, dtFrom, dtTo)
+        Dim dt As DataTable = AddColumns(dtDays.Clone, "late_days", GetType(Integer), "late_min", GetType(Integer), "early_days", GetType(Integer), "early_min", GetType(Integer),
+                                         "late_dep_days", GetType(Integer), "late_dep_min", GetType(Integer), "early_arr_days", GetType(Integer), "early_arr_min", GetType(Integer), "ot_days", GetType(Integer))
+        For Each lstDays As List(Of DataRow) In ByEmployee(dtDays)
+            Dim row As DataRow = dt.Rows.Add(lstDays(0).ItemArray)
+            row("month_date") = dtFrom.Date
+            row("late_days") = lstDays.Where(Function(r) Minutes(r("shift_late_minute")) > 0).Count
+            row("late_min") = lstDays.Sum(Function(r) Minutes(r("shift_late_minute")))
+            row("early_days") = lstDays.Where(Function(r) Minutes(r("early_dep_minute")) > 0).Count
+            row("early_min") = lstDays.Sum(Function(r) Minutes(r("early_dep_minute")))
+            row("late_dep_days") = lstDays.Where(Function(r) DayField(r, "Late Departure") IsNot Nothing).Count
+            row("late_dep_min") = lstDays.Sum(Function(r) Val(DayField(r, "Late Departure")))
+            row("early_arr_days") = lstDays.Where(Function(r) DayField(r, "Early Arrival") IsNot Nothing).Count
+            row("early_arr_min") = lstDays.Sum(Function(r) Val(DayField(r, "Early Arrival")))
+            row("ot_days") = lstDays.Where(Function(r) Minutes(r("ot_minute")) > 0).Count
+        Next
+        Return dt
+    End Function
+
+    ''' <summary>
+    ''' Performance Register summary (caller 6 PRS, table Salary_Report): each employee's totals of
+    ''' the period, one row a field: days present, absent, on leave, on duty, weekly off and holiday,
+    ''' days late and left early with their minutes, overtime and hours worked (h:mm).
+    ''' </summary>
+    Public Function MySP_PerformanceReg_Summary(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, Optional ByVal strDbtype As String = "ACCESS") As DataSet
+        Dim dicCols As New Dictionary(Of String, String) From {{"Present", "tot_present"}, {"Absent", "tot_absent"}, {"Leave", "tot_leave"}, {"On Duty", "total_od"}, {"Weekly Off", "tot_weeklyoff"}, {"Holiday", "tot_holiday"},
+                                                               {"Late Days", "late_days"}, {"Late Minutes", "late_min"}, {"Early Days", "early_days"}, {"Early Minutes", "early_min"}, {"Over Time", "tot_ot"}, {"Work Hrs", "tot_minute"}}
+        Return InSet(FieldRows(MonthTotals(strConstring, strEmpID, dtFrom, dtTo), dicCols.Keys.ToArray,
+            Function(row, strField) If(strField = "Over Time" Or strField = "Work Hrs", (Minutes(row(dicCols(strField))) \ 60).ToString & ":" & (Minutes(row(dicCols(strField))) Mod 60).ToString("00"), row(dicCols(strField)).ToString)))
     End Function
 
     ''' <summary>
@@ -729,68 +728,89 @@ Public Module DalModuleFunction
     ''' late and early (total_loss).
     ''' </summary>
     Public Function MySP_PerformanceReg_TimingSummery(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal Cond1 As String, Optional ByVal strDbtype As String = "ACCESS") As DataSet
-        Const strHead As String = "a.employee_id,1 as sno,trim(a.employee_code) as Employee_code," & EMP_NAME & " as [Employee Name],b.name as Branch,c.name as Department,d.name as Designation,a.machine_no as [Machine No],f.company_nm as [Company Name],a.card_no,"
-        Dim values As New List(Of Object)
-        If Cond1 = "LATE_OVERSTAY" Or Cond1 = "TOTAL_LOSS" Then
-            Dim strFrom As String = EmpFrom(Totals(strEmpID, dtFrom, dtTo, values), "w.emp_id=a.employee_id")
-            Dim strWhere As String = If(Cond1 = "TOTAL_LOSS", "w.late_minutes+w.early_minutes>0", "w.late_days>0 or w.late_dep_days>0")
-            Return InSet(JetTable(strConstring, "Dt_Late_Overstay", "select " & strHead & "w.late_days as No_Days,round(w.late_minutes/60,2) as day_status,w.late_dep_days as LateDep_Days,round(w.late_dep_minutes/60,2) as OverStay,w.early_days as EarlyDep_Days," &
-                "round(w.early_minutes/60,2) as Early_Hour,round(w.ot_minutes/60,2) as ExcessHour,round((w.late_minutes+w.early_minutes)/60,2) as total_loss from " & strFrom & " where " & strWhere & " order by " & ROW_NUM, values.ToArray))
-        End If
-        Dim strDays As String = "early_days", strMinutes As String = "early_minutes", strName As String = "Early Departure"
-        If Cond1 = "OVERTIME_SUMM" Then strDays = "ot_days" : strMinutes = "ot_minutes" : strName = "Over Time"
-        If Cond1 = "EARLY_ARR_SUMM" Then strDays = "early_arr_days" : strMinutes = "early_arr_minutes" : strName = "Early Arrival"
-        values.Add(strName)
-        Dim strTotals As String = EmpFrom(Totals(strEmpID, dtFrom, dtTo, values), "w.emp_id=a.employee_id")
-        Return InSet(JetTable(strConstring, "Dt_Summery", "select " & strHead & "? as alwname,w." & strDays & " as No_Days,round(w." & strMinutes & "/60,2) as day_status from " & strTotals & " where w." & strDays & ">0 order by " & ROW_NUM, values.ToArray))
-    End Function
-
-    ''' <summary>Adds to dt the percentage columns of Dt_Percentage, each count over the days getDays gives for the row.</summary>
-    Private Function Percentages(ByVal dt As DataTable, ByVal getDays As Func(Of DataRow, Double)) As DataTable
-        Dim aryCols(,) As String = {{"tot_present", "presnt_per"}, {"tot_absent", "absnt_per"}, {"tot_leave", "leave_per"}, {"tot_holiday", "holiday_per"}, {"tot_weeklyoff", "weeklyoff_per"}, {"total_od", "Od_per"}, {"tot_att_days", "totalDay_per"}}
-        For i As Integer = 0 To aryCols.GetUpperBound(0)
-            dt.Columns.Add(aryCols(i, 1), GetType(Decimal))
-        Next
-        For Each row As DataRow In dt.Rows
-            Dim dblDays As Double = getDays(row)
-            For i As Integer = 0 To aryCols.GetUpperBound(0)
-                row(aryCols(i, 1)) = If(dblDays = 0 OrElse IsDBNull(row(aryCols(i, 0))), 0D, Math.Round(CDec(CDbl(row(aryCols(i, 0))) * 100 / dblDays), 2))
-            Next
-        Next
-        Return dt
-    End Function
-
-    ''' <summary>
-    ''' Attendance percentages (caller 6, table Dt_Percentage): each employee's days present, absent,
-    ''' on leave, holidays, weekly offs, on duty and attended and their share of the period's days
-    ''' (Cond1 E); Cond1 D gives the same per department over its employees (total_emp).
-    ''' </summary>
-    Public Function MySP_Performance_Percentage(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal Cond1 As String, Optional ByVal strDbtype As String = "ACCESS") As DataSet
-        Dim values As New List(Of Object)
-        Dim strFrom As String = EmpFrom(Totals(strEmpID, dtFrom, dtTo, values), "w.emp_id=a.employee_id")
-        Dim intDays As Integer = (dtTo.Date - dtFrom.Date).Days + 1
-        Dim dt As DataTable
-        If Cond1 = "D" Then
-            dt = JetTable(strConstring, "Dt_Percentage", "select c.name as Department,count(*) as total_emp,sum(w.tot_present) as tot_present,sum(w.tot_absent) as tot_absent,sum(w.tot_leave) as tot_leave,sum(w.tot_holiday) as tot_holiday,sum(w.tot_weeklyoff) as tot_weeklyoff," &
-                "sum(w.total_od) as total_od,sum(w.tot_att_days) as tot_att_days,round(sum(w.ot_minutes)/60,2) as tot_ot,round(sum(w.tot_minute)/60,2) as tot_hour from " & strFrom & " group by c.name order by c.name", values.ToArray)
+        Dim dtTotals As DataTable = MonthTotals(strConstring, strEmpID, dtFrom, dtTo)
+        Dim blnLate As Boolean = Cond1 = "LATE_OVERSTAY" Or Cond1 = "TOTAL_LOSS"
+        Dim dt As DataTable = AddColumns(New DataTable(If(blnLate, "Dt_Late_Overstay", "Dt_Summery")), "employee_id", GetType(Integer), "sno", GetType(Integer), "Employee_code", GetType(String), "Employee Name", GetType(String),
+                                         "Branch", GetType(String), "Department", GetType(String), "Designation", GetType(String), "Machine No", GetType(String), "Company Name", GetType(String), "card_no", GetType(String),
+                                         "No_Days", GetType(Integer), "day_status", GetType(Decimal))
+        If blnLate Then
+            AddColumns(dt, "LateDep_Days", GetType(Integer), "OverStay", GetType(Decimal), "EarlyDep_Days", GetType(Integer), "Early_Hour", GetType(Decimal), "ExcessHour", GetType(Decimal), "total_loss", GetType(Decimal))
         Else
-            dt = JetTable(strConstring, "Dt_Percentage", "select a.employee_id,trim(a.employee_code) as Employee_Code,a.card_no as Card_no," & EMP_NAME & " as [Employee Name],b.name as Branch,c.name as Department,d.name as Designation,a.machine_no as [Machine No],f.company_nm as [Company Name],1 as total_emp," &
-                "w.tot_present,w.tot_absent,w.tot_leave,w.tot_holiday,w.tot_weeklyoff,w.total_od,w.tot_att_days,round(w.ot_minutes/60,2) as tot_ot,round(w.tot_minute/60,2) as tot_hour from " & strFrom & " order by " & ROW_NUM, values.ToArray)
+            dt.Columns.Add("alwname", GetType(String))
         End If
-        Return InSet(Percentages(dt, Function(row) intDays * CDbl(row("total_emp"))))
+        Dim strDays As String = If(Cond1 = "OVERTIME_SUMM", "ot_days", If(Cond1 = "EARLY_ARR_SUMM", "early_arr_days", If(blnLate, "late_days", "early_days")))
+        Dim strMinutes As String = If(Cond1 = "OVERTIME_SUMM", "tot_ot", If(Cond1 = "EARLY_ARR_SUMM", "early_arr_min", If(blnLate, "late_min", "early_min")))
+        Dim hours As Func(Of DataRow, String, Decimal) = Function(row, strCol) Math.Round(Minutes(row(strCol)) / 60D, 2)
+        For Each row As DataRow In dtTotals.Rows
+            Dim intLoss As Integer = Minutes(row("late_min")) + Minutes(row("early_min"))
+            If blnLate AndAlso If(Cond1 = "TOTAL_LOSS", intLoss = 0, Minutes(row("late_days")) + Minutes(row("late_dep_days")) = 0) Then Continue For
+            If Not blnLate AndAlso Minutes(row(strDays)) = 0 Then Continue For
+            Dim rowOut As DataRow = dt.Rows.Add(row("employee_id"), 1, row("employee_code"), row("Employee Name"), row("Branch"), row("Department"), row("Designation"), row("Machine No"), row("Company Name"), row("card_no"), row(strDays), hours(row, strMinutes))
+            If blnLate Then
+                rowOut("LateDep_Days") = row("late_dep_days") : rowOut("OverStay") = hours(row, "late_dep_min")
+                rowOut("EarlyDep_Days") = row("early_days") : rowOut("Early_Hour") = hours(row, "early_min")
+                rowOut("ExcessHour") = hours(row, "tot_ot") : rowOut("total_loss") = Math.Round(intLoss / 60D, 2)
+            Else
+                rowOut("alwname") = If(Cond1 = "OVERTIME_SUMM", "Over Time", If(Cond1 = "EARLY_ARR_SUMM", "Early Arrival", "Early Departure"))
+            End If
+        Next
+        Return InSet(dt)
     End Function
 
     ''' <summary>
-    ''' Shift Wise Attendance (caller 6 SHIFTWISEATT, table Dt_Percentage): per shift, its employees
-    ''' (total_emp) and their days present, absent, ... in it, with each count's share of its days.
+    ''' The days of dtDays per value of the columns aryKeys (table Dt_Percentage): days present,
+    ''' absent, on leave, holiday, weekly off, on duty and attended (not absent), each with its share
+    ''' of the days in percent, the overtime minutes (tot_ot), the hours worked (tot_hour) and the
+    ''' number of employees (total_emp); in order of the first key.
     ''' </summary>
+    Private Function Percentages(ByVal dtDays As DataTable, ByVal ParamArray aryKeys() As String) As DataSet
+        Dim dt As New DataTable("Dt_Percentage")
+        For Each strKey As String In aryKeys
+            dt.Columns.Add(strKey, dtDays.Columns(strKey).DataType)
+        Next
+        Dim aryCols(,) As String = {{"P", "tot_present", "presnt_per"}, {"A", "tot_absent", "absnt_per"}, {"L", "tot_leave", "leave_per"}, {"H", "tot_holiday", "holiday_per"}, {"WO", "tot_weeklyoff", "weeklyoff_per"}, {"OD", "total_od", "Od_per"}, {"", "tot_att_days", "totalDay_per"}}
+        For i As Integer = 0 To aryCols.GetUpperBound(0)
+            AddColumns(dt, aryCols(i, 1), GetType(Integer), aryCols(i, 2), GetType(Decimal))
+        Next
+        AddColumns(dt, "tot_ot", GetType(Integer), "tot_hour", GetType(Decimal), "total_emp", GetType(Integer))
+        For Each grp As IGrouping(Of String, DataRow) In dtDays.Rows.Cast(Of DataRow).GroupBy(Function(row) String.Join("|", aryKeys.Select(Function(strKey) row(strKey).ToString)))
+            Dim lstDays As List(Of DataRow) = grp.ToList
+            Dim rowOut As DataRow = dt.NewRow
+            For Each strKey As String In aryKeys
+                rowOut(strKey) = lstDays(0)(strKey)
+            Next
+            For i As Integer = 0 To aryCols.GetUpperBound(0)
+                Dim strStatus As String = aryCols(i, 0)
+                Dim intDays As Integer = lstDays.Where(Function(row) If(strStatus = "", row("day_status").ToString <> "A", row("day_status").ToString = strStatus)).Count
+                rowOut(aryCols(i, 1)) = intDays
+                rowOut(aryCols(i, 2)) = Math.Round(100D * intDays / lstDays.Count, 2)
+            Next
+            rowOut("tot_ot") = lstDays.Sum(Function(row) Minutes(row("ot_minute")))
+            rowOut("tot_hour") = Math.Round(lstDays.Sum(Function(row) Minutes(row("tot_min"))) / 60D, 2)
+            rowOut("total_emp") = lstDays.Select(Function(row) row("employee_id")).Distinct.Count
+            dt.Rows.Add(rowOut)
+        Next
+        dt.DefaultView.Sort = "[" & aryKeys(0) & "]"
+        Return InSet(dt.DefaultView.ToTable("Dt_Percentage"))
+    End Function
+
+    ''' <summary>The processed days of the period of the employees of strEmpID with the columns Percentages groups by.</summary>
+    Private Function PercentDays(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date) As DataTable
+        Return JetTable(strConstring, "Days", "select a.employee_id,trim(a.employee_code) as Employee_Code,a.card_no as Card_no," & EMP_NAME & " as [Employee Name],b.name as Branch,c.name as Department,d.name as Designation,a.machine_no as [Machine No],f.company_nm as [Company Name]," &
+            "s.name as Shift,t.day_status,t.ot_minute,t.tot_min from (" & EmpFrom("emp_attendance_tra t", "t.emp_id=a.employee_id") & ") left join shift_master s on s.id=t.shift_id where " & EmpIn("t.emp_id", strEmpID) &
+            " and t.att_month>=? and t.att_month<?", dtFrom.Date, Until(dtTo))
+    End Function
+
+    ''' <summary>Attendance percentages (caller 6, table Dt_Percentage): per employee (Cond1 E) or department (Cond1 D).</summary>
+    Public Function MySP_Performance_Percentage(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal Cond1 As String, Optional ByVal strDbtype As String = "ACCESS") As DataSet
+        Dim dtDays As DataTable = PercentDays(strConstring, strEmpID, dtFrom, dtTo)
+        If Cond1 = "D" Then Return Percentages(dtDays, "Department")
+        Return Percentages(dtDays, "Employee_Code", "employee_id", "Card_no", "Employee Name", "Branch", "Department", "Designation", "Machine No", "Company Name")
+    End Function
+
+    ''' <summary>Shift Wise Attendance (caller 6 SHIFTWISEATT, table Dt_Percentage): the percentages per shift.</summary>
     Public Function MySP_Performance_Shift(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, Optional ByVal strDbtype As String = "ACCESS") As DataSet
-        Dim dt As DataTable = JetTable(strConstring, "Dt_Percentage", "select s.name as Shift,count(*) as total_emp,sum(x.tot_present) as tot_present,sum(x.tot_absent) as tot_absent,sum(x.tot_leave) as tot_leave,sum(x.tot_holiday) as tot_holiday,sum(x.tot_weeklyoff) as tot_weeklyoff," &
-            "sum(x.total_od) as total_od,sum(x.tot_att_days) as tot_att_days,sum(x.tot_days) as tot_days,round(sum(x.ot_minutes)/60,2) as tot_ot,round(sum(x.tot_minute)/60,2) as tot_hour from (select y.shift_id,y.emp_id,sum(iif(y.day_status='P',1,0)) as tot_present," &
-            "sum(iif(y.day_status='A',1,0)) as tot_absent,sum(iif(y.day_status='L',1,0)) as tot_leave,sum(iif(y.day_status='H',1,0)) as tot_holiday,sum(iif(y.day_status='WO',1,0)) as tot_weeklyoff,sum(iif(y.day_status='OD',1,0)) as total_od," &
-            "sum(iif(y.day_status='A',0,1)) as tot_att_days,count(*) as tot_days,sum(y.ot_minute) as ot_minutes,sum(y.tot_min) as tot_minute from emp_attendance_tra y where " & EmpIn("y.emp_id", strEmpID) & " and y.att_month>=? and y.att_month<? group by y.shift_id,y.emp_id) x" &
-            " left join shift_master s on s.id=x.shift_id group by s.name order by s.name", dtFrom.Date, Until(dtTo))
-        Return InSet(Percentages(dt, Function(row) CDbl(row("tot_days"))))
+        Return Percentages(PercentDays(strConstring, strEmpID, dtFrom, dtTo), "Shift")
     End Function
 
     ''' <summary>
@@ -800,11 +820,6 @@ Public Module DalModuleFunction
     Public Function MySP_Form_12_Summary(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, Optional ByVal strDbtype As String = "ACCESS") As DataSet
         Return InSet(JetTable(strConstring, "Dt_Percentage", "select " & EMP_INFO & " from " & EmpFrom() & " where " & EmpIn("a.employee_id", strEmpID) &
             " and (a.join_date is null or a.join_date<?) and (a.left_date is null or a.left_date<#01/02/1900# or a.left_date>=?) order by " & ROW_NUM, Until(dtTo), dtFrom.Date))
-    End Function
-
-    ''' <summary>Form 12 detail (caller 6 FORM12, table Salary_Report): each processed day of the employees of strEmpID.</summary>
-    Public Function MySP_Form_12_Detail(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, Optional ByVal strDbtype As String = "ACCESS") As DataSet
-        Return InSet(MonthDays(strConstring, strEmpID, dtFrom, dtTo))
     End Function
 #End Region
 
