@@ -157,22 +157,26 @@ Public Module DalModuleFunction
 #Region "Device, backup and punch import"
     ''' <summary>
     ''' Writes the first row of Device.Tables("Device") over the device Dev_Id, and re-keys its status
-    ''' row from the old code Dev_PrvsCode to the new one. True when the device row was changed.
+    ''' row from the old code Dev_PrvsCode to the new one; serial (dev_sno) and use (dev_for) stay when
+    ''' not given. True when the device row was changed.
     ''' </summary>
     Public Function sp_Update_Device_info(ByVal strConstring As String, ByVal Device As DataSet, Optional ByVal strDbType As String = "ACCESS") As Boolean
         Dim row As DataRow = Device.Tables("Device").Rows(0)
+        Dim aryCols() As String = New String() {"Dev_Code", "Dev_Name", "Dev_SortName", "Dev_Location", "Dev_Direction", "Dev_ConType", "Dev_Type", "Dev_Ip", "Dev_PortNum", "Dev_BaudRate", "Dev_Pwd", "Dev_ComPort", "Dev_WorkingStat", "Product", "server_ip", "UniqueId", "dev_sno", "dev_for"}.
+            Where(Function(strCol) Not ((strCol = "dev_sno" Or strCol = "dev_for") AndAlso IsDBNull(row(strCol)))).ToArray
+        Dim blnSno As Boolean = aryCols.Contains("dev_sno")
         Dim intRows As Integer
         Using cn As New OleDbConnection(strConstring)
             cn.Open()
             Using tran As OleDbTransaction = cn.BeginTransaction()
-                Using cmd As New OleDbCommand("update Device_info set Dev_Code=?,Dev_Name=?,Dev_SortName=?,Dev_Location=?,Dev_Direction=?,Dev_ConType=?,Dev_Type=?,Dev_Ip=?,Dev_PortNum=?,Dev_BaudRate=?,Dev_Pwd=?,Dev_ComPort=?,Dev_WorkingStat=?,Product=?,server_ip=?,UniqueId=?,dev_sno=?,dev_for=? where Dev_Id=?", cn, tran)
-                    For Each strCol As String In New String() {"Dev_Code", "Dev_Name", "Dev_SortName", "Dev_Location", "Dev_Direction", "Dev_ConType", "Dev_Type", "Dev_Ip", "Dev_PortNum", "Dev_BaudRate", "Dev_Pwd", "Dev_ComPort", "Dev_WorkingStat", "Product", "server_ip", "UniqueId", "dev_sno", "dev_for", "Dev_Id"}
+                Using cmd As New OleDbCommand("update Device_info set " & String.Join(",", aryCols.Select(Function(strCol) strCol & "=?")) & " where Dev_Id=?", cn, tran)
+                    For Each strCol As String In aryCols.Concat({"Dev_Id"})
                         cmd.Parameters.AddWithValue("@" & strCol, row(strCol))
                     Next
                     intRows = cmd.ExecuteNonQuery()
                 End Using
-                Using cmd As New OleDbCommand("update tbl_fkdevice_status set device_id=?,device_name=?,device_info=?,dev_sno=? where device_id=?", cn, tran)
-                    For Each strCol As String In New String() {"Dev_Code", "Dev_Name", "Product", "dev_sno", "Dev_PrvsCode"}
+                Using cmd As New OleDbCommand("update tbl_fkdevice_status set device_id=?,device_name=?,device_info=?" & If(blnSno, ",dev_sno=?", "") & " where device_id=?", cn, tran)
+                    For Each strCol As String In {"Dev_Code", "Dev_Name", "Product", "dev_sno", "Dev_PrvsCode"}.Where(Function(c) blnSno Or c <> "dev_sno")
                         cmd.Parameters.AddWithValue("@" & strCol, row(strCol))
                     Next
                     cmd.ExecuteNonQuery()
@@ -194,23 +198,29 @@ Public Module DalModuleFunction
     End Function
 
     ''' <summary>
-    ''' Employees with a backup to restore: face backups for strTag "restoreface", fingerprint backups
-    ''' otherwise; of device deviceID, or of every device when deviceID is empty.
+    ''' The employees of frm_BackupRestorePunch's grid (chk, employee_code, card_no, name, location,
+    ''' dev_admin, row_num). strTag restore: one row a finger stored for device deviceID, with the
+    ''' template the restore routines send; restoreface: one row a face stored for the device; empty:
+    ''' the employees with a backup on the device; na: every employee.
     ''' </summary>
     Public Function sp_GetEmployee4Restore(ByVal strConstring As String, ByVal deviceID As String, ByVal strTag As String, Optional ByVal strDbType As String = "ACCESS") As DataTable
-        Dim strBackup As String
-        If strTag.ToUpper = "RESTOREFACE" Then
-            strBackup = "select Card_No from tbl_FaceBackup where Dev_Id=? or ?=''"
-        Else
-            strBackup = "select Enroll_No from Mst_DevBackup where Device_Id=? or ?=''"
-        End If
-        Dim dt As New DataTable
-        Using da As New OleDbDataAdapter("select 0 as chk,trim(a.employee_code) as employee_code,a.card_no,trim(a.employee_fname & ' ' & iif(isnull(a.employee_lname),'',a.employee_lname)) as name,iif(isnull(b.name),'',b.name) as location,iif(isnull(a.dev_admin),'USER',a.dev_admin) as dev_admin,iif(isnumeric(trim(a.employee_code))=True, right(String(49,'0') + a.employee_code,49),trim(a.employee_code)) as row_num from employees a left join branch_master b on a.branch_id=b.id where a.card_no in (" & strBackup & ") order by iif(isnumeric(trim(a.employee_code))=True, right(String(49,'0') + a.employee_code,49),trim(a.employee_code))", strConstring)
-            da.SelectCommand.Parameters.AddWithValue("@dev1", deviceID)
-            da.SelectCommand.Parameters.AddWithValue("@dev2", deviceID)
-            da.Fill(dt)
-        End Using
-        Return dt
+        Const strWho As String = "0 as chk,iif(isnull(e.employee_code),'',e.employee_code) as employee_code,"
+        Const strName As String = "iif(isnull(e.employee_fname),'NA',e.employee_fname & ' ' & e.employee_lname) as name,iif(isnull(b.name),'',b.name) as location,iif(isnull(e.dev_admin),'USER',e.dev_admin) as dev_admin,"
+        Select Case Convert.ToString(strTag).ToLower
+            Case "restore"
+                Const strRow As String = "iif(isnumeric(m.Enroll_No),right(string(49,'0') & m.Enroll_No,49),m.Enroll_No)"
+                Return JetTable(strConstring, "Emp", "select " & strWho & "m.Enroll_No as card_no," & strName & strRow & " as row_num,m.Device_Id,m.Enroll_No,m.Finger_No,iif(isnull(m.Privilige_),0,m.Privilige_) as Privilige," &
+                    "iif(isnull(m.Password_),0,m.Password_) as [Password],m.FP_Data,m.Face_Data,iif(isnull(m.User_EnbStat),true,m.User_EnbStat) as User_EnbStat,iif(isnull(m.User_Flag),0,m.User_Flag) as User_Flag,m.Backup_Date" &
+                    " from (Mst_DevBackup m left join employees e on e.card_no=m.Enroll_No) left join branch_master b on e.branch_id=b.id where m.Device_Id=? order by " & strRow & ",m.Finger_No", deviceID)
+            Case "restoreface"
+                Const strRow As String = "iif(isnumeric(f.Card_No),right(string(49,'0') & f.Card_No,49),f.Card_No)"
+                Return JetTable(strConstring, "Emp", "select " & strWho & "f.Card_No as card_no," & strName & strRow & " as row_num,f.Dev_Id as Device_Id,f.Card_No as Enroll_No,f.Face_Data,f.Backup_Date" &
+                    " from (tbl_FaceBackup f left join employees e on e.card_no=f.Card_No) left join branch_master b on e.branch_id=b.id where f.Dev_Id=? order by " & strRow, deviceID)
+            Case Else
+                Const strRow As String = "iif(isnumeric(e.employee_code),right(string(49,'0') & e.employee_code,49),e.employee_code)"
+                Return JetTable(strConstring, "Emp", "select 0 as chk,e.employee_code,e.card_no,e.employee_fname & ' ' & e.employee_lname as name,iif(isnull(b.name),'',b.name) as location,iif(isnull(e.dev_admin),'USER',e.dev_admin) as dev_admin," & strRow & " as row_num" &
+                    " from employees e left join branch_master b on e.branch_id=b.id where ?='na' or e.card_no in (select Enroll_No from Mst_DevBackup where Device_Id=?) order by " & strRow, Convert.ToString(strTag).ToLower, deviceID)
+        End Select
     End Function
 
     ''' <summary>Moves the door-reader rows of tmpDoorImport into the punch table, then empties it.</summary>
