@@ -543,22 +543,22 @@ Public Module DalModuleFunction
     End Function
 
     ''' <summary>
-    ''' Over Time (callers 21, 22, table Salary_Report): the processed days with overtime, in minutes
-    ''' (tot_minute, tot_hour) and hours (tot_ot, total_ot). Cond2 TOTAL_LOSS gives instead the Time
-    ''' Loss report (table TimeLoss_Daily): the days of late arrival or early departure, with the
-    ''' hours lost (total_loss), early (Early_hour), stayed after the shift (OverStay) and overtime
-    ''' (ExcessHour).
+    ''' Over Time and Time Loss reports (callers 21, 22): one row an employee and processed day. Cond2
+    ''' TOTAL_LOSS (table TimeLoss_Daily) gives the days late or left early with those minutes, their
+    ''' sum (total_loss) and the minutes stayed after the shift (OverStay); any other Cond2 (table
+    ''' Salary_Report) the days with overtime: minutes worked (tot_minute), overtime minutes (tot_ot),
+    ''' its hours (total_ot) and hh:mm (tot_hour).
     ''' </summary>
     Public Function MySP_OverTime_Register(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal Cond2 As String, Optional ByVal strDbtype As String = "ACCESS") As DataSet
         Dim strWhere As String = " where " & EmpIn("t.emp_id", strEmpID) & " and t.att_month>=? and t.att_month<?"
         If Cond2 = "TOTAL_LOSS" Then
-            Return InSet(JetTable(strConstring, "TimeLoss_Daily", "select trim(a.employee_code) as employee_code," & EMP_NAME & " as [employee name],b.name as Branch,c.name as Department,d.name as Designation,a.machine_no as [Machine No],f.company_nm as [Company Name],a.card_no," &
-                "round((t.shift_late_minute+t.early_dep_minute)/60,2) as total_loss,round(t.ot_minute/60,2) as ExcessHour,round(t.early_dep_minute/60,2) as Early_hour,round(iif(t.out_time>t.shift_end,datediff('n',t.shift_end,t.out_time),0)/60,2) as OverStay," &
-                "s.disp_name,format(t.shift_start,'hh:nn') as shift_start,format(t.shift_end,'hh:nn') as shift_end,t.att_month as Att_Month,t.work_status as remarks,t.early_dep_minute,t.shift_late_minute," & ROW_NUM & " as row_num" &
+            Return InSet(JetTable(strConstring, "TimeLoss_Daily", "select trim(a.employee_code) as employee_code," & EMP_NAME & " as [Employee Name]," & EMP_NAME & " as employee_name,b.name as Branch,c.name as Department,d.name as Designation,a.machine_no as [Machine No],a.card_no," &
+                "trim(a.father_fname & ' ' & a.father_lname) as father_name,f.company_nm as [Company Name],t.att_month as Att_Month,s.disp_name,format(t.shift_start,'hh:nn') as shift_start,format(t.shift_end,'hh:nn') as shift_end,t.in_time,t.out_time," &
+                "t.shift_late_minute,t.early_dep_minute,t.shift_late_minute+t.early_dep_minute as total_loss,iif(t.out_time>t.shift_end,datediff('n',t.shift_end,t.out_time),0) as OverStay,t.remarks," & ROW_NUM & " as row_num" &
                 " from (" & EmpFrom("emp_attendance_tra t", "t.emp_id=a.employee_id") & ") left join shift_master s on s.id=t.shift_id" & strWhere & " and (t.shift_late_minute>0 or t.early_dep_minute>0) order by " & ROW_NUM & ",t.att_month", dtFrom.Date, Until(dtTo)))
         End If
-        Return InSet(JetTable(strConstring, "Salary_Report", "select " & SAL_HEAD & ",t.att_month as month_date,t.day_status,t.ot_minute as tot_minute," & HhMm("t.ot_minute") & " as tot_hour,round(t.ot_minute/60,2) as tot_ot,round(t.ot_minute/60,2) as total_ot" &
-            " from " & EmpFrom("emp_attendance_tra t", "t.emp_id=a.employee_id") & strWhere & " and t.ot_minute>0 order by " & ROW_NUM & ",t.att_month", dtFrom.Date, Until(dtTo)))
+        Return InSet(JetTable(strConstring, "Salary_Report", "select " & SAL_HEAD & ",t.att_month as month_date,t.day_status,t.in_time,t.out_time,t.tot_min as tot_minute,t.ot_minute as tot_ot,round(t.ot_minute/60,2) as total_ot," &
+            "format(t.ot_minute\60,'00') & ':' & format(t.ot_minute mod 60,'00') as tot_hour from " & EmpFrom("emp_attendance_tra t", "t.emp_id=a.employee_id") & strWhere & " and t.ot_minute>0 order by " & ROW_NUM & ",t.att_month", dtFrom.Date, Until(dtTo)))
     End Function
 #End Region
 
@@ -730,39 +730,26 @@ Public Module DalModuleFunction
     End Function
 
     ''' <summary>
-    ''' Timing summaries (caller 6): per employee, the days (No_Days) and hours (day_status) of early
-    ''' departure (Cond1 EARLY_DEP_SUMM), overtime (OVERTIME_SUMM) or early arrival (EARLY_ARR_SUMM),
-    ''' table Dt_Summery; for LATE_OVERSTAY and TOTAL_LOSS (table Dt_Late_Overstay) the days and hours
-    ''' of late arrival (No_Days, day_status), of staying after the shift (LateDep_Days, OverStay),
-    ''' of early departure (EarlyDep_Days, Early_Hour), of overtime (ExcessHour) and the hours lost
-    ''' late and early (total_loss).
+    ''' Timing summaries (caller 6): one row an employee (table Dt_Late_Overstay for Cond1
+    ''' LATE_OVERSTAY and TOTAL_LOSS, Dt_Summery otherwise). Cond1 names what No_Days counts and
+    ''' day_status sums in hours (alwname): EARLY_DEP_SUMM the days left early, OVERTIME_SUMM the days
+    ''' with overtime, EARLY_ARR_SUMM the days arrived before the shift, any other the days late. Every
+    ''' row also has the days and hours left early (EarlyDep_Days, Early_Hour), stayed after the shift
+    ''' (LateDep_Days, OverStay = ExcessHour) and the hours lost late and early (total_loss).
     ''' </summary>
     Public Function MySP_PerformanceReg_TimingSummery(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal Cond1 As String, Optional ByVal strDbtype As String = "ACCESS") As DataSet
-        Dim dtTotals As DataTable = MonthTotals(strConstring, strEmpID, dtFrom, dtTo)
-        Dim blnLate As Boolean = Cond1 = "LATE_OVERSTAY" Or Cond1 = "TOTAL_LOSS"
-        Dim dt As DataTable = AddColumns(New DataTable(If(blnLate, "Dt_Late_Overstay", "Dt_Summery")), "employee_id", GetType(Integer), "sno", GetType(Integer), "Employee_code", GetType(String), "Employee Name", GetType(String),
-                                         "Branch", GetType(String), "Department", GetType(String), "Designation", GetType(String), "Machine No", GetType(String), "Company Name", GetType(String), "card_no", GetType(String),
-                                         "No_Days", GetType(Integer), "day_status", GetType(Decimal))
-        If blnLate Then
-            AddColumns(dt, "LateDep_Days", GetType(Integer), "OverStay", GetType(Decimal), "EarlyDep_Days", GetType(Integer), "Early_Hour", GetType(Decimal), "ExcessHour", GetType(Decimal), "total_loss", GetType(Decimal))
-        Else
-            dt.Columns.Add("alwname", GetType(String))
-        End If
-        Dim strDays As String = If(Cond1 = "OVERTIME_SUMM", "ot_days", If(Cond1 = "EARLY_ARR_SUMM", "early_arr_days", If(blnLate, "late_days", "early_days")))
-        Dim strMinutes As String = If(Cond1 = "OVERTIME_SUMM", "tot_ot", If(Cond1 = "EARLY_ARR_SUMM", "early_arr_min", If(blnLate, "late_min", "early_min")))
-        Dim hours As Func(Of DataRow, String, Decimal) = Function(row, strCol) Math.Round(Minutes(row(strCol)) / 60D, 2)
-        For Each row As DataRow In dtTotals.Rows
-            Dim intLoss As Integer = Minutes(row("late_min")) + Minutes(row("early_min"))
-            If blnLate AndAlso If(Cond1 = "TOTAL_LOSS", intLoss = 0, Minutes(row("late_days")) + Minutes(row("late_dep_days")) = 0) Then Continue For
-            If Not blnLate AndAlso Minutes(row(strDays)) = 0 Then Continue For
-            Dim rowOut As DataRow = dt.Rows.Add(row("employee_id"), 1, row("employee_code"), row("Employee Name"), row("Branch"), row("Department"), row("Designation"), row("Machine No"), row("Company Name"), row("card_no"), row(strDays), hours(row, strMinutes))
-            If blnLate Then
-                rowOut("LateDep_Days") = row("late_dep_days") : rowOut("OverStay") = hours(row, "late_dep_min")
-                rowOut("EarlyDep_Days") = row("early_days") : rowOut("Early_Hour") = hours(row, "early_min")
-                rowOut("ExcessHour") = hours(row, "tot_ot") : rowOut("total_loss") = Math.Round(intLoss / 60D, 2)
-            Else
-                rowOut("alwname") = If(Cond1 = "OVERTIME_SUMM", "Over Time", If(Cond1 = "EARLY_ARR_SUMM", "Early Arrival", "Early Departure"))
-            End If
+        Dim dt As DataTable = AddColumns(New DataTable(If(Cond1 = "LATE_OVERSTAY" Or Cond1 = "TOTAL_LOSS", "Dt_Late_Overstay", "Dt_Summery")), "employee_id", GetType(Integer), "sno", GetType(Integer), "alwname", GetType(String), "No_Days", GetType(Integer),
+                                         "day_status", GetType(Decimal), "EarlyDep_Days", GetType(Integer), "Early_Hour", GetType(Decimal), "LateDep_Days", GetType(Integer), "OverStay", GetType(Decimal), "ExcessHour", GetType(Decimal), "total_loss", GetType(Decimal),
+                                         "Employee_code", GetType(String), "Employee Name", GetType(String), "Branch", GetType(String), "Department", GetType(String), "Designation", GetType(String), "Machine No", GetType(String),
+                                         "Company Name", GetType(String), "card_no", GetType(String), "row_num", GetType(String))
+        Dim aryKind() As String = {"Late Arrival", "late_days", "late_min"}
+        If Cond1 = "EARLY_DEP_SUMM" Then aryKind = {"Early Departure", "early_days", "early_min"}
+        If Cond1 = "OVERTIME_SUMM" Then aryKind = {"Over Time", "ot_days", "tot_ot"}
+        If Cond1 = "EARLY_ARR_SUMM" Then aryKind = {"Early Arrival", "early_arr_days", "early_arr_min"}
+        Dim hours As Func(Of Integer, Decimal) = Function(intMinutes) Math.Round(intMinutes / 60D, 2)
+        For Each row As DataRow In MonthTotals(strConstring, strEmpID, dtFrom, dtTo).Rows
+            dt.Rows.Add(row("employee_id"), 1, aryKind(0), row(aryKind(1)), hours(Minutes(row(aryKind(2)))), row("early_days"), hours(Minutes(row("early_min"))), row("late_dep_days"), hours(Minutes(row("late_dep_min"))), hours(Minutes(row("late_dep_min"))),
+                        hours(Minutes(row("late_min")) + Minutes(row("early_min"))), row("employee_code"), row("Employee Name"), row("Branch"), row("Department"), row("Designation"), row("Machine No"), row("Company Name"), row("card_no"), row("row_num"))
         Next
         Return InSet(dt)
     End Function
@@ -824,12 +811,15 @@ Public Module DalModuleFunction
     End Function
 
     ''' <summary>
-    ''' Form 12, register of adult workers (caller 6 FORM12): the employees of strEmpID working in the
-    ''' period, in the columns of Emp_Info_PaySlip, as table Dt_Percentage (the caller renames it).
+    ''' Form 12, register of adult workers (caller 6 FORM12): one row for each employee of strEmpID
+    ''' with the particulars the register asks for (the columns of Emp_Info_PaySlip) and the days
+    ''' attended (days) and present (tot_present) in the period, as table Dt_Percentage (the caller
+    ''' renames it).
     ''' </summary>
     Public Function MySP_Form_12_Summary(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, Optional ByVal strDbtype As String = "ACCESS") As DataSet
-        Return InSet(JetTable(strConstring, "Dt_Percentage", "select " & EMP_INFO & " from " & EmpFrom() & " where " & EmpIn("a.employee_id", strEmpID) &
-            " and (a.join_date is null or a.join_date<?) and (a.left_date is null or a.left_date<#01/02/1900# or a.left_date>=?) order by " & ROW_NUM, Until(dtTo), dtFrom.Date))
+        Const strDays As String = "(select count(*) from emp_attendance_tra x where x.emp_id=a.employee_id and x.att_month>=? and x.att_month<? and x.day_status"
+        Return InSet(JetTable(strConstring, "Dt_Percentage", "select " & EMP_INFO & "," & strDays & "<>'A') as days," & strDays & "='P') as tot_present from " & EmpFrom() & " where " & EmpIn("a.employee_id", strEmpID) & " order by " & ROW_NUM,
+            dtFrom.Date, Until(dtTo), dtFrom.Date, Until(dtTo)))
     End Function
 #End Region
 
@@ -1037,17 +1027,21 @@ Public Module DalModuleFunction
 #Region "Memo and continuous reports"
     ''' <summary>
     ''' The processed days of the period of the employees of strEmpID narrowed by strWhere (over t),
-    ''' in the columns of Template, with the memo template (tbl_TemplateConfig of Process_tag MEMO:
-    ''' name, template_details).
+    ''' in the columns of Template, each its own run (late_from the day, Total_Days 1); with the
+    ''' template intTemplate of tbl_TemplateConfig when given (name its Process_tag, template_details
+    ''' its text).
     ''' </summary>
-    Private Function TemplateDays(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal strWhere As String) As DataTable
+    Private Function TemplateDays(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal strWhere As String, Optional ByVal intTemplate As Integer? = Nothing) As DataTable
         Dim dt As DataTable = JetTable(strConstring, "Template", "select " & TEMPLATE_HEAD & ",t.att_month,t.day_status,t.shift_late_minute,t.early_dep_minute,t.work_status as remarks from " & EmpFrom("emp_attendance_tra t", "t.emp_id=a.employee_id") &
             " where " & EmpIn("t.emp_id", strEmpID) & " and t.att_month>=? and t.att_month<?" & strWhere & " order by " & ROW_NUM & ",t.att_month", dtFrom.Date, Until(dtTo))
-        Dim dtTemplate As DataTable = JetTable(strConstring, "tbl_TemplateConfig", "select mailheader,template_details from tbl_TemplateConfig where Process_tag=?", "MEMO")
-        AddColumns(dt, "name", GetType(String), "template_details", GetType(String), "late_from", GetType(Date), "Total_Days", GetType(Integer))
+        AddColumns(dt, "late_from", GetType(Date), "Total_Days", GetType(Integer), "name", GetType(String), "template_details", GetType(String))
+        Dim dtTemplate As DataTable = Nothing
+        If intTemplate.HasValue Then dtTemplate = JetTable(strConstring, "tbl_TemplateConfig", "select Process_tag,template_details from tbl_TemplateConfig where id=?", intTemplate.Value)
         For Each row As DataRow In dt.Rows
-            If dtTemplate.Rows.Count = 0 Then Exit For
-            row("name") = dtTemplate.Rows(0)("mailheader")
+            row("late_from") = row("att_month")
+            row("Total_Days") = 1
+            If dtTemplate Is Nothing OrElse dtTemplate.Rows.Count = 0 Then Continue For
+            row("name") = dtTemplate.Rows(0)("Process_tag")
             row("template_details") = dtTemplate.Rows(0)("template_details")
         Next
         Return dt
@@ -1058,84 +1052,91 @@ Public Module DalModuleFunction
         Return dt.Rows.Cast(Of DataRow).GroupBy(Function(row) CInt(row("employee_id"))).Select(Function(g) g.ToList).ToList
     End Function
 
-    ''' <summary>
-    ''' Adds to dt one row for the days lstDays of an employee: the first day's columns, late_from the
-    ''' first day, att_month the last, Total_Days their number and their minutes late and early.
-    ''' </summary>
-    Private Sub AddSpan(ByVal dt As DataTable, ByVal lstDays As List(Of DataRow))
-        Dim rowOut As DataRow = dt.Rows.Add(lstDays(0).ItemArray)
-        rowOut("late_from") = lstDays(0)("att_month")
-        rowOut("att_month") = lstDays(lstDays.Count - 1)("att_month")
-        rowOut("Total_Days") = lstDays.Count
-        rowOut("shift_late_minute") = CInt(lstDays.Sum(Function(row) Val(row("shift_late_minute").ToString)))
-        rowOut("early_dep_minute") = CInt(lstDays.Sum(Function(row) Val(row("early_dep_minute").ToString)))
-    End Sub
-
-    ''' <summary>Adds to dt the days lstDays, each with their number in Total_Days.</summary>
-    Private Sub AddDays(ByVal dt As DataTable, ByVal lstDays As List(Of DataRow))
-        For Each row As DataRow In lstDays
-            dt.Rows.Add(row.ItemArray)("Total_Days") = lstDays.Count
-        Next
-    End Sub
-
-    ''' <summary>
-    ''' Late arrival memo (callers 12, 13, 14, table Template): the employees of strEmpID late on Cond2
-    ''' days or more of the period are given a memo: caller 12 lists their late days, 14 one line each
-    ''' (first and last late day, days, minutes late); caller 13 lists the late days of the others.
-    ''' </summary>
-    Public Function sp_memo(ByVal strConstring As String, ByVal strEmpID As String, ByVal Cond2 As Integer, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal intCaller As Integer, Optional ByVal strDbtype As String = "ACCESS") As DataSet
-        Dim dtDays As DataTable = TemplateDays(strConstring, strEmpID, dtFrom, dtTo, " and t.shift_late_minute>0")
-        Dim dt As DataTable = dtDays.Clone
-        For Each lstDays As List(Of DataRow) In ByEmployee(dtDays)
-            Dim blnMemo As Boolean = lstDays.Count >= Cond2
-            If intCaller = 14 Then
-                If blnMemo Then AddSpan(dt, lstDays)
-            ElseIf blnMemo = (intCaller = 12) Then
-                AddDays(dt, lstDays)
-            End If
-        Next
-        Return InSet(dt)
-    End Function
-
-    ''' <summary>
-    ''' Consolidated memo (callers 15, 16, 17, table Template): the employees of strEmpID late on Cond2
-    ''' days or more, or leaving early on Cond5 days or more, are given a memo: caller 15 one line each
-    ''' (first and last such day, days, minutes late and early), 16 their days; caller 17 lists the
-    ''' late or early days of the others.
-    ''' </summary>
-    Public Function sp_memoCon(ByVal strConstring As String, ByVal strEmpID As String, ByVal Cond2 As Integer, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal intCaller As Integer, ByVal Cond5 As Integer, Optional ByVal strDbtype As String = "ACCESS") As DataSet
-        Dim dtDays As DataTable = TemplateDays(strConstring, strEmpID, dtFrom, dtTo, " and (t.shift_late_minute>0 or t.early_dep_minute>0)")
-        Dim dt As DataTable = dtDays.Clone
-        For Each lstDays As List(Of DataRow) In ByEmployee(dtDays)
-            Dim blnMemo As Boolean = lstDays.Where(Function(row) Val(row("shift_late_minute").ToString) > 0).Count >= Cond2 OrElse lstDays.Where(Function(row) Val(row("early_dep_minute").ToString) > 0).Count >= Cond5
-            If intCaller = 15 Then
-                If blnMemo Then AddSpan(dt, lstDays)
-            ElseIf blnMemo = (intCaller = 16) Then
-                AddDays(dt, lstDays)
-            End If
-        Next
-        Return InSet(dt)
-    End Function
-
-    ''' <summary>
-    ''' Continuous reports (callers 18, 19, 20, table Template): the runs of Cond2 consecutive days or
-    ''' more on which an employee of strEmpID was absent (18), late (19) or left early (20), one line
-    ''' each: first day (late_from), last day (att_month), days (Total_Days) and minutes late and early.
-    ''' </summary>
-    Public Function Sp_ConReport(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal intCaller As Integer, ByVal Cond2 As Integer, Optional ByVal strDbtype As String = "ACCESS") As DataSet
-        Dim strWhere As String = If(intCaller = 18, " and t.day_status='A'", If(intCaller = 19, " and t.shift_late_minute>0", " and t.early_dep_minute>0"))
-        Dim dtDays As DataTable = TemplateDays(strConstring, strEmpID, dtFrom, dtTo, strWhere)
-        Dim dt As DataTable = dtDays.Clone
+    ''' <summary>The runs of each employee's days in a row (in the order of dtDays) that blnHit keeps, of intLength days or more.</summary>
+    Private Function Runs(ByVal dtDays As DataTable, ByVal blnHit As Func(Of DataRow, Boolean), ByVal intLength As Integer) As List(Of List(Of DataRow))
+        Dim lstRuns As New List(Of List(Of DataRow))
         For Each lstDays As List(Of DataRow) In ByEmployee(dtDays)
             Dim lstRun As New List(Of DataRow)
-            For Each row As DataRow In lstDays
-                If lstRun.Count > 0 AndAlso CDate(row("att_month")).Date <> CDate(lstRun(lstRun.Count - 1)("att_month")).Date.AddDays(1) Then
-                    If lstRun.Count >= Cond2 Then AddSpan(dt, lstRun)
-                    lstRun = New List(Of DataRow)
+            For Each row As DataRow In lstDays.Concat({Nothing})
+                If row IsNot Nothing AndAlso blnHit(row) Then
+                    lstRun.Add(row)
+                    Continue For
                 End If
-                lstRun.Add(row)
+                If lstRun.Count > 0 AndAlso lstRun.Count >= intLength Then lstRuns.Add(lstRun)
+                lstRun = New List(Of DataRow)
             Next
-            If lstRun.Count > 0 AndAlso lstRun.Count >= Cond2 Then AddSpan(dt, lstRun)
+        Next
+        Return lstRuns
+    End Function
+
+    ''' <summary>
+    ''' Adds to dt one row of the first of the days lstDays for the run, or each day's (blnEachDay),
+    ''' with the run's first day (late_from) and length (Total_Days); a run's row has its minutes
+    ''' late summed, the template text only with blnText.
+    ''' </summary>
+    Private Sub AddRun(ByVal dt As DataTable, ByVal lstDays As List(Of DataRow), ByVal blnEachDay As Boolean, ByVal blnText As Boolean)
+        For Each row As DataRow In If(blnEachDay, lstDays, lstDays.Take(1))
+            Dim rowOut As DataRow = dt.Rows.Add(row.ItemArray)
+            rowOut("late_from") = lstDays(0)("att_month")
+            rowOut("Total_Days") = lstDays.Count
+            If Not blnEachDay Then rowOut("shift_late_minute") = lstDays.Sum(Function(r) Minutes(r("shift_late_minute")))
+            If Not blnText Then rowOut("template_details") = DBNull.Value
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Memo reports (callers 12, 13, 14, table Template): the days of the period on which an employee
+    ''' of strEmpID came late or left early: caller 12 one memo a day with the text of template Cond2
+    ''' (tbl_TemplateConfig), 13 the same days without it, 14 one row an employee with the number of
+    ''' such days (Total_Days), the first (late_from) and the minutes late and early.
+    ''' </summary>
+    Public Function sp_memo(ByVal strConstring As String, ByVal strEmpID As String, ByVal Cond2 As Integer, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal intCaller As Integer, Optional ByVal strDbtype As String = "ACCESS") As DataSet
+        Dim dtDays As DataTable = TemplateDays(strConstring, strEmpID, dtFrom, dtTo, " and (t.shift_late_minute>0 or t.early_dep_minute>0)", Cond2)
+        If intCaller <> 14 Then
+            If intCaller <> 12 Then dtDays.Columns.Remove("template_details")
+            Return InSet(dtDays)
+        End If
+        Dim dt As DataTable = dtDays.Clone
+        For Each lstDays As List(Of DataRow) In ByEmployee(dtDays)
+            Dim rowOut As DataRow = dt.Rows.Add(lstDays(0).ItemArray)
+            rowOut("att_month") = DBNull.Value
+            rowOut("Total_Days") = lstDays.Count
+            rowOut("shift_late_minute") = lstDays.Sum(Function(r) Minutes(r("shift_late_minute")))
+            rowOut("early_dep_minute") = lstDays.Sum(Function(r) Minutes(r("early_dep_minute")))
+            rowOut("remarks") = lstDays.Max(Function(r) r("remarks").ToString)
+            rowOut("template_details") = DBNull.Value
+        Next
+        Return InSet(dt)
+    End Function
+
+    ''' <summary>
+    ''' Continuous memo reports (callers 15, 16, 17, table Template): the runs of Cond5 working days
+    ''' or more in a row on which an employee of strEmpID came late (weekly offs and holidays neither
+    ''' break nor lengthen a run): caller 15 one memo a run with the text of template Cond2, 16 one row
+    ''' a day of each run with the text, 17 one row a run without it.
+    ''' </summary>
+    Public Function sp_memoCon(ByVal strConstring As String, ByVal strEmpID As String, ByVal Cond2 As Integer, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal intCaller As Integer, ByVal Cond5 As Integer, Optional ByVal strDbtype As String = "ACCESS") As DataSet
+        Dim dtDays As DataTable = TemplateDays(strConstring, strEmpID, dtFrom, dtTo, " and t.day_status not in ('WO','H')", Cond2)
+        Dim dt As DataTable = dtDays.Clone
+        For Each lstRun As List(Of DataRow) In Runs(dtDays, Function(row) Minutes(row("shift_late_minute")) > 0, Cond5)
+            AddRun(dt, lstRun, intCaller = 16, intCaller <> 17)
+        Next
+        dt.Columns.Remove("early_dep_minute")
+        Return InSet(dt)
+    End Function
+
+    ''' <summary>
+    ''' Continuous reports (callers 18, 19, 20, table Template): the runs of Cond2 working days or more
+    ''' in a row on which an employee of strEmpID came late (18), was absent (19) or left early (20);
+    ''' weekly offs and holidays neither break nor lengthen a run. One row a day of each run, with the
+    ''' run's first day (late_from) and length (Total_Days).
+    ''' </summary>
+    Public Function Sp_ConReport(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal intCaller As Integer, ByVal Cond2 As Integer, Optional ByVal strDbtype As String = "ACCESS") As DataSet
+        Dim dtDays As DataTable = TemplateDays(strConstring, strEmpID, dtFrom, dtTo, " and t.day_status not in ('WO','H')")
+        Dim blnHit As Func(Of DataRow, Boolean) = Function(row) If(intCaller = 18, Minutes(row("shift_late_minute")) > 0, If(intCaller = 19, row("day_status").ToString = "A", Minutes(row("early_dep_minute")) > 0))
+        Dim dt As DataTable = dtDays.Clone
+        For Each lstRun As List(Of DataRow) In Runs(dtDays, blnHit, Cond2)
+            AddRun(dt, lstRun, True, False)
         Next
         Return InSet(dt)
     End Function
