@@ -29,8 +29,6 @@ Public Module DalModuleFunction
     Private Const LEAVE_HEAD As String = "a.employee_id,trim(a.employee_code) as [Employee Code]," & EMP_NAME & " as [Employee Name],b.name as Branch,c.name as Department,d.name as Designation,a.machine_no as [Machine No],f.company_nm as [Company Name]," & COMP_ADDRESS & " as Comp_Address," & ROW_NUM & " as row_num"
     ''' <summary>The employee columns of Template.</summary>
     Private Const TEMPLATE_HEAD As String = "a.employee_id,trim(a.employee_code) as employee_code," & EMP_NAME & " as employee_name,b.name as Branch,c.name as Department,d.name as Designation,a.machine_no as Machine_No,f.company_nm as Company,a.card_no,trim(a.father_fname & ' ' & a.father_lname) as father_name," & ROW_NUM & " as row_num"
-    ''' <summary>Days of approved leave between l.leave_from and l.leave_till.</summary>
-    Private Const LEAVE_DAYS As String = "(datediff('d',l.leave_from,l.leave_till)+1)"
 
     ''' <summary>
     ''' strFrom joined to its employee a (on strOn), with the employee's branch b, department c,
@@ -824,88 +822,225 @@ Public Module DalModuleFunction
 #End Region
 
 #Region "Leave"
-    ''' <summary>The employees' leave entries l, of leave type lt, with the header of Emp_Leave.</summary>
-    Private Function LeaveFrom(ByVal strLeave As String) As String
-        Return "(" & EmpFrom(strLeave & " l", "l.employee_id=a.employee_id") & ") left join emp_common_master lt on lt.id=l.leave_id"
+    ''' <summary>The days of the leave entry (leave_from to leave_till) that fall from dtFrom to dtTill.</summary>
+    Private Function LeaveDays(ByVal row As DataRow, ByVal dtFrom As Date, ByVal dtTill As Date) As Integer
+        Dim dtStart As Date = CDate(row("leave_from")).Date, dtEnd As Date = CDate(row("leave_till")).Date
+        If dtEnd < dtFrom.Date OrElse dtStart > dtTill.Date Then Return 0
+        Return (If(dtEnd < dtTill.Date, dtEnd, dtTill.Date) - If(dtStart > dtFrom.Date, dtStart, dtFrom.Date)).Days + 1
+    End Function
+
+    ''' <summary>True for an approved leave entry (no approval counts as approved).</summary>
+    Private Function Approved(ByVal row As DataRow) As Boolean
+        Return IsDBNull(row("is_approved")) OrElse row("is_approved").ToString = "A"
+    End Function
+
+    ''' <summary>True when leave type intLeaveId is of Cond2 (all types when it is empty or 0).</summary>
+    Private Function OfType(ByVal intLeaveId As Integer, ByVal Cond2 As String) As Boolean
+        Dim strType As String = Convert.ToString(Cond2).Trim
+        Return strType = "" OrElse strType = "0" OrElse intLeaveId.ToString = strType
     End Function
 
     ''' <summary>
-    ''' Every leave entry of the employees of strEmpID over the period (table Emp_Leave): its type,
-    ''' dates, days (taken), status and reason, of the leave types strLeaveIds (all when empty or 0).
+    ''' The leave data of the employees of strEmpID: their header rows (the employee columns of
+    ''' Emp_Leave, in order), their leave entries (emp_leave_entry), the openings and encashments of
+    ''' year intYear (emp_leave_tra) and the names of the leave types.
     ''' </summary>
-    Private Function LeaveEntries(ByVal strConstring As String, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal strLeaveIds As String, ByVal strEmpID As String) As DataSet
-        Return InSet(JetTable(strConstring, "Emp_Leave", "select " & LEAVE_HEAD & ",l.leave_id,lt.name as leave_type,lt.disp_name,format(l.leave_from,'dd/mm/yyyy') as FromDate,format(l.leave_till,'dd/mm/yyyy') as ToDate," & LEAVE_DAYS & " as taken," &
-            "switch(l.is_approved='A','Approved',l.is_approved='R','Rejected',true,'Pending') as leave_status,l.reason,format(l.leave_from,'mmmm') as MonthName,month(l.leave_from) as [Month],year(l.leave_from) as [year] from " & LeaveFrom("emp_leave_entry") &
-            " where " & EmpIn("l.employee_id", strEmpID) & " and l.leave_from<? and l.leave_till>=?" & AndIn("l.leave_id", strLeaveIds) & " order by " & ROW_NUM & ",l.leave_from", Until(dtTo), dtFrom.Date))
+    Private Function LeaveData(ByVal strConstring As String, ByVal strEmpID As String, ByVal intYear As Integer) As DataTable()
+        Return {JetTable(strConstring, "Emp_Leave", "select " & LEAVE_HEAD & " from " & EmpFrom() & " where " & EmpIn("a.employee_id", strEmpID) & " order by " & ROW_NUM),
+                JetTable(strConstring, "Entries", "select employee_id,leave_id,leave_from,leave_till,is_approved,reason from emp_leave_entry where " & EmpIn("employee_id", strEmpID) & " order by leave_from"),
+                JetTable(strConstring, "Openings", "select employee_id,leave_id,opening,encash from emp_leave_tra where " & EmpIn("employee_id", strEmpID) & " and leave_year=?", intYear),
+                JetTable(strConstring, "Types", "select id,name,disp_name from emp_common_master where id in (select leave_id from emp_leave_entry) or id in (select leave_id from emp_leave_tra)")}
     End Function
 
     ''' <summary>
-    ''' Leave Card (caller 8 LEAVECARD, table Emp_Leave): per employee and leave type of Cond2 (all
-    ''' when empty or 0), the approved days taken in the period (taken) and before it in the same
-    ''' year (Previous Taken).
+    ''' Adds to dt (Emp_Leave, made from the header rows when Nothing) a row of employee rowEmp and
+    ''' leave type intLeaveId of the leave data (LeaveData), with the type's name, the year intYear and
+    ''' its opening and encashment (Leave EnCash); returns it.
+    ''' </summary>
+    Private Function LeaveRow(ByRef dt As DataTable, ByVal data() As DataTable, ByVal rowEmp As DataRow, ByVal intLeaveId As Integer, ByVal intYear As Integer) As DataRow
+        If dt Is Nothing Then
+            dt = AddColumns(data(0).Clone, "leave_id", GetType(Integer), "leave_type", GetType(String), "disp_name", GetType(String), "year", GetType(Integer), "FromDate", GetType(String), "ToDate", GetType(String),
+                            "leave_status", GetType(String), "reason", GetType(String), "Month", GetType(Integer), "MonthName", GetType(String), "taken", GetType(Integer), "opening", GetType(Decimal),
+                            "Previous Taken", GetType(Integer), "Leave EnCash", GetType(Decimal), "balance", GetType(Decimal))
+        End If
+        Dim row As DataRow = dt.Rows.Add(rowEmp.ItemArray)
+        row("leave_id") = intLeaveId
+        row("year") = intYear
+        For Each rowType As DataRow In data(3).Select("id=" & intLeaveId)
+            row("leave_type") = rowType("name")
+            row("disp_name") = rowType("disp_name")
+        Next
+        row("opening") = 0D
+        row("Leave EnCash") = 0D
+        For Each rowOpen As DataRow In data(2).Select("employee_id=" & CInt(rowEmp("employee_id")) & " and leave_id=" & intLeaveId)
+            If Not IsDBNull(rowOpen("opening")) Then row("opening") = rowOpen("opening")
+            If Not IsDBNull(rowOpen("encash")) Then row("Leave EnCash") = rowOpen("encash")
+        Next
+        Return row
+    End Function
+
+    ''' <summary>An empty Emp_Leave when no row was made.</summary>
+    Private Function LeaveSet(ByVal dt As DataTable, ByVal data() As DataTable) As DataSet
+        If dt Is Nothing Then dt = data(0).Clone
+        Return InSet(dt)
+    End Function
+
+    ''' <summary>The approved entries (on duty, 1006, is no leave) of employee rowEmp in data.</summary>
+    Private Function ApprovedLeaves(ByVal data() As DataTable, ByVal rowEmp As DataRow) As DataRow()
+        Return data(1).Select("employee_id=" & CInt(rowEmp("employee_id")) & " and leave_id<>1006").Where(AddressOf Approved).ToArray
+    End Function
+
+    ''' <summary>The leave types of employee rowEmp with an approved entry passing blnKeep or an opening in data, in order of name.</summary>
+    Private Function LeaveTypes(ByVal data() As DataTable, ByVal rowEmp As DataRow, ByVal blnKeep As Func(Of DataRow, Boolean)) As IEnumerable(Of Integer)
+        Dim lstIds As IEnumerable(Of Integer) = ApprovedLeaves(data, rowEmp).Where(blnKeep).Select(Function(r) CInt(r("leave_id"))).
+            Concat(data(2).Select("employee_id=" & CInt(rowEmp("employee_id"))).Select(Function(r) CInt(r("leave_id")))).Distinct
+        Return lstIds.OrderBy(Function(id) data(3).Select("id=" & id).Select(Function(r) r("name").ToString).FirstOrDefault)
+    End Function
+
+    ''' <summary>
+    ''' Leave card (caller 8 LEAVECARD, table Emp_Leave): for each employee of strEmpID and each leave
+    ''' type (all, or type Cond2) with an opening (emp_leave_tra) or approved leave in the year of
+    ''' dtFrom: the opening, the days taken in the period and before it in the year (Previous Taken),
+    ''' the days encashed and the balance (opening less taken before and in the period and encashed).
     ''' </summary>
     Public Function sp_Leave_Detail_Summary(ByVal strConstring As String, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal Cond2 As String, ByVal strEmpID As String, Optional ByVal strDbtype As String = "ACCESS") As DataSet
-        Dim dt As DataTable = JetTable(strConstring, "Emp_Leave", "select " & LEAVE_HEAD & ",l.leave_id,lt.name as leave_type,lt.disp_name,l.taken,l.prev as [Previous Taken] from " &
-            LeaveFrom("(select x.employee_id,x.leave_id,sum(iif(x.leave_from>=?,datediff('d',x.leave_from,x.leave_till)+1,0)) as taken,sum(iif(x.leave_from<?,datediff('d',x.leave_from,x.leave_till)+1,0)) as prev from emp_leave_entry x where x.is_approved='A' and " &
-                EmpIn("x.employee_id", strEmpID) & " and x.leave_from>=? and x.leave_from<?" & AndIn("x.leave_id", Cond2) & " group by x.employee_id,x.leave_id)") &
-            " order by " & ROW_NUM & ",lt.name", dtFrom.Date, dtFrom.Date, New Date(dtFrom.Year, 1, 1), Until(dtTo))
-        dt.Columns.Add("year", GetType(Integer))
-        For Each row As DataRow In dt.Rows
-            row("year") = dtFrom.Year
+        Dim dtYear As New Date(dtFrom.Year, 1, 1)
+        Dim data() As DataTable = LeaveData(strConstring, strEmpID, dtFrom.Year)
+        Dim dt As DataTable = Nothing
+        For Each rowEmp As DataRow In data(0).Rows
+            Dim aryLeaves() As DataRow = ApprovedLeaves(data, rowEmp)
+            For Each intLeaveId As Integer In LeaveTypes(data, rowEmp, Function(r) LeaveDays(r, dtFrom, dtTo) > 0 OrElse LeaveDays(r, dtYear, dtFrom.Date.AddDays(-1)) > 0)
+                If Not OfType(intLeaveId, Cond2) Then Continue For
+                Dim lstType As List(Of DataRow) = aryLeaves.Where(Function(r) CInt(r("leave_id")) = intLeaveId).ToList
+                Dim row As DataRow = LeaveRow(dt, data, rowEmp, intLeaveId, dtFrom.Year)
+                row("taken") = lstType.Sum(Function(r) LeaveDays(r, dtFrom, dtTo))
+                row("Previous Taken") = lstType.Sum(Function(r) LeaveDays(r, dtYear, dtFrom.Date.AddDays(-1)))
+                row("balance") = CDec(row("opening")) - CInt(row("Previous Taken")) - CInt(row("taken")) - CDec(row("Leave EnCash"))
+            Next
         Next
-        Return InSet(dt)
+        Return LeaveSet(dt, data)
     End Function
 
     ''' <summary>
-    ''' Previous Taken (caller 8 PREVIOUSTAKEN and the second table of LEAVEREGISTER, table
-    ''' Emp_Leave): per employee and leave type of Cond2, the approved days taken in the year before
-    ''' the period (Previous Taken). Cond3 is the caller's layout.
+    ''' Leave taken before the period (caller 8 PREVIOUSTAKEN and LEAVEREGISTER, table Emp_Leave): for
+    ''' each employee of strEmpID and each leave type (all, or type Cond2) with an opening or approved
+    ''' leave in the year of dtFrom before dtFrom: the opening, the days taken in the year before dtFrom
+    ''' (Previous Taken), the days encashed and the balance left at dtFrom. Cond3 is the caller's report.
     ''' </summary>
     Public Function sp_Leave_Previous(ByVal strConstring As String, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal Cond2 As String, ByVal strEmpID As String, ByVal Cond3 As String, Optional ByVal strDbtype As String = "ACCESS") As DataSet
-        Return InSet(JetTable(strConstring, "Emp_Leave", "select " & LEAVE_HEAD & ",l.leave_id,lt.name as leave_type,lt.disp_name,l.prev as [Previous Taken] from " &
-            LeaveFrom("(select x.employee_id,x.leave_id,sum(datediff('d',x.leave_from,x.leave_till)+1) as prev from emp_leave_entry x where x.is_approved='A' and " & EmpIn("x.employee_id", strEmpID) &
-                " and x.leave_from>=? and x.leave_from<?" & AndIn("x.leave_id", Cond2) & " group by x.employee_id,x.leave_id)") &
-            " order by " & ROW_NUM & ",lt.name", New Date(dtFrom.Year, 1, 1), dtFrom.Date))
+        Dim dtYear As New Date(dtFrom.Year, 1, 1)
+        Dim data() As DataTable = LeaveData(strConstring, strEmpID, dtFrom.Year)
+        Dim dt As DataTable = Nothing
+        For Each rowEmp As DataRow In data(0).Rows
+            Dim aryLeaves() As DataRow = ApprovedLeaves(data, rowEmp)
+            For Each intLeaveId As Integer In LeaveTypes(data, rowEmp, Function(r) LeaveDays(r, dtYear, dtFrom.Date.AddDays(-1)) > 0)
+                If Not OfType(intLeaveId, Cond2) Then Continue For
+                Dim row As DataRow = LeaveRow(dt, data, rowEmp, intLeaveId, dtFrom.Year)
+                row("Previous Taken") = aryLeaves.Where(Function(r) CInt(r("leave_id")) = intLeaveId).Sum(Function(r) LeaveDays(r, dtYear, dtFrom.Date.AddDays(-1)))
+                row("balance") = CDec(row("opening")) - CInt(row("Previous Taken")) - CDec(row("Leave EnCash"))
+            Next
+        Next
+        Return LeaveSet(dt, data)
     End Function
 
     ''' <summary>
-    ''' Leave Detail (caller 8 DETAIL and the first table of LEAVEREGISTER, table Emp_Leave): the
-    ''' leave entries over the period of the leave types of Cond2. Cond3 is the caller's layout.
+    ''' Leave detail (caller 8 DETAIL and LEAVEREGISTER, table Emp_Leave): each leave entry (all, or of
+    ''' type Cond2; on duty, 1006, is no leave) of the employees of strEmpID falling in the period: its
+    ''' dates, status (Approved, Pending, Rejected), reason and days in the period (taken), with the
+    ''' type's opening for the year of dtFrom, the approved days taken before the period in that year
+    ''' (Previous Taken) and the balance at the end of the period. Cond3 is the caller's report.
     ''' </summary>
     Public Function sp_Leave_Detail(ByVal strConstring As String, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal Cond2 As String, ByVal strEmpID As String, ByVal Cond3 As String, Optional ByVal strDbtype As String = "ACCESS") As DataSet
-        Return LeaveEntries(strConstring, dtFrom, dtTo, Cond2, strEmpID)
+        Return LeaveEntries(strConstring, dtFrom, dtTo, strEmpID, Function(intLeaveId) intLeaveId <> 1006 AndAlso OfType(intLeaveId, Cond2), True)
+    End Function
+
+    ''' <summary>On duty detail (caller 9 OD_DETAIL, table Emp_Leave): each on-duty entry (leave 1006) of the period, with its dates, status, reason and days in the period.</summary>
+    Public Function sp_OD_Leave_Detail(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, Optional ByVal strDbtype As String = "ACCESS") As DataSet
+        Return LeaveEntries(strConstring, dtFrom, dtTo, strEmpID, Function(intLeaveId) intLeaveId = 1006, False)
     End Function
 
     ''' <summary>
-    ''' Leave matrix (caller 8 MATRIX / YEARLYMATRIX, table Emp_Leave): per employee, leave type of
-    ''' Cond2 and month, the approved days taken (taken; Month, MonthName, year), which the report
-    ''' lays out as a matrix. Cond3 is the caller's layout.
+    ''' The leave entries of the types blnType keeps falling in the period, one row each (LeaveRow)
+    ''' with its dates, status, reason and days in the period; with blnBalance the approved days
+    ''' taken before the period in the year (Previous Taken) and the balance at the period's end.
+    ''' </summary>
+    Private Function LeaveEntries(ByVal strConstring As String, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal strEmpID As String, ByVal blnType As Func(Of Integer, Boolean), ByVal blnBalance As Boolean) As DataSet
+        Dim dtYear As New Date(dtFrom.Year, 1, 1)
+        Dim data() As DataTable = LeaveData(strConstring, strEmpID, dtFrom.Year)
+        Dim dt As DataTable = Nothing
+        For Each rowEmp As DataRow In data(0).Rows
+            Dim aryLeaves() As DataRow = ApprovedLeaves(data, rowEmp)
+            For Each rowLeave As DataRow In data(1).Select("employee_id=" & CInt(rowEmp("employee_id")))
+                Dim intLeaveId As Integer = CInt(rowLeave("leave_id"))
+                If Not blnType(intLeaveId) OrElse LeaveDays(rowLeave, dtFrom, dtTo) = 0 Then Continue For
+                Dim row As DataRow = LeaveRow(dt, data, rowEmp, intLeaveId, dtFrom.Year)
+                Dim dtLeaveFrom As Date = CDate(rowLeave("leave_from"))
+                row("FromDate") = dtLeaveFrom.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture)
+                row("ToDate") = CDate(rowLeave("leave_till")).ToString("dd/MM/yyyy", CultureInfo.InvariantCulture)
+                row("leave_status") = If(Approved(rowLeave), "Approved", If(rowLeave("is_approved").ToString = "R", "Rejected", "Pending"))
+                row("reason") = rowLeave("reason")
+                row("Month") = dtLeaveFrom.Month
+                row("MonthName") = dtLeaveFrom.ToString("MMMM", CultureInfo.InvariantCulture)
+                row("taken") = LeaveDays(rowLeave, dtFrom, dtTo)
+                If intLeaveId = 1006 Then row("leave_type") = "On Duty" : row("year") = dtLeaveFrom.Year
+                If blnBalance Then
+                    Dim lstType As List(Of DataRow) = aryLeaves.Where(Function(r) CInt(r("leave_id")) = intLeaveId).ToList
+                    row("Previous Taken") = lstType.Sum(Function(r) LeaveDays(r, dtYear, dtFrom.Date.AddDays(-1)))
+                    row("balance") = CDec(row("opening")) - CInt(row("Previous Taken")) - lstType.Sum(Function(r) LeaveDays(r, dtFrom, dtTo)) - CDec(row("Leave EnCash"))
+                End If
+            Next
+        Next
+        Return LeaveSet(dt, data)
+    End Function
+
+    ''' <summary>
+    ''' Leave matrix (caller 8 MATRIX / YEARLYMATRIX, table Emp_Leave): for each employee of strEmpID,
+    ''' leave type (all, or type Cond2; on duty is no leave) and month of the period, the approved days
+    ''' taken in that month of the period, with the type's opening for the year of dtFrom and the
+    ''' balance at the end of the period. Cond3 is the caller's report.
     ''' </summary>
     Public Function sp_Leave_Detail_Matrix(ByVal strConstring As String, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal Cond2 As String, ByVal strEmpID As String, ByVal Cond3 As String, Optional ByVal strDbtype As String = "ACCESS") As DataSet
-        Return LeaveMonths(strConstring, dtFrom, dtTo, Cond2, strEmpID)
+        Return LeaveMonths(strConstring, dtFrom, dtTo, strEmpID, Function(intLeaveId) intLeaveId <> 1006 AndAlso OfType(intLeaveId, Cond2), True)
     End Function
 
-    ''' <summary>The approved days of leave of strLeaveIds per employee, leave type and month of the period (table Emp_Leave).</summary>
-    Private Function LeaveMonths(ByVal strConstring As String, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal strLeaveIds As String, ByVal strEmpID As String) As DataSet
-        Dim dt As DataTable = JetTable(strConstring, "Emp_Leave", "select " & LEAVE_HEAD & ",l.leave_id,lt.name as leave_type,lt.disp_name,l.yr as [year],l.mon as [Month],l.taken from " &
-            LeaveFrom("(select x.employee_id,x.leave_id,year(x.leave_from) as yr,month(x.leave_from) as mon,sum(datediff('d',x.leave_from,x.leave_till)+1) as taken from emp_leave_entry x where x.is_approved='A' and " & EmpIn("x.employee_id", strEmpID) &
-                " and x.leave_from>=? and x.leave_from<?" & AndIn("x.leave_id", strLeaveIds) & " group by x.employee_id,x.leave_id,year(x.leave_from),month(x.leave_from))") &
-            " order by " & ROW_NUM & ",l.yr,l.mon,lt.name", dtFrom.Date, Until(dtTo))
-        dt.Columns.Add("MonthName", GetType(String))
-        For Each row As DataRow In dt.Rows
-            row("MonthName") = New Date(CInt(row("year")), CInt(row("Month")), 1).ToString("MMMM", CultureInfo.InvariantCulture)
-        Next
-        Return InSet(dt)
-    End Function
-
-    ''' <summary>On Duty summary (caller 9 YEARLYMATRIX, table Emp_Leave): the approved days on duty (leave 1006) per employee and month.</summary>
+    ''' <summary>On duty summary (caller 9 YEARLYMATRIX, table Emp_Leave): the approved on-duty days (leave 1006) of each employee in each month of the period.</summary>
     Public Function sp_OD_Leave_Summary(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, Optional ByVal strDbtype As String = "ACCESS") As DataSet
-        Return LeaveMonths(strConstring, dtFrom, dtTo, "1006", strEmpID)
+        Return LeaveMonths(strConstring, dtFrom, dtTo, strEmpID, Function(intLeaveId) intLeaveId = 1006, False)
     End Function
 
-    ''' <summary>On Duty detail (caller 9 OD_DETAIL, table Emp_Leave): the On Duty entries (leave 1006) over the period.</summary>
-    Public Function sp_OD_Leave_Detail(ByVal strConstring As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, Optional ByVal strDbtype As String = "ACCESS") As DataSet
-        Return LeaveEntries(strConstring, dtFrom, dtTo, "1006", strEmpID)
+    ''' <summary>
+    ''' The approved days of leave of the types blnType keeps, per employee, type (in order of name)
+    ''' and month of the period (LeaveRow: year, Month, MonthName, taken); with blnBalance the balance
+    ''' at the period's end (opening less the year's days to the period's end and encashed).
+    ''' </summary>
+    Private Function LeaveMonths(ByVal strConstring As String, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal strEmpID As String, ByVal blnType As Func(Of Integer, Boolean), ByVal blnBalance As Boolean) As DataSet
+        Dim dtYear As New Date(dtFrom.Year, 1, 1)
+        Dim data() As DataTable = LeaveData(strConstring, strEmpID, dtFrom.Year)
+        Dim dt As DataTable = Nothing
+        For Each rowEmp As DataRow In data(0).Rows
+            Dim lstLeaves As List(Of DataRow) = data(1).Select("employee_id=" & CInt(rowEmp("employee_id"))).Where(Function(r) Approved(r) AndAlso blnType(CInt(r("leave_id")))).ToList
+            For Each intLeaveId As Integer In LeaveTypes(data, rowEmp, Function(r) True).Concat(lstLeaves.Select(Function(r) CInt(r("leave_id")))).Distinct
+                Dim lstType As List(Of DataRow) = lstLeaves.Where(Function(r) CInt(r("leave_id")) = intLeaveId).ToList
+                Dim dtMonth As New Date(dtFrom.Year, dtFrom.Month, 1)
+                While dtMonth <= dtTo.Date
+                    Dim dtStart As Date = If(dtMonth > dtFrom.Date, dtMonth, dtFrom.Date), dtEnd As Date = If(dtMonth.AddMonths(1).AddDays(-1) < dtTo.Date, dtMonth.AddMonths(1).AddDays(-1), dtTo.Date)
+                    Dim intTaken As Integer = lstType.Sum(Function(r) LeaveDays(r, dtStart, dtEnd))
+                    If intTaken > 0 Then
+                        Dim row As DataRow = LeaveRow(dt, data, rowEmp, intLeaveId, dtStart.Year)
+                        row("Month") = dtStart.Month
+                        row("MonthName") = dtStart.ToString("MMMM", CultureInfo.InvariantCulture)
+                        row("taken") = intTaken
+                        If blnBalance Then
+                            row("balance") = CDec(row("opening")) - lstType.Sum(Function(r) LeaveDays(r, dtYear, dtTo)) - CDec(row("Leave EnCash"))
+                        Else
+                            row("leave_type") = "On Duty"
+                        End If
+                    End If
+                    dtMonth = dtMonth.AddMonths(1)
+                End While
+            Next
+        Next
+        Return LeaveSet(dt, data)
     End Function
 #End Region
 
