@@ -1046,22 +1046,22 @@ Public Module DalModuleFunction
 
 #Region "Salary and pay slip"
     ''' <summary>
-    ''' The allowances x (emp_allowance_tra) of the employees of strEmpID with their month's attendance
-    ''' w (emp_working_tra of intYear, intMonth) in the columns of Salary_Report: alw_id, alw_name,
-    ''' alw_nature (E earning, D deduction; nature_id 1, 2), rate and paid (the rate over the days of
-    ''' the month times the days attended), of nature strNature (both when empty). strValue gives paid.
+    ''' The allowances x (emp_allowance_tra) of the employees of strEmpID with their attendance w of
+    ''' the month intYear-intMonth (emp_working_tra) in the columns of Salary_Report: alw_id, alw_name
+    ''' (emp_common_master), alw_nature (E earning, D deduction; nature_id 1, 2), rate and paid (an
+    ''' earning's rate for the days attended out of the days of the month, a deduction's in full), of
+    ''' nature strNature (both when empty). strValue gives paid instead.
     ''' </summary>
-    Private Function SalaryRows(ByVal strConstring As String, ByVal strTable As String, ByVal intYear As Integer, ByVal intMonth As Integer, ByVal strEmpID As String, ByVal strNature As String, Optional ByVal strValue As String = "round(x.rate*w.tot_att_days/?,2)") As DataTable
+    Private Function SalaryRows(ByVal strConstring As String, ByVal strTable As String, ByVal intYear As Integer, ByVal intMonth As Integer, ByVal strEmpID As String, ByVal strNature As String, Optional ByVal strValue As String = "iif(x.alw_nature='E',round(x.rate*w.tot_att_days/?,2),x.rate)") As DataTable
         Dim values As New List(Of Object)
         If strValue.Contains("?") Then values.Add(Date.DaysInMonth(intYear, intMonth))
-        values.Add(intYear)
-        values.Add(intMonth)
+        values.Add(New Date(intYear, intMonth, 1))
         Return JetTable(strConstring, strTable, "select " & SAL_HEAD & ",w.month_date,w.tot_present,w.tot_absent,w.tot_leave,w.tot_holiday,w.tot_weeklyoff,w.total_od,w.tot_att_days,x.alw_id,m.name as alw_name,x.alw_nature,iif(x.alw_nature='E',1,2) as nature_id,x.rate," & strValue & " as paid from (" &
             EmpFrom("(emp_working_tra w inner join emp_allowance_tra x on x.employee_id=w.employee_id)", "w.employee_id=a.employee_id") & ") left join emp_common_master m on m.id=x.alw_id where " & EmpIn("w.employee_id", strEmpID) &
-            " and year(w.month_date)=? and month(w.month_date)=?" & AndIs("x.alw_nature", strNature, values) & " order by " & ROW_NUM & ",iif(x.alw_nature='E',1,2),x.alw_id", values.ToArray)
+            " and w.month_date=?" & AndIs("x.alw_nature", strNature, values) & " order by " & ROW_NUM & ",iif(x.alw_nature='E',1,2),x.alw_id", values.ToArray)
     End Function
 
-    ''' <summary>Salary Summary (caller 5 SUMMARY, table Salary_Report): each employee's allowances and deductions of the month, paid for the days attended.</summary>
+    ''' <summary>Salary Summary (caller 5 SUMMARY, table Salary_Report): each employee's earnings and deductions of the month with what is paid.</summary>
     Public Function MySP_SalarySummary(ByVal strConstring As String, ByVal intYear As Integer, ByVal intMonth As Integer, ByVal strEmpID As String, Optional ByVal strDbtype As String = "ACCESS") As DataSet
         Return InSet(SalaryRows(strConstring, "Salary_Report", intYear, intMonth, strEmpID, ""))
     End Function
@@ -1077,13 +1077,28 @@ Public Module DalModuleFunction
     End Function
 
     ''' <summary>
-    ''' Pay Slip (caller 4) of the month: the employees of strEmpID with an attendance of the month
-    ''' (Emp_info_PaySlip), their attendance lines (Emp_att_summary: working, on duty, holidays, weekly
-    ''' off, leave, absent, total), earnings (Emp_Earning) and deductions (Emp_Deduction).
+    ''' Pay Slip (caller 4) of the month intYear-intMonth: each employee of strEmpID with the
+    ''' particulars the slip prints (Emp_info_PaySlip), the days attended (days, of emp_working_tra),
+    ''' the sums of the earnings' rates (alw_rate) and of the deductions (ded_rate, ded_amt) and the net
+    ''' pay (paid: the earnings for the days attended less the deductions); the attendance lines
+    ''' (Emp_att_summary: working, on duty, holidays, weekly off, leave, absent, total), the earnings
+    ''' (Emp_Earning) and the deductions (Emp_Deduction).
     ''' </summary>
     Public Function MySP_PaySlip(ByVal strConstring As String, ByVal strEmpID As String, ByVal intYear As Integer, ByVal intMonth As Integer, Optional ByVal strDbtype As String = "ACCESS") As DataSet
-        Dim dtInfo As DataTable = JetTable(strConstring, "Emp_info_PaySlip", "select " & EMP_INFO & " from " & EmpFrom("emp_working_tra w", "w.employee_id=a.employee_id") & " where " & EmpIn("a.employee_id", strEmpID) &
-            " and year(w.month_date)=? and month(w.month_date)=? order by " & ROW_NUM, intYear, intMonth)
+        Dim intDays As Integer = Date.DaysInMonth(intYear, intMonth)
+        Dim dtInfo As DataTable = JetTable(strConstring, "Emp_info_PaySlip", "select " & EMP_INFO & ",iif(isnull(w.tot_att_days),0,w.tot_att_days) as days from (" & EmpFrom() & ") left join (select employee_id,tot_att_days from emp_working_tra where month_date=?) w on w.employee_id=a.employee_id where " &
+            EmpIn("a.employee_id", strEmpID) & " order by " & ROW_NUM, New Date(intYear, intMonth, 1))
+        Dim dtRate As DataTable = JetTable(strConstring, "Rates", "select employee_id,alw_nature,rate from emp_allowance_tra where " & EmpIn("employee_id", strEmpID))
+        AddColumns(dtInfo, "month_days", GetType(Integer), "alw_rate", GetType(Decimal), "ded_rate", GetType(Decimal), "ded_amt", GetType(Decimal), "paid", GetType(Decimal))
+        For Each row As DataRow In dtInfo.Rows
+            Dim aryRates() As DataRow = dtRate.Select("employee_id=" & CInt(row("employee_id")))
+            Dim rates As Func(Of String, IEnumerable(Of Decimal)) = Function(strNature) aryRates.Where(Function(r) r("alw_nature").ToString = strNature AndAlso Not IsDBNull(r("rate"))).Select(Function(r) CDec(r("rate")))
+            row("month_days") = intDays
+            row("alw_rate") = rates("E").Sum
+            row("ded_rate") = rates("D").Sum
+            row("ded_amt") = rates("D").Sum
+            row("paid") = rates("E").Sum(Function(dec) Math.Round(dec * CDec(row("days")) / intDays, 2)) - rates("D").Sum
+        Next
         Dim aryLines(,) As String = {{"tot_present", "Working"}, {"total_od", "On Duty"}, {"tot_holiday", "Holidays"}, {"tot_weeklyoff", "Weekly Off"}, {"tot_leave", "Leave"}, {"tot_absent", "Absent"}, {"tot_att_days", "Total Attendance"}}
         Dim lstSql As New List(Of String), values As New List(Of Object)
         For i As Integer = 0 To aryLines.GetUpperBound(0)
