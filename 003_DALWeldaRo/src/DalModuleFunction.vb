@@ -1046,34 +1046,64 @@ Public Module DalModuleFunction
 
 #Region "Salary and pay slip"
     ''' <summary>
-    ''' The allowances x (emp_allowance_tra) of the employees of strEmpID with their attendance w of
-    ''' the month intYear-intMonth (emp_working_tra) in the columns of Salary_Report: alw_id, alw_name
+    ''' The employees of strEmpID (with the allowances x of emp_allowance_tra when blnAllowances) and
+    ''' their attendance w of the month intYear-intMonth (emp_working_tra; none: 0 days) in the columns
+    ''' of Salary_Report, month_date the month's first day; with the allowances alw_id, alw_name
     ''' (emp_common_master), alw_nature (E earning, D deduction; nature_id 1, 2), rate and paid (an
-    ''' earning's rate for the days attended out of the days of the month, a deduction's in full), of
-    ''' nature strNature (both when empty). strValue gives paid instead.
+    ''' earning's rate for the days attended out of the days of the month, a deduction's in full; the
+    ''' rate with blnRate), of nature strNature (both when empty).
     ''' </summary>
-    Private Function SalaryRows(ByVal strConstring As String, ByVal strTable As String, ByVal intYear As Integer, ByVal intMonth As Integer, ByVal strEmpID As String, ByVal strNature As String, Optional ByVal strValue As String = "iif(x.alw_nature='E',round(x.rate*w.tot_att_days/?,2),x.rate)") As DataTable
+    Private Function SalaryRows(ByVal strConstring As String, ByVal strTable As String, ByVal intYear As Integer, ByVal intMonth As Integer, ByVal strEmpID As String, ByVal blnAllowances As Boolean, Optional ByVal strNature As String = "", Optional ByVal blnRate As Boolean = False) As DataTable
         Dim values As New List(Of Object)
-        If strValue.Contains("?") Then values.Add(Date.DaysInMonth(intYear, intMonth))
+        Dim strCols As String = "", strFrom As String = EmpFrom()
+        If blnAllowances Then
+            strCols = ",x.alw_id,m.name as alw_name,x.alw_nature,iif(x.alw_nature='E',1,2) as nature_id,x.rate," & If(blnRate, "x.rate", "iif(x.alw_nature='E',round(x.rate*iif(isnull(w.tot_att_days),0,w.tot_att_days)/?,2),x.rate)") & " as paid"
+            If Not blnRate Then values.Add(Date.DaysInMonth(intYear, intMonth))
+            strFrom = "(" & EmpFrom("emp_allowance_tra x", "x.employee_id=a.employee_id") & ") left join emp_common_master m on m.id=x.alw_id"
+        End If
         values.Add(New Date(intYear, intMonth, 1))
-        Return JetTable(strConstring, strTable, "select " & SAL_HEAD & ",w.month_date,w.tot_present,w.tot_absent,w.tot_leave,w.tot_holiday,w.tot_weeklyoff,w.total_od,w.tot_att_days,x.alw_id,m.name as alw_name,x.alw_nature,iif(x.alw_nature='E',1,2) as nature_id,x.rate," & strValue & " as paid from (" &
-            EmpFrom("(emp_working_tra w inner join emp_allowance_tra x on x.employee_id=w.employee_id)", "w.employee_id=a.employee_id") & ") left join emp_common_master m on m.id=x.alw_id where " & EmpIn("w.employee_id", strEmpID) &
-            " and w.month_date=?" & AndIs("x.alw_nature", strNature, values) & " order by " & ROW_NUM & ",iif(x.alw_nature='E',1,2),x.alw_id", values.ToArray)
+        Dim dt As DataTable = JetTable(strConstring, strTable, "select " & SAL_HEAD & ",iif(isnull(w.tot_present),0,w.tot_present) as tot_present,iif(isnull(w.tot_absent),0,w.tot_absent) as tot_absent,iif(isnull(w.tot_leave),0,w.tot_leave) as tot_leave," &
+            "iif(isnull(w.tot_holiday),0,w.tot_holiday) as tot_holiday,iif(isnull(w.tot_weeklyoff),0,w.tot_weeklyoff) as tot_weeklyoff,iif(isnull(w.total_od),0,w.total_od) as total_od,iif(isnull(w.tot_att_days),0,w.tot_att_days) as tot_att_days" & strCols &
+            " from (" & strFrom & ") left join (select * from emp_working_tra where month_date=?) w on w.employee_id=a.employee_id where " & EmpIn("a.employee_id", strEmpID) & If(blnAllowances, AndIs("x.alw_nature", strNature, values), "") &
+            " order by " & ROW_NUM & If(blnAllowances, ",iif(x.alw_nature='E',1,2),x.alw_id", ""), values.ToArray)
+        dt.Columns.Add("month_date", GetType(Date))
+        For Each row As DataRow In dt.Rows
+            row("month_date") = New Date(intYear, intMonth, 1)
+        Next
+        Return dt
     End Function
 
-    ''' <summary>Salary Summary (caller 5 SUMMARY, table Salary_Report): each employee's earnings and deductions of the month with what is paid.</summary>
+    ''' <summary>
+    ''' Salary summary (caller 5 SUMMARY, table Salary_Report): for each employee of strEmpID the
+    ''' month's attendance and three rows of pay (alw_name, paid; nature_id 1 to 3): the earnings paid
+    ''' for the days attended, the deductions in full and the net pay.
+    ''' </summary>
     Public Function MySP_SalarySummary(ByVal strConstring As String, ByVal intYear As Integer, ByVal intMonth As Integer, ByVal strEmpID As String, Optional ByVal strDbtype As String = "ACCESS") As DataSet
-        Return InSet(SalaryRows(strConstring, "Salary_Report", intYear, intMonth, strEmpID, ""))
+        Dim dtPay As DataTable = SalaryRows(strConstring, "Pay", intYear, intMonth, strEmpID, True)
+        Dim dt As DataTable = AddColumns(SalaryRows(strConstring, "Salary_Report", intYear, intMonth, strEmpID, False), "nature_id", GetType(Integer), "alw_name", GetType(String), "paid", GetType(Decimal))
+        For Each row As DataRow In dt.Select()
+            Dim aryPay() As DataRow = dtPay.Select("employee_id=" & CInt(row("employee_id")))
+            Dim paid As Func(Of String, Decimal) = Function(strNature) aryPay.Where(Function(r) r("alw_nature").ToString = strNature AndAlso Not IsDBNull(r("paid"))).Sum(Function(r) CDec(r("paid")))
+            Dim aryLines() As Object = {"Earnings", paid("E"), "Deductions", paid("D"), "Net Pay", paid("E") - paid("D")}
+            For i As Integer = 0 To 2
+                Dim rowOut As DataRow = dt.Rows.Add(row.ItemArray)
+                rowOut("nature_id") = i + 1
+                rowOut("alw_name") = aryLines(2 * i)
+                rowOut("paid") = aryLines(2 * i + 1)
+            Next
+            dt.Rows.Remove(row)
+        Next
+        Return InSet(dt)
     End Function
 
-    ''' <summary>Salary Paid Matrix (caller 5 PAIDMATRIX, table Salary_Report): the amounts paid, which the report lays out per allowance.</summary>
+    ''' <summary>Salary paid matrix (caller 5 PAIDMATRIX, table Salary_Report): each earning and deduction of the employees of strEmpID with the month's amount (paid).</summary>
     Public Function MySP_SalaryPaidMatrix(ByVal strConstring As String, ByVal intYear As Integer, ByVal intMonth As Integer, ByVal strEmpID As String, Optional ByVal strDbtype As String = "ACCESS") As DataSet
-        Return InSet(SalaryRows(strConstring, "Salary_Report", intYear, intMonth, strEmpID, ""))
+        Return InSet(SalaryRows(strConstring, "Salary_Report", intYear, intMonth, strEmpID, True))
     End Function
 
-    ''' <summary>Salary Rate Matrix (caller 5 RATEMATRIX, table Salary_Report): the allowances' rates in paid, laid out per allowance.</summary>
+    ''' <summary>Salary rate matrix (caller 5 RATEMATRIX, table Salary_Report): each earning and deduction of the employees of strEmpID with its monthly rate (paid).</summary>
     Public Function MySP_SalaryRateMatrix(ByVal strConstring As String, ByVal intYear As Integer, ByVal intMonth As Integer, ByVal strEmpID As String, Optional ByVal strDbtype As String = "ACCESS") As DataSet
-        Return InSet(SalaryRows(strConstring, "Salary_Report", intYear, intMonth, strEmpID, "", "x.rate"))
+        Return InSet(SalaryRows(strConstring, "Salary_Report", intYear, intMonth, strEmpID, True, "", True))
     End Function
 
     ''' <summary>
@@ -1082,22 +1112,22 @@ Public Module DalModuleFunction
     ''' the sums of the earnings' rates (alw_rate) and of the deductions (ded_rate, ded_amt) and the net
     ''' pay (paid: the earnings for the days attended less the deductions); the attendance lines
     ''' (Emp_att_summary: working, on duty, holidays, weekly off, leave, absent, total), the earnings
-    ''' (Emp_Earning) and the deductions (Emp_Deduction).
+    ''' (Emp_Earning) and the deductions (Emp_Deduction) of the employees with an attendance of the month.
     ''' </summary>
     Public Function MySP_PaySlip(ByVal strConstring As String, ByVal strEmpID As String, ByVal intYear As Integer, ByVal intMonth As Integer, Optional ByVal strDbtype As String = "ACCESS") As DataSet
-        Dim intDays As Integer = Date.DaysInMonth(intYear, intMonth)
+        Dim dtMonth As New Date(intYear, intMonth, 1)
         Dim dtInfo As DataTable = JetTable(strConstring, "Emp_info_PaySlip", "select " & EMP_INFO & ",iif(isnull(w.tot_att_days),0,w.tot_att_days) as days from (" & EmpFrom() & ") left join (select employee_id,tot_att_days from emp_working_tra where month_date=?) w on w.employee_id=a.employee_id where " &
-            EmpIn("a.employee_id", strEmpID) & " order by " & ROW_NUM, New Date(intYear, intMonth, 1))
-        Dim dtRate As DataTable = JetTable(strConstring, "Rates", "select employee_id,alw_nature,rate from emp_allowance_tra where " & EmpIn("employee_id", strEmpID))
+            EmpIn("a.employee_id", strEmpID) & " order by " & ROW_NUM, dtMonth)
+        Dim dtPay As DataTable = SalaryRows(strConstring, "Pay", intYear, intMonth, strEmpID, True)
         AddColumns(dtInfo, "month_days", GetType(Integer), "alw_rate", GetType(Decimal), "ded_rate", GetType(Decimal), "ded_amt", GetType(Decimal), "paid", GetType(Decimal))
         For Each row As DataRow In dtInfo.Rows
-            Dim aryRates() As DataRow = dtRate.Select("employee_id=" & CInt(row("employee_id")))
-            Dim rates As Func(Of String, IEnumerable(Of Decimal)) = Function(strNature) aryRates.Where(Function(r) r("alw_nature").ToString = strNature AndAlso Not IsDBNull(r("rate"))).Select(Function(r) CDec(r("rate")))
-            row("month_days") = intDays
-            row("alw_rate") = rates("E").Sum
-            row("ded_rate") = rates("D").Sum
-            row("ded_amt") = rates("D").Sum
-            row("paid") = rates("E").Sum(Function(dec) Math.Round(dec * CDec(row("days")) / intDays, 2)) - rates("D").Sum
+            Dim aryPay() As DataRow = dtPay.Select("employee_id=" & CInt(row("employee_id")))
+            Dim sum As Func(Of String, String, Decimal) = Function(strNature, strCol) aryPay.Where(Function(r) r("alw_nature").ToString = strNature AndAlso Not IsDBNull(r(strCol))).Sum(Function(r) CDec(r(strCol)))
+            row("month_days") = Date.DaysInMonth(intYear, intMonth)
+            row("alw_rate") = sum("E", "rate")
+            row("ded_rate") = sum("D", "rate")
+            row("ded_amt") = sum("D", "rate")
+            row("paid") = sum("E", "paid") - sum("D", "rate")
         Next
         Dim aryLines(,) As String = {{"tot_present", "Working"}, {"total_od", "On Duty"}, {"tot_holiday", "Holidays"}, {"tot_weeklyoff", "Weekly Off"}, {"tot_leave", "Leave"}, {"tot_absent", "Absent"}, {"tot_att_days", "Total Attendance"}}
         Dim lstSql As New List(Of String), values As New List(Of Object)
@@ -1107,7 +1137,16 @@ Public Module DalModuleFunction
             values.Add(intMonth)
         Next
         Dim dtSummary As DataTable = JetTable(strConstring, "Emp_att_summary", String.Join(" union ", lstSql) & " order by employee_id,sno", values.ToArray)
-        Return InSet(dtInfo, dtSummary, SalaryRows(strConstring, "Emp_Earning", intYear, intMonth, strEmpID, "E"), SalaryRows(strConstring, "Emp_Deduction", intYear, intMonth, strEmpID, "D"))
+        Dim dtWorking As DataTable = JetTable(strConstring, "Working", "select employee_id from emp_working_tra where month_date=?", dtMonth)
+        Dim paySlip As Func(Of String, DataTable) = Function(strNature)
+                                                         Dim dt As DataTable = dtPay.Clone
+                                                         dt.TableName = If(strNature = "E", "Emp_Earning", "Emp_Deduction")
+                                                         For Each r As DataRow In dtPay.Select("alw_nature='" & strNature & "'")
+                                                             If dtWorking.Select("employee_id=" & CInt(r("employee_id"))).Length > 0 Then dt.ImportRow(r)
+                                                         Next
+                                                         Return dt
+                                                     End Function
+        Return InSet(dtInfo, dtSummary, paySlip("E"), paySlip("D"))
     End Function
 #End Region
 
