@@ -1177,39 +1177,44 @@ Public Module DalModuleFunction
     End Function
 
     ''' <summary>
-    ''' Working / left employees (caller 26, table Emp_Info_PaySlip): with Cond1 LEFT the employees of
-    ''' strEmpID who left in the period, otherwise those joined by its end and not left before its start.
+    ''' Working / left employees (caller 26, table Emp_Info_PaySlip): of the employees of strEmpID,
+    ''' those who had left by the end of the period (Cond1 LEFT), or else those working in it: joined
+    ''' by its end and not left before its start (a leaving date before 1900-01-02 is none); by
+    ''' department.
     ''' </summary>
     Public Function sp_Emp_Working_Left(ByVal strConstring As String, ByVal Cond1 As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, Optional ByVal strDbtype As String = "ACCESS") As DataSet
         Dim strWhere As String = " and (a.join_date is null or a.join_date<?) and (a.left_date is null or a.left_date<#01/02/1900# or a.left_date>=?)"
         Dim values() As Object = {Until(dtTo), dtFrom.Date}
-        If Convert.ToString(Cond1).Trim.ToUpper = "LEFT" Then
-            strWhere = " and a.left_date>=? and a.left_date<?"
-            values = {dtFrom.Date, Until(dtTo)}
+        If Cond1 = "LEFT" Then
+            strWhere = " and a.left_date>=#01/02/1900# and a.left_date<?"
+            values = {Until(dtTo)}
         End If
-        Return InSet(JetTable(strConstring, "Emp_Info_PaySlip", "select " & EMP_INFO & " from " & EmpFrom() & " where " & EmpIn("a.employee_id", strEmpID) & strWhere & " order by " & ROW_NUM, values))
+        Return InSet(JetTable(strConstring, "Emp_Info_PaySlip", "select " & EMP_INFO & " from " & EmpFrom() & " where " & EmpIn("a.employee_id", strEmpID) & strWhere & " order by c.name," & ROW_NUM, values))
     End Function
 
     ''' <summary>
-    ''' Employee count (caller 27, table Emp_Info_PaySlip): the number of employees of strEmpID (days)
-    ''' per company, branch (Location), department, designation or grade as Cond1 names
-    ''' (department otherwise), the group's name also in day_status.
+    ''' Employee count (caller 27, table Emp_Info_PaySlip): the employees of strEmpID who have not left
+    ''' (a leaving date before 1900-01-02 is none), counted (sno) by Cond1: COMPANY ([Company Name]),
+    ''' BRANCH (Location), DESIGNATION, GRADE, CATEGORY ([Emp Group]), else DEPARTMENT; Permanent and
+    ''' Probation count those of that employment type.
     ''' </summary>
     Public Function sp_Employee_Count(ByVal strConstring As String, ByVal Cond1 As String, ByVal strEmpID As String, Optional ByVal strDbtype As String = "ACCESS") As DataSet
         Dim strGroup As String = "c.name", strCol As String = "Department"
-        Select Case Convert.ToString(Cond1).Trim.ToUpper
+        Select Case Cond1
             Case "COMPANY" : strGroup = "f.company_nm" : strCol = "[Company Name]"
-            Case "BRANCH", "LOCATION" : strGroup = "b.name" : strCol = "Location"
+            Case "BRANCH" : strGroup = "b.name" : strCol = "Location"
             Case "DESIGNATION" : strGroup = "d.name" : strCol = "Designation"
             Case "GRADE" : strGroup = "g.name" : strCol = "Grade"
+            Case "CATEGORY" : strGroup = "cg.name" : strCol = "[Emp Group]"
         End Select
-        Return InSet(JetTable(strConstring, "Emp_Info_PaySlip", "select " & strGroup & " as " & strCol & "," & strGroup & " as day_status,count(*) as days from " & EmpFrom() & " where " & EmpIn("a.employee_id", strEmpID) & " group by " & strGroup & " order by " & strGroup))
+        Return InSet(JetTable(strConstring, "Emp_Info_PaySlip", "select " & strGroup & " as " & strCol & ",count(*) as sno,sum(iif(a.employment_type='Permanent',1,0)) as Permanent,sum(iif(a.employment_type='Probation',1,0)) as Probation from (" & EmpFrom() &
+            ") left join (select distinct id,name from category_master_tra) cg on cg.id=a.category_id where " & EmpIn("a.employee_id", strEmpID) & " and (a.left_date is null or a.left_date<#01/02/1900#) group by " & strGroup & " order by " & strGroup))
     End Function
 
-    ''' <summary>Employees joined / left (caller 24, table Emp_Info_PaySlip): the employees of strEmpID whose joining (Cond1 JOIN_DATE) or leaving date (LEFT_DATE) falls in the period.</summary>
+    ''' <summary>Joined / left employees (caller 24, table Emp_Info_PaySlip): the employees of strEmpID whose joining (Cond1 JOIN_DATE) or leaving date (LEFT_DATE) falls in the period.</summary>
     Public Function sp_Employees_Left_Join(ByVal strConstring As String, ByVal Cond1 As String, ByVal strEmpID As String, ByVal dtFrom As Date, ByVal dtTo As Date, Optional ByVal strDbtype As String = "ACCESS") As DataSet
-        Dim strCol As String = If(Cond1.ToUpper = "JOIN_DATE", "a.join_date", "a.left_date")
-        Return InSet(JetTable(strConstring, "Emp_Info_PaySlip", "select " & EMP_INFO & " from " & EmpFrom() & " where " & EmpIn("a.employee_id", strEmpID) & " and " & strCol & ">=? and " & strCol & "<? order by " & ROW_NUM & "," & strCol, dtFrom.Date, Until(dtTo)))
+        Dim strCol As String = If(Cond1 = "JOIN_DATE", "a.join_date", "a.left_date")
+        Return InSet(JetTable(strConstring, "Emp_Info_PaySlip", "select " & EMP_INFO & " from " & EmpFrom() & " where " & EmpIn("a.employee_id", strEmpID) & " and " & strCol & ">=? and " & strCol & "<? order by " & ROW_NUM, dtFrom.Date, Until(dtTo)))
     End Function
 #End Region
 
@@ -1337,7 +1342,7 @@ Public Module DalModuleFunction
     ''' (DEPARTMENT, DESIGNATION, GRADE, LEAVETYPE, ...): the masters of tag Cond1 by name.
     ''' </summary>
     Public Function sp_Get_Master(ByVal strConstring As String, ByVal Cond1 As String, Optional ByVal strDbtype As String = "ACCESS") As DataSet
-        Return InSet(JetTable(strConstring, "Master", "select id,trim(name) as name,trim(disp_name) as disp_name,trim(remarks) as remarks from emp_common_master where tag_type=? order by trim(name)", Cond1))
+        Return InSet(JetTable(strConstring, "Master", "select iif(isnull(id),0,id) as id,iif(isnull(name),'',name) as name,iif(isnull(disp_name),'',disp_name) as disp_name,iif(isnull(remarks),'',remarks) as remarks from emp_common_master where tag_type=? order by name", Cond1))
     End Function
 #End Region
 
