@@ -1,7 +1,8 @@
 -- Custom field report (frm_CustomRepExcel through GetReport_DataSet caller 37): for the employees
--- whose ids @EmpList holds (the XML of a DataTable of employee_id values), the report @ReqTag over
--- the period with only the columns @Fields selects ("[ColName] as [Display name],..."), ordered by
--- date when @OrderBy is Date, else by employee code. EmpDetail gives one row an employee; the
+-- @EmpList gives (the XML of a DataTable of employee_id values, or a table's name; read by
+-- sp_SelectedEmployees), the report @ReqTag over the period with only the columns @Fields selects
+-- ("[ColName] as [Display name],..."), ordered by date when @OrderBy is Date, else by employee
+-- code. EmpDetail gives one row an employee; the
 -- attendance reports one row an employee and day: EmpDailyAtt every day, EmpPresent, EmpAbsent and
 -- EmpOnDuty the days of that status, EmpEarlyArr, EmpLateArr, EmpEarlyDep and EmpLateDep the days of
 -- early or late arrival or departure (with those minutes in shift_late_minute / early_dep_minute),
