@@ -372,6 +372,7 @@ sealed partial class Session
                     if (p.ParameterValue is DefaultLiteral) a.Value = new DefaultMarker();
                     else if (p.ParameterValue is ColumnReferenceExpression cr && cr.MultiPartIdentifier.Count == 1)
                         a.Value = cr.MultiPartIdentifier.Identifiers[0].Value; // bare word argument
+                    else if (p.ParameterValue is IdentifierLiteral il) a.Value = il.Value;
                     else a.Value = Eval(p.ParameterValue, f).value;
                     if (p.IsOutput && p.ParameterValue is VariableReference vr) a.Target = f.Var(vr.Name);
                     args.Add(a);

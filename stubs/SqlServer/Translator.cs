@@ -342,7 +342,9 @@ sealed class Translator
             case InlineDerivedTable idt:
             {
                 var rows = idt.RowValues.Select(rv => "SELECT " + string.Join(", ", rv.ColumnValues.Select((v, i) => Expr(v, scope).sql + " AS " + Q(idt.Columns[i].Value))));
-                var first = idt.RowValues[0].ColumnValues.Select((v, i) => new Column(idt.Columns[i].Value, Expr(v, scope).type)).ToList();
+                // Each column takes the first row's type at the widest length of all rows, as SQL Server sizes VALUES.
+                var first = idt.Columns.Select((c, i) => new Column(c.Value, idt.RowValues.Select(rv => Expr(rv.ColumnValues[i], scope).type)
+                    .Aggregate((a, b) => b.Length == -1 || (a.Length != -1 && b.Length > a.Length) ? new SqlType(a.Kind, b.Length, a.Precision, a.Scale) : a))).ToList();
                 scope.Srcs.Add(new Src { Alias = idt.Alias.Value, Table = idt.Alias.Value, Cols = first });
                 return "(" + string.Join(" UNION ALL ", rows) + ") AS " + Q(idt.Alias.Value);
             }
@@ -688,7 +690,7 @@ sealed class Translator
                 return ("avg(" + distinct + x + ")", t.Kind == TK.Decimal ? new SqlType(TK.Decimal, 0, 38, (byte)Math.Max((int)t.Scale, 6)) : t.Kind == TK.Unknown ? SqlType.Float : t);
             }
             case "stdev": return ("NULL", SqlType.Float);
-            case "string_agg": { var a = A(); return ("group_concat(" + a[0].sql + ", " + a[1].sql + ")", new SqlType(TK.NVarChar, -1)); }
+            case "string_agg": { var a = A(); return ("group_concat(" + a[0].sql + ", " + a[1].sql + (fc?.WithinGroupClause?.OrderByClause is { } wg ? OrderBy(wg, scope, false) : "") + ")", new SqlType(TK.NVarChar, -1)); }
             case "object_id":
                 return ("(SELECT \"__o\".id FROM sysobjects AS \"__o\" WHERE \"__o\".name = tsql_objname(" + Expr(ps[0], scope).sql + ") COLLATE TSQL)", SqlType.Int);
             case "object_name":
