@@ -251,3 +251,9 @@ FROM emp_attendance_tra a
     LEFT JOIN emp_common_master d ON d.id = e.designation_id
     LEFT JOIN shift_master s ON s.id = a.shift_id
 GO
+-- Each employee's leave of a type (emp_common_master LEAVETYPE) in a year: the opening balance and
+-- the days encashed; the leave registers take the days taken from emp_leave_entry.
+CREATE TABLE emp_leave_tra (
+    employee_id int NOT NULL, leave_id int NOT NULL, leave_year int NOT NULL, opening decimal(10, 2) NULL,
+    encash decimal(10, 2) NULL)
+GO
