@@ -68,6 +68,8 @@ Partial Public Class frmPunchDownload
             df.show_data("Please Wait ...Processing")
             Me.Cursor = Cursors.Hand
             blnDownload = True
+            ' The H-series and FK downloads read the choice from blnNewRec without setting it.
+            blnNewRec = cbxNew.Checked
             ' Save is enabled before the download starts. If the download throws, the button stays
             ' enabled.
             btnSave.Enabled = True

@@ -422,8 +422,11 @@ Partial Public Class frmPunchDownload
     ''' Downloads the log of an S-FB5K face terminal: Download_Punch, reading through axCZKEM1.
     ''' </summary>
     Private Function Download_ZkeeperPunch() As Boolean
+        Dim intRows As Integer = Ds_GridRec.Tables("Emp_Punch").Rows.Count
         strConnType = "FACE"
-        Return Download_Punch()
+        Download_ZkeeperPunch = Download_Punch()
+        ' Download_Punch counts on its own; the download's total (i) counts the rows it added.
+        i += Ds_GridRec.Tables("Emp_Punch").Rows.Count - intRows
     End Function
 
     ''' <summary>
@@ -515,6 +518,7 @@ Partial Public Class frmPunchDownload
                 Rw_PunchTbl.Item("Apl_userid") = 0
                 Rw_PunchTbl.Item("Punch_Img") = PunchImage
                 Total_cnt += 1
+                i += 1
                 LabelTotal.Text = "Total : " & Total_cnt
                 Application.DoEvents()
                 Ds_GridRec.Tables("Emp_Punch").Rows.Add(Rw_PunchEmp)
