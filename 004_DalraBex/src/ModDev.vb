@@ -14,6 +14,14 @@ Partial Module ModDev
     Public intDeviceCode As Integer
     Public axCZKEM1 As zkemkeeper.CZKEM
     Public mActiveDevice As String
+
+    ''' <summary>
+    ''' The H-series terminals' texts are read as code page 20936, which the code-pages package
+    ''' provides; it is registered before the first device routine runs.
+    ''' </summary>
+    Sub New()
+        System.Text.Encoding.RegisterProvider(System.Text.CodePagesEncodingProvider.Instance)
+    End Sub
     ''' <summary>The progress window of ShowWorking, shared by the forms that run device jobs.</summary>
     Private objShow As MyProgress
     ''' <summary>

@@ -116,4 +116,97 @@ Public Class DeviceScreenTests
         Assert.Contains(seen, Function(s) s.Contains("Do you want to save attendance punch"))
     End Sub
 
+    Private Sub ThreePunches()
+        Terminal(1, "Standard", "S-B100", "SN1", "101 | 2024-03-05 09:01:00 | 1 | 0 | ", "102 | 2024-03-06 09:05:00 | 3 | 0 | ", "101 | 2024-03-06 18:00:00 | 1 | 1 | ")
+    End Sub
+
+    ''' <summary>Downloads the punches of 5-6 March from terminal 1, answering No to saving them.</summary>
+    Private Function DownloadUnsaved() As frmPunchDownload
+        Dim frm As frmPunchDownload = Ui.Open(New frmPunchDownload("SQL"))
+        Ui.Find(Of DateTimePicker)(frm, "dtpFrom").Value = New Date(2024, 3, 5)
+        Ui.Find(Of DateTimePicker)(frm, "dtpTo").Value = New Date(2024, 3, 6)
+        Tick(frm, "dgvDev", "1")
+        Ui.Click(frm, "btnDownload")
+        Return frm
+    End Function
+
+    Private Shared Function SaveNo(ByVal f As Form) As Boolean
+        If f.Text <> "Please confirm" Then Return False
+        Ui.Answer(f, "No")
+        Return True
+    End Function
+
+    <Fact>
+    Public Sub DownloadedPunchesAreSavedLaterOnce()
+        ThreePunches()
+        Ui.Run(Sub()
+                   Dim frm As frmPunchDownload = DownloadUnsaved()
+                   Assert.Equal("0", Scalar("select count(*) from Tran_DeviceAttRec"))
+                   Ui.Click(frm, "btnSave")
+                   Assert.False(Ui.Find(Of Button)(frm, "btnSave").Enabled)
+                   frm.Close()
+               End Sub, AddressOf SaveNo)
+        Assert.Equal("3", Scalar("select count(*) from Tran_DeviceAttRec"))
+        ' The terminal still holds the punches: downloaded and saved again, none is stored twice.
+        Ui.Run(Sub() DownloadUnsaved().Close())
+        Assert.Equal("3", Scalar("select count(*) from Tran_DeviceAttRec"))
+    End Sub
+
+    <Fact>
+    Public Sub PunchDownloadSearchBoxesFilterTheirGrids()
+        Ui.Run(Sub()
+                   ThreePunches()
+                   Terminal(2, "Standard", "S-B100", "SN2")
+                   Dim frm As frmPunchDownload = DownloadUnsaved()
+                   Dim dgvDev As DataGridView = Ui.Find(Of DataGridView)(frm, "dgvDev")
+                   dgvDev.CurrentCell = dgvDev.Rows(0).Cells("Dev_Name")
+                   Ui.Find(Of TextBox)(frm, "txt_Search").Text = "Gate 2"
+                   Assert.Equal(1, dgvDev.RowCount)
+                   Ui.Click(frm, "Button1")
+                   Assert.Equal(2, dgvDev.RowCount)
+                   Dim dgvData As DataGridView = Ui.Find(Of DataGridView)(frm, "dgvData")
+                   dgvData.CurrentCell = dgvData.Rows(0).Cells("Employee_Name")
+                   Ui.Find(Of TextBox)(frm, "txt_Search1").Text = "Emp 102"
+                   Assert.Equal(1, dgvData.RowCount)
+                   Ui.Click(frm, "btn_Clear")
+                   Assert.Equal("", Ui.Find(Of TextBox)(frm, "txt_Search1").Text)
+                   Assert.Equal(3, dgvData.RowCount)
+                   frm.Close()
+               End Sub, AddressOf SaveNo)
+    End Sub
+
+    ''' <summary>Opens the device controller on the only device and connects to it.</summary>
+    Private Shared Function DevAdmin() As frmDevAdmin
+        Dim frm As frmDevAdmin = Ui.Open(New frmDevAdmin("SQL"))
+        Ui.Click(frm, "btnConnect")
+        Return frm
+    End Function
+
+    <Theory>
+    <InlineData("Standard", "S-B100", True)>
+    <InlineData("Standard", "S-B8CB", True)>
+    <InlineData("Face and Finger", "S-FBD4K", True)>
+    <InlineData("Standard", "S-B7C", True)>
+    <InlineData("Face", "S-FB5K", False)>
+    Public Sub DeviceConnectsAndTellsItsCounts(ByVal strBrand As String, ByVal strProduct As String, ByVal blnInfo As Boolean)
+        Terminal(1, strBrand, strProduct, "SN1", "101 | 2024-03-05 09:01:00 | 1 | 0 | ")
+        Dim strUsers As String = "", strSerial As String = ""
+        Dim seen As List(Of String) = Ui.Run(
+            Sub()
+                Dim frm As frmDevAdmin = DevAdmin()
+                Assert.Equal("Device connected successfully", Ui.Find(Of Label)(frm, "lblMessage").Text)
+                Assert.True(Ui.Find(Of Button)(frm, "btnGetDevInfo").Enabled)
+                Ui.Click(frm, "btnGetDevInfo")
+                strUsers = Ui.Find(Of Label)(frm, "lblUserCnt").Text
+                strSerial = Ui.Find(Of TextBox)(frm, "txt_DevSno").Text.TrimEnd(Chr(0))
+                frm.Close()
+            End Sub)
+        If blnInfo Then
+            Assert.Equal("2", strUsers)
+            Assert.Equal("SN1", strSerial)
+        Else
+            Assert.Contains(seen, Function(s) s.Contains("Operation Fail"))
+        End If
+    End Sub
+
 End Class
