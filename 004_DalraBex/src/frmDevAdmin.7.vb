@@ -249,7 +249,7 @@ Partial Public Class frmDevAdmin
                         End If
                         df.Dispose()
 
-                    ElseIf strProduct = "S-B7CB" Or strProduct = "S-B10CB" Then
+                    ElseIf strProduct = "S-B7C" Or strProduct = "S-B10CB" Then
                         'called from H7 & H10 series device
                         tcDevice.TabPages.Clear()
 

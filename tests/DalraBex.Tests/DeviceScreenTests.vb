@@ -209,4 +209,93 @@ Public Class DeviceScreenTests
         End If
     End Sub
 
+    ''' <summary>The value of strKey in the terminal's device.txt ("" when absent).</summary>
+    Private Shared Function DeviceKey(ByVal strDir As String, ByVal strKey As String) As String
+        Dim strLine As String = File.ReadAllLines(Path.Combine(strDir, "device.txt")).FirstOrDefault(Function(l) l.StartsWith(strKey & "="))
+        Return If(strLine Is Nothing, "", strLine.Substring(strKey.Length + 1))
+    End Function
+
+    <Theory>
+    <InlineData("Standard", "S-B100")>
+    <InlineData("Face With Temperature", "S-B6CB")>
+    <InlineData("Standard", "S-B8CB")>
+    <InlineData("Face and Finger", "S-FBD4K")>
+    <InlineData("Standard", "S-B7C")>
+    Public Sub DeviceTimeIsReadAndSetToThePcClock(ByVal strBrand As String, ByVal strProduct As String)
+        Dim strDir As String = Terminal(1, strBrand, strProduct, "SN1")
+        File.AppendAllText(Path.Combine(strDir, "device.txt"), "clock=7200" & vbLf)
+        Dim strRead As String = ""
+        Dim seen As List(Of String) = Ui.Run(
+            Sub()
+                Dim frm As frmDevAdmin = DevAdmin()
+                Ui.Click(frm, "btnGetDevTime")
+                strRead = Ui.Find(Of Label)(frm, "lblCurrentTime").Text
+                Ui.Click(frm, "btnUpdateDevTime")
+                frm.Close()
+            End Sub)
+        Assert.Contains(" " & Date.Now.AddHours(2).ToString("HH") & ":", strRead)
+        Assert.InRange(CInt(DeviceKey(strDir, "clock")), -5, 5)
+        Assert.DoesNotContain(seen, Function(s) s.Contains("Fail") Or s.Contains("could not"))
+    End Sub
+
+    <Theory>
+    <InlineData("Standard", "S-B100")>
+    <InlineData("Face With Temperature", "S-B6CB")>
+    Public Sub CompanyNameIsWrittenToTheDeviceAndReadBack(ByVal strBrand As String, ByVal strProduct As String)
+        Dim strDir As String = Terminal(1, strBrand, strProduct, "SN1")
+        Dim strShown As String = ""
+        Ui.Run(Sub()
+                   Dim frm As frmDevAdmin = DevAdmin()
+                   Ui.Find(Of TextBox)(frm, "txtComp").Text = "Weld Works"
+                   Ui.Click(frm, "btnSetCompany")
+                   Ui.Find(Of TextBox)(frm, "txtCompDisp").Text = ""
+                   Ui.Click(frm, "btnGetCompany")
+                   strShown = Ui.Find(Of TextBox)(frm, "txtCompDisp").Text
+                   frm.Close()
+               End Sub)
+        Assert.Equal("Weld Works", DeviceKey(strDir, "company"))
+        Assert.Equal("Weld Works", strShown)
+    End Sub
+
+    <Theory>
+    <InlineData("Standard", "S-B100", True)>
+    <InlineData("Face With Temperature", "S-B6CB", True)>
+    <InlineData("Standard", "S-B8CB", False)>
+    <InlineData("Face and Finger", "S-FBD4K", True)>
+    <InlineData("Standard", "S-B7C", False)>
+    Public Sub AttendanceLogIsEmptiedAndTheDeletionRecorded(ByVal strBrand As String, ByVal strProduct As String, ByVal blnRecorded As Boolean)
+        Dim strDir As String = Terminal(1, strBrand, strProduct, "SN1", "101 | 2024-03-05 09:01:00 | 1 | 0 | ", "102 | 2024-03-05 09:05:00 | 1 | 0 | ")
+        Dim seen As List(Of String) = Ui.Run(Sub()
+                          Dim frm As frmDevAdmin = DevAdmin()
+                          Ui.Click(frm, "btn_ClearLog")
+                          frm.Close()
+                      End Sub)
+        Assert.Contains(seen, Function(s) s.Contains("log deleted successfully"))
+        Assert.Equal("", File.ReadAllText(Path.Combine(strDir, "glog.txt")).Trim)
+        If blnRecorded Then Assert.Equal("1|2|SN1", Scalar("select dev_id from devlog_deleted") & "|" & Scalar("select rec_count from devlog_deleted") & "|" & Scalar("select dev_sno from devlog_deleted"))
+    End Sub
+
+    <Theory>
+    <InlineData("Standard", "S-B100")>
+    <InlineData("Face With Temperature", "S-B6CB")>
+    <InlineData("Standard", "S-B8CB")>
+    <InlineData("Face and Finger", "S-FBD4K")>
+    <InlineData("Standard", "S-B7C")>
+    Public Sub DeviceIsEmptiedOfUsersAndFingerprints(ByVal strBrand As String, ByVal strProduct As String)
+        Dim strDir As String = Terminal(1, strBrand, strProduct, "SN1")
+        File.WriteAllText(Path.Combine(strDir, "templates.txt"), "101" & vbTab & "0" & vbTab & "0A0B0C" & vbLf & "102" & vbTab & "1" & vbTab & "0D0E" & vbLf)
+        Ui.Run(Sub()
+                   Dim frm As frmDevAdmin = DevAdmin()
+                   Ui.Click(frm, "btnEmptyUser")
+                   frm.Close()
+               End Sub)
+        Assert.Equal("", File.ReadAllText(Path.Combine(strDir, "templates.txt")).Trim)
+        Ui.Run(Sub()
+                   Dim frm As frmDevAdmin = DevAdmin()
+                   Ui.Click(frm, "btnClearPunch")
+                   frm.Close()
+               End Sub)
+        Assert.Equal("", File.ReadAllText(Path.Combine(strDir, "users.txt")).Trim)
+    End Sub
+
 End Class
