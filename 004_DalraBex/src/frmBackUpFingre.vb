@@ -66,7 +66,6 @@ Public Class frmBackUpFingre
     Private strCardNo As String
     Private strFieldNm As String
     Private DtBackupFailedDevice As New DataTable
-    Public axCZKEM1 As zkemkeeper.CZKEM
     Private dbFaceEnrollTble As DataTable
 
     Private blnDevSr As Boolean

@@ -36,10 +36,9 @@ Partial Public Class frm_BackupRestorePunch
                 Using objDevice As BCLWeldaRo.BCLDevice = New BCLWeldaRo.BCLDevice(G_ConString, , strDatabaseType)
                     Dim sql As String = String.Empty
                     If rdRestore.Checked Then
-                        ' Only network Face readers of these two products get the face list. For
-                        ' any other network Face product, Dt_Emp is left as it was and is shown
-                        ' again.
-                        If strDevType = "Face" And strDevConType = "NETWORK" Then
+                        ' Only network Face readers of these two products get the face list; the
+                        ' other terminals (S-FB5K faces too) get their stored fingers and users.
+                        If strDevType = "Face" And strDevConType = "NETWORK" And (product.ToUpper() = "S-F1K" Or product.ToUpper() = "S-F2K") Then
                             ' Both sides are upper-cased, so the product match ignores case.
                             If product.ToUpper() = "S-F1K".ToUpper() Or product.ToUpper() = "S-F2K".ToUpper() Then
                                 ' SQL passes a built exec string, ACCESS uses a helper, and any

@@ -137,7 +137,6 @@ Partial Public Class frm_BackupRestorePunch
     Dim strDatatabaseType As String
     Dim vCurCelId As Integer
     Dim m_intErrorCode As Integer
-    Public axCZKEM1 As zkemkeeper.CZKEM
     Dim Ds_Permission As DataSet
     Dim DtBackupFailedDevice As DataTable
     Dim DT_Restore_PunchWithImage As DataTable

@@ -81,7 +81,12 @@ namespace AxFP_CLOCKLib
             byte[] data = N.GetEnroll(dwEnrollNumber, dwBackupNumber, ref dwPrivilege, ref dwPassWord);
             if (data == null) return false;
             if (array == null) dwEnrollData = data;
-            else Buffer.BlockCopy(data, 0, array, 0, Math.Min(data.Length, Buffer.ByteLength(array)));
+            else
+            {
+                Buffer.BlockCopy(data, 0, array, 0, Math.Min(data.Length, Buffer.ByteLength(array)));
+                // As COM hands a by-reference variant back: the array itself, no longer wrapped.
+                dwEnrollData = array;
+            }
             return true;
         }
 

@@ -298,4 +298,79 @@ Public Class DeviceScreenTests
         Assert.Equal("", File.ReadAllText(Path.Combine(strDir, "users.txt")).Trim)
     End Sub
 
+    ''' <summary>Enrols users 101 and 102 with one record each under index intIndex (bytes 1 to 8, 9 to 16).</summary>
+    Private Shared Sub Enrol(ByVal strDir As String, ByVal intIndex As Integer)
+        File.WriteAllText(Path.Combine(strDir, "templates.txt"), "101" & vbTab & intIndex & vbTab & "0102030405060708" & vbLf & "102" & vbTab & intIndex & vbTab & "090A0B0C0D0E0F10" & vbLf)
+    End Sub
+
+    <Fact>
+    Public Sub FingerprintsAndFacesOfManyTerminalsAreBackedUp()
+        Dim families()() As String = {New String() {"Standard", "S-B100", "0"}, New String() {"Standard", "S-B8CB", "0"}, New String() {"Standard", "S-B7C", "0"},
+                                      New String() {"Face and Finger", "S-FBD4K", "0"}, New String() {"Face", "S-FB5K", "0"}, New String() {"Face", "S-F1K", "12"}}
+        For intCode As Integer = 1 To families.Length
+            Enrol(Terminal(intCode, families(intCode - 1)(0), families(intCode - 1)(1), "SN" & intCode), CInt(families(intCode - 1)(2)))
+        Next
+        Dim strStatus As String = ""
+        Ui.Run(Sub()
+                   Dim frm As frmBackUpFingre = Ui.Open(New frmBackUpFingre("SQL"))
+                   Tick(frm, "dgvDev", "1", "2", "3", "4", "5", "6")
+                   Ui.Click(frm, "cmdBackUp")
+                   strStatus = Ui.Find(Of Label)(frm, "lblStatus").Text
+                   frm.Close()
+               End Sub)
+        Assert.Equal("Backup Successfully taken", strStatus)
+        For intCode As Integer = 1 To 5
+            Assert.Equal("1", Scalar("select count(*) from Mst_DevBackup where Device_Id='" & intCode & "' and Enroll_No='102' and Finger_No=0"))
+        Next
+        Assert.Equal("1", Scalar("select count(*) from tbl_FaceBackup where Dev_Id='6' and Card_No='102'"))
+    End Sub
+
+    ''' <summary>Raises a click on the content of grid strName's cell (column 0, the row of Dev_Code strCode).</summary>
+    Private Shared Sub ClickCheck(ByVal frm As Form, ByVal strName As String, ByVal strCode As String)
+        Dim grid As DataGridView = Ui.Find(Of DataGridView)(frm, strName)
+        Dim row As DataGridViewRow = grid.Rows.Cast(Of DataGridViewRow).First(Function(r) CType(r.DataBoundItem, DataRowView)("Dev_Code").ToString = strCode)
+        row.Cells("chk").Value = 1
+        GetType(DataGridView).GetMethod("OnCellContentClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(row.Cells("chk").ColumnIndex, row.Index)})
+    End Sub
+
+    ''' <summary>The records of templates.txt, sorted, as "enroll index hex".</summary>
+    Private Shared Function Templates(ByVal strDir As String) As String
+        Dim strFile As String = Path.Combine(strDir, "templates.txt")
+        If Not File.Exists(strFile) Then Return ""
+        Return String.Join("|", File.ReadAllLines(strFile).Where(Function(l) l.Trim.Length > 0).Select(Function(l) l.ToUpper).OrderBy(Function(l) l))
+    End Function
+
+    <Theory>
+    <InlineData("Standard", "S-B100", "0")>
+    <InlineData("Face With Temperature", "S-B6CB", "0")>
+    <InlineData("Standard", "S-B8CB", "0")>
+    <InlineData("Standard", "S-B7C", "0")>
+    <InlineData("Face and Finger", "S-FBD4K", "0")>
+    <InlineData("Face", "S-FB5K", "0")>
+    <InlineData("Face", "S-F1K", "12")>
+    Public Sub BackupIsRestoredToAnotherTerminal(ByVal strBrand As String, ByVal strProduct As String, ByVal strIndex As String)
+        Dim strFrom As String = Terminal(1, strBrand, strProduct, "SN1")
+        Enrol(strFrom, CInt(strIndex))
+        Dim strTo As String = Terminal(2, strBrand, strProduct, "SN2")
+        File.WriteAllText(Path.Combine(strTo, "users.txt"), "")
+        Ui.Run(Sub()
+                   Dim frm As frmBackUpFingre = Ui.Open(New frmBackUpFingre("SQL"))
+                   Tick(frm, "dgvDev", "1")
+                   Ui.Click(frm, "cmdBackUp")
+                   frm.Close()
+               End Sub)
+        Dim seen As List(Of String) = Ui.Run(
+            Sub()
+                Dim frm As frm_BackupRestorePunch = Ui.Open(New frm_BackupRestorePunch("SQL"))
+                Ui.Click(frm, "btnLoadData")
+                ClickCheck(frm, "dgv_Device", "1")
+                Ui.Find(Of CheckBox)(frm, "chk_AllEmp").Checked = True
+                Tick(frm, "dgv_ToDevice", "2")
+                Ui.Click(frm, "btn_Save")
+                frm.Close()
+            End Sub)
+        Assert.Equal(Templates(strFrom), Templates(strTo))
+        Assert.Contains("102", File.ReadAllText(Path.Combine(strTo, "users.txt")))
+    End Sub
+
 End Class
