@@ -15,7 +15,7 @@ Partial Public Class frm_EmployeeMaster
 #End Region
 
 #Region " Form Properties "
-    Private Sub frm_Employee_Master_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frm_Employee_Master_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' Stays True while setup runs and is set back to False only after the last step.
             blnFormLoad = True

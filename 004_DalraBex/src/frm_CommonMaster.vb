@@ -1,0 +1,184 @@
+Imports BCLWeldaRo
+''' <summary>
+''' One record of a master that BCLCommonMaster keeps by key: a name (its caption given by the
+''' caller), a display name and remarks; the state and city masters also take their country or
+''' state, the holiday master its holiday group and date. Opened by UserControlMain, by the wizard
+''' (hosted in a page, which calls CheckControl and btn_Save_Click) and by the employee master to
+''' create a designation, grade, ... typed there.
+''' </summary>
+Public Class frm_CommonMaster
+    Dim strMode As String
+    Dim strHeader As String
+    Dim strCaption As String
+    Dim strMasterType As String
+    Dim intMstId As Integer
+    Dim Dt_SelectedRecord As DataTable
+    Dim strNewName As String
+    Dim strDbType As String
+    Dim strParentKey As String
+    Dim Dt_Parent As DataTable
+    ''' <summary>True when the record intMstId is stored; a MODIFY of a record not yet stored adds it.</summary>
+    Dim blnStored As Boolean
+
+
+    ''' <summary>
+    ''' strMode NEW, MODIFY or VIEW; strMasterType the BCLCommonMaster key; intMst_Id and
+    ''' Dt_Selected_Record the record to show (MODIFY, VIEW); strName the name a NEW record starts
+    ''' with.
+    ''' </summary>
+    Public Sub New(ByVal strMode As String, ByVal strHeader As String, ByVal strCaption As String, ByVal strMasterType As String, Optional ByVal intMst_Id As Integer = 0, Optional ByVal Dt_Selected_Record As DataTable = Nothing, Optional ByVal strName As String = "", Optional ByVal strDatabaseType As String = "SQL")
+        Me.strMode = strMode
+        Me.strHeader = strHeader
+        Me.strCaption = strCaption
+        Me.strMasterType = strMasterType.Trim.ToUpper
+        intMstId = intMst_Id
+        Dt_SelectedRecord = Dt_Selected_Record
+        strNewName = strName
+        strDbType = strDatabaseType
+        InitializeComponent()
+    End Sub
+
+    Private Sub frm_CommonMaster_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            Me.Text = strHeader
+            lbl_Header.Text = strHeader
+            lbl_Name.Text = strCaption
+            ' The state and city masters hang under a country or state, a holiday under its group.
+            Select Case strMasterType
+                Case "STATE"
+                    strParentKey = "COUNTRY" : lbl_Parent.Text = "Country"
+                Case "CITY"
+                    strParentKey = "STATE" : lbl_Parent.Text = "State"
+                Case "HOLIDAYMST"
+                    strParentKey = "HOLIDAYGROUP" : lbl_Parent.Text = "Holiday Group"
+            End Select
+            lbl_Parent.Visible = strParentKey IsNot Nothing
+            ddl_Parent.Visible = strParentKey IsNot Nothing
+            lbl_Date.Visible = (strMasterType = "HOLIDAYMST")
+            dtp_Date.Visible = (strMasterType = "HOLIDAYMST")
+            If strParentKey IsNot Nothing Then Fill_Parent()
+
+            If strMode.ToUpper = "NEW" Then
+                Clear_Control(Me)
+                txt_Name.Text = strNewName
+                dtp_Date.Value = Date.Today
+            Else
+                Fill_Data()
+                If strMode.ToUpper = "VIEW" Then
+                    Enable_False(Me)
+                    btn_Save.Enabled = False
+                End If
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    Private Sub Fill_Parent()
+        Using objMaster As New BCLCommonMaster(G_ConString, strParentKey, strDbType, intGlobalUserID)
+            Dt_Parent = objMaster.GetMaster(0, strDbType).Tables("Master_info")
+        End Using
+        ddl_Parent.SelectedIndex = -1
+        ddl_Parent.Items.Clear()
+        ddl_Parent.DropDownStyle = CustomComboBox.CustomDropDownStyle.DropDownList
+        ddl_Parent.LoadingType = CustomComboBox.CaricamentoCombo.DataTable
+        ddl_Parent.SourceDataString = New String() {"name", "id"}
+        ddl_Parent.SourceDataTable = Dt_Parent
+    End Sub
+
+    ''' <summary>Shows record intMstId of the list the caller passed.</summary>
+    Private Sub Fill_Data()
+        blnStored = False
+        If Dt_SelectedRecord Is Nothing Then Exit Sub
+        Dim drRecord() As DataRow = Dt_SelectedRecord.Select("id=" & intMstId.ToString)
+        If drRecord.Length = 0 Then Exit Sub
+        blnStored = True
+        Dim dr As DataRow = drRecord(0)
+        txt_Name.Text = dr("name").ToString
+        If dr.Table.Columns.Contains("disp_name") Then txt_DispName.Text = dr("disp_name").ToString
+        If dr.Table.Columns.Contains("remarks") Then txt_Remarks.Text = dr("remarks").ToString
+        If dr.Table.Columns.Contains("holiday_date") AndAlso Not IsDBNull(dr("holiday_date")) Then dtp_Date.Value = CDate(dr("holiday_date"))
+        Dim strParentCol As String = If(dr.Table.Columns.Contains("parent_id"), "parent_id", "grp_id")
+        If strParentKey IsNot Nothing AndAlso Dt_Parent IsNot Nothing AndAlso dr.Table.Columns.Contains(strParentCol) Then
+            For Each drParent As DataRow In Dt_Parent.Select("id=" & Val(dr(strParentCol).ToString))
+                ddl_Parent.Text = drParent("name").ToString
+            Next
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' True when the name is given (and the country, state or group where one is asked for) and
+    ''' no other record of the master has it.
+    ''' </summary>
+    Public Function CheckControl() As Boolean
+        If IsInvalidField(txt_Name, ep, strCaption & " is Required !", "Require!") = False Then
+            Return False
+        End If
+        If strParentKey IsNot Nothing AndAlso ddl_Parent.SelectedItem Is Nothing Then
+            MessageBox.Show(lbl_Parent.Text & " is Required !", "Require!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            ddl_Parent.Focus()
+            Return False
+        End If
+        Using objMaster As New BCLCommonMaster(G_ConString, strMasterType, strDbType, intGlobalUserID)
+            If objMaster.IsAlreadyMasterName(txt_Name.Text.Trim, If(strMode.ToUpper = "NEW", 0, intMstId), 0, strDbType, Date.MinValue) Then
+                MessageBox.Show(txt_Name.Text.Trim & " already exists.", "Duplicate " & strCaption, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                txt_Name.Focus()
+                Return False
+            End If
+        End Using
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Stores the record: NEW adds it under the next id, MODIFY writes it over record intMstId (or
+    ''' adds it under that id when it is not stored yet, as the wizard's first run does).
+    ''' </summary>
+    Public Sub btn_Save_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Save.Click
+        Try
+            If sender Is btn_Save AndAlso CheckControl() = False Then Exit Sub
+            Using objMaster As New BCLCommonMaster(G_ConString, strMasterType, strDbType, intGlobalUserID)
+                Dim objDataSet As DataSet = objMaster.GetNewMasterDS
+                Dim dt As DataTable = objDataSet.Tables("Master_info")
+                Dim dr As DataRow = dt.NewRow
+                Dim blnNew As Boolean = (strMode.ToUpper = "NEW")
+                If blnNew Then intMstId = objMaster.GetMaxMasterID(strDbType)
+                dr("id") = intMstId
+                dr("name") = txt_Name.Text.Trim
+                If dt.Columns.Contains("disp_name") Then dr("disp_name") = txt_DispName.Text.Trim
+                If dt.Columns.Contains("remarks") Then dr("remarks") = txt_Remarks.Text.Trim
+                If dt.Columns.Contains("holiday_date") Then dr("holiday_date") = dtp_Date.Value.Date
+                If strParentKey IsNot Nothing Then
+                    dr(If(dt.Columns.Contains("parent_id"), "parent_id", "grp_id")) = CInt(ddl_Parent.SelectedItem.Col2)
+                ElseIf dt.Columns.Contains("parent_id") Then
+                    dr("parent_id") = 0
+                End If
+                dt.Rows.Add(dr)
+                Dim blnSaved As Boolean
+                If blnNew Or Not blnStored Then
+                    blnSaved = objMaster.AddMaster(objDataSet, strDbType)
+                Else
+                    blnSaved = objMaster.UpdateMaster(objDataSet, strDbType)
+                End If
+                If Not blnSaved Then Throw New Exception("Saving " & strHeader & " failed")
+                blnStored = True
+                strMode = "MODIFY"
+            End Using
+            If Me.TopLevel Then
+                MessageBox.Show(strCaption & " " & txt_Name.Text.Trim & " saved.", "Save", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Me.DialogResult = Windows.Forms.DialogResult.OK
+                Me.Close()
+            End If
+        Catch ex As Exception
+            If sender IsNot btn_Save Then Throw
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    Private Sub btn_Exit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Exit.Click
+        Me.Close()
+    End Sub
+
+    Private Sub frm_CommonMaster_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode = Keys.Escape Then Me.Close()
+    End Sub
+End Class
