@@ -10,7 +10,7 @@ Public Class frmAccessCtrl
 
 
     Public Sub New(ByVal strDbtype As String)
-        strDbType = strDbtype
+        Me.strDbType = strDbtype
         InitializeComponent()
     End Sub
 

@@ -12,7 +12,7 @@ Public Class frmAssignRoleToUser
 
 
     Public Sub New(ByVal strDbtype As String)
-        strDbType = strDbtype
+        Me.strDbType = strDbtype
         InitializeComponent()
     End Sub
 

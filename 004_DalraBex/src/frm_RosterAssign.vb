@@ -17,7 +17,7 @@ Public Class frm_RosterAssign
 
 
     Public Sub New(ByVal strDbtype As String, Optional ByVal intRoster_Id As Integer = 0)
-        strDbType = strDbtype
+        Me.strDbType = strDbtype
         intRosterId = intRoster_Id
         InitializeComponent()
     End Sub

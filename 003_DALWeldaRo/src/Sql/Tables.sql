@@ -251,3 +251,24 @@ FROM emp_attendance_tra a
     LEFT JOIN emp_common_master d ON d.id = e.designation_id
     LEFT JOIN shift_master s ON s.id = a.shift_id
 GO
+-- The salary heads of the employee master's earning (E) and deduction (D) grids; the amounts of
+-- an employee are in emp_allowance_tra.
+CREATE TABLE allowance_master (id int NOT NULL PRIMARY KEY, name nvarchar(100) NOT NULL, alw_nature nvarchar(1) NOT NULL)
+GO
+INSERT INTO allowance_master (id, name, alw_nature) VALUES (1, 'Basic', 'E')
+GO
+INSERT INTO allowance_master (id, name, alw_nature) VALUES (2, 'HRA', 'E')
+GO
+INSERT INTO allowance_master (id, name, alw_nature) VALUES (3, 'Conveyance', 'E')
+GO
+INSERT INTO allowance_master (id, name, alw_nature) VALUES (4, 'PF', 'D')
+GO
+INSERT INTO allowance_master (id, name, alw_nature) VALUES (5, 'ESI', 'D')
+GO
+INSERT INTO allowance_master (id, name, alw_nature) VALUES (6, 'Professional Tax', 'D')
+GO
+-- The leave an employee opens a year with, by leave type, and the balance left.
+CREATE TABLE emp_leave_opening (
+    employee_id int NOT NULL, leave_id int NOT NULL, leave_year int NOT NULL, opening decimal(10, 2) NULL,
+    balance decimal(10, 2) NULL)
+GO
