@@ -299,6 +299,7 @@ Partial Class frm_EmployeeMaster
         Me.tc_EmpDetails.Dock = System.Windows.Forms.DockStyle.Fill
         Me.tc_EmpDetails.Location = New System.Drawing.Point(0, 34)
         Me.tc_EmpDetails.Size = New System.Drawing.Size(900, 566)
+        Me.tc_EmpDetails.TabStop = False
         Me.Tb_Personal_Info.Name = "Tb_Personal_Info"
         Me.Tb_Personal_Info.Location = New System.Drawing.Point(4, 22)
         Me.Tb_Personal_Info.Size = New System.Drawing.Size(892, 540)
@@ -421,7 +422,7 @@ Partial Class frm_EmployeeMaster
         Me.dtp_DOC.Name = "dtp_DOC"
         Me.dtp_DOC.Size = New System.Drawing.Size(110, 20)
         Me.dtp_DOC.TabIndex = 14
-        Me.dtp_DOC.CustomFormat = "dd/MM/yyyy"
+        Me.dtp_DOC.CustomFormat = "yyyy-MM-dd"
         Me.dtp_DOC.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.Label10.Location = New System.Drawing.Point(7, 254)
         Me.Label10.Name = "Label10"

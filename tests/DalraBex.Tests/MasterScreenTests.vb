@@ -197,4 +197,5 @@ Public Class MasterScreenTests
         Assert.Equal("BRANCH:62,CATEGORY:65,COMPANY:62,DEPARTMENT:63,DESIGNATION:64",
                      String.Join(",", db.Query("select tag + ':' + cast(master_id as varchar(9)) from user_app_permission where userid=61 order by tag").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString)))
     End Sub
+
 End Class

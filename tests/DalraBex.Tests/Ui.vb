@@ -24,12 +24,17 @@ Public Module Ui
                             handled.Add(f)
                             Dim objText As Object = f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f)
                             seen.Add(f.Text & ": " & If(objText, f.Name).ToString)
-                            If onDialog IsNot Nothing AndAlso onDialog(f) Then Continue For
-                            If objText IsNot Nothing Then
-                                Answer(f)
-                            Else
-                                f.Close()
-                            End If
+                            ' Handled outside the tick, so the windows it opens in turn are handled too.
+                            Dim frm As Form = f
+                            frm.BeginInvoke(New Action(
+                                Sub()
+                                    If onDialog IsNot Nothing AndAlso onDialog(frm) Then Return
+                                    If objText IsNot Nothing Then
+                                        Answer(frm)
+                                    Else
+                                        frm.Close()
+                                    End If
+                                End Sub))
                         Next
                     End Sub
                 timer.Start()
