@@ -91,6 +91,7 @@ Partial Public Class DALCommonMaster
             Case "QUALIFICATION" : mt = New MasterTable("emp_common_master", "id", "name", strKey, Nothing)
             Case "LEAVETYPE" : mt = New MasterTable("emp_common_master", "id", "name", strKey, Nothing, "emp_leave_entry.leave_id")
             Case "LEAVEGROUP" : mt = New MasterTable("emp_common_master", "id", "name", strKey, Nothing, "employees.leave_group")
+            Case "ROLE" : mt = New MasterTable("emp_common_master", "id", "name", strKey, Nothing, "login_info.permission_id")
             Case "HOLIDAYGROUP" : mt = New MasterTable("emp_common_master", "id", "name", strKey, Nothing, "employees.holiday_group", "holiday_master.grp_id")
             Case Else
                 Throw New Exception("No master table for " & strMasterType)
@@ -270,6 +271,10 @@ Partial Public Class DALCommonMaster
                     SetCommand("select ID as Id,Emp_Code,I_WO,II_WO,From_Date,To_Date,Shift from tmpImport order by ID", strDbType)
                 Case "SHIFTGROUP"
                     SetCommand("select a.id,a.name,a.disp_name,a.remarks,b.shift_id,b.applicable_month from emp_common_master a left outer join grp_master_assign b on a.id=b.grp_id where a.tag_type='SHIFTGROUP' order by a.name", strDbType)
+                Case "EMPMST"
+                    ' The employees with the names of their shift and roster, which the employee master shows.
+                    Dim strNames As String = If(strKind = "ORACLE", "s.name as ""Shift Name"",r.name as ""Roster Name""", "s.name as [Shift Name],r.name as [Roster Name]")
+                    SetCommand("select a.*," & strNames & " from (employees a left outer join shift_master s on a.shift_id=s.id) left outer join roster_master r on a.shift_roasterid=r.id order by a.employee_code", strDbType)
                 Case "REP_EMP_LIST"
                     Dim strPerm As String = " where " & Perm("a.comp_id", "COMPANY") & " and " & Perm("a.branch_id", "BRANCH") & " and " & Perm("a.department_id", "DEPARTMENT") & " and " & Perm("a.designation_id", "DESIGNATION") & " and " & Perm("a.category_id", "CATEGORY")
                     Const strIds As String = "a.employee_id,a.branch_id,a.department_id,a.designation_id,a.grade_id,a.category_id,"
