@@ -198,4 +198,27 @@ Public Class MasterScreenTests
                      String.Join(",", db.Query("select tag + ':' + cast(master_id as varchar(9)) from user_app_permission where userid=61 order by tag").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString)))
     End Sub
 
+    <Fact>
+    Public Sub StateAndHolidayAreFiledUnderTheirParent()
+        db.Execute("delete from country_state_city")
+        db.Execute("delete from holiday_master")
+        db.Execute("delete from emp_common_master where id=66")
+        db.Execute("insert into country_state_city (id, name, parent_id, tag_type) values (1, 'India', 0, 'COUNTRY')")
+        db.Execute("insert into emp_common_master (id, name, tag_type) values (66, 'Plant Holidays', 'HOLIDAYGROUP')")
+        Dim seen As List(Of String) = Ui.Run(
+            Sub()
+                Dim frmState As frm_CommonMaster = Ui.Open(New frm_CommonMaster("NEW", "State Master", "Name", "STATE", 0, Nothing, "Goa", "SQL"))
+                ' A state is refused until its country is chosen.
+                Ui.Click(frmState, "btn_Save")
+                SetText(frmState, "ddl_Parent", "India")
+                Ui.Click(frmState, "btn_Save")
+                Dim frmHoliday As frm_CommonMaster = Ui.Open(New frm_CommonMaster("NEW", "Holiday Master", "Holiday", "HOLIDAYMST", 0, Nothing, "Republic Day", "SQL"))
+                SetText(frmHoliday, "ddl_Parent", "Plant Holidays")
+                Ui.Find(Of DateTimePicker)(frmHoliday, "dtp_Date").Value = New Date(2024, 1, 26)
+                Ui.Click(frmHoliday, "btn_Save")
+            End Sub)
+        Assert.Contains(seen, Function(s) s.Contains("Country is Required"))
+        Assert.Equal("1|STATE", Scalar("select cast(parent_id as varchar(9)) + '|' + tag_type from country_state_city where name='Goa'"))
+        Assert.Equal("66|2024-01-26", Scalar("select cast(grp_id as varchar(9)) + '|' + convert(varchar(10), holiday_date, 120) from holiday_master where name='Republic Day'"))
+    End Sub
 End Class
