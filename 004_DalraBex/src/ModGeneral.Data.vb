@@ -75,12 +75,14 @@ Partial Public Module ModGeneral
     End Function
 
     ''' <summary>
-    ''' Writes one row of the audit log (transaction_log): who did what on which form for record
-    ''' intRecordId, and the columns whose values dtNew holds differently from dtOld.
+    ''' Writes one row of the master/transaction log (tbl_log_detail, read by the log report): who
+    ''' (strUser) did what (strAction) on which form for employee intEmpId, with the outcome, and
+    ''' in the remarks strRemarks followed by the columns whose values dtNew holds differently from
+    ''' dtOld.
     ''' </summary>
-    Public Sub Transaction_log(ByVal intRecordId As Integer, ByVal strAction As String, ByVal strUser As String, ByVal strForm As String, ByVal strStatus As String, ByVal strRemarks As String, ByVal dtNew As DataTable, ByVal dtOld As DataTable, ByVal objTran As Object, ByVal strDbType As String)
+    Public Sub Transaction_log(ByVal intEmpId As Integer, ByVal strAction As String, ByVal strUser As String, ByVal strForm As String, ByVal strStatus As String, ByVal strRemarks As String, ByVal dtNew As DataTable, ByVal dtOld As DataTable, ByVal objTran As Object, ByVal strDbType As String)
         Try
-            Dim sbChange As New System.Text.StringBuilder
+            Dim sbRemarks As New System.Text.StringBuilder(strRemarks)
             If dtNew IsNot Nothing AndAlso dtNew.Rows.Count > 0 Then
                 Dim drNew As DataRow = dtNew.Rows(0)
                 Dim drOld As DataRow = Nothing
@@ -90,11 +92,11 @@ Partial Public Module ModGeneral
                     Dim strNew As String = drNew(col).ToString
                     Dim strOld As String = ""
                     If drOld IsNot Nothing AndAlso drOld.Table.Columns.Contains(col.ColumnName) Then strOld = drOld(col.ColumnName).ToString
-                    If strNew <> strOld Then sbChange.Append(col.ColumnName & ": " & strOld & " -> " & strNew & "; ")
+                    If strNew <> strOld Then sbRemarks.Append(col.ColumnName & ": " & strOld & " -> " & strNew & "; ")
                 Next
             End If
-            ExecuteCommand("insert into transaction_log (log_date, record_id, action, user_name, form_name, status, remarks, change_detail) values ({0}, {1}, {2}, {3}, {4}, {5}, {6}, {7})",
-                           G_ConString, strDbType, Date.Now, intRecordId, strAction, strUser, strForm, strStatus, strRemarks, sbChange.ToString)
+            ExecuteCommand("insert into tbl_log_detail (employee_id, call_type, user_name, form_name, status, remarks, tran_date) values ({0}, {1}, {2}, {3}, {4}, {5}, {6})",
+                           G_ConString, strDbType, intEmpId, strAction, strUser, strForm, strStatus, sbRemarks.ToString, Date.Now)
         Catch ex As Exception
             ShowErrorMessage(ex)
         End Try

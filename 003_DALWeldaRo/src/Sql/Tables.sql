@@ -195,3 +195,5 @@ FROM employees a
     LEFT JOIN (SELECT DISTINCT id, name FROM category_master_tra) g ON a.category_id = g.id
     LEFT JOIN shift_master s ON a.shift_id = s.id
 GO
+CREATE TABLE role_restriction (role_id int NOT NULL, form_tag nvarchar(50) NOT NULL, control_name nvarchar(100) NOT NULL)
+GO
