@@ -153,9 +153,10 @@ sealed partial class Session
         if (TableExists(name)) throw new SqlError(2714, $"There is already an object named '{name}' in the database.");
         var identity = q.cols.Count(c => c.Identity) == 1;
         var defs = q.cols.Select(c => Translator.Q(c.Name) + " " + (identity && c.Identity ? "INTEGER PRIMARY KEY AUTOINCREMENT"
-            : c.Type.Decl() + (c.Type.IsString ? " COLLATE TSQL" : "")));
+            : c.Type.StoreDecl() + (c.Type.IsString ? " COLLATE TSQL" : "")));
         Run(db, $"CREATE {(temp ? "TEMP " : "")}TABLE {Translator.Q(name)} ({string.Join(", ", defs)})");
         InvalidateSchema();
+        MadeTemp(name, f);
         var n = NonQuery($"INSERT INTO {Translator.Q(name)} ({string.Join(", ", q.cols.Select(c => Translator.Q(c.Name)))}) SELECT {string.Join(", ", q.cols.Select((_, i) => Translator.Q("c" + i)))} FROM ({q.sql})", tr.Params);
         RowCount = n;
         Done(f, false, n);
@@ -174,12 +175,15 @@ sealed partial class Session
             }
             case VariableTableReference vt:
             {
-                var (sql, cols) = Table(TableVarName(vt.Variable.Name), tr);
+                var (sql, cols) = Table(vt.Variable.Name, tr);
                 return (sql, cols, vt.Variable.Name);
             }
             default: throw new SqlError(50000, "Unsupported DML target: " + t.GetType().Name);
         }
     }
+
+    /// <summary>The table behind a FROM-clause alias named as the target of UPDATE/DELETE.</summary>
+    static (string sql, List<Column> cols, string alias) Target(Src src, Translator tr) => (src.Ref, src.Cols, src.Alias);
 
     static Column Col(List<Column> cols, string name) =>
         cols.FirstOrDefault(c => c.Name.Equals(name, StringComparison.OrdinalIgnoreCase)) ?? throw new SqlError(207, $"Invalid column name '{name}'.");
@@ -201,6 +205,18 @@ sealed partial class Session
             case ValuesInsertSource v when v.IsDefaultValues: sql = $"INSERT INTO {table} DEFAULT VALUES"; break;
             case ValuesInsertSource v:
             {
+                if (v.RowValues.Count == 1 && v.RowValues[0].ColumnValues.Count == targets.Count && v.RowValues[0].ColumnValues.Any(e => e is DefaultLiteral))
+                {
+                    // VALUES (..., DEFAULT, ...): SQLite has no DEFAULT there, so the column is left out
+                    var keep = v.RowValues[0].ColumnValues.Select((e, i) => (e, i)).Where(x => x.e is not DefaultLiteral).ToList();
+                    var row = new RowValue();
+                    foreach (var (e, _) in keep) row.ColumnValues.Add(e);
+                    targets = keep.Select(x => targets[x.i]).ToList();
+                    v = new ValuesInsertSource { IsDefaultValues = targets.Count == 0 };
+                    v.RowValues.Add(row);
+                    list = " (" + string.Join(", ", targets.Select(c => Translator.Q(c.Name))) + ")";
+                    if (targets.Count == 0) { sql = $"INSERT INTO {table} DEFAULT VALUES"; break; }
+                }
                 var rows = v.RowValues.Select(r =>
                 {
                     if (r.ColumnValues.Count != targets.Count)
@@ -262,14 +278,14 @@ sealed partial class Session
         var scope = new Scope();
         var prefix = "";
         if (upd.WithCtesAndXmlNamespaces != null) tr.Ctes(upd.WithCtesAndXmlNamespaces, scope, out prefix);
-        var (table, cols, alias) = Target(spec.Target, tr);
         string from = null; Src src = null;
         if (spec.FromClause != null)
         {
             from = tr.From(spec.FromClause.TableReferences, scope);
-            src = scope.Find(alias);
+            if (spec.Target is NamedTableReference { SchemaObject.SchemaIdentifier: null } nt0 && nt0.Alias == null) src = scope.Find(nt0.SchemaObject.BaseIdentifier.Value);
             if (src != null && !src.Rowid) throw new SqlError(50000, "UPDATE of a derived table is not supported by the stand-in.");
         }
+        var (table, cols, alias) = src != null ? Target(src, tr) : Target(spec.Target, tr);
         if (src == null) scope.Srcs.Insert(0, new Src { Alias = alias, Table = alias, Cols = cols, Rowid = true });
         string self = src == null ? Translator.Q(alias) : Translator.Q(src.Alias);
         var sets = new List<string>();
@@ -308,12 +324,12 @@ sealed partial class Session
         var scope = new Scope();
         var prefix = "";
         if (del.WithCtesAndXmlNamespaces != null) tr.Ctes(del.WithCtesAndXmlNamespaces, scope, out prefix);
-        var (table, cols, alias) = Target(spec.Target, tr);
         string sql;
         if (spec.FromClause != null)
         {
             var from = tr.From(spec.FromClause.TableReferences, scope);
-            var src = scope.Find(alias);
+            Src src = spec.Target is NamedTableReference { SchemaObject.SchemaIdentifier: null } nt0 && nt0.Alias == null ? scope.Find(nt0.SchemaObject.BaseIdentifier.Value) : null;
+            var (table, cols, alias) = src != null ? Target(src, tr) : Target(spec.Target, tr);
             if (src == null)
             {
                 scope.Srcs.Add(new Src { Alias = alias, Table = alias, Cols = cols, Rowid = true });
@@ -325,6 +341,7 @@ sealed partial class Session
         }
         else
         {
+            var (table, cols, alias) = Target(spec.Target, tr);
             scope.Srcs.Add(new Src { Alias = alias, Table = alias, Cols = cols, Rowid = true });
             var where = spec.WhereClause?.SearchCondition != null ? " WHERE " + tr.Bool(spec.WhereClause.SearchCondition, scope) : "";
             sql = spec.TopRowFilter != null
@@ -347,7 +364,7 @@ sealed partial class Session
             {
                 string name = pr.ProcedureReference.ProcedureReference != null
                     ? pr.ProcedureReference.ProcedureReference.Name.BaseIdentifier.Value
-                    : Types.Str(f.Var(pr.ProcedureReference.ProcedureVariable.Name).Value);
+                    : SqlType.Str(f.Var(pr.ProcedureReference.ProcedureVariable.Name).Value);
                 var args = new List<Arg>();
                 foreach (var p in pr.Parameters)
                 {
@@ -366,8 +383,8 @@ sealed partial class Session
             }
             case ExecutableStringList sl:
             {
-                var text = string.Concat(sl.Strings.Select(x => Types.Str(Eval(x, f).value)));
-                var sf = new Frame { Sink = sink, InProc = f.InProc, Level = f.Level + 1, ProcName = f.ProcName };
+                var text = string.Concat(sl.Strings.Select(x => SqlType.Str(Eval(x, f).value)));
+                var sf = new Frame { Sink = sink, InProc = f.InProc, Level = f.Level + 1, ProcName = f.ProcName, Temps = new() };
                 try { RunScript(Parse(text), sf, text); }
                 finally { DropTableVars(sf); }
                 break;
