@@ -5,7 +5,6 @@ Imports System.Windows.Forms
 Imports System.IO.Ports
 Imports System.ServiceProcess
 Imports Microsoft.VisualBasic.PowerPacks
-Imports Interop.ADOX
 Imports BCLWeldaRo
 Imports System.Management
 Imports System.Security.Cryptography
@@ -26,7 +25,6 @@ Imports System.Web
 
 Imports System.Data.Common
 Imports System.Management.Instrumentation
-Imports Interop.MSDASC
 Imports System.Net.Sockets
 
 
