@@ -257,3 +257,5 @@ CREATE TABLE emp_leave_tra (
     employee_id int NOT NULL, leave_id int NOT NULL, leave_year int NOT NULL, opening decimal(10, 2) NULL,
     encash decimal(10, 2) NULL)
 GO
+CREATE TABLE role_restriction (role_id int NOT NULL, form_tag nvarchar(50) NOT NULL, control_name nvarchar(100) NOT NULL)
+GO
