@@ -159,6 +159,11 @@ CREATE TABLE company_rules (id int NOT NULL PRIMARY KEY, value nvarchar(max) NUL
 GO
 CREATE TABLE App_Config (id int NOT NULL PRIMARY KEY, value nvarchar(max) NULL, value_data nvarchar(max) NULL)
 GO
+-- The help popups of the application and whether each is shown (frmPopSetup; id 1 is frmRegistration's help).
+CREATE TABLE popup_setup (id int NOT NULL PRIMARY KEY, name nvarchar(100) NOT NULL, applied bit NOT NULL)
+GO
+INSERT INTO popup_setup (id, name, applied) VALUES (1, 'Registration help', 1)
+GO
 CREATE TABLE Emailsetup (
     is_default nvarchar(5) NULL, sender nvarchar(100) NULL, username nvarchar(100) NULL, password nvarchar(100) NULL,
     smtp_server nvarchar(100) NULL, smtp_port int NULL)
