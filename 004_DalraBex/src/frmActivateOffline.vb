@@ -131,7 +131,8 @@ Public Class frmActivateOffline
                 IO.File.Delete(G_AplPath & "\LicServer.ini")
             End If
 
-            Dim str As String = "203.0.113.10^1433^dbuser^<DB_PASSWORD>"
+            ' The licence server "server^port^user^password" comes from the setting LicServer (app.config).
+            Dim str As String = System.Configuration.ConfigurationManager.AppSettings("LicServer")
             If SaveEncriptFile(G_AplPath & "\LicServer.ini", str) Then
                 MessageBox.Show("File Lic Server File generated successfully", "Generated ", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If

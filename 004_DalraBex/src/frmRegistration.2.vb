@@ -24,7 +24,7 @@ Partial Public Class frmRegistration
         Return value.Replace("'", "''")
     End Function
 
-    Private Sub btnAct_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnAct_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAct.Click
 
         Try
 

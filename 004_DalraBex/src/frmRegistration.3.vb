@@ -10,7 +10,7 @@ Partial Public Class frmRegistration
 
 #End Region
 
-    Private Sub btnVerify_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnVerify_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnVerify.Click
         Try
             ' The serial must be exactly 9 characters and the key exactly 19. The length test
             ' alone already rejects empty text.
@@ -309,7 +309,7 @@ Partial Public Class frmRegistration
         InitializeComponent()
     End Sub
 
-    Private Sub btn_Copy_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btn_Copy_Click(sender As System.Object, e As System.EventArgs) Handles btn_Copy.Click
 
         ' The blank test uses trimmed text, but the untrimmed text is copied.
         If txt_SystemId.Text.Trim <> "" Then
@@ -321,7 +321,7 @@ Partial Public Class frmRegistration
 
     End Sub
 
-    Private Sub btn_SaveKey_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btn_SaveKey_Click(sender As System.Object, e As System.EventArgs) Handles btn_SaveKey.Click
         Try
             ' Any existing file is replaced. Unlike strAplPath, G_AplPath is joined with a leading
             ' backslash.
@@ -337,7 +337,7 @@ Partial Public Class frmRegistration
         End Try
     End Sub
 
-    Private Sub btn_VideoHelp_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btn_VideoHelp_Click(sender As System.Object, e As System.EventArgs) Handles btn_VideoHelp.Click
 
         Dim fv As New frmVideo("PRODUCTLIC")
         fv.ShowInTaskbar = True
@@ -345,7 +345,7 @@ Partial Public Class frmRegistration
 
     End Sub
 
-    Private Sub Timer_VidoHelp_Tick(sender As System.Object, e As System.EventArgs)
+    Private Sub Timer_VidoHelp_Tick(sender As System.Object, e As System.EventArgs) Handles Timer_VidoHelp.Tick
         Try
 
             ' Each tick swaps between yellow and red to make the help button flash. Any colour

@@ -415,7 +415,7 @@ Partial Public Class frmRegistration
     ''' "D" ends the whole application. An empty status or "A" only closes this form, and any other
     ''' status does nothing.
     ''' </summary>
-    Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
 
         If strActStatus = "D" Then
 
