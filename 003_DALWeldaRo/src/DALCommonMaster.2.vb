@@ -11,7 +11,10 @@ Partial Public Class DALCommonMaster
     ''' the period dtFrom to dtTo and intParam, and returns its rows in table "Attendance_info".
     ''' USERPERMISSION lists the companies, branches, departments, designations, employee groups or
     ''' users (strParam COMPANY, BRANCH, ...) with chk 1 on those given to user intParam;
-    ''' SELTEMPLATE the fields of report template strParam.
+    ''' SELTEMPLATE the fields of report template strParam; PUNCH the punches of employee intParam
+    ''' (0: of every employee) on the days dtFrom to dtTo; DAILY_INOUT the first and last punch of
+    ''' each day dtFrom to dtTo of the employees listed in table strParam; TEAM the employees with
+    ''' chk 1 on those in the team of approver intParam.
     ''' </summary>
     Public Function Execute_StoredProcedure(ByVal strParam As String, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal intParam As Integer, Optional ByVal strDbType As String = "SQL") As DataSet
         Try
@@ -32,6 +35,13 @@ Partial Public Class DALCommonMaster
                         Case Else
                             SetCommand("select 1 as chk,login_name as name,id from login_info where id={0} union all select 0 as chk,login_name as name,id from login_info where id<>{0} order by name", strDbType, intParam)
                     End Select
+                Case "PUNCH"
+                    SetCommand("select e.employee_id,e.employee_code,e.employee_fname,e.employee_lname,p.Card_Number,p.Att_PunchRecDate,p.Dev_Id,p.Punch_Tag from Tran_DeviceAttRec p inner join employees e on e.card_no=p.Card_Number where p.Att_PunchRecDate>={0} and p.Att_PunchRecDate<{1} and ({2}=0 or e.employee_id={2}) order by e.employee_code,p.Att_PunchRecDate", strDbType, dtFrom.Date, dtTo.Date.AddDays(1), intParam)
+                Case "DAILY_INOUT"
+                    Dim strDay As String = If(Kind(strDbType) = "SQL", "cast(convert(varchar(10),p.Att_PunchRecDate,120) as datetime)", If(Kind(strDbType) = "ACCESS", "datevalue(p.Att_PunchRecDate)", "trunc(p.Att_PunchRecDate)"))
+                    SetCommand("select e.employee_code,e.employee_fname,e.employee_lname,e.card_no," & strDay & " as punch_date,min(p.Att_PunchRecDate) as in_time,max(p.Att_PunchRecDate) as out_time,count(*) as punches from Tran_DeviceAttRec p inner join employees e on e.card_no=p.Card_Number where p.Att_PunchRecDate>={0} and p.Att_PunchRecDate<{1} and e.employee_id in (select employee_id from " & strParam & ") group by e.employee_code,e.employee_fname,e.employee_lname,e.card_no," & strDay & " order by e.employee_code," & strDay, strDbType, dtFrom.Date, dtTo.Date.AddDays(1))
+                Case "TEAM"
+                    SetCommand("select 1 as chk,employee_code,employee_fname,employee_lname,employee_id from employees where employee_id in (select emp_id from tbl_team where App_id={0}) union all select 0 as chk,employee_code,employee_fname,employee_lname,employee_id from employees where employee_id not in (select emp_id from tbl_team where App_id={0}) order by employee_code", strDbType, intParam)
                 Case "SELTEMPLATE"
                     SetCommand("select d.SelCol,d.FieldName,d.DisplayCol,d.ColName,h.ReportTitle from report_template_dtl d inner join report_template h on h.ReportId=d.ReportId where d.ReportId={0} order by d.sno", strDbType, IdValue(strParam))
                 Case Else
@@ -144,10 +154,18 @@ Partial Public Class DALCommonMaster
     ''' <summary>
     ''' DROP_EMP_SELECTED (SQL Server, Access) and DROP_ALL_TEMP_TABLE (Oracle): drops the
     ''' employee-selection tables (EMP_SELECTED_...; on Oracle also the RANDOM_... work tables), or
-    ''' only strTable when one is named.
+    ''' only strTable when one is named. DELETE_ALL_TRAN: deletes the punches and the processed
+    ''' attendance of the days dtFrom to dtTo.
     ''' </summary>
     Public Function DML_Punch(ByVal strTable As String, ByVal dtFrom As Date, ByVal dtTo As Date, Optional ByVal strDbType As String = "SQL", Optional ByVal intParam As Integer = 0) As Boolean
         Try
+            If strKey = "DELETE_ALL_TRAN" Then
+                SetCommand("delete from Tran_DeviceAttRec where Att_PunchRecDate>={0} and Att_PunchRecDate<{1}", strDbType, dtFrom.Date, dtTo.Date.AddDays(1))
+                ExecuteStoredProcedure(strDbType)
+                SetCommand("delete from emp_attendance_tra where att_month>={0} and att_month<{1}", strDbType, dtFrom.Date, dtTo.Date.AddDays(1))
+                ExecuteStoredProcedure(strDbType)
+                Return True
+            End If
             Dim tables As New List(Of String)
             If Not String.IsNullOrEmpty(strTable) Then
                 tables.Add(strTable)

@@ -92,6 +92,12 @@ Partial Public Class DALCommonMaster
             Case "LEAVETYPE" : mt = New MasterTable("emp_common_master", "id", "name", strKey, Nothing, "emp_leave_entry.leave_id")
             Case "LEAVEGROUP" : mt = New MasterTable("emp_common_master", "id", "name", strKey, Nothing, "employees.leave_group")
             Case "HOLIDAYGROUP" : mt = New MasterTable("emp_common_master", "id", "name", strKey, Nothing, "employees.holiday_group", "holiday_master.grp_id")
+            ' Punches (one a card and time), leave and on duty entries (leave 1006), the shift of
+            ' one day and the employees of an approver's team.
+            Case "PUNCH" : mt = New MasterTable("Tran_DeviceAttRec", "Card_Number", "Att_PunchRecDate", Nothing, Nothing)
+            Case "LEAVE_ENTRY" : mt = New MasterTable("emp_leave_entry", "employee_id", "leave_id", Nothing, Nothing)
+            Case "MANUAL_SHIFT" : mt = New MasterTable("emp_shift_schedule", "employee_id", "month_date", Nothing, Nothing)
+            Case "TEAM" : mt = New MasterTable("tbl_team", "App_id", "emp_id", Nothing, Nothing)
             Case Else
                 Throw New Exception("No master table for " & strMasterType)
         End Select
@@ -236,8 +242,8 @@ Partial Public Class DALCommonMaster
 #Region "Masters"
     ''' <summary>
     ''' The rows of the key's master in table "Master_info". id is 0 or Nothing for all of them,
-    ''' except for EMPLOYEE_IMAGE (the employee's enroll number) and FRMDEVICECONSTATUS (the
-    ''' device's unique id). Lists of companies, branches, departments, designations and groups are
+    ''' except for EMPLOYEE_IMAGE (the employee's enroll number), FRMDEVICECONSTATUS (the
+    ''' device's unique id) and LEAVE_ENTRY (the employee, whose leave and on duty entries it lists). Lists of companies, branches, departments, designations and groups are
     ''' limited to those given to the user of the constructor.
     ''' </summary>
     Public Function GetMaster(ByVal id As Object, Optional ByVal strDbType As String = "SQL") As DataSet
@@ -245,6 +251,8 @@ Partial Public Class DALCommonMaster
             Dim dsMaster As New DataSet
             Dim strKind As String = Kind(strDbType)
             Select Case strKey
+                Case "LEAVE_ENTRY"
+                    SetCommand("select a.employee_id,a.leave_id,b.name as leave_name,a.leave_from,a.leave_till,a.is_approved,a.reason from emp_leave_entry a left join emp_common_master b on b.id=a.leave_id where a.employee_id={0} order by a.leave_from", strDbType, IdValue(id))
                 Case "EMPLOYEE_IMAGE"
                     SetCommand("select b.employee_id,b.img_data from employees a inner join emp_image b on a.employee_id=b.employee_id where a.card_no={0}", strDbType, Convert.ToString(id))
                 Case "FRMDEVICECONSTATUS"
@@ -415,8 +423,10 @@ Partial Public Class DALCommonMaster
     ''' <summary>
     ''' Deletes record id of the key's master: EMPMST the employee with his schedule, allowances,
     ''' qualifications, experience and image; SHIFT_SCHEDULE the roster days of employee id;
-    ''' USERPERMISSION the permissions of user id; DELTEMPLATE report template id. True when a
-    ''' record was deleted.
+    ''' USERPERMISSION the permissions of user id; DELTEMPLATE report template id; PUNCH the punch
+    ''' of card id at dtDate; LEAVE_ENTRY employee id's leave intParam from dtDate; MANUAL_SHIFT
+    ''' employee id's shift on day dtDate; TEAM the team of approver id. True when a record was
+    ''' deleted.
     ''' </summary>
     Public Function DeleteMaster(ByVal id As Object, ByVal dtDate As Date, ByVal intParam As Integer, Optional ByVal strDbType As String = "SQL") As Boolean
         Try
@@ -426,6 +436,14 @@ Partial Public Class DALCommonMaster
                     SetCommand("delete from emp_shift_schedule where employee_id={0} and roster_id is not null", strDbType, objId)
                 Case "USERPERMISSION"
                     SetCommand("delete from user_app_permission where userid={0}", strDbType, objId)
+                Case "PUNCH"
+                    SetCommand("delete from Tran_DeviceAttRec where Card_Number={0} and Att_PunchRecDate={1}", strDbType, Convert.ToString(id), dtDate)
+                Case "LEAVE_ENTRY"
+                    SetCommand("delete from emp_leave_entry where employee_id={0} and leave_id={1} and leave_from={2}", strDbType, objId, intParam, dtDate)
+                Case "MANUAL_SHIFT"
+                    SetCommand("delete from emp_shift_schedule where employee_id={0} and month_date={1}", strDbType, objId, dtDate.Date)
+                Case "TEAM"
+                    SetCommand("delete from tbl_team where App_id={0}", strDbType, objId)
                 Case "DELTEMPLATE"
                     SetCommand("delete from report_template_dtl where ReportId={0}", strDbType, objId)
                     ExecuteStoredProcedure(strDbType)
