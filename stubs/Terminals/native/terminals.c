@@ -125,7 +125,7 @@ static void loadtmpl(void);
 
 /* ---------------------------------------------------------------- users and templates */
 
-typedef struct { long id, priv, en; char name[96], card[32], pwd[32]; } User;
+typedef struct { long id, priv, en; char name[96], card[32], pwd[32], valid[32]; } User;
 typedef struct { long id, idx; int len; unsigned char *d; } Tmpl;
 typedef struct { long id, idx; } Entry;
 
@@ -142,7 +142,7 @@ static void loadusers(void)
     nus = 0;
     if (!cur[0] || !(fp = ffile(cur, "users.txt", "r"))) return;
     while (fgets(line, sizeof line, fp)) {
-        int n = split(line, f, 6);
+        int n = split(line, f, 7);
         if (!n) continue;
         us = realloc(us, (nus + 1) * sizeof *us);
         User *u = &us[nus++];
@@ -154,6 +154,7 @@ static void loadusers(void)
         if (n > 3) u->en = atol(f[3]);
         if (n > 4) snprintf(u->card, sizeof u->card, "%s", f[4]);
         if (n > 5) snprintf(u->pwd, sizeof u->pwd, "%s", f[5]);
+        if (n > 6) snprintf(u->valid, sizeof u->valid, "%s", f[6]);
     }
     fclose(fp);
 }
@@ -163,7 +164,7 @@ static void saveusers(void)
     FILE *fp = ffile(cur, "users.txt", "w");
     if (!fp) return;
     for (int i = 0; i < nus; i++)
-        fprintf(fp, "%ld\t%s\t%ld\t%ld\t%s\t%s\n", us[i].id, us[i].name, us[i].priv, us[i].en, us[i].card, us[i].pwd);
+        fprintf(fp, "%ld\t%s\t%ld\t%ld\t%s\t%s%s%s\n", us[i].id, us[i].name, us[i].priv, us[i].en, us[i].card, us[i].pwd, us[i].valid[0] ? "\t" : "", us[i].valid);
     fclose(fp);
 }
 
@@ -282,22 +283,22 @@ static void slog(const char *op, long id, long idx)
     fclose(fp);
 }
 
-typedef struct { long id, verify, inout; time_t t; char photo[128]; } Log;
+typedef struct { long id, verify, inout, pos; time_t t; double temp; char photo[128]; } Log;
 static Log *ls; static int nls, lpos;
 
 /* Loads the general log for reading: every line, or only the lines after readmark (which
  * then moves to the end, as the terminal hands them out). */
 static int loadlogs(int onlynew)
 {
-    char line[512], *f[5];
+    char line[512], *f[6];
     int y, mo, d, h, mi, s;
     long mark = kvl(cur, "readmark", 0), n = 0;
     FILE *fp = ffile(cur, "glog.txt", "r");
     nls = lpos = 0;
     while (fp && fgets(line, sizeof line, fp)) {
-        int k = split(line, f, 5);
+        int k = split(line, f, 6);
         if (k < 2 || sscanf(f[1], "%d-%d-%d %d:%d:%d", &y, &mo, &d, &h, &mi, &s) != 6) continue;
-        if (onlynew && n++ < mark) continue;
+        if (n++ < mark && onlynew) continue;
         ls = realloc(ls, (nls + 1) * sizeof *ls);
         Log *l = &ls[nls++];
         memset(l, 0, sizeof *l);
@@ -306,6 +307,8 @@ static int loadlogs(int onlynew)
         if (k > 2) l->verify = atol(f[2]);
         if (k > 3) l->inout = atol(f[3]);
         if (k > 4) snprintf(l->photo, sizeof l->photo, "%s", f[4]);
+        if (k > 5) l->temp = atof(f[5]);
+        l->pos = n - 1;
     }
     if (fp) fclose(fp);
     if (onlynew) kvsetl(cur, "readmark", mark + nls);
@@ -343,6 +346,22 @@ static long readfile(const char *name, unsigned char **out)
     n = (long)fread(*out, 1, n, fp);
     fclose(fp);
     return n;
+}
+
+/* The photo of the general log line at pos (counting log lines from 0), -1 when none. */
+static long logphoto(long pos, unsigned char **out)
+{
+    char line[512], *f[6];
+    long n = 0, size = -1;
+    int y, mo, d, h, mi, s;
+    FILE *fp = ffile(cur, "glog.txt", "r");
+    while (fp && size < 0 && fgets(line, sizeof line, fp)) {
+        int k = split(line, f, 6);
+        if (k < 2 || sscanf(f[1], "%d-%d-%d %d:%d:%d", &y, &mo, &d, &h, &mi, &s) != 6) continue;
+        if (n++ == pos && k > 4) size = readfile(f[4], out);
+    }
+    if (fp) fclose(fp);
+    return size;
 }
 
 static char *dupstr(const char *s) { char *r = malloc(strlen(s) + 1); strcpy(r, s); return r; }
@@ -675,6 +694,630 @@ int FK_GetProductData(int h, int idx, char **out)
     outstr(out, v);
     return FK_OK;
 }
+
+
+/* ---------------------------------------------------------------- SBXPCDLL.dll (and the SBXPC control) */
+
+/* Error codes GetLastError reports: 0 success, 1 not connected (port), 4 no such record,
+ * 6 end of the list. */
+static int lasterr;
+
+static int sbx(int ok, int err) { lasterr = ok ? 0 : cur[0] ? err : 1; return ok; }
+
+/* Template sizes: fingers 0-9 are 354 integers, the visual finger (17) 6917. */
+static int sbxsize(long idx) { return idx < 10 ? 1416 : idx == 17 ? 27668 : 0; }
+
+int _DotNET(void) { return 1; }
+int _DisableTranseiveCallback(void) { return 1; }
+
+int _ConnectTcpip(int dev, const char *ip, int port, int pwd) { return sbx(attach(BY_NET, ip, port, dev), 1); }
+
+/* Port 0 is USB. */
+int _ConnectSerial(int dev, int com, int baud) { return sbx(com ? attach(BY_COM, NULL, com, dev) : attach(BY_USB, NULL, 0, dev), 1); }
+
+/* A cloud connection answers with a machine number above 5: 100 plus the terminal's own. */
+int _ConnectP2p(const char *id, const char *ip, int port, int pwd, int *err)
+{
+    int ok = sbx(attach(BY_P2P, id, 0, -1), 1);
+    *err = lasterr;
+    return ok ? 100 + (int)kvl(cur, "machine", 1) : 0;
+}
+
+void _Disconnect(int dev) { cur[0] = 0; }
+int _EnableDevice(int dev, int flag) { return sbx(cur[0] != 0, 1); }
+void _GetLastError(int *err, int dev) { *err = lasterr; }
+
+int _ReadGeneralLogData(int dev) { return sbx(cur[0] && loadlogs(1), 1); }
+int _ReadAllGLogData(int dev) { return sbx(cur[0] && loadlogs(0), 1); }
+int _ReadGeneralLogData_Ext(int dev, int flag) { return _ReadGeneralLogData(dev); }
+int _ReadAllGLogData_Ext(int dev) { return _ReadAllGLogData(dev); }
+
+/* The next log: its photo position (or -1), the verify word inout*256 + verify, the time, and
+ * (Ext) the temperature as (tenths of a degree - 300) in the low byte. */
+int _GetGeneralLogData_Ext(int dev, int *tmach, int *enroll, int *smach, int *verify, int *y, int *mo, int *d, int *h, int *mi, int *s, int *ext)
+{
+    struct tm tm;
+    if (!cur[0] || lpos >= nls) return sbx(0, 6);
+    Log *l = &ls[lpos++];
+    localtime_r(&l->t, &tm);
+    *tmach = l->photo[0] ? (int)l->pos : -1;
+    *enroll = (int)l->id;
+    *smach = (int)kvl(cur, "machine", 1);
+    *verify = (int)(l->inout * 256 + l->verify);
+    *y = tm.tm_year + 1900; *mo = tm.tm_mon + 1; *d = tm.tm_mday;
+    *h = tm.tm_hour; *mi = tm.tm_min; *s = tm.tm_sec;
+    *ext = l->temp > 0 ? ((int)(l->temp * 10 + 0.5) - 300) & 255 : 0;
+    return sbx(1, 0);
+}
+
+int _GetAllGLogData_Ext(int dev, int *tmach, int *enroll, int *smach, int *verify, int *y, int *mo, int *d, int *h, int *mi, int *s, int *ext)
+{ return _GetGeneralLogData_Ext(dev, tmach, enroll, smach, verify, y, mo, d, h, mi, s, ext); }
+
+int _GetGeneralLogData(int dev, int *tmach, int *enroll, int *smach, int *verify, int *y, int *mo, int *d, int *h, int *mi, int *s)
+{ int ext; return _GetGeneralLogData_Ext(dev, tmach, enroll, smach, verify, y, mo, d, h, mi, s, &ext); }
+
+int _GetAllGLogData(int dev, int *tmach, int *enroll, int *smach, int *verify, int *y, int *mo, int *d, int *h, int *mi, int *s)
+{ return _GetGeneralLogData(dev, tmach, enroll, smach, verify, y, mo, d, h, mi, s); }
+
+int _EmptyGeneralLogData(int dev) { if (cur[0]) clearlogs(); return sbx(cur[0] != 0, 1); }
+
+int _ReadAllUserID(int dev) { if (cur[0]) entries(); return sbx(cur[0] != 0, 1); }
+
+int _GetAllUserID(int dev, int *enroll, int *emach, int *backup, int *priv, int *enable)
+{
+    if (!cur[0] || epos >= nes) return sbx(0, 6);
+    FK_GetAllUserID(0, enroll, backup, priv, enable);
+    *emach = (int)kvl(cur, "machine", 1);
+    return sbx(1, 0);
+}
+
+/* Templates go through the buffer at buf; password (10) and card (11) through pwd. */
+int _GetEnrollData1(int dev, int enroll, int backup, int *priv, intptr_t buf, int *pwd)
+{
+    User *u = user(enroll, 0);
+    Tmpl *t = tmpl(enroll, backup);
+    if (!cur[0]) return sbx(0, 1);
+    if ((backup == 10 || backup == 11) && u && *(backup == 10 ? u->pwd : u->card)) *pwd = atoi(backup == 10 ? u->pwd : u->card);
+    else if (t && buf) {
+        int n = sbxsize(backup);
+        memset((void *)buf, 0, n);
+        memcpy((void *)buf, t->d, t->len < n ? t->len : n);
+        *pwd = 0;
+    } else return sbx(0, 4);
+    *priv = (int)privof(enroll);
+    return sbx(1, 0);
+}
+
+int _SetEnrollData1(int dev, int enroll, int backup, int priv, intptr_t buf, int pwd)
+{
+    if (!cur[0]) return sbx(0, 1);
+    User *u = user(enroll, 1);
+    u->priv = priv;
+    if (backup == 10 || backup == 11) snprintf(backup == 10 ? u->pwd : u->card, 32, "%d", pwd);
+    else {
+        const unsigned char *d = (const unsigned char *)buf;
+        int n = d ? sbxsize(backup) : 0;
+        while (n > 0 && !d[n - 1]) n--;
+        puttmpl(enroll, backup, d, n);
+    }
+    saveusers();
+    savetmpl();
+    slog("enroll", enroll, backup);
+    return sbx(1, 0);
+}
+
+int _DeleteEnrollData(int dev, int enroll, int emach, int backup) { return sbx(FK_DeleteEnrollData(0, enroll, backup) == FK_OK, 4); }
+int _EmptyEnrollData(int dev) { if (cur[0]) clearusers(); return sbx(cur[0] != 0, 1); }
+int _ClearKeeperData(int dev) { return sbx(FK_ClearKeeperData(0) == FK_OK, 1); }
+int _ModifyPrivilege(int dev, int enroll, int emach, int backup, int priv) { return sbx(FK_ModifyPrivilege(0, enroll, backup, priv) == FK_OK, 4); }
+int _SetUserName1(int dev, int enroll, const char *name) { return sbx(FK_SetUserName(0, enroll, name) == FK_OK, 1); }
+
+int _GetCompanyName1(int dev, char **name)
+{
+    char v[256] = "";
+    if (!cur[0]) return sbx(0, 1);
+    kv(cur, "company", v, sizeof v);
+    outstr(name, v);
+    return sbx(1, 0);
+}
+
+int _SetCompanyName1(int dev, int flag, const char *name) { return sbx(FK_SetNewsMessage(0, flag, name) == FK_OK, 1); }
+
+int _GetSerialNumber(int dev, char **serial) { return sbx(FK_GetProductData(0, 1, serial) == FK_OK, 1); }
+
+/* Day of week 0 is Sunday. */
+int _GetDeviceTime(int dev, int *y, int *mo, int *d, int *h, int *mi, int *s, int *dow)
+{
+    struct tm tm;
+    time_t t = devnow();
+    if (!cur[0]) return sbx(0, 1);
+    localtime_r(&t, &tm);
+    *y = tm.tm_year + 1900; *mo = tm.tm_mon + 1; *d = tm.tm_mday;
+    *h = tm.tm_hour; *mi = tm.tm_min; *s = tm.tm_sec; *dow = tm.tm_wday;
+    return sbx(1, 0);
+}
+
+/* Sets the terminal's clock to the PC's. */
+int _SetDeviceTime(int dev)
+{
+    if (!cur[0]) return sbx(0, 1);
+    kvset(cur, "clock", "0");
+    slog("time", 0, 0);
+    return sbx(1, 0);
+}
+
+/* Status: 1 managers, 2 users, 3 fingerprints, 4 passwords, 5 super logs, 6 general logs,
+ * 7 cards (the FK counts under other numbers). */
+int _GetDeviceStatus(int dev, int idx, int *value)
+{
+    static const int fk[] = { 0, 1, 2, 3, 4, 6, 8, 9 };
+    if (!cur[0]) return sbx(0, 1);
+    *value = idx >= 1 && idx <= 7 ? (int)devstatus(fk[idx]) : 0;
+    return sbx(1, 0);
+}
+
+/* Info: 1 the most managers, 2 the machine number; the rest (date format, verify mode) 0. */
+int _GetDeviceInfo(int dev, int idx, int *value) { return sbx(FK_GetDeviceInfo(0, idx, value) == FK_OK, 1); }
+
+/* The XML of the general operations: <TAG>value</TAG> one after the other, binary as hex. */
+static void xadd(char **xml, const char *tag, const char *val)
+{
+    const char *old = *xml ? *xml : "";
+    char *n = malloc(strlen(old) + 2 * strlen(tag) + strlen(val) + 8);
+    sprintf(n, "%s<%s>%s</%s>", old, tag, val, tag);
+    free(*xml);
+    *xml = n;
+}
+
+/* Finds <TAG>...</TAG>; returns the value's start and length. */
+static const char *xfind(const char *xml, const char *tag, int *len)
+{
+    char open[128], close[128];
+    snprintf(open, sizeof open, "<%s>", tag);
+    snprintf(close, sizeof close, "</%s>", tag);
+    const char *a = xml ? strstr(xml, open) : NULL, *b;
+    if (!a || !(b = strstr(a += strlen(open), close))) return NULL;
+    *len = (int)(b - a);
+    return a;
+}
+
+static long xint(const char *xml, const char *tag)
+{
+    int n;
+    const char *v = xfind(xml, tag, &n);
+    return v ? atol(v) : 0;
+}
+
+static char *tohex(const unsigned char *d, long n)
+{
+    char *h = malloc(2 * n + 1);
+    for (long i = 0; i < n; i++) sprintf(h + 2 * i, "%02x", d[i]);
+    h[2 * n] = 0;
+    return h;
+}
+
+void _XML_AddString(char **xml, const char *tag, const char *val) { xadd(xml, tag, val ? val : ""); }
+void _XML_AddInt(char **xml, const char *tag, int val) { char v[32]; snprintf(v, sizeof v, "%d", val); xadd(xml, tag, v); }
+void _XML_AddLong(char **xml, const char *tag, int val) { _XML_AddInt(xml, tag, val); }
+
+void _XML_AddBinaryLong(char **xml, const char *tag, intptr_t buf, int len)
+{
+    char *h = tohex((const unsigned char *)buf, buf ? len : 0);
+    xadd(xml, tag, h);
+    free(h);
+}
+
+int _XML_ParseInt(const char *xml, const char *tag) { return (int)xint(xml, tag); }
+int _XML_ParseLong(const char *xml, const char *tag) { return (int)xint(xml, tag); }
+
+/* Copies at most len bytes of the binary value into buf. */
+int _XML_ParseBinaryLong(const char *xml, const char *tag, intptr_t buf, int len)
+{
+    int n;
+    const char *v = xfind(xml, tag, &n);
+    if (!v || !buf) return 0;
+    for (int i = 0; i < n / 2 && i < len; i++) ((unsigned char *)buf)[i] = (unsigned char)(hexval(v[2 * i]) * 16 + hexval(v[2 * i + 1]));
+    return 1;
+}
+
+/* Answers a request: GetGLogPhotoData (PhotoPos), GetUserPhotoData / SetUserPhotoData (UserID,
+ * PhotoData) and SetUserPeriod (UserID, Used, Start, End packed as yy*65536 + mm*256 + dd).
+ * The answer replaces the request. */
+int _GeneralOperationXML(int dev, char **xml)
+{
+    char req[64] = "", *out = NULL, v[32];
+    unsigned char *photo = NULL;
+    long size = -1, id = xint(*xml, "UserID");
+    int n;
+    const char *r = xfind(*xml, "REQUEST", &n);
+    if (!cur[0]) return sbx(0, 1);
+    if (r) snprintf(req, sizeof req, "%.*s", n, r);
+    if (!strcmp(req, "GetGLogPhotoData")) size = logphoto(xint(*xml, "PhotoPos"), &photo); else if (!strcmp(req, "GetUserPhotoData")) {
+        loadtmpl();
+        Tmpl *t = tmpl(id, 50);
+        if (t) { size = t->len; photo = malloc(size + 1); memcpy(photo, t->d, size); }
+    } else if (!strcmp(req, "SetUserPhotoData") && (r = xfind(*xml, "PhotoData", &n))) {
+        photo = malloc(n / 2 + 1);
+        for (int i = 0; i < n / 2; i++) photo[i] = (unsigned char)(hexval(r[2 * i]) * 16 + hexval(r[2 * i + 1]));
+        loadtmpl();
+        puttmpl(id, 50, photo, n / 2);
+        savetmpl();
+        slog("enroll", id, 50);
+        size = 0;
+    } else if (!strcmp(req, "SetUserPeriod")) {
+        long a = xint(*xml, "Start"), b = xint(*xml, "End");
+        loadusers();
+        User *u = user(id, 0);
+        if (u) {
+            if (xint(*xml, "Used")) snprintf(u->valid, sizeof u->valid, "%04ld-%02ld-%02ld..%04ld-%02ld-%02ld",
+                                             2000 + (a >> 16), (a >> 8) & 255, a & 255, 2000 + (b >> 16), (b >> 8) & 255, b & 255);
+            else u->valid[0] = 0;
+            saveusers();
+            slog("period", id, 0);
+            size = 0;
+        }
+    }
+    if (size < 0) { free(photo); return sbx(0, 4); }
+    xadd(&out, "RESPONSE", req);
+    snprintf(v, sizeof v, "%ld", size);
+    xadd(&out, "PhotoSize", v);
+    if (size > 0) {
+        char *h = tohex(photo, size);
+        xadd(&out, "PhotoData", h);
+        free(h);
+    }
+    free(photo);
+    free(*xml);
+    *xml = out;
+    return sbx(1, 0);
+}
+
+/* ---------------------------------------------------------------- records for the control stand-ins */
+
+/* Connects by network address alone (terminals whose SDK passes no machine number). */
+int T_ConnectNet(const char *ip, int port) { return sbx(attach(BY_NET, ip, port, -1), 1); }
+
+/* Copies at most cap bytes of a record and returns its length (-1 when missing); password
+ * (10) and card (11) come back in pwd. */
+int T_GetEnroll(int enroll, int idx, int *priv, unsigned char *buf, int cap, int *pwd)
+{
+    User *u = user(enroll, 0);
+    Tmpl *t = tmpl(enroll, idx);
+    if (!cur[0]) return sbx(0, 1) - 1;
+    *priv = (int)privof(enroll);
+    if ((idx == 10 || idx == 11) && u && *(idx == 10 ? u->pwd : u->card)) { *pwd = atoi(idx == 10 ? u->pwd : u->card); return sbx(1, 0) - 1; }
+    if (!t) return sbx(0, 4) - 1;
+    memcpy(buf, t->d, t->len < cap ? t->len : cap);
+    *pwd = 0;
+    sbx(1, 0);
+    return t->len;
+}
+
+/* Stores a record (password and card: pwd); a privilege below 0 leaves the user's as it is. */
+int T_PutEnroll(int enroll, int idx, int priv, const unsigned char *buf, int len, int pwd)
+{
+    if (!cur[0]) return sbx(0, 1);
+    User *u = user(enroll, 1);
+    if (priv >= 0) u->priv = priv;
+    if (idx == 10 || idx == 11) snprintf(idx == 10 ? u->pwd : u->card, 32, "%d", pwd);
+    else puttmpl(enroll, idx, buf, len);
+    saveusers();
+    savetmpl();
+    slog("enroll", enroll, idx);
+    return sbx(1, 0);
+}
+
+int T_UserCount(void) { loadusers(); loadtmpl(); return cur[0] ? nus : 0; }
+
+int T_GetUser(int i, int *enroll, char **name, char **card, char **pwd, int *priv, int *en)
+{
+    if (!cur[0] || i < 0 || i >= nus) return sbx(0, 6);
+    *enroll = (int)us[i].id;
+    outstr(name, us[i].name);
+    outstr(card, us[i].card);
+    outstr(pwd, us[i].pwd);
+    *priv = (int)us[i].priv;
+    *en = (int)us[i].en;
+    return sbx(1, 0);
+}
+
+/* Adds or changes a user; a NULL card keeps the user's card. */
+int T_SetUser(int enroll, const char *name, const char *card, const char *pwd, int priv, int en)
+{
+    if (!cur[0]) return sbx(0, 1);
+    loadusers();
+    User *u = user(enroll, 1);
+    snprintf(u->name, sizeof u->name, "%s", name ? name : "");
+    if (card) snprintf(u->card, sizeof u->card, "%s", card);
+    snprintf(u->pwd, sizeof u->pwd, "%s", pwd ? pwd : "");
+    u->priv = priv;
+    u->en = en;
+    saveusers();
+    slog("enroll", enroll, -1);
+    return sbx(1, 0);
+}
+
+/* ---------------------------------------------------------------- the H_Bio library (H-series) */
+
+/* Results: 0 success, 1 failure. Fingers are numbered from 1 (templates.txt index + 1); a log
+ * type byte holds verify + 8 * inout, a record time (year - 2000) << 26 | month << 22 |
+ * day << 17 | hour << 12 | minute << 6 | second. */
+#pragma pack(push, 1)
+typedef struct { int IsTCP, port; unsigned char ip[4]; } HbNet;
+typedef struct { unsigned short id; unsigned char type; unsigned int time; } HbLog;
+typedef struct {
+    unsigned int card, pws;
+    unsigned short id; char name[32]; unsigned char type; unsigned short mb[5]; unsigned char valid[3], verify, status;
+} HbUser;
+typedef struct {
+    char dev[8], manu[16], firmware[24], alg[16], serial[13];
+    unsigned short users, fps, pwds, cards, admins, logs, attlogs;
+} HbSys;
+#pragma pack(pop)
+
+static int hb(int ok) { return ok ? 0 : 1; }
+
+int CmdOpenDevice(int mode, const HbNet *net, int devno, unsigned int pwd, int flag)
+{
+    char ip[32];
+    snprintf(ip, sizeof ip, "%d.%d.%d.%d", net->ip[0], net->ip[1], net->ip[2], net->ip[3]);
+    return hb(attach(BY_NET, ip, net->port, devno));
+}
+
+int CmdOpenDeviceByUsb(const char *name, int devno, unsigned int pwd, int flag) { return hb(attach(BY_USB, NULL, 0, devno)); }
+int OpenCom(const char *port, int devno, int baud) { return attach(BY_COM, NULL, port ? atoi(port) : 0, devno); }
+void CloseCom(void) { cur[0] = 0; }
+int CmdTestConn2Device(void) { return hb(cur[0] != 0); }
+void CmdLockDevice(void) { }
+void CmdUnLockDevice(void) { }
+
+int CmdGetCountOfValidDailyEntryRecord(int *total, int *valid)
+{
+    if (!cur[0]) return 1;
+    *total = (int)devstatus(8);
+    *valid = (int)kvl(cur, "readmark", 0);
+    return 0;
+}
+
+int CmdGetValidDailyEntryRecord(HbLog *recs, int index, unsigned char count)
+{
+    struct tm tm;
+    if (!cur[0]) return 1;
+    loadlogs(0);
+    for (int i = 0; i < count; i++) {
+        memset(&recs[i], 0, sizeof *recs);
+        if (index + i >= nls) continue;
+        Log *l = &ls[index + i];
+        localtime_r(&l->t, &tm);
+        recs[i].id = (unsigned short)l->id;
+        recs[i].type = (unsigned char)((l->verify & 7) | l->inout << 3);
+        recs[i].time = (unsigned)(tm.tm_year - 100) << 26 | (unsigned)(tm.tm_mon + 1) << 22 | (unsigned)tm.tm_mday << 17 |
+                       (unsigned)tm.tm_hour << 12 | (unsigned)tm.tm_min << 6 | (unsigned)tm.tm_sec;
+    }
+    return 0;
+}
+
+int CmdClearAllDailyEntry(void) { if (!cur[0]) return 1; clearlogs(); return 0; }
+int CmdClearAllUser(void) { if (!cur[0]) return 1; clearusers(); return 0; }
+
+int CmdGetCount(unsigned short *n) { if (!cur[0]) return 1; loadusers(); *n = (unsigned short)nus; return 0; }
+
+int CmdGetAllValidUserID(unsigned short *ids, unsigned short n)
+{
+    if (!cur[0]) return 1;
+    loadusers();
+    for (int i = 0; i < n && i < nus; i++) ids[i] = (unsigned short)us[i].id;
+    return 0;
+}
+
+int CmdGetUserInfo(HbUser *h, unsigned short id)
+{
+    if (!cur[0]) return 1;
+    loadusers();
+    loadtmpl();
+    User *u = user(id, 0);
+    if (!u) return 1;
+    memset(h, 0, sizeof *h);
+    h->card = (unsigned)strtoul(u->card, NULL, 10);
+    h->pws = (unsigned)strtoul(u->pwd, NULL, 10);
+    h->id = id;
+    snprintf(h->name, sizeof h->name, "%s", u->name);
+    h->type = (unsigned char)u->priv;
+    for (int j = 0; j < 5; j++) h->mb[j] = tmpl(id, j) != NULL;
+    return 0;
+}
+
+int CmdSetUserInfo(const HbUser *h, unsigned short id)
+{
+    char card[16], pwd[16], name[33];
+    snprintf(card, sizeof card, "%u", h->card);
+    snprintf(pwd, sizeof pwd, "%u", h->pws);
+    snprintf(name, sizeof name, "%.32s", h->name);
+    return hb(T_SetUser(id, name, h->card ? card : "", h->pws ? pwd : "", h->type, 1));
+}
+
+int CmdReg(const HbUser *h, unsigned char flag) { return CmdSetUserInfo(h, h->id); }
+
+int CmdDeleteUserInfo(int id, int flag)
+{
+    if (!cur[0]) return 1;
+    loadusers();
+    loadtmpl();
+    for (int i = 0; i < nus; i++) if (us[i].id == id) us[i--] = us[--nus];
+    deltmpl(id, -1);
+    saveusers();
+    savetmpl();
+    slog("delete", id, -1);
+    return 0;
+}
+
+static int hbfinger(unsigned char *data, int size, unsigned short id, int idx)
+{
+    if (!cur[0]) return 1;
+    loadtmpl();
+    Tmpl *t = tmpl(id, idx - 1);
+    if (!t) return 1;
+    memset(data, 0, size);
+    memcpy(data, t->d, t->len < size ? t->len : size);
+    return 0;
+}
+
+int CmdGetUserFingerPrint(unsigned char *data, unsigned short id, int idx) { return hbfinger(data, 512, id, idx); }
+int CmdGetUserFingerPrintEx(unsigned char *data, unsigned short id, int idx) { return hbfinger(data, 768, id, idx); }
+
+int CmdSetUserFingerPrint(const unsigned char *data, unsigned short id, int idx)
+{
+    int n = 512;
+    if (!cur[0]) return 1;
+    while (n > 0 && !data[n - 1]) n--;
+    loadusers();
+    loadtmpl();
+    return hb(T_PutEnroll(id, idx - 1, -1, data, n, 0));
+}
+
+int CmdSetCountOfUserFingerPrint(unsigned short id, int n) { return hb(cur[0] != 0); }
+
+int CmdGetSystemInfo(HbSys *s)
+{
+    char v[64] = "";
+    if (!cur[0]) return 1;
+    memset(s, 0, sizeof *s);
+    kv(cur, "product", v, sizeof v); memcpy(s->dev, v, strnlen(v, sizeof s->dev));
+    kv(cur, "serial", v, sizeof v); memcpy(s->serial, v, strnlen(v, sizeof s->serial));
+    s->admins = (unsigned short)devstatus(1);
+    s->users = (unsigned short)devstatus(2);
+    s->fps = (unsigned short)devstatus(3);
+    s->pwds = (unsigned short)devstatus(4);
+    s->logs = (unsigned short)devstatus(6);
+    s->attlogs = (unsigned short)devstatus(8);
+    s->cards = (unsigned short)devstatus(9);
+    return 0;
+}
+
+int CmdGetTime(int *y, unsigned char *mo, unsigned char *d, unsigned char *h, unsigned char *mi, unsigned char *s)
+{
+    struct tm tm;
+    time_t t = devnow();
+    if (!cur[0]) return 1;
+    localtime_r(&t, &tm);
+    *y = tm.tm_year + 1900; *mo = tm.tm_mon + 1; *d = tm.tm_mday; *h = tm.tm_hour; *mi = tm.tm_min; *s = tm.tm_sec;
+    return 0;
+}
+
+int CmdSetDeviceTime(unsigned short y, unsigned char mo, unsigned char d, unsigned char wday, unsigned char h, unsigned char mi, unsigned char s)
+{
+    if (!cur[0]) return 1;
+    setclock(mktm(y, mo, d, h, mi, s));
+    slog("time", 0, 0);
+    return 0;
+}
+
+/* ---------------------------------------------------------------- HwDevComm.dll (Hanvon face terminals) */
+
+/* The value of key="value" in s (key at the start of a word), or NULL. */
+static const char *hval(const char *s, const char *key, char *out, int n)
+{
+    size_t k = strlen(key);
+    for (const char *p = s; p && (p = strstr(p, key)); p += k) {
+        if (p > s && p[-1] != ' ' && p[-1] != '(' && p[-1] != '"') continue;
+        const char *q = p + k;
+        while (*q == ' ') q++;
+        if (*q++ != '=') continue;
+        while (*q == ' ') q++;
+        if (*q++ != '"') continue;
+        const char *e = strchr(q, '"');
+        if (!e) return NULL;
+        snprintf(out, n, "%.*s", (int)(e - q), q);
+        return out;
+    }
+    return NULL;
+}
+
+static char *reply;
+static size_t rlen, rcap;
+
+static void rput(const char *fmt, const char *a, const char *b)
+{
+    size_t need = rlen + strlen(fmt) + strlen(a) + (b ? strlen(b) : 0) + 1;
+    if (need > rcap) reply = realloc(reply, rcap = need * 2);
+    rlen += sprintf(reply + rlen, fmt, a, b);
+}
+
+/* Answers one text command: GetDeviceInfo(), GetEmployeeID(), GetEmployee(id=""),
+ * SetEmployee(...), SetNameTable(id="name" ...), InitDeviceAdmin(), GetRecord(start_time=""
+ * end_time=""). The answer is Return(result="success" ...) or Return(result="failed"). */
+int HwDev_Execute(const char *devinfo, int devlen, const char *send, int sendlen, char **recv, unsigned int *recvlen, void *done)
+{
+    char ip[64] = "", port[16] = "", v[256], cmd[65536], *face = NULL;
+    int ok = 1, n;
+    snprintf(cmd, sizeof cmd, "%.*s", sendlen, send);
+    if (!hval(devinfo, "ip_address", ip, sizeof ip) || !hval(devinfo, "port_number", port, sizeof port) || !attach(BY_NET, ip, atoi(port), -1)) {
+        *recv = NULL; *recvlen = 0;
+        return -1;
+    }
+    reply = NULL; rlen = rcap = 0;
+    rput("Return(result=%s", "\"success\"", NULL);
+    if (!strncmp(cmd, "GetDeviceInfo(", 14)) {
+        kv(cur, "serial", v, sizeof v);
+        rput(" dev_id=\"%s\" serial_number=\"%s\"", (kv(cur, "machine", ip, sizeof ip), ip), v);
+    } else if (!strncmp(cmd, "GetEmployeeID(", 14)) {
+        for (int i = 0; i < nus; i++) { snprintf(v, sizeof v, "%ld", us[i].id); rput(" id=\"%s\"%s", v, ""); }
+    } else if (!strncmp(cmd, "GetEmployee(", 12) && hval(cmd, "id", v, sizeof v) && user(atol(v), 0)) {
+        User *u = user(atol(v), 0);
+        Tmpl *t = tmpl(u->id, 12);
+        rput(" id=\"%s\" name=\"%s\"", v, u->name);
+        rput(" card_num=\"%s\" password=\"%s\"", u->card, u->pwd);
+        snprintf(v, sizeof v, "%ld", u->priv);
+        face = t ? tohex(t->d, t->len) : dupstr("");
+        rput(" authority=\"%s\" face_data=\"%s\"", v, face);
+    } else if (!strncmp(cmd, "SetEmployee(", 12) && hval(cmd, "id", v, sizeof v)) {
+        char name[96] = "", card[32] = "", pwd[32] = "", auth[16] = "0";
+        long id = atol(v);
+        hval(cmd, "name", name, sizeof name); hval(cmd, "card_num", card, sizeof card);
+        hval(cmd, "password", pwd, sizeof pwd); hval(cmd, "authority", auth, sizeof auth);
+        T_SetUser((int)id, name, card, pwd, atoi(auth), 1);
+        const char *f = strstr(cmd, "face_data=\"");
+        if (f && (n = (int)(strchr(f + 11, '"') - (f + 11))) > 0) {
+            unsigned char *d = malloc(n / 2 + 1);
+            for (int i = 0; i < n / 2; i++) d[i] = (unsigned char)(hexval(f[11 + 2 * i]) * 16 + hexval(f[12 + 2 * i]));
+            loadtmpl();
+            T_PutEnroll((int)id, 12, -1, d, n / 2, 0);
+            free(d);
+        }
+    } else if (!strncmp(cmd, "SetNameTable(", 13)) {
+        for (int i = 0; i < nus; i++) {
+            snprintf(ip, sizeof ip, "%ld", us[i].id);
+            if (hval(cmd, ip, v, sizeof v)) { snprintf(us[i].name, sizeof us[i].name, "%s", v); slog("name", us[i].id, 0); }
+        }
+        saveusers();
+    } else if (!strncmp(cmd, "InitDeviceAdmin(", 16)) {
+        for (int i = 0; i < nus; i++) us[i].priv = 0;
+        saveusers();
+        slog("privilege", 0, 0);
+    } else if (!strncmp(cmd, "GetRecord(", 10)) {
+        char from[32] = "", to[32] = "", t[32];
+        hval(cmd, "start_time", from, sizeof from);
+        hval(cmd, "end_time", to, sizeof to);
+        loadlogs(0);
+        for (int i = 0; i < nls; i++) {
+            fmttime(ls[i].t, t, sizeof t);
+            if ((*from && strcmp(t, from) < 0) || (*to && strcmp(t, to) > 0)) continue;
+            snprintf(v, sizeof v, "%ld", ls[i].id);
+            rput(" record=(id=\"%s\" time=\"%s\"", v, t);
+            snprintf(v, sizeof v, "%ld", ls[i].verify);
+            snprintf(ip, sizeof ip, "%ld", ls[i].inout);
+            rput(" verify=\"%s\" io=\"%s\")", v, ip);
+        }
+    } else ok = 0;
+    if (!ok) { rlen = 0; rput("Return(result=%s", "\"failed\"", NULL); }
+    rput(")%s", "", NULL);
+    free(face);
+    *recv = reply;
+    *recvlen = (unsigned int)rlen;
+    return ok ? 0 : -1;
+}
+
+int HwDev_Finish(char **recv) { free(*recv); *recv = NULL; return 0; }
 
 /* ---------------------------------------------------------------- kernel32 Global* */
 
