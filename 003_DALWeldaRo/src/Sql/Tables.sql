@@ -251,3 +251,5 @@ FROM emp_attendance_tra a
     LEFT JOIN emp_common_master d ON d.id = e.designation_id
     LEFT JOIN shift_master s ON s.id = a.shift_id
 GO
+CREATE TABLE role_restriction (role_id int NOT NULL, form_tag nvarchar(50) NOT NULL, control_name nvarchar(100) NOT NULL)
+GO
