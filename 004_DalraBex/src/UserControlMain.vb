@@ -30,18 +30,27 @@ Public Class UserControlMain
                 strDbtype = "ORACLE"
             End If
             lbl_Header.Text = strFrmHeader
-            ' Devices are only added and changed here.
+            ' Devices are only added and changed here; leave and on duty are entered on an employee's
+            ' leave calendar (the employee master in ASSIGN mode).
             If strFrmTag = "DEVICE" Then btn_Delete.Enabled = False
+            If IsLeaveEntry() Then
+                btn_New.Enabled = False
+                btn_Delete.Enabled = False
+            End If
             Fill_Grid()
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
     End Sub
 
+    Private Function IsLeaveEntry() As Boolean
+        Return strFrmTag = "LEAVE_ENTRY" Or strFrmTag = "ONDUTY_ENTRY"
+    End Function
+
     ''' <summary>The column holding a record's id.</summary>
     Private Function IdColumn() As String
         Select Case strFrmTag
-            Case "EMPMST" : Return "employee_id"
+            Case "EMPMST", "LEAVE_ENTRY", "ONDUTY_ENTRY" : Return "employee_id"
             Case "DEVICE" : Return "Dev_Id"
             Case Else : Return "id"
         End Select
@@ -50,7 +59,7 @@ Public Class UserControlMain
     ''' <summary>The column holding a record's name.</summary>
     Private Function NameColumn() As String
         Select Case strFrmTag
-            Case "EMPMST" : Return "employee_code"
+            Case "EMPMST", "LEAVE_ENTRY", "ONDUTY_ENTRY" : Return "employee_code"
             Case "DEVICE" : Return "Dev_Name"
             Case "COMPMST" : Return "company_nm"
             Case "USERPERMISSION" : Return "login_name"
@@ -58,9 +67,10 @@ Public Class UserControlMain
         End Select
     End Function
 
-    ''' <summary>The key of the master's records (user permissions are listed by user).</summary>
+    ''' <summary>The key of the master's records (user permissions are listed by user, leave by employee).</summary>
     Private Function ListKey() As String
         If strFrmTag = "USERPERMISSION" Then Return "USER"
+        If IsLeaveEntry() Then Return "EMPMST"
         Return strFrmTag
     End Function
 
@@ -117,6 +127,8 @@ Public Class UserControlMain
         Select Case strFrmTag
             Case "EMPMST"
                 frm = New frm_EmployeeMaster(strMode, intId, dtSelected, strName, strDbtype)
+            Case "LEAVE_ENTRY", "ONDUTY_ENTRY"
+                frm = New frm_EmployeeMaster(If(strMode = "VIEW", "VIEW", "ASSIGN"), intId, dtSelected, strName, strDbtype)
             Case "USERPERMISSION"
                 frm = New frm_UserPemission(strFrmTag, strMode, strFrmHeader, intId, dtSelected, strDbtype)
             Case "DEVICE"

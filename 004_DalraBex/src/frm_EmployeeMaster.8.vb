@@ -329,10 +329,12 @@ Partial Public Class frm_EmployeeMaster
             For Each drType As DataRow In dtLeaveType.Rows
                 Dt_Calender_color.Rows.Add(If(drType("disp_name").ToString = "", drType("name").ToString, drType("disp_name").ToString), "#FFA500", "#000000")
             Next
+            Dt_Calender_color.Rows.Add("OD", "#87CEEB", "#000000")
             Dim dtEntries As DataTable = GetTable("select leave_id,leave_from,leave_till from emp_leave_entry where employee_id={0} and leave_till>={1} and leave_from<{2}", G_ConString, strDatabaseType, intMaxEmpId, dtMonth, dtMonth.AddMonths(1))
             Dim days As New Dictionary(Of Integer, String)
             For Each drEntry As DataRow In dtEntries.Rows
-                Dim strName As String = ""
+                ' On duty is kept as a leave of its own id.
+                Dim strName As String = If(CInt(drEntry("leave_id")) = frmLevEntry.OnDutyLeaveId, "OD", "")
                 For Each drType As DataRow In dtLeaveType.Select("id=" & drEntry("leave_id").ToString)
                     strName = If(drType("disp_name").ToString = "", drType("name").ToString, drType("disp_name").ToString)
                 Next

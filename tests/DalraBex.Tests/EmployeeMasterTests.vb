@@ -167,4 +167,48 @@ Public Class EmployeeMasterTests
         Assert.Equal("0", Scalar("select count(*) from employees"))
         Assert.Equal("0", Scalar("select count(*) from emp_qualification"))
     End Sub
+
+    <Fact>
+    Public Sub LeaveIsEnteredOnTheEmployeesLeaveCalendar()
+        AddEmployee()
+        Dim dtMonth As New Date(Date.Today.Year, Date.Today.Month, 1)
+        Dim leaveDays As List(Of String) = Nothing
+        Dim tabs As New List(Of String)
+        Ui.Run(Sub()
+                   Dim host As New Form With {.Size = New Size(900, 600)}
+                   Dim uc As New UserControlMain("LEAVE_ENTRY", "Employee Leave Information")
+                   host.Controls.Add(uc)
+                   host.Show()
+                   Application.DoEvents()
+                   Assert.False(Ui.Find(Of Button)(uc, "btn_New").Enabled)
+                   Ui.Click(uc, "btn_Modify")
+                   host.Close()
+               End Sub,
+               Function(f As Form)
+                   If f.Name = "frm_EmployeeMaster" Then
+                       tabs.AddRange(Ui.Find(Of TabControl)(f, "tc_EmpDetails").TabPages.Cast(Of TabPage).Select(Function(t) t.Name))
+                       ' The 10th and 11th of the month, right-clicked: Assign Leave.
+                       Dim dgv As DataGridView = Ui.Find(Of DataGridView)(f, "dgv_LeaveCalender")
+                       dgv.ClearSelection()
+                       For Each cell As DataGridViewCell In dgv.Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell))
+                           If cell.Value.ToString = "10" Or cell.Value.ToString = "11" Then cell.Selected = True
+                       Next
+                       CType(f.Controls.Find("dgv_LeaveCalender", True)(0).ContextMenuStrip.Items("AssignShiftToolStripMenuItem"), ToolStripMenuItem).PerformClick()
+                       leaveDays = Cells(f, "dgv_LeaveCalender")
+                       f.Close()
+                       Return True
+                   End If
+                   If f.Name = "frmLevEntry" Then
+                       Ui.Find(Of ComboBox)(f, "cbo_Leave").SelectedValue = 76
+                       Ui.Click(f, "btn_Save")
+                       Return True
+                   End If
+                   Return False
+               End Function)
+        ' Only the leave tab is shown.
+        Assert.Equal(New String() {"tb_Leave"}, tabs.ToArray)
+        Assert.Equal(dtMonth.AddDays(9).ToString("yyyy-MM-dd") & "|" & dtMonth.AddDays(10).ToString("yyyy-MM-dd"), Scalar("select convert(varchar(10), leave_from, 120) + '|' + convert(varchar(10), leave_till, 120) from emp_leave_entry where employee_id=1 and leave_id=76"))
+        Assert.Contains("10-CL", leaveDays)
+        Assert.Contains("11-CL", leaveDays)
+    End Sub
 End Class
