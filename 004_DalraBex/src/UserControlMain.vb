@@ -30,6 +30,17 @@ Public Class UserControlMain
                 strDbtype = "ORACLE"
             End If
             lbl_Header.Text = strFrmHeader
+            If strFrmTag = "USER" Then
+                ' The logins are kept by a list of their own (UserList), shown in place of the grid.
+                dgv_Master.Visible = False
+                For Each btn As Button In {btn_New, btn_Modify, btn_View, btn_Delete, btn_Refresh}
+                    btn.Visible = False
+                Next
+                Dim ucUser As New UserList
+                Controls.Add(ucUser)
+                ucUser.BringToFront()
+                Exit Sub
+            End If
             ' Devices are only added and changed here; leave and on duty are entered on an employee's
             ' leave calendar (the employee master in ASSIGN mode).
             If strFrmTag = "DEVICE" Then btn_Delete.Enabled = False

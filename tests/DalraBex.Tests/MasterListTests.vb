@@ -94,4 +94,23 @@ Public Class MasterListTests
             Assert.Equal("", Scalar(m(4)))
         Next
     End Sub
+
+    <Fact>
+    Public Sub UsersAreShownByTheUserList()
+        db.Execute("delete from login_info where id in (51, 52)")
+        db.Execute("insert into login_info (id, login_name, user_password) values (51, 'gate', 'x')")
+        db.Execute("insert into login_info (id, login_name, user_password) values (52, 'store', 'x')")
+        Dim names As New List(Of String)
+        Ui.Run(Sub()
+                   Dim uc As UserControlMain = MasterList("USER")
+                   Dim dgv As DataGridView = Ui.Find(Of DataGridView)(uc, "dgUser")
+                   For Each row As DataGridViewRow In dgv.Rows
+                       names.AddRange(row.Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value.ToString))
+                   Next
+                   Assert.False(Ui.Find(Of Button)(uc, "btn_New").Visible)
+                   uc.FindForm.Close()
+               End Sub)
+        Assert.Contains("gate", names)
+        Assert.Contains("store", names)
+    End Sub
 End Class
