@@ -49,6 +49,7 @@ Public Class frm_RosterAssign
             Dt_ShiftGroup = MasterTable("SHIFTGROUP").DefaultView.ToTable(True, "id", "name")
             FillCombo(ddl_ShiftGroup, Dt_ShiftGroup)
             Fill_Roster()
+            ddl_Roster.SelectedIndex = 0
             Dt_Employee = MasterTable("REP_EMP_LIST")
             Clear_Roster()
             blnLoad = False
@@ -203,6 +204,7 @@ Public Class frm_RosterAssign
             MessageBox.Show(ResultMessage(MessageBoxMessage.Save), GetCaption(Caption.Save), MessageBoxButtons.OK, MessageBoxIcon.Information)
             blnLoad = True
             Fill_Roster()
+            ddl_Roster.SelectedIndex = 0
             ddl_Roster.Text = txt_Name.Text.Trim
             blnLoad = False
         Catch ex As Exception
