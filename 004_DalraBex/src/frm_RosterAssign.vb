@@ -204,7 +204,6 @@ Public Class frm_RosterAssign
             MessageBox.Show(ResultMessage(MessageBoxMessage.Save), GetCaption(Caption.Save), MessageBoxButtons.OK, MessageBoxIcon.Information)
             blnLoad = True
             Fill_Roster()
-            ddl_Roster.SelectedIndex = 0
             ddl_Roster.Text = txt_Name.Text.Trim
             blnLoad = False
         Catch ex As Exception
