@@ -37,7 +37,7 @@ Public Class frmImportTxtNew
     End Sub
 
     ''' <summary>The name of a verify mode as the punch reports show it.</summary>
-    Private Shared Function VerifyName(ByVal strMode As String) As String
+    Public Shared Function VerifyName(ByVal strMode As String) As String
         Select Case strMode
             Case "1" : Return "Fp"
             Case "2" : Return "Password"
