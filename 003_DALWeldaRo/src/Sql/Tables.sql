@@ -159,6 +159,11 @@ CREATE TABLE company_rules (id int NOT NULL PRIMARY KEY, value nvarchar(max) NUL
 GO
 CREATE TABLE App_Config (id int NOT NULL PRIMARY KEY, value nvarchar(max) NULL, value_data nvarchar(max) NULL)
 GO
+-- The help popups of the application and whether each is shown (frmPopSetup; id 1 is frmRegistration's help).
+CREATE TABLE popup_setup (id int NOT NULL PRIMARY KEY, name nvarchar(100) NOT NULL, applied bit NOT NULL)
+GO
+INSERT INTO popup_setup (id, name, applied) VALUES (1, 'Registration help', 1)
+GO
 CREATE TABLE Emailsetup (
     is_default nvarchar(5) NULL, sender nvarchar(100) NULL, username nvarchar(100) NULL, password nvarchar(100) NULL,
     smtp_server nvarchar(100) NULL, smtp_port int NULL)
@@ -250,4 +255,33 @@ FROM emp_attendance_tra a
     LEFT JOIN emp_common_master c ON c.id = e.department_id
     LEFT JOIN emp_common_master d ON d.id = e.designation_id
     LEFT JOIN shift_master s ON s.id = a.shift_id
+GO
+-- Each employee's leave of a type (emp_common_master LEAVETYPE) in a year: the opening balance and
+-- the days encashed; the leave registers take the days taken from emp_leave_entry.
+CREATE TABLE emp_leave_tra (
+    employee_id int NOT NULL, leave_id int NOT NULL, leave_year int NOT NULL, opening decimal(10, 2) NULL,
+    encash decimal(10, 2) NULL)
+GO
+CREATE TABLE role_restriction (role_id int NOT NULL, form_tag nvarchar(50) NOT NULL, control_name nvarchar(100) NOT NULL)
+GO
+-- The salary heads of the employee master's earning (E) and deduction (D) grids; the amounts of
+-- an employee are in emp_allowance_tra.
+CREATE TABLE allowance_master (id int NOT NULL PRIMARY KEY, name nvarchar(100) NOT NULL, alw_nature nvarchar(1) NOT NULL)
+GO
+INSERT INTO allowance_master (id, name, alw_nature) VALUES (1, 'Basic', 'E')
+GO
+INSERT INTO allowance_master (id, name, alw_nature) VALUES (2, 'HRA', 'E')
+GO
+INSERT INTO allowance_master (id, name, alw_nature) VALUES (3, 'Conveyance', 'E')
+GO
+INSERT INTO allowance_master (id, name, alw_nature) VALUES (4, 'PF', 'D')
+GO
+INSERT INTO allowance_master (id, name, alw_nature) VALUES (5, 'ESI', 'D')
+GO
+INSERT INTO allowance_master (id, name, alw_nature) VALUES (6, 'Professional Tax', 'D')
+GO
+-- The leave an employee opens a year with, by leave type, and the balance left.
+CREATE TABLE emp_leave_opening (
+    employee_id int NOT NULL, leave_id int NOT NULL, leave_year int NOT NULL, opening decimal(10, 2) NULL,
+    balance decimal(10, 2) NULL)
 GO
