@@ -33,19 +33,17 @@ Public Class DeviceScreenTests
         Dim t As Char = ControlChars.Tab
         IO.File.WriteAllLines(IO.Path.Combine(strGate, "users.txt"), {"101" & t & "Asha" & t & "0" & t & "1" & t & "3391022" & t, "301" & t & "Kiran" & t & "1" & t & "1" & t & t, "302" & t & "Mohan" & t & "0" & t & "1" & t & t & "1234"})
         IO.File.WriteAllLines(IO.Path.Combine(strGate, "templates.txt"), {"301" & t & "0" & t & "00AA", "301" & t & "1" & t & "00BB"})
-        Dim frm As New frmEmpFrmDevice("SQL")
-        Screens.Open(frm)
-        Try
-            Screens.Click(frm, "btn_Get")
-            Dim dtUser As DataTable = Screens.GridTable(frm, "dgv_User")
-            Assert.Equal({"101 Exists", "301 New", "302 New"}, dtUser.Rows.Cast(Of DataRow).Select(Function(r) r("Enroll No").ToString & " " & r("Status").ToString).OrderBy(Function(s) s).ToArray)
-            Dim drKiran As DataRow = dtUser.Select("[Enroll No]='301'")(0)
-            drKiran("Employee Name") = "Kiran Das"
-            drKiran("chk") = 1
-            Screens.Click(frm, "btn_Save")
-        Finally
-            frm.Dispose()
-        End Try
+        Ui.Run(Sub()
+                   Dim frm As Form = Ui.Open(New frmEmpFrmDevice("SQL"))
+                   Ui.Click(frm, "btn_Get")
+                   Dim dtUser As DataTable = Staff.GridTable(frm, "dgv_User")
+                   Assert.Equal({"101 Exists", "301 New", "302 New"}, dtUser.Rows.Cast(Of DataRow).Select(Function(r) r("Enroll No").ToString & " " & r("Status").ToString).OrderBy(Function(s) s).ToArray)
+                   Dim drKiran As DataRow = dtUser.Select("[Enroll No]='301'")(0)
+                   drKiran("Employee Name") = "Kiran Das"
+                   drKiran("chk") = 1
+                   Ui.Click(frm, "btn_Save")
+                   frm.Close()
+               End Sub)
         Dim dtEmp As DataTable = db.Query("select * from employees where card_no='301'")
         Assert.Equal(1, dtEmp.Rows.Count)
         Assert.Equal("301", dtEmp.Rows(0)("employee_code"))
@@ -57,12 +55,12 @@ Public Class DeviceScreenTests
 
     <Fact>
     Public Sub NewPunchesAreDownloadedOnTheTimerOfTheRules()
-        Dim frmConfig As New frmAutoDownConfig("SQL")
-        Screens.Open(frmConfig)
-        Screens.Find(Of CheckBox)(frmConfig, "chk_AutoDown").Checked = True
-        Screens.Find(Of NumericUpDown)(frmConfig, "num_Interval").Value = 5
-        Screens.Click(frmConfig, "btn_Save")
-        frmConfig.Dispose()
+        Ui.Run(Sub()
+                   Dim frmConfig As Form = Ui.Open(New frmAutoDownConfig("SQL"))
+                   Ui.Find(Of CheckBox)(frmConfig, "chk_AutoDown").Checked = True
+                   Ui.Find(Of NumericUpDown)(frmConfig, "num_Interval").Value = 5
+                   Ui.Click(frmConfig, "btn_Save")
+               End Sub)
         Assert.Equal("YES", db.Query("select value from App_Config where id=14").Rows(0)(0))
         Assert.Equal("5", db.Query("select value from App_Config where id=15").Rows(0)(0))
 
@@ -71,21 +69,19 @@ Public Class DeviceScreenTests
         Dim t As Char = ControlChars.Tab
         Dim strLog As String = IO.Path.Combine(strGate, "glog.txt")
         IO.File.WriteAllLines(strLog, {"101" & t & "2024-03-04 09:01:00" & t & "1" & t & "0" & t})
-        Dim frm As New frmAutoDown("SQL")
-        Screens.Open(frm)
-        Try
-            Assert.Equal(1, Count("select count(*) from Tran_DeviceAttRec where Card_Number='101' and Att_PunchRecDate='2024-03-04 09:01' and Dev_Id='1' and Emp_id=1"))
-            IO.File.AppendAllLines(strLog, {"102" & t & "2024-03-04 09:03:00" & t & "3" & t & "0" & t, "999" & t & "2024-03-04 09:04:00" & t & "1" & t & "0" & t})
-            Dim dtEnd As Date = Date.Now.AddSeconds(10)
-            Do While Count("select count(*) from Tran_DeviceAttRec") < 2 And Date.Now < dtEnd
-                Application.DoEvents()
-                Threading.Thread.Sleep(50)
-            Loop
-            Assert.Equal(1, Count("select count(*) from Tran_DeviceAttRec where Card_Number='102' and Dev_Verify='Card'"))
-            Assert.Equal(2, Count("select count(*) from Tran_DeviceAttRec"))
-            Assert.Contains(Screens.Find(Of ListBox)(frm, "lst_Log").Items.Cast(Of String), Function(s) s.EndsWith("Gate: 2 new punch(es), 1 stored") Or s.EndsWith("Gate: 1 new punch(es), 1 stored"))
-        Finally
-            frm.Dispose()
-        End Try
+        Ui.Run(Sub()
+                   Dim frm As Form = Ui.Open(New frmAutoDown("SQL"))
+                   Assert.Equal(1, Count("select count(*) from Tran_DeviceAttRec where Card_Number='101' and Att_PunchRecDate='2024-03-04 09:01' and Dev_Id='1' and Emp_id=1"))
+                   IO.File.AppendAllLines(strLog, {"102" & t & "2024-03-04 09:03:00" & t & "3" & t & "0" & t, "999" & t & "2024-03-04 09:04:00" & t & "1" & t & "0" & t})
+                   Dim dtEnd As Date = Date.Now.AddSeconds(10)
+                   Do While Count("select count(*) from Tran_DeviceAttRec") < 2 And Date.Now < dtEnd
+                       Application.DoEvents()
+                       Threading.Thread.Sleep(50)
+                   Loop
+                   Assert.Equal(1, Count("select count(*) from Tran_DeviceAttRec where Card_Number='102' and Dev_Verify='Card'"))
+                   Assert.Equal(2, Count("select count(*) from Tran_DeviceAttRec"))
+                   Assert.Contains(Ui.Find(Of ListBox)(frm, "lst_Log").Items.Cast(Of String), Function(s) s.EndsWith("Gate: 2 new punch(es), 1 stored") Or s.EndsWith("Gate: 1 new punch(es), 1 stored"))
+                   frm.Close()
+               End Sub)
     End Sub
 End Class

@@ -26,12 +26,16 @@ Public Class ImportScreenTests
         Return strPath
     End Function
 
-    ''' <summary>Opens frm, loads strPath, uploads it and saves what is correct.</summary>
-    Private Function Import(ByVal frm As Form, ByVal strPath As String) As Form
-        Screens.Open(frm)
-        Screens.Find(Of TextBox)(frm, "txt_Path").Text = strPath
-        Screens.Click(frm, "btn_Upload")
-        Return frm
+    ''' <summary>Opens frm and uploads strPath; check then runs on the form before Save is clicked.</summary>
+    Private Function Import(ByVal newForm As Func(Of Form), ByVal strPath As String, ByVal check As Action(Of Form)) As List(Of String)
+        Return Ui.Run(Sub()
+                          Dim frm As Form = Ui.Open(newForm())
+                          Ui.Find(Of TextBox)(frm, "txt_Path").Text = strPath
+                          Ui.Click(frm, "btn_Upload")
+                          check(frm)
+                          Ui.Click(frm, "btn_Save")
+                          frm.Close()
+                      End Sub)
     End Function
 
     <Fact>
@@ -42,17 +46,14 @@ Public Class ImportScreenTests
             "E201,201,1,Meena,Iyer,15/08/1990,01/03/2024,Permanent,,Head Office,Stores,,,female",
             "E101,202,1,Arun,,,,,,Depot,,,,Male",
             "E203,20x,1,,,,31/02/2024,,,Head Office,,,,Male")
-        Dim frm As Form = Import(New frmImportEmp("SQL"), strPath)
-        Try
-            Assert.Equal(1, Screens.GridTable(frm, "dgv_Correct").Rows.Count)
-            Dim dtError As DataTable = Screens.GridTable(frm, "dgv_Error")
-            Assert.Equal(2, dtError.Rows.Count)
-            Assert.Equal("Employee Code already exists, Location not found", dtError.Rows(0)("Reason"))
-            Assert.Equal("First Name cannot be blank, Card No should be a number, Join Date is not a date (dd/MM/yyyy)", dtError.Rows(1)("Reason"))
-            Screens.Click(frm, "btn_Save")
-        Finally
-            frm.Dispose()
-        End Try
+        Import(Function() New frmImportEmp("SQL"), strPath,
+               Sub(frm)
+                   Assert.Equal(1, Staff.GridTable(frm, "dgv_Correct").Rows.Count)
+                   Dim dtError As DataTable = Staff.GridTable(frm, "dgv_Error")
+                   Assert.Equal(2, dtError.Rows.Count)
+                   Assert.Equal("Employee Code already exists, Location not found", dtError.Rows(0)("Reason"))
+                   Assert.Equal("First Name cannot be blank, Card No should be a number, Join Date is not a date (dd/MM/yyyy)", dtError.Rows(1)("Reason"))
+               End Sub)
         Dim dtEmp As DataTable = db.Query("select * from employees where employee_code='E201'")
         Assert.Equal(1, dtEmp.Rows.Count)
         Assert.Equal("201", dtEmp.Rows(0)("card_no"))
@@ -74,15 +75,12 @@ Public Class ImportScreenTests
             "E999,Casual Leave,11/03/2024,12/03/2024,",
             "E102,Casual Leave,19/03/2024,21/03/2024,",
             "E102,Sick Leave,14/03/2024,13/03/2024,")
-        Dim frm As Form = Import(New frmImportEmpLeaveEntry("SQL"), strPath)
-        Try
-            Assert.Equal(1, Screens.GridTable(frm, "dgv_Correct").Rows.Count)
-            Dim strReasons() As String = Screens.GridTable(frm, "dgv_Error").Rows.Cast(Of DataRow).Select(Function(r) r("Reason For Rejection").ToString).ToArray
-            Assert.Equal({"Employee Code not found", "Leave already entered on these days", "Leave Type not found, End Date should be greater than start date"}, strReasons)
-            Screens.Click(frm, "btn_Save")
-        Finally
-            frm.Dispose()
-        End Try
+        Import(Function() New frmImportEmpLeaveEntry("SQL"), strPath,
+               Sub(frm)
+                   Assert.Equal(1, Staff.GridTable(frm, "dgv_Correct").Rows.Count)
+                   Dim strReasons() As String = Staff.GridTable(frm, "dgv_Error").Rows.Cast(Of DataRow).Select(Function(r) r("Reason For Rejection").ToString).ToArray
+                   Assert.Equal({"Employee Code not found", "Leave already entered on these days", "Leave Type not found, End Date should be greater than start date"}, strReasons)
+               End Sub)
         Assert.Equal(1, Count("select count(*) from emp_leave_entry where employee_id=1 and leave_id=7 and leave_from='2024-03-11' and leave_till='2024-03-12' and reason='Trip'"))
         Assert.Equal(2, Count("select count(*) from emp_leave_entry"))
     End Sub
@@ -96,16 +94,13 @@ Public Class ImportScreenTests
             "101" & ControlChars.Tab & "04/03/2024" & ControlChars.Tab & "18:01:30",
             "555,04/03/2024,09:00",
             "101,31/02/2024,09:00")
-        Dim frm As Form = Import(New frmImportTxt("SQL"), strPath)
-        Try
-            Assert.Equal(3, Screens.GridTable(frm, "dgv_Correct").Rows.Count)
-            Dim strReasons() As String = Screens.GridTable(frm, "dgv_Error").Rows.Cast(Of DataRow).Select(Function(r) r("Reason").ToString).ToArray
-            Assert.Equal({"Card No not found", "Invalid date or time (dd/MM/yyyy HH:mm)"}, strReasons)
-            Screens.Click(frm, "btn_Save")
-            Assert.Contains("Total 2 Employee Punch", Screens.Messages(0))
-        Finally
-            frm.Dispose()
-        End Try
+        Dim seen As List(Of String) = Import(Function() New frmImportTxt("SQL"), strPath,
+            Sub(frm)
+                Assert.Equal(3, Staff.GridTable(frm, "dgv_Correct").Rows.Count)
+                Dim strReasons() As String = Staff.GridTable(frm, "dgv_Error").Rows.Cast(Of DataRow).Select(Function(r) r("Reason").ToString).ToArray
+                Assert.Equal({"Card No not found", "Invalid date or time (dd/MM/yyyy HH:mm)"}, strReasons)
+            End Sub)
+        Assert.Contains(seen, Function(m) m.Contains("Total 2 Employee Punch"))
         Assert.Equal(1, Count("select count(*) from Tran_DeviceAttRec where Card_Number='102' and Att_PunchRecDate='2024-03-04 09:10' and Emp_id=2 and Punch_Tag='Text'"))
         Assert.Equal(1, Count("select count(*) from Tran_DeviceAttRec where Card_Number='101' and Att_PunchRecDate='2024-03-04 18:01:30'"))
         Assert.Equal(3, Count("select count(*) from Tran_DeviceAttRec"))
@@ -121,19 +116,16 @@ Public Class ImportScreenTests
             "102" & t & "2024-03-04 09:01:00" & t & "3" & t & "0" & t & "",
             "777" & t & "2024-03-04 09:02:00" & t & "1" & t & "0" & t & "",
             "101" & t & "04/03/2024 18:00" & t & "1" & t & "1" & t & "")
-        Dim frm As New frmImportTxtNew("SQL")
-        Screens.Open(frm)
-        Screens.Find(Of ComboBox)(frm, "cbo_Device").SelectedValue = "5"
-        Screens.Find(Of TextBox)(frm, "txt_Path").Text = strPath
-        Screens.Click(frm, "btn_Upload")
-        Try
-            Assert.Equal(2, Screens.GridTable(frm, "dgv_Correct").Rows.Count)
-            Dim strReasons() As String = Screens.GridTable(frm, "dgv_Error").Rows.Cast(Of DataRow).Select(Function(r) r("Reason").ToString).ToArray
-            Assert.Equal({"Enroll No not found", "Invalid time (yyyy-MM-dd HH:mm:ss)"}, strReasons)
-            Screens.Click(frm, "btn_Save")
-        Finally
-            frm.Dispose()
-        End Try
+        Import(Function()
+                   Dim frmLog As Form = Ui.Open(New frmImportTxtNew("SQL"))
+                   Ui.Find(Of ComboBox)(frmLog, "cbo_Device").SelectedValue = "5"
+                   Return frmLog
+               End Function, strPath,
+               Sub(frm)
+                   Assert.Equal(2, Staff.GridTable(frm, "dgv_Correct").Rows.Count)
+                   Dim strReasons() As String = Staff.GridTable(frm, "dgv_Error").Rows.Cast(Of DataRow).Select(Function(r) r("Reason").ToString).ToArray
+                   Assert.Equal({"Enroll No not found", "Invalid time (yyyy-MM-dd HH:mm:ss)"}, strReasons)
+               End Sub)
         Assert.Equal(1, Count("select count(*) from Tran_DeviceAttRec where Card_Number='101' and Dev_Id='5' and Dev_Verify='Fp' and temperature='36.6'"))
         Assert.Equal(1, Count("select count(*) from Tran_DeviceAttRec where Card_Number='102' and Dev_Verify='Card'"))
         Assert.Equal(2, Count("select count(*) from Tran_DeviceAttRec"))

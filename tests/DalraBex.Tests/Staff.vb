@@ -2,7 +2,8 @@ Imports DalraBex
 
 ''' <summary>
 ''' A small company for the screen tests: one branch, the General shift (09:00-18:00), an employee
-''' group off on Sundays, and employees 1 (E101, card 101) and 2 (E102, card 102).
+''' group off on Sundays, and employees 1 (E101, card 101) and 2 (E102, card 102); and, beside Ui,
+''' a user control shown in a window, a grid's table and row, a click answered No.
 ''' </summary>
 Public Module Staff
     Private ReadOnly Tables() As String = {"employees", "branch_master", "company_detail", "grp_master_assign", "emp_shift_schedule",
@@ -38,5 +39,48 @@ Public Module Staff
             db.Execute("insert into Tran_DeviceAttRec (Punch_month, Emp_id, Card_Number, Att_PunchRecDate, Punch_RawDate, Dev_Id, Punch_Tag, Aprved_Tag) select '" &
                        strTime.Substring(0, 8) & "01', employee_id, card_no, '" & strTime & "', '" & strTime & "', '1', 'Device', 'D' from employees where card_no='" & strCard & "'")
         Next
+    End Sub
+
+    Private strAnswer As String = "Yes"
+
+    ''' <summary>For Ui.Run: answers a message box with No inside ClickNo (else leaves it to Ui).</summary>
+    Public Function Answering(ByVal frm As Form) As Boolean
+        If strAnswer = "Yes" Or frm.GetType.Name <> "MessageBoxForm" Then Return False
+        Ui.Answer(frm, strAnswer)
+        Return True
+    End Function
+
+    ''' <summary>Clicks button strName answering its message boxes No (with Ui.Run(..., AddressOf Answering)).</summary>
+    Public Sub ClickNo(ByVal parent As Control, ByVal strName As String)
+        strAnswer = "No"
+        Try
+            Ui.Click(parent, strName)
+        Finally
+            strAnswer = "Yes"
+        End Try
+    End Sub
+
+    ''' <summary>Shows a user control in a window of its own.</summary>
+    Public Function Host(ByVal ctl As Control) As Form
+        Dim frm As New Form With {.Width = 1100, .Height = 700, .ShowInTaskbar = False}
+        frm.Controls.Add(ctl)
+        Return Ui.Open(frm)
+    End Function
+
+    ''' <summary>The table grid strName shows.</summary>
+    Public Function GridTable(ByVal parent As Control, ByVal strName As String) As DataTable
+        Return CType(Ui.Find(Of DataGridView)(parent, strName).DataSource, DataTable)
+    End Function
+
+    ''' <summary>Makes the row of grid strName whose column strColumn holds value the current row.</summary>
+    Public Sub SelectRow(ByVal parent As Control, ByVal strName As String, ByVal strColumn As String, ByVal value As Object)
+        Dim grid As DataGridView = Ui.Find(Of DataGridView)(parent, strName)
+        For Each row As DataGridViewRow In grid.Rows
+            If CType(row.DataBoundItem, DataRowView)(strColumn).ToString = value.ToString Then
+                grid.CurrentCell = row.Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+                Exit Sub
+            End If
+        Next
+        Throw New ArgumentException("no row with " & strColumn & " = " & value.ToString)
     End Sub
 End Module
