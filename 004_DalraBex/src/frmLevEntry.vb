@@ -81,6 +81,7 @@ Public Class frmLevEntry
         Dt_Leave.Columns.Add("chk", GetType(Integer)).DefaultValue = 0
         For Each dr As DataRow In Dt_Leave.Rows
             dr("chk") = 0
+            If CInt(dr("leave_id")) = OnDutyLeaveId Then dr("leave_name") = "On Duty"
         Next
         dgv_Leave.AutoGenerateColumns = False
         dgv_Leave.DataSource = Dt_Leave

@@ -8,7 +8,9 @@ Imports Xunit
 ''' </summary>
 <Collection("Database")>
 Public Class DeviceScreenTests
+    Implements IDisposable
     Private ReadOnly db As Database
+    Private ReadOnly strOldDevices As String = Environment.GetEnvironmentVariable("DALRABEX_DEVICES")
     Private ReadOnly strDevices As String = IO.Path.Combine(IO.Path.GetTempPath(), "dalrabex-screen-devices")
     Private ReadOnly strGate As String
 
@@ -22,6 +24,10 @@ Public Class DeviceScreenTests
         Environment.SetEnvironmentVariable("DALRABEX_DEVICES", strDevices)
         db.Execute("insert into Device_info (Dev_Id, Dev_Code, Dev_Name, Dev_Location, Dev_Type, Product, Dev_ConType, Dev_Ip, Dev_PortNum, Dev_Pwd, Dev_ComPort, Dev_BaudRate) " &
                    "values (1, '1', 'Gate', 1, 'Standard', 'S-B3', 'NETWORK', '127.0.0.1', 5005, 0, 0, 0)")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Environment.SetEnvironmentVariable("DALRABEX_DEVICES", strOldDevices)
     End Sub
 
     Private Function Count(ByVal strSql As String) As Integer
