@@ -41,6 +41,7 @@ Public Class UserControl_Attendance
                 btn_Show.Visible = False
             Else
                 btn_Process.Visible = False
+                chk_All.Visible = False
                 If strFrmTag = "PUNCH_DAILY" Then
                     ' One day: the punch list is of every employee on the From date.
                     lbl_From.Text = "Date"
