@@ -103,6 +103,22 @@ Public Class UtilityScreenTests
     End Sub
 
     <Fact>
+    Public Sub MultipleInOutReportOpensOnTheTickedEmployeesPunches()
+        Staff.Punch(db, "101", "2024-03-04 09:02", "2024-03-04 13:00")
+        Dim seen As List(Of String) = Ui.Run(
+            Sub()
+                Dim frm As Form = Ui.Open(New frm_MultiInOut("DAILY", "Punch Report", 2, "SQL"))
+                Ui.Find(Of DateTimePicker)(frm, "dtp_From").Value = New Date(2024, 3, 4)
+                Ui.Find(Of DateTimePicker)(frm, "dtp_To").Value = New Date(2024, 3, 4)
+                Staff.GridTable(frm, "dgv_Emp").Select("[Employee Code]='E101'")(0)("chk") = 1
+                Ui.Click(frm, "btn_Show")
+                frm.Close()
+            End Sub)
+        ' The viewer found the punches and took the in-out layout (its caption "Report").
+        Assert.Equal({"Report: frmReportsViewer"}, seen)
+    End Sub
+
+    <Fact>
     Public Sub OracleSettingsAreKeptEncrypted()
         m_Variable.G_AplPath = IO.Path.Combine(IO.Path.GetTempPath(), "dalrabex-oracle")
         IO.Directory.CreateDirectory(m_Variable.G_AplPath)
