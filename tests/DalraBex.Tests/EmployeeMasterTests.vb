@@ -26,6 +26,7 @@ Public Class EmployeeMasterTests
             "insert into emp_common_master (id, name, tag_type) values (75, 'Line', 'SHIFTGROUP')",
             "insert into emp_common_master (id, name, disp_name, tag_type) values (76, 'Casual Leave', 'CL', 'LEAVETYPE')",
             "insert into emp_common_master (id, name, tag_type) values (77, 'Graduate', 'QUALIFICATION')",
+            "insert into emp_common_master (id, name, tag_type) values (79, 'Basic', 'EARNING')",
             "delete from shift_master where id=78", "insert into shift_master (id, name, shift_start, shift_end) values (78, 'First', '1900-01-01 06:00', '1900-01-01 14:00')",
             "delete from grp_master_assign where grp_id=75", "insert into grp_master_assign (grp_id, shift_id, applicable_month) values (75, 78, '2000-01-01')"}
             db.Execute(strSql)
@@ -117,7 +118,7 @@ Public Class EmployeeMasterTests
                    Ui.Click(f, "btn_SaveE")
                    tabs.SelectTab("tb_AlwDed")
                    Ui.Click(f, "btn_AlwModify")
-                   CType(Ui.Find(Of DataGridView)(f, "dgv_Earning").DataSource, DataTable).Select("alw_id=9001")(0)("rate") = 15000D
+                   CType(Ui.Find(Of DataGridView)(f, "dgv_Earning").DataSource, DataTable).Select("alw_id=79")(0)("rate") = 15000D
                    Ui.Click(f, "btn_AlwSave")
                    tabs.SelectTab("tb_Leave")
                    Ui.Click(f, "btn_ModifyLeave")
@@ -144,7 +145,7 @@ Public Class EmployeeMasterTests
         Assert.Equal("Rao", Scalar("select employee_lname from employees where employee_id=1"))
         Assert.Equal("Graduate|Pune University", Scalar("select class_name + '|' + college_name from emp_qualification where employee_id=1"))
         Assert.Equal("Deccan Forge|3", Scalar("select previous_company + '|' + total_exp from emp_experience where employee_id=1"))
-        Assert.Equal(15000D, CDec(Scalar("select rate from emp_allowance_tra where employee_id=1 and alw_nature='E' and alw_id=9001")))
+        Assert.Equal(15000D, CDec(Scalar("select rate from emp_allowance_tra where employee_id=1 and alw_nature='E' and alw_id=79")))
         ' Two days of the twelve opened are taken.
         Assert.Equal(12D, CDec(Scalar("select opening from emp_leave_tra where employee_id=1 and leave_id=76 and leave_year=" & dtMonth.Year)))
         Assert.Equal(10D, decBalance)

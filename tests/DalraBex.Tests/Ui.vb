@@ -28,12 +28,18 @@ Public Module Ui
                             Dim frm As Form = f
                             frm.BeginInvoke(New Action(
                                 Sub()
-                                    If onDialog IsNot Nothing AndAlso onDialog(frm) Then Return
-                                    If objText IsNot Nothing Then
-                                        Answer(frm)
-                                    Else
+                                    Try
+                                        If onDialog IsNot Nothing AndAlso onDialog(frm) Then Return
+                                        If objText IsNot Nothing Then
+                                            Answer(frm)
+                                        Else
+                                            frm.Close()
+                                        End If
+                                    Catch ex As Exception
+                                        ' A failure while handling the window ends the test with it.
+                                        If errBody Is Nothing Then errBody = ex
                                         frm.Close()
-                                    End If
+                                    End Try
                                 End Sub))
                         Next
                     End Sub
