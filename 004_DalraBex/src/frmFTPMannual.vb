@@ -82,6 +82,28 @@ Public Class frmFTPMannual
             ModGeneral.ShowErrorMessage(ex)
         End Try
     End Sub
+    ''' <summary>
+    ''' Get Data: the punches of the chosen period (whole days) into tblDataSQL and the grid; Upload
+    ''' is offered only when there are some.
+    ''' </summary>
+    Private Sub btn_Apply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Try
+            dtFrom = dtp_From.Value.Date
+            dtTill = dt_to.Value.Date.AddDays(1).AddSeconds(-1)
+            Using cls As New BCLWeldaRo.BCLCommonMaster(G_ConString, "FTP", "SQL", 1)
+                tblDataSQL = cls.GetERPDataFromSQL(dtFrom, dtTill, "SQL", "").Tables("Master_info")
+            End Using
+            dgv_Data.DataSource = Nothing
+            dgv_Data.DataSource = tblDataSQL
+            btn_Save.Enabled = tblDataSQL.Rows.Count > 0
+            If tblDataSQL.Rows.Count = 0 Then
+                MessageBox.Show("Punch not found for selected criteria ", "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            End If
+        Catch ex As Exception
+            ModGeneral.ShowErrorMessage(ex)
+        End Try
+    End Sub
+
     Private Sub btn_Exit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Exit.Click
 
         Me.Dispose()
