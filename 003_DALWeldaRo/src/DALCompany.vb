@@ -52,12 +52,17 @@ Public Class DALCompany
         Return (ExecuteStoredProcedure(strDbType) <> 0)
     End Function
 
+    ''' <summary>
+    ''' Drops the database of the company with code strCode (the company list gives each company a
+    ''' database of that name); the connection must be to another database, such as master.
+    ''' </summary>
     Public Function DeleteCompany(ByVal strCode As String, Optional ByVal strDbType As String = "SQL") As Boolean
         Try
-            SQL = "delete from company_detail where code=@code"
+            SQL = "declare @sql nvarchar(300) set @sql = 'drop database ' + quotename(@code) exec(@sql)"
             InitializeCommand(strDbType)
-            AddParameter("@code", SqlDbType.NVarChar, 15, strCode)
-            Return (ExecuteStoredProcedure(strDbType) <> 0)
+            AddParameter("@code", SqlDbType.NVarChar, 128, strCode)
+            ExecuteStoredProcedure(strDbType)
+            Return True
         Catch ex As Exception
             Throw New Exception(ex.Message, ex.InnerException)
         End Try

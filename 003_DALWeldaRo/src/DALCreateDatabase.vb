@@ -51,11 +51,14 @@ Public Class DALCreateDatabase
         End Using
     End Sub
 
-    ''' <summary>The databases whose name starts with strPrefix, in table "Dbase".</summary>
+    ''' <summary>
+    ''' The databases whose name starts with strPrefix and the company databases (named "WeldaRo"
+    ''' and a five-digit number, as the company list makes them), in table "Dbase".
+    ''' </summary>
     Public Function GetDatabaseName(Optional ByVal strDbType As String = "SQL", Optional ByVal strPrefix As String = "") As DataSet
         Try
             Dim dsDb As New DataSet
-            SQL = "select name from sys.databases where name like @prefix + '%' order by name"
+            SQL = "select name from sys.databases where name like @prefix + '%' or name like 'WeldaRo%' order by name"
             InitializeCommand(strDbType)
             AddParameter("@prefix", SqlDbType.NVarChar, 128, strPrefix)
             FillDataSet(dsDb, "Dbase", strDbType)

@@ -173,7 +173,7 @@ Public Class frmCompList
 
             objDataRow("id") = 1
             objDataRow("login_name") = Trim(txt_LoginId.Text.Trim)
-            objDataRow("user_password") = Trim(txt_Password.Text.Trim)
+            objDataRow("user_password") = EncDec.EncryptData(Trim(txt_Password.Text.Trim))
             objDataRow("login_type") = "admin"
             objDataRow("permission_id") = 0
 
@@ -321,7 +321,7 @@ Public Class frmCompList
                     If CompKey.Trim.Length = 0 Then
                         txt_CompCode.Text = "WeldaRo00001"
                     Else
-                        CompKey = CompKey.Substring(9, 5)
+                        CompKey = CompKey.Substring(7, 5)
                         value = Convert.ToInt32(CompKey)
                         value = value + 1
                         txt_CompCode.Text = "WeldaRo" + value.ToString().PadLeft(5, Convert.ToChar("0"))
@@ -438,9 +438,9 @@ Public Class frmCompList
         Try
             Dim result As DialogResult = MessageBox.Show("Are you sure you want to Delete?", "Confirm", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If result = Windows.Forms.DialogResult.Yes Then
+                m_Variable.G_strDatabaseNm = "master"
+                CheckSqlDatabaseConnection()
                 Using objCompany As New BCLWeldaRo.BCLCompany(m_Variable.G_ConString, "SQL", 1)
-                    m_Variable.G_strDatabaseNm = "master"
-                    CheckSqlDatabaseConnection()
                     objCompany.DeleteCompany(txt_CompCode.Text.Trim, "SQL")
                 End Using
                 Fill_Grid()
@@ -457,6 +457,8 @@ Public Class frmCompList
             EnbButton_GridMst(Me, 0, 0, 0, 1, 1)
             btn_Exit.Text = "&Cancel"
             Enable_true(Me)
+            m_Variable.G_strDatabaseNm = txt_CompCode.Text.Trim
+            CheckSqlDatabaseConnection()
             txt_CompCode.Enabled = False
             txt_LoginId.Enabled = False
         Catch ex As Exception

@@ -53,7 +53,7 @@ Public Class UserAndCompanyTests
     End Sub
 
     <Fact>
-    Public Sub Company_IsAddedCheckedForDuplicateNamesUpdatedAndDeleted()
+    Public Sub Company_IsAddedCheckedForDuplicateNamesAndUpdated()
         Using company As New BCLCompany(db.ConString(), "SQL", 1)
             Dim intId As Integer = company.GetMaxCompanyID("SQL")
             Dim ds As DataSet = company.GetNewCompanyDS
@@ -74,9 +74,6 @@ Public Class UserAndCompanyTests
             Using dbs As New BCLCreateDatabase(db.ConString(), "SQL")
                 Assert.Contains(dbs.GetcompanyDtl().Tables("Compdtl").AsEnumerable(), Function(r) r("company_nm").ToString = "Acme Mills")
             End Using
-
-            Assert.True(company.DeleteCompany("C" & intId, "SQL"))
-            Assert.False(company.IsAlreadyExistCompanyname("Acme Mills", "OTHER", "SQL"))
         End Using
     End Sub
 

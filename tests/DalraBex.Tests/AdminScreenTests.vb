@@ -65,4 +65,58 @@ Public Class AdminScreenTests
             Assert.Equal("North Co", String.Join(",", master.GetMaster(0, "SQL").Tables("Master_info").Rows.Cast(Of DataRow).Where(Function(r) CInt(r("id")) >= 73 And CInt(r("id")) <= 74).Select(Function(r) r("company_nm").ToString)))
         End Using
     End Sub
+
+    Private Shared Sub SetText(ByVal parent As Control, ByVal strName As String, ByVal strText As String)
+        Ui.Find(Of Control)(parent, strName).Text = strText
+    End Sub
+
+    <Fact>
+    Public Sub CompaniesGetTheirOwnDatabasesAndAreChangedAndDeleted()
+        Dim strTestDb As String = m_Variable.G_strDatabaseNm
+        For Each row As DataRow In db.Query("select name from sys.databases where name like 'WeldaRo%'").Rows
+            db.Execute("drop database [" & row(0).ToString & "]")
+        Next
+        Dim codes As New List(Of String)
+        Dim seen As List(Of String)
+        Try
+            seen = Ui.Run(
+                Sub()
+                    Dim frm As frmCompList = Ui.Open(New frmCompList)
+                    For Each strName As String In {"Acme Works", "Bright Mills"}
+                        Ui.Click(frm, "btn_New")
+                        codes.Add(Ui.Find(Of Control)(frm, "txt_CompCode").Text)
+                        SetText(frm, "txt_CompName", strName)
+                        SetText(frm, "txt_Address1", "1 Mill Road")
+                        SetText(frm, "txt_Phone", "5550100")
+                        SetText(frm, "txt_Email", "office@example.com")
+                        SetText(frm, "txt_Password", "s3cret")
+                        SetText(frm, "txt_CofirmPassword", "s3cret")
+                        Ui.Click(frm, "btn_Save")
+                    Next
+                    Dim grid As DataGridView = Ui.Find(Of DataGridView)(frm, "dgvComList")
+                    Assert.Equal("Acme Works,Bright Mills", String.Join(",", grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("company_nm").Value.ToString)))
+                    ' The first company is renamed, the second deleted with its database.
+                    grid.CurrentCell = grid.Rows(0).Cells("company_nm")
+                    Ui.Click(frm, "btn_Modify")
+                    SetText(frm, "txt_CompName", "Acme Foundry")
+                    Ui.Click(frm, "btn_Save")
+                    Assert.Equal("Acme Foundry,Bright Mills", String.Join(",", grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("company_nm").Value.ToString)))
+                    grid.CurrentCell = grid.Rows(1).Cells("company_nm")
+                    Ui.Click(frm, "btn_Delete")
+                    Assert.Equal("Acme Foundry", String.Join(",", grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("company_nm").Value.ToString)))
+                End Sub)
+        Finally
+            m_Variable.G_strDatabaseNm = strTestDb
+            ModGeneral.CheckSqlDatabaseConnection()
+        End Try
+        Assert.Equal(New String() {"WeldaRo00001", "WeldaRo00002"}, codes.ToArray)
+        Assert.Equal("WeldaRo00001", Column("select name from sys.databases where name like 'WeldaRo%'"))
+        ' The new company's administrator logs in with the password given.
+        Dim csb As New SqlClient.SqlConnectionStringBuilder(m_Variable.G_ConString) With {.InitialCatalog = "WeldaRo00001"}
+        Using user As New BCLUser(csb.ConnectionString, "SQL")
+            Dim intUserId As Integer
+            Dim strType As String = ""
+            Assert.Equal(-1, user.CanLogIn("Administrator", EncDec.EncryptData("s3cret"), intUserId, "SQL", strType))
+        End Using
+    End Sub
 End Class
