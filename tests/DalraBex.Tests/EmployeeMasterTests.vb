@@ -14,7 +14,7 @@ Public Class EmployeeMasterTests
         Me.db = db
         m_Variable.blnSqlServer = True
         m_Variable.intGlobalUserID = 1
-        For Each strTable As String In {"employees", "emp_qualification", "emp_experience", "emp_allowance_tra", "emp_leave_tra", "emp_leave_entry", "emp_shift_schedule", "roster_master", "login_info"}
+        For Each strTable As String In {"employees", "emp_qualification", "emp_experience", "emp_allowance_tra", "emp_leave_tra", "emp_leave_entry", "emp_shift_schedule", "roster_master", "login_info", "emp_attendance_tra"}
             db.Execute("delete from " & strTable)
         Next
         For Each strSql As String In {
