@@ -223,6 +223,14 @@ Public Module DalModuleFunction
 
     ''' <summary>Moves the door-reader rows of tmpDoorImport into the punch table, then empties it.</summary>
     Public Function sp_ImportUHF_Data(ByVal strConstring As String, Optional ByVal strDbType As String = "ACCESS") As Boolean
+        If strDbType.ToUpper() = "SQL" Then
+            Using con As New SqlClient.SqlConnection(strConstring), cmd As New SqlClient.SqlCommand("sp_ImportUHF_Data", con)
+                cmd.CommandType = CommandType.StoredProcedure
+                con.Open()
+                cmd.ExecuteNonQuery()
+            End Using
+            Return True
+        End If
         ExecuteJet(strConstring,
             "insert into Tran_DeviceAttRec (Punch_month,Emp_id,Card_Number,Att_PunchDownDate,Att_PunchRecDate,Dev_Id,Dev_Location,Dev_Direction,Punch_RawDate,Dev_Verify,Punch_Tag,Aprved_Tag,Apl_userid,comp_id,shift_id) " &
             "select datevalue(t.punch_time),iif(isnull(e.employee_id),0,e.employee_id),t.card_no,now(),t.punch_time,t.dev_code,iif(isnull(d.Dev_Location),1,d.Dev_Location),iif(isnull(d.Dev_Direction),'NA',d.Dev_Direction),t.punch_time,'UHF','Device','D',0,iif(isnull(e.comp_id),0,e.comp_id),iif(isnull(e.shift_id),0,e.shift_id) " &
