@@ -159,6 +159,11 @@ CREATE TABLE company_rules (id int NOT NULL PRIMARY KEY, value nvarchar(max) NUL
 GO
 CREATE TABLE App_Config (id int NOT NULL PRIMARY KEY, value nvarchar(max) NULL, value_data nvarchar(max) NULL)
 GO
+-- The help popups of the application and whether each is shown (frmPopSetup; id 1 is frmRegistration's help).
+CREATE TABLE popup_setup (id int NOT NULL PRIMARY KEY, name nvarchar(100) NOT NULL, applied bit NOT NULL)
+GO
+INSERT INTO popup_setup (id, name, applied) VALUES (1, 'Registration help', 1)
+GO
 CREATE TABLE Emailsetup (
     is_default nvarchar(5) NULL, sender nvarchar(100) NULL, username nvarchar(100) NULL, password nvarchar(100) NULL,
     smtp_server nvarchar(100) NULL, smtp_port int NULL)
@@ -251,9 +256,25 @@ FROM emp_attendance_tra a
     LEFT JOIN emp_common_master d ON d.id = e.designation_id
     LEFT JOIN shift_master s ON s.id = a.shift_id
 GO
+-- The salary heads of the employee master's earning and deduction grids (the amounts of an employee
+-- are in emp_allowance_tra under the head's id).
+INSERT INTO emp_common_master (id, name, tag_type, disp_name) VALUES (9001, 'Basic', 'EARNING', 'BASIC')
+GO
+INSERT INTO emp_common_master (id, name, tag_type, disp_name) VALUES (9002, 'HRA', 'EARNING', 'HRA')
+GO
+INSERT INTO emp_common_master (id, name, tag_type, disp_name) VALUES (9003, 'Conveyance', 'EARNING', 'CONV')
+GO
+INSERT INTO emp_common_master (id, name, tag_type, disp_name) VALUES (9004, 'PF', 'DEDUCTION', 'PF')
+GO
+INSERT INTO emp_common_master (id, name, tag_type, disp_name) VALUES (9005, 'ESI', 'DEDUCTION', 'ESI')
+GO
+INSERT INTO emp_common_master (id, name, tag_type, disp_name) VALUES (9006, 'Professional Tax', 'DEDUCTION', 'PT')
+GO
 -- Each employee's leave of a type (emp_common_master LEAVETYPE) in a year: the opening balance and
 -- the days encashed; the leave registers take the days taken from emp_leave_entry.
 CREATE TABLE emp_leave_tra (
     employee_id int NOT NULL, leave_id int NOT NULL, leave_year int NOT NULL, opening decimal(10, 2) NULL,
     encash decimal(10, 2) NULL)
+GO
+CREATE TABLE role_restriction (role_id int NOT NULL, form_tag nvarchar(50) NOT NULL, control_name nvarchar(100) NOT NULL)
 GO
