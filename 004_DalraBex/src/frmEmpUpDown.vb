@@ -511,7 +511,7 @@ Public Class frmEmpUpDown
 
                         Dim Objconncontemp As Boolean
                         If strUniqueId.Length = 0 Then
-                            Objconncontemp = ModDev.Connect_SecurEye(objFrm.AxSBXPC, strUniqueId, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand)
+                            Objconncontemp = ModDev.Connect_SecurEye(objFrm.AxSBXPC, strDevCode, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand)
                         Else
                             Objconncontemp = ModDev.Connect_SecurEye(objFrm.AxSBXPC, strUniqueId, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand)
                         End If

@@ -442,4 +442,53 @@ Public Class DeviceScreenTests
         Assert.Equal("1,2,4", String.Join(",", db.Query("select dev_code from devlog_deleted where rec_count=1 order by dev_code").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString)))
     End Sub
 
+    ''' <summary>
+    ''' Connects the device controller, clicks strButton and, in the frmEmpUpDown it opens, ticks
+    ''' every listed user (or the cards in strCards) and clicks its operation button.
+    ''' </summary>
+    Private Shared Function EmpUpDown(ByVal strButton As String, ByVal prepare As Action(Of Form), ByVal ParamArray strCards() As String) As List(Of String)
+        Return Ui.Run(Sub()
+                          Dim frm As frmDevAdmin = DevAdmin()
+                          Ui.Click(frm, strButton)
+                          frm.Close()
+                      End Sub,
+                      Function(f)
+                          If Not TypeOf f Is frmEmpUpDown Then Return False
+                          f.BeginInvoke(Sub()
+                                            Try
+                                                If prepare IsNot Nothing Then prepare(f)
+                                                For Each row As DataGridViewRow In Ui.Find(Of DataGridView)(f, "dgvDisp").Rows
+                                                    Dim rowView As DataRowView = CType(row.DataBoundItem, DataRowView)
+                                                    Dim strCard As String = rowView(rowView.DataView.Table.Columns.Cast(Of DataColumn).First(Function(c) {"ENROLL_NO", "EMP_CARD", "CARDNO"}.Contains(c.ColumnName.ToUpper)).ColumnName).ToString
+                                                    If strCards.Length = 0 OrElse strCards.Contains(strCard) Then row.Cells("Sel").Value = True
+                                                Next
+                                                ' No DoEvents after it: the dialog may end itself (Dispose) in the click.
+                                                Ui.Find(Of Button)(f, "btnOperation").PerformClick()
+                                            Finally
+                                                If Not f.IsDisposed Then f.Close()
+                                            End Try
+                                        End Sub)
+                          Return True
+                      End Function)
+    End Function
+
+    <Theory>
+    <InlineData("Standard", "S-B100", "0")>
+    <InlineData("Face With Temperature", "S-B6CB", "0")>
+    <InlineData("Standard", "S-B8CB", "0")>
+    <InlineData("Standard", "S-B7C", "0")>
+    Public Sub DeviceFingerprintsAreBackedUpDeletedAndRestored(ByVal strBrand As String, ByVal strProduct As String, ByVal strIndex As String)
+        Dim strDir As String = Terminal(1, strBrand, strProduct, "SN1")
+        Enrol(strDir, CInt(strIndex))
+        Dim strEnrolled As String = Templates(strDir)
+        Dim seen As List(Of String) = EmpUpDown("btnDownloadEmp", Nothing)
+        Assert.Contains(seen, Function(s) s.Contains("BackUp Successfully taken"))
+        Assert.Equal("2", Scalar("select count(*) from Mst_DevBackup where Device_Id='1' and Finger_No=" & strIndex))
+        seen = EmpUpDown("btnDelEmp", Nothing, "102")
+        Assert.Equal("101" & vbTab & strIndex & vbTab & "0102030405060708", Templates(strDir))
+        seen = EmpUpDown("btnUploadEmp", Nothing)
+        Assert.Contains(seen, Function(s) s.Contains("Restore Successfully"))
+        Assert.Equal(strEnrolled, Templates(strDir))
+    End Sub
+
 End Class

@@ -14,4 +14,7 @@ BEGIN
         AND t.Card_No = tbl_FaceBackup.Card_No)
     INSERT INTO tbl_FaceBackup (Dev_Id, Card_No, Face_Data, Backup_Date)
     SELECT Dev_Id, Card_No, Face_Data, Backup_Date FROM Temp_tbl_FaceBackup
+    -- The staged rows are moved, not copied: the next backup (frmEmpUpDown stages without emptying) starts empty.
+    DELETE FROM Temp_Mst_DevBackup
+    DELETE FROM Temp_tbl_FaceBackup
 END
