@@ -451,25 +451,29 @@ Public Class DeviceScreenTests
                           Dim frm As frmDevAdmin = DevAdmin()
                           Ui.Click(frm, strButton)
                           frm.Close()
-                      End Sub,
-                      Function(f)
-                          If Not TypeOf f Is frmEmpUpDown Then Return False
-                          f.BeginInvoke(Sub()
-                                            Try
-                                                If prepare IsNot Nothing Then prepare(f)
-                                                For Each row As DataGridViewRow In Ui.Find(Of DataGridView)(f, "dgvDisp").Rows
-                                                    Dim rowView As DataRowView = CType(row.DataBoundItem, DataRowView)
-                                                    Dim strCard As String = rowView(rowView.DataView.Table.Columns.Cast(Of DataColumn).First(Function(c) {"ENROLL_NO", "EMP_CARD", "CARDNO"}.Contains(c.ColumnName.ToUpper)).ColumnName).ToString
-                                                    If strCards.Length = 0 OrElse strCards.Contains(strCard) Then row.Cells("Sel").Value = True
-                                                Next
-                                                ' No DoEvents after it: the dialog may end itself (Dispose) in the click.
-                                                Ui.Find(Of Button)(f, "btnOperation").PerformClick()
-                                            Finally
-                                                If Not f.IsDisposed Then f.Close()
-                                            End Try
-                                        End Sub)
-                          Return True
-                      End Function)
+                      End Sub, Operate(prepare, strCards))
+    End Function
+
+    ''' <summary>Runs the operation of the frmEmpUpDown that opens, on the users of strCards (all when none).</summary>
+    Private Shared Function Operate(ByVal prepare As Action(Of Form), ByVal strCards() As String) As Func(Of Form, Boolean)
+        Return Function(f)
+                   If Not TypeOf f Is frmEmpUpDown Then Return False
+                   f.BeginInvoke(Sub()
+                                     Try
+                                         If prepare IsNot Nothing Then prepare(f)
+                                         For Each row As DataGridViewRow In Ui.Find(Of DataGridView)(f, "dgvDisp").Rows
+                                             Dim rowView As DataRowView = CType(row.DataBoundItem, DataRowView)
+                                             Dim strCard As String = rowView(rowView.DataView.Table.Columns.Cast(Of DataColumn).First(Function(c) {"ENROLL_NO", "EMP_CARD", "CARDNO"}.Contains(c.ColumnName.ToUpper)).ColumnName).ToString
+                                             If strCards.Length = 0 OrElse strCards.Contains(strCard) Then row.Cells("Sel").Value = True
+                                         Next
+                                         ' No DoEvents after it: the dialog may end itself (Dispose) in the click.
+                                         Ui.Find(Of Button)(f, "btnOperation").PerformClick()
+                                     Finally
+                                         If Not f.IsDisposed Then f.Close()
+                                     End Try
+                                 End Sub)
+                   Return True
+               End Function
     End Function
 
     <Theory>
@@ -489,6 +493,54 @@ Public Class DeviceScreenTests
         seen = EmpUpDown("btnUploadEmp", Nothing)
         Assert.Contains(seen, Function(s) s.Contains("Restore Successfully"))
         Assert.Equal(strEnrolled, Templates(strDir))
+    End Sub
+
+    ''' <summary>Field intField of user strEnroll in the terminal's users.txt.</summary>
+    Private Shared Function UserField(ByVal strDir As String, ByVal strEnroll As String, ByVal intField As Integer) As String
+        Dim f() As String = File.ReadAllLines(Path.Combine(strDir, "users.txt")).Select(Function(l) l.Split(CChar(vbTab))).First(Function(x) x(0) = strEnroll)
+        Return If(f.Length > intField, f(intField), "")
+    End Function
+
+    <Theory>
+    <InlineData("Standard", "S-B100")>
+    <InlineData("Face With Temperature", "S-B6CB")>
+    <InlineData("Standard", "S-B8CB")>
+    <InlineData("Standard", "S-B7C")>
+    Public Sub EmployeeNamesAreUploadedToTheDevice(ByVal strBrand As String, ByVal strProduct As String)
+        Dim strDir As String = Terminal(1, strBrand, strProduct, "SN1")
+        File.WriteAllText(Path.Combine(strDir, "users.txt"), "101" & vbTab & "" & vbTab & "0" & vbTab & "1" & vbTab & vbTab & vbLf & "102" & vbTab & "" & vbTab & "0" & vbTab & "1" & vbTab & vbTab & vbLf)
+        Dim seen As List(Of String) = EmpUpDown("btnUploadName", Nothing, "102")
+        Assert.Equal("|Emp 102", UserField(strDir, "101", 1) & "|" & UserField(strDir, "102", 1))
+    End Sub
+
+    <Theory>
+    <InlineData("Standard", "S-B100")>
+    <InlineData("Face With Temperature", "S-B6CB")>
+    <InlineData("Standard", "S-B8CB")>
+    <InlineData("Standard", "S-B10CB")>
+    Public Sub DeviceAdministratorIsSetAndRemoved(ByVal strBrand As String, ByVal strProduct As String)
+        Dim strDir As String = Terminal(1, strBrand, strProduct, "SN1")
+        Enrol(strDir, 0)
+        EmpUpDown("btnPermission", Sub(f) Ui.Find(Of CheckBox)(f, "cbAdmin").Checked = True, "101")
+        Assert.NotEqual("0", UserField(strDir, "101", 2))
+        Assert.Equal("0", UserField(strDir, "102", 2))
+        EmpUpDown("btnPermission", Sub(f) Ui.Find(Of CheckBox)(f, "cbAdmin").Checked = False, "101")
+        Assert.Equal("0", UserField(strDir, "101", 2))
+    End Sub
+
+    <Theory>
+    <InlineData("Standard", "S-B100")>
+    <InlineData("Face With Temperature", "S-B6CB")>
+    Public Sub AccessDatesAreSetForTheTickedUsers(ByVal strBrand As String, ByVal strProduct As String)
+        Dim strDir As String = Terminal(1, strBrand, strProduct, "SN1")
+        Enrol(strDir, 0)
+        ' The device controller's Set Employee Duration button is hidden; it opens the dialog so.
+        Ui.Run(Sub() Call New frmEmpUpDown("1", "NETWORK", "127.0.0.1", 5001, 0, 0, 0, "ONLINE", strBrand, strProduct, "SET_DURATION", "", "SQL").ShowDialog(),
+               Operate(Sub(f)
+                           Ui.Find(Of DateTimePicker)(f, "dtpFrom").Value = New Date(2024, 4, 1)
+                           Ui.Find(Of DateTimePicker)(f, "dtpTo").Value = New Date(2024, 4, 30)
+                       End Sub, {"102"}))
+        Assert.Equal("|2024-04-01..2024-04-30", UserField(strDir, "101", 6) & "|" & UserField(strDir, "102", 6))
     End Sub
 
 End Class
