@@ -543,4 +543,75 @@ Public Class DeviceScreenTests
         Assert.Equal("|2024-04-01..2024-04-30", UserField(strDir, "101", 6) & "|" & UserField(strDir, "102", 6))
     End Sub
 
+    ''' <summary>Ticks the employees of grid dgv_Employee whose card_no is in strCards.</summary>
+    Private Shared Sub TickEmployees(ByVal frm As Form, ByVal ParamArray strCards() As String)
+        For Each row As DataGridViewRow In Ui.Find(Of DataGridView)(frm, "dgv_Employee").Rows
+            Dim rowView As DataRowView = CType(row.DataBoundItem, DataRowView)
+            If strCards.Contains(rowView(If(rowView.Row.Table.Columns.Contains("card_no"), "card_no", "Card_No")).ToString) Then row.Cells("chk").Value = 1
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub NamesAndAdministratorsAreSetOnManyTerminals()
+        Dim strDirs() As String = {Terminal(1, "Standard", "S-B100", "SN1"), Terminal(2, "Standard", "S-B8CB", "SN2"), Terminal(3, "Face With Temperature", "S-B6CB", "SN3"), Terminal(4, "Face", "S-F1K", "SN4")}
+        For Each strDir As String In strDirs
+            File.WriteAllText(Path.Combine(strDir, "users.txt"), "101" & vbTab & "" & vbTab & "0" & vbTab & "1" & vbTab & vbTab & vbLf & "102" & vbTab & "" & vbTab & "0" & vbTab & "1" & vbTab & vbTab & vbLf)
+            Enrol(strDir, 0)
+        Next
+        Ui.Run(Sub()
+                   Dim frm As frm_BackupRestorePunch = Ui.Open(New frm_BackupRestorePunch("SQL"))
+                   For Each strOption As String In {"rdSetEmployeeName", "rdAdmin"}
+                       Ui.Find(Of RadioButton)(frm, strOption).Checked = True
+                       Ui.Click(frm, "btnLoadData")
+                       TickEmployees(frm, "102")
+                       Tick(frm, "dgv_ToDevice", "1", "2", "3", "4")
+                       Ui.Click(frm, "btn_Save")
+                   Next
+                   frm.Close()
+               End Sub)
+        Assert.Equal("Emp 102|Emp 102|Emp 102|Emp 102", String.Join("|", strDirs.Select(Function(d) UserField(d, "102", 1))))
+        ' The Hanvon terminal (4) takes no administrator from here.
+        Assert.Equal("0|0|0|0", String.Join("|", strDirs.Select(Function(d) UserField(d, "101", 2))))
+        Assert.Equal("1|1|1|0", String.Join("|", strDirs.Select(Function(d) If(UserField(d, "102", 2) = "0", "0", "1"))))
+        ' The administrators of one terminal are listed and removed.
+        Ui.Run(Sub()
+                   Dim frm As frm_BackupRestorePunch = Ui.Open(New frm_BackupRestorePunch("SQL"))
+                   Ui.Find(Of RadioButton)(frm, "rdDeleteDeviceAdmin").PerformClick()
+                   Tick(frm, "dgv_ToDevice", "1")
+                   Ui.Click(frm, "btnLoadData")
+                   TickEmployees(frm, "102")
+                   Ui.Click(frm, "btn_Save")
+                   frm.Close()
+               End Sub)
+        Assert.Equal("0|1", UserField(strDirs(0), "102", 2) & "|" & If(UserField(strDirs(1), "102", 2) = "0", "0", "1"))
+    End Sub
+
+    <Fact>
+    Public Sub RestoreScreenSearchBoxesFilterTheirGrids()
+        Enrol(Terminal(1, "Standard", "S-B100", "SN1"), 0)
+        Terminal(2, "Standard", "S-B100", "SN2")
+        db.Execute("insert into Mst_DevBackup (Device_Id, Enroll_No, Finger_No, Privilige, Password, FP_Data, Backup_Date) values ('1', '101', 0, 0, 0, 0x0102, '2024-03-05'), ('1', '102', 0, 0, 0, 0x0304, '2024-03-05')")
+        Ui.Run(Sub()
+                   Dim frm As frm_BackupRestorePunch = Ui.Open(New frm_BackupRestorePunch("SQL"))
+                   Ui.Click(frm, "btnLoadData")
+                   For Each pair As String() In {New String() {"dgv_Device", "txt_backupdev", "btn_ClearBakDev"}, New String() {"dgv_ToDevice", "txt_restoredev", "btn_ClearResDev"}}
+                       Dim grid As DataGridView = Ui.Find(Of DataGridView)(frm, pair(0))
+                       grid.CurrentCell = grid.Rows(0).Cells("Dev_Name")
+                       Ui.Find(Of TextBox)(frm, pair(1)).Text = "Gate 2"
+                       Assert.Equal(1, grid.RowCount)
+                       Ui.Click(frm, pair(2))
+                       Assert.Equal(2, grid.RowCount)
+                   Next
+                   ClickCheck(frm, "dgv_Device", "1")
+                   Dim dgvEmployee As DataGridView = Ui.Find(Of DataGridView)(frm, "dgv_Employee")
+                   Assert.Equal(2, dgvEmployee.RowCount)
+                   dgvEmployee.CurrentCell = dgvEmployee.Rows(0).Cells("card_no")
+                   Ui.Find(Of TextBox)(frm, "txt_Search").Text = "102"
+                   Assert.Equal(1, dgvEmployee.RowCount)
+                   Ui.Click(frm, "txt_clearEmp")
+                   Assert.Equal(2, dgvEmployee.RowCount)
+                   frm.Close()
+               End Sub)
+    End Sub
+
 End Class
