@@ -614,4 +614,32 @@ Public Class DeviceScreenTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub StandAloneTerminalsExcelLogIsImportedOnce()
+        Terminal(1, "Standard", "S-B100", "SN1")
+        Dim seen As List(Of String) = Ui.Run(
+            Sub()
+                Dim frm As frmStandAlon = Ui.Open(New frmStandAlon("SQL"))
+                ' Browse reads the log workbook through OLE DB (ReadXexcel), which Mono does not have;
+                ' the rows it would read are put into the form's punch table here, as Fill_Record does.
+                Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                GetType(frmStandAlon).GetMethod("Create_AttData", flags).Invoke(frm, Nothing)
+                Dim dtPunch As DataTable = CType(GetType(frmStandAlon).GetField("Ds_GridRec", flags).GetValue(frm), DataSet).Tables("Emp_Punch")
+                For Each strPunch As String In {"101 2024-03-05 09:01", "102 2024-03-05 09:05", "101 2024-03-05 18:00", "101 2024-03-09 09:00"}
+                    dtPunch.Rows.Add(dtPunch.Rows.Count + 1, New Date(2024, 3, 1), "1", strPunch.Substring(0, 3), CDate(strPunch.Substring(4)))
+                Next
+                Ui.Find(Of DataGridView)(frm, "dgvData").DataSource = dtPunch
+                Ui.Find(Of DateTimePicker)(frm, "dtpFrom").Value = New Date(2024, 3, 5)
+                Ui.Find(Of DateTimePicker)(frm, "dtpTo").Value = New Date(2024, 3, 6)
+                Ui.Find(Of Button)(frm, "btnImport").Enabled = True
+                Ui.Click(frm, "btnImport")
+                ' The same log imported again adds nothing.
+                Ui.Click(frm, "btnImport")
+                frm.Close()
+            End Sub)
+        Assert.Equal("2024-03-05 09:01 101|2024-03-05 09:05 102|2024-03-05 18:00 101",
+                     String.Join("|", db.Query("select Att_PunchRecDate, Card_Number from Tran_DeviceAttRec order by Att_PunchRecDate").Rows.Cast(Of DataRow).Select(Function(r) CDate(r(0)).ToString("yyyy-MM-dd HH:mm") & " " & r(1).ToString)))
+        Assert.Equal("Excel", Scalar("select distinct Punch_Tag from Tran_DeviceAttRec"))
+    End Sub
+
 End Class
