@@ -70,8 +70,10 @@ Partial Public Class frmRegistration
             If Not File.Exists(strLicpath & "\LicServer.ini") Then
 
                 MessageBox.Show("sorry could not register with the License server", "configure file is missing", MessageBoxButtons.OK)
-                ' The form is disposed and the rest of setup is skipped.
-                Me.Dispose()
+                ' The form closes and the rest of setup is skipped. Closed, not disposed, while it loads:
+                ' ShowDialog on a form disposed in its Load throws, and the start's callers would then
+                ' carry on past the licence gate.
+                Me.Close()
                 Exit Sub
 
             End If
