@@ -13,8 +13,9 @@ Partial Public Class DALCommonMaster
     ''' users (strParam COMPANY, BRANCH, ...) with chk 1 on those given to user intParam;
     ''' SELTEMPLATE the fields of report template strParam; PUNCH the punches of employee intParam
     ''' (0: of every employee) on the days dtFrom to dtTo; DAILY_INOUT the first and last punch of
-    ''' each day dtFrom to dtTo of the employees listed in table strParam; TEAM the employees with
-    ''' chk 1 on those in the team of approver intParam.
+    ''' each day dtFrom to dtTo of the employees listed in table strParam; TEAM (APPROVER) the
+    ''' employees with chk 1 on those in the team of approver intParam, REPORTGROUPEMP those in
+    ''' report group intParam.
     ''' </summary>
     Public Function Execute_StoredProcedure(ByVal strParam As String, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal intParam As Integer, Optional ByVal strDbType As String = "SQL") As DataSet
         Try
@@ -40,8 +41,10 @@ Partial Public Class DALCommonMaster
                 Case "DAILY_INOUT"
                     Dim strDay As String = If(Kind(strDbType) = "SQL", "cast(convert(varchar(10),p.Att_PunchRecDate,120) as datetime)", If(Kind(strDbType) = "ACCESS", "datevalue(p.Att_PunchRecDate)", "trunc(p.Att_PunchRecDate)"))
                     SetCommand("select e.employee_code,e.employee_fname,e.employee_lname,e.card_no," & strDay & " as punch_date,min(p.Att_PunchRecDate) as in_time,max(p.Att_PunchRecDate) as out_time,count(*) as punches from Tran_DeviceAttRec p inner join employees e on e.card_no=p.Card_Number where p.Att_PunchRecDate>={0} and p.Att_PunchRecDate<{1} and e.employee_id in (select employee_id from " & strParam & ") group by e.employee_code,e.employee_fname,e.employee_lname,e.card_no," & strDay & " order by e.employee_code," & strDay, strDbType, dtFrom.Date, dtTo.Date.AddDays(1))
-                Case "TEAM"
-                    SetCommand("select 1 as chk,employee_code,employee_fname,employee_lname,employee_id from employees where employee_id in (select emp_id from tbl_team where App_id={0}) union all select 0 as chk,employee_code,employee_fname,employee_lname,employee_id from employees where employee_id not in (select emp_id from tbl_team where App_id={0}) order by employee_code", strDbType, intParam)
+                Case "TEAM", "APPROVER", "REPORTGROUPEMP"
+                    Dim mt As MasterTable = Master()
+                    Dim strIn As String = "(select " & mt.NameCol & " from " & mt.Table & " where " & mt.IdCol & "={0})"
+                    SetCommand("select 1 as chk,employee_code,employee_fname,employee_lname,employee_id from employees where employee_id in " & strIn & " union all select 0 as chk,employee_code,employee_fname,employee_lname,employee_id from employees where employee_id not in " & strIn & " order by employee_code", strDbType, intParam)
                 Case "SELTEMPLATE"
                     SetCommand("select d.SelCol,d.FieldName,d.DisplayCol,d.ColName,h.ReportTitle from report_template_dtl d inner join report_template h on h.ReportId=d.ReportId where d.ReportId={0} order by d.sno", strDbType, IdValue(strParam))
                 Case Else

@@ -45,6 +45,8 @@ Partial Public Class DALCommonMaster
         Public ReadOnly Table As String, IdCol As String, NameCol As String, Tag As String, PermTag As String
         Public ReadOnly InUse() As String
         Public OrderBy As String, Where As String = ""
+        ''' <summary>The column holding Tag (the memo templates of tbl_TemplateConfig: Process_tag).</summary>
+        Public TagCol As String = "tag_type"
         Public Sub New(ByVal Table As String, ByVal IdCol As String, ByVal NameCol As String, ByVal Tag As String, ByVal PermTag As String, ByVal ParamArray InUse() As String)
             Me.Table = Table : Me.IdCol = IdCol : Me.NameCol = NameCol : Me.Tag = Tag : Me.PermTag = PermTag : Me.InUse = InUse
             OrderBy = NameCol
@@ -73,7 +75,27 @@ Partial Public Class DALCommonMaster
             Case "RELEASE"
                 mt = New MasterTable("release_info", "rel_id", "rel_version", Nothing, Nothing)
                 mt.OrderBy = "rel_id desc"
-            Case "EMAILCONFIQ" : mt = New MasterTable("Emailsetup", "sender", "sender", Nothing, Nothing)
+            Case "EMAILCONFIQ" : mt = New MasterTable("Emailsetup", "id", "username", Nothing, Nothing)
+            ' The gateway the punch service sends SMS through (its first row), with the fields of
+            ' its address the recipient and the message go in (tbl_smsapi_tran).
+            Case "SMSAPI" : mt = New MasterTable("tbl_sms_api", "id", "name", Nothing, Nothing)
+            ' The texts the punch service sends (13 a punch by SMS, 14 by e-mail, 15 a late arrival
+            ' and 16 an early departure by SMS), named by template_details; the memo templates of the
+            ' memo reports (Process_tag MEMO), named by mailheader.
+            Case "TEMPLATE"
+                mt = New MasterTable("tbl_TemplateConfig", "id", "template_details", Nothing, Nothing)
+                mt.Where = " and id in (13,14,15,16)"
+                mt.OrderBy = "id"
+            Case "TEMPLATE_MST"
+                mt = New MasterTable("tbl_TemplateConfig", "id", "mailheader", "MEMO", Nothing)
+                mt.TagCol = "Process_tag"
+            Case "REPORTTEMPLATE" : mt = New MasterTable("report_template", "ReportId", "Name", Nothing, Nothing)
+            ' The report scheduler: its schedules, the report groups, the employees of a group and
+            ' the reports set up for a group.
+            Case "SCHEDULER" : mt = New MasterTable("emp_common_master", "id", "name", strKey, Nothing)
+            Case "REPORTGROUPCONFIG" : mt = New MasterTable("emp_common_master", "id", "name", strKey, Nothing, "rep_group_emp.grp_id", "rep_config_tra.grp_id")
+            Case "REPORTGROUPEMP" : mt = New MasterTable("rep_group_emp", "grp_id", "emp_id", Nothing, Nothing)
+            Case "REPORTCONFIGTRA" : mt = New MasterTable("rep_config_tra", "id", "name", Nothing, Nothing)
             Case "EMP_Q"
                 mt = New MasterTable("emp_qualification", "sno", "class_name", Nothing, Nothing)
                 mt.OrderBy = "employee_id,sno"
@@ -96,14 +118,17 @@ Partial Public Class DALCommonMaster
             ' Punches (one a card and time), leave and on duty entries (leave 1006), the shift of
             ' one day and the employees of an approver's team.
             Case "PUNCH" : mt = New MasterTable("Tran_DeviceAttRec", "Card_Number", "Att_PunchRecDate", Nothing, Nothing)
-            Case "LEAVE_ENTRY" : mt = New MasterTable("emp_leave_entry", "employee_id", "leave_id", Nothing, Nothing)
+            Case "LEAVE_ENTRY", "LEAVE_APPROVAL" : mt = New MasterTable("emp_leave_entry", "employee_id", "leave_id", Nothing, Nothing)
             Case "MANUAL_SHIFT" : mt = New MasterTable("emp_shift_schedule", "employee_id", "month_date", Nothing, Nothing)
-            Case "TEAM" : mt = New MasterTable("tbl_team", "App_id", "emp_id", Nothing, Nothing)
+            Case "TEAM", "APPROVER" : mt = New MasterTable("tbl_team", "App_id", "emp_id", Nothing, Nothing)
             Case Else
                 Throw New Exception("No master table for " & strMasterType)
         End Select
         Return mt
     End Function
+
+    ''' <summary>The SMS gateways, with the fields of their address that the recipient and the message go in.</summary>
+    Private Const SMS_API As String = "select a.id,a.name,a.short_name,a.api,a.remarks,r.field_name as recipient_field,m.field_name as message_field from (tbl_sms_api a left outer join tbl_smsapi_tran r on r.mst_id=a.id and r.tag='Recipient') left outer join tbl_smsapi_tran m on m.mst_id=a.id and m.tag='Message'"
 
     ''' <summary>
     ''' Limits column strCol to the masters of tag strTag given to the user ({0}); a user given none
@@ -245,13 +270,18 @@ Partial Public Class DALCommonMaster
     ''' The rows of the key's master in table "Master_info". id is 0 or Nothing for all of them,
     ''' except for EMPLOYEE_IMAGE (the employee's enroll number), FRMDEVICECONSTATUS (the
     ''' device's unique id) and LEAVE_ENTRY (the employee, whose leave and on duty entries it lists). Lists of companies, branches, departments, designations and groups are
-    ''' limited to those given to the user of the constructor.
+    ''' limited to those given to the user of the constructor. LEAVE_APPROVAL lists every leave
+    ''' and on duty entry with its employee, numbered (id) as listed.
     ''' </summary>
     Public Function GetMaster(ByVal id As Object, Optional ByVal strDbType As String = "SQL") As DataSet
         Try
             Dim dsMaster As New DataSet
             Dim strKind As String = Kind(strDbType)
             Select Case strKey
+                Case "LEAVE_APPROVAL"
+                    SetCommand("select e.employee_code,e.employee_fname,e.employee_lname,b.name as leave_name,a.leave_from,a.leave_till,a.reason,a.is_approved,a.employee_id,a.leave_id from (emp_leave_entry a inner join employees e on e.employee_id=a.employee_id) left outer join emp_common_master b on b.id=a.leave_id order by a.leave_from desc,e.employee_code", strDbType)
+                Case "SMSAPI"
+                    SetCommand(SMS_API, strDbType)
                 Case "LEAVE_ENTRY"
                     SetCommand("select a.employee_id,a.leave_id,b.name as leave_name,a.leave_from,a.leave_till,a.is_approved,a.reason from emp_leave_entry a left join emp_common_master b on b.id=a.leave_id where a.employee_id={0} order by a.leave_from", strDbType, IdValue(id))
                 Case "EMPLOYEE_IMAGE"
@@ -297,10 +327,19 @@ Partial Public Class DALCommonMaster
                 Case Else
                     Dim mt As MasterTable = Master()
                     Dim strWhere As String = " where " & Perm(mt.IdCol, mt.PermTag) & mt.Where
-                    If mt.Tag IsNot Nothing Then strWhere &= " and tag_type={1}"
+                    If mt.Tag IsNot Nothing Then strWhere &= " and " & mt.TagCol & "={1}"
                     SetCommand("select * from " & mt.Table & strWhere & " order by " & mt.OrderBy, strDbType, lngUserId, mt.Tag)
             End Select
             FillDataSet(dsMaster, "Master_info", strDbType)
+            If strKey = "LEAVE_APPROVAL" Then
+                ' An entry has no id of its own: the list numbers them, and an approval finds its
+                ' entry by employee, leave and first day.
+                Dim dt As DataTable = dsMaster.Tables("Master_info")
+                dt.Columns.Add("id", GetType(Integer))
+                For i As Integer = 0 To dt.Rows.Count - 1
+                    dt.Rows(i)("id") = i + 1
+                Next
+            End If
             Return dsMaster
         Catch ex As Exception
             Throw New Exception(ex.Message, ex.InnerException)
@@ -349,6 +388,8 @@ Partial Public Class DALCommonMaster
                     SetCommand("select employee_id,roster_id from emp_shift_schedule where 1=2", strNewDbType)
                 Case "SHIFTGROUP"
                     SetCommand("select a.id,a.name,a.disp_name,a.remarks,b.shift_id,b.applicable_month from emp_common_master a inner join grp_master_assign b on a.id=b.grp_id where 1=2", strNewDbType)
+                Case "SMSAPI"
+                    SetCommand(SMS_API & " where 1=2", strNewDbType)
                 Case Else
                     SetCommand("select * from " & Master().Table & " where 1=2", strNewDbType)
             End Select
@@ -374,10 +415,16 @@ Partial Public Class DALCommonMaster
                         intRows += AddRosterSchedule(CInt(row("employee_id")), CInt(row("roster_id")), strDbType)
                     Case "SHIFTGROUP"
                         intRows += AddShiftGroup(row, strDbType)
+                    Case "SMSAPI"
+                        intRows += InsertValues("tbl_sms_api", RowValues(row, "recipient_field", "message_field"), strDbType)
+                        For Each strTag As String In {"Recipient", "Message"}
+                            Dim strField As String = row(strTag.ToLower & "_field").ToString.Trim
+                            If strField <> "" Then InsertValues("tbl_smsapi_tran", New Dictionary(Of String, Object) From {{"mst_id", row("id")}, {"tag", strTag}, {"field_name", strField}}, strDbType)
+                        Next
                     Case Else
                         Dim mt As MasterTable = Me.Master()
                         Dim values As Dictionary(Of String, Object) = RowValues(row)
-                        If mt.Tag IsNot Nothing Then values("tag_type") = mt.Tag
+                        If mt.Tag IsNot Nothing Then values(mt.TagCol) = mt.Tag
                         intRows += InsertValues(mt.Table, values, strDbType)
                 End Select
             Next
@@ -389,22 +436,30 @@ Partial Public Class DALCommonMaster
 
     ''' <summary>
     ''' Writes the rows of Master.Tables("Master_info") over the records of the same id; the
-    ''' columns left empty keep what they hold. A group (SHIFTGROUP) or employee group (CATEGORY)
-    ''' is written anew from its rows. True when a record was changed.
+    ''' columns left empty keep what they hold. A group (SHIFTGROUP), employee group (CATEGORY) or
+    ''' SMS gateway (SMSAPI) is written anew from its rows; LEAVE_APPROVAL sets whether the entry
+    ''' of the row's employee, leave and first day is approved. True when a record was changed.
     ''' </summary>
     Public Function UpdateMaster(ByVal Master As DataSet, Optional ByVal strDbType As String = "SQL") As Boolean
         Try
             Dim mt As MasterTable = Me.Master()
             Dim intRows As Integer
             Dim rows As List(Of DataRow) = Master.Tables("Master_info").Rows.Cast(Of DataRow).Where(Function(r) r.RowState <> DataRowState.Deleted).ToList
-            If strKey = "SHIFTGROUP" Or strKey = "CATEGORY" Then
+            If strKey = "SHIFTGROUP" Or strKey = "CATEGORY" Or strKey = "SMSAPI" Then
                 For Each objId As Object In rows.Select(Function(r) r(mt.IdCol)).Distinct.ToList
                     DeleteMaster(objId, Date.MinValue, 0, strDbType)
                 Next
                 Return AddMaster(Master, strDbType)
             End If
+            If strKey = "LEAVE_APPROVAL" Then
+                For Each row As DataRow In rows
+                    SetCommand("update emp_leave_entry set is_approved={0} where employee_id={1} and leave_id={2} and leave_from={3}", strDbType, row("is_approved"), row("employee_id"), row("leave_id"), row("leave_from"))
+                    intRows += ExecuteStoredProcedure(strDbType)
+                Next
+                Return intRows > 0
+            End If
             For Each row As DataRow In rows
-                Dim values As Dictionary(Of String, Object) = RowValues(row, mt.IdCol, "tag_type")
+                Dim values As Dictionary(Of String, Object) = RowValues(row, mt.IdCol, mt.TagCol)
                 Dim sets As New List(Of String), args As New List(Of Object) From {row(mt.IdCol)}
                 For Each kv As KeyValuePair(Of String, Object) In values
                     sets.Add(Q(kv.Key, strDbType) & "={" & args.Count & "}")
@@ -413,7 +468,7 @@ Partial Public Class DALCommonMaster
                 If sets.Count = 0 Then Continue For
                 Dim strWhere As String = " where " & mt.IdCol & "={0}"
                 If mt.Tag IsNot Nothing Then
-                    strWhere &= " and tag_type={" & args.Count & "}"
+                    strWhere &= " and " & mt.TagCol & "={" & args.Count & "}"
                     args.Add(mt.Tag)
                 End If
                 SetCommand("update " & mt.Table & " set " & String.Join(",", sets) & strWhere, strDbType, args.ToArray)
@@ -428,7 +483,8 @@ Partial Public Class DALCommonMaster
     ''' <summary>
     ''' Deletes record id of the key's master: EMPMST the employee with his schedule, allowances,
     ''' qualifications, experience and image; SHIFT_SCHEDULE the roster days of employee id;
-    ''' USERPERMISSION the permissions of user id; DELTEMPLATE report template id; PUNCH the punch
+    ''' USERPERMISSION the permissions of user id; DELTEMPLATE (REPORTTEMPLATE) report template id
+    ''' with its fields; SMSAPI the SMS gateway id with its fields; PUNCH the punch
     ''' of card id at dtDate; LEAVE_ENTRY employee id's leave intParam from dtDate; MANUAL_SHIFT
     ''' employee id's shift on day dtDate; TEAM the team of approver id. True when a record was
     ''' deleted.
@@ -449,7 +505,11 @@ Partial Public Class DALCommonMaster
                     SetCommand("delete from emp_shift_schedule where employee_id={0} and month_date={1}", strDbType, objId, dtDate.Date)
                 Case "TEAM"
                     SetCommand("delete from tbl_team where App_id={0}", strDbType, objId)
-                Case "DELTEMPLATE"
+                Case "SMSAPI"
+                    SetCommand("delete from tbl_smsapi_tran where mst_id={0}", strDbType, objId)
+                    ExecuteStoredProcedure(strDbType)
+                    SetCommand("delete from tbl_sms_api where id={0}", strDbType, objId)
+                Case "DELTEMPLATE", "REPORTTEMPLATE"
                     SetCommand("delete from report_template_dtl where ReportId={0}", strDbType, objId)
                     ExecuteStoredProcedure(strDbType)
                     SetCommand("delete from report_template where ReportId={0}", strDbType, objId)
@@ -465,7 +525,7 @@ Partial Public Class DALCommonMaster
                     SetCommand("delete from emp_common_master where id={0} and tag_type='SHIFTGROUP'", strDbType, objId)
                 Case Else
                     Dim mt As MasterTable = Master()
-                    SetCommand("delete from " & mt.Table & " where " & mt.IdCol & "={0}" & If(mt.Tag Is Nothing, "", " and tag_type={1}"), strDbType, objId, mt.Tag)
+                    SetCommand("delete from " & mt.Table & " where " & mt.IdCol & "={0}" & If(mt.Tag Is Nothing, "", " and " & mt.TagCol & "={1}"), strDbType, objId, mt.Tag)
             End Select
             Return (ExecuteStoredProcedure(strDbType) > 0)
         Catch ex As Exception
@@ -476,7 +536,8 @@ Partial Public Class DALCommonMaster
     ''' <summary>
     ''' True when another record (not id) of the key's master already has name strName.
     ''' CHECK_SHIFT_ASSIGNED: another row of tmpImport has employee code strName and from date
-    ''' dtDate. USERPERMISSION: user id already has permissions.
+    ''' dtDate. USERPERMISSION: user id already has permissions. REPORTTEMPLATE: among the templates
+    ''' of the same report and user as template id.
     ''' </summary>
     Public Function IsAlreadyMasterName(ByVal strName As String, ByVal id As Object, ByVal intParam As Integer, Optional ByVal strDbType As String = "SQL", Optional ByVal dtDate As Date = Nothing) As Boolean
         Try
@@ -485,9 +546,12 @@ Partial Public Class DALCommonMaster
                     SetCommand("select count(*) from tmpImport where Emp_Code={0} and From_Date={1} and ID<>{2}", strDbType, strName, dtDate, IdValue(id))
                 Case "USERPERMISSION"
                     SetCommand("select count(*) from user_app_permission where userid={0}", strDbType, IdValue(id))
+                Case "REPORTTEMPLATE"
+                    ' Template names are kept apart by report and user, as the custom report saves them.
+                    SetCommand("select count(*) from report_template a inner join report_template b on a.ReqTag=b.ReqTag and a.user_id=b.user_id where b.ReportId={1} and a.Name={0} and a.ReportId<>{1}", strDbType, strName, IdValue(id))
                 Case Else
                     Dim mt As MasterTable = Master()
-                    SetCommand("select count(*) from " & mt.Table & " where " & mt.NameCol & "={0} and " & mt.IdCol & "<>{1}" & If(mt.Tag Is Nothing, "", " and tag_type={2}"), strDbType, strName, IdValue(id), mt.Tag)
+                    SetCommand("select count(*) from " & mt.Table & " where " & mt.NameCol & "={0} and " & mt.IdCol & "<>{1}" & If(mt.Tag Is Nothing, "", " and " & mt.TagCol & "={2}"), strDbType, strName, IdValue(id), mt.Tag)
             End Select
             Return GetCount(strDbType) > 0
         Catch ex As Exception

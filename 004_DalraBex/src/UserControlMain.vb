@@ -30,24 +30,29 @@ Public Class UserControlMain
                 strDbtype = "ORACLE"
             End If
             lbl_Header.Text = strFrmHeader
-            If strFrmTag = "USER" Then
-                ' The logins are kept by a list of their own (UserList), shown in place of the grid.
+            If strFrmTag = "USER" Or strFrmTag = "APPROVER" Or strFrmTag = "REPORTGROUPEMP" Then
+                ' The logins are kept by a list of their own (UserList), the approvers' teams and the
+                ' employees of a report group by the team screen, shown in place of the grid.
                 dgv_Master.Visible = False
                 For Each btn As Button In {btn_New, btn_Modify, btn_View, btn_Delete, btn_Refresh}
                     btn.Visible = False
                 Next
-                Dim ucUser As New UserList
-                Controls.Add(ucUser)
-                ucUser.BringToFront()
+                Dim ucList As UserControl
+                If strFrmTag = "USER" Then ucList = New UserList Else ucList = New UserControl_TeamManageMent(strFrmTag, strFrmHeader)
+                Controls.Add(ucList)
+                ucList.BringToFront()
                 Exit Sub
             End If
             ' Devices are only added and changed here; leave and on duty are entered on an employee's
-            ' leave calendar (the employee master in ASSIGN mode).
+            ' leave calendar (the employee master in ASSIGN mode) and approved here (LEAVE_APPROVAL);
+            ' the Email/SMS templates are the four the punch service reads; report templates are
+            ' made on the custom report.
             If strFrmTag = "DEVICE" Then btn_Delete.Enabled = False
-            If IsLeaveEntry() Then
+            If IsLeaveEntry() Or strFrmTag = "LEAVE_APPROVAL" Or strFrmTag = "TEMPLATE" Then
                 btn_New.Enabled = False
                 btn_Delete.Enabled = False
             End If
+            If strFrmTag = "REPORTTEMPLATE" Then btn_New.Enabled = False
             Fill_Grid()
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -63,7 +68,7 @@ Public Class UserControlMain
         Select Case strFrmTag
             Case "EMPMST", "LEAVE_ENTRY", "ONDUTY_ENTRY" : Return "employee_id"
             Case "DEVICE" : Return "Dev_Id"
-            Case Else : Return "id"
+            Case Else : Return frm_CommonMaster.IdColumn(strFrmTag)
         End Select
     End Function
 
@@ -74,7 +79,7 @@ Public Class UserControlMain
             Case "DEVICE" : Return "Dev_Name"
             Case "COMPMST" : Return "company_nm"
             Case "USERPERMISSION" : Return "login_name"
-            Case Else : Return "name"
+            Case Else : Return frm_CommonMaster.Fields(strFrmTag)(0).Split("|"c)(0)
         End Select
     End Function
 

@@ -2,7 +2,8 @@ Imports BCLWeldaRo
 ''' <summary>
 ''' Team management, put in TimeMain's main panel: for the approver (a user) chosen, the employees
 ''' of the team are ticked; Save keeps the ticked ones as the approver's team (tbl_team), whose
-''' punches are sent to the approver by mail and SMS.
+''' punches are sent to the approver by mail and SMS. Under the key REPORTGROUPEMP it keeps the
+''' employees of the report group chosen in the same way.
 ''' </summary>
 Public Class UserControl_TeamManageMent
     Dim strFrmTag As String
@@ -27,10 +28,12 @@ Public Class UserControl_TeamManageMent
                 strDbtype = "ORACLE"
             End If
             lbl_Header.Text = strFrmHeader
-            Using objMaster As New BCLCommonMaster(G_ConString, "USER", strDbtype, intGlobalUserID)
+            Dim blnGroup As Boolean = (strFrmTag = "REPORTGROUPEMP")
+            If blnGroup Then lbl_Approver.Text = "Report Group"
+            Using objMaster As New BCLCommonMaster(G_ConString, If(blnGroup, "REPORTGROUPCONFIG", "USER"), strDbtype, intGlobalUserID)
                 cbo_Approver.DataSource = objMaster.GetMaster(0, strDbtype).Tables("Master_info")
             End Using
-            cbo_Approver.DisplayMember = "login_name"
+            cbo_Approver.DisplayMember = If(blnGroup, "name", "login_name")
             cbo_Approver.ValueMember = "id"
             Fill_Grid()
         Catch ex As Exception

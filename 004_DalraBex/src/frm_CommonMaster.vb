@@ -1,10 +1,11 @@
 Imports BCLWeldaRo
 ''' <summary>
 ''' One record of a master that BCLCommonMaster keeps by key: a name (its caption given by the
-''' caller), a display name and remarks; the state and city masters also take their country or
-''' state, the holiday master its holiday group and date. Opened by UserControlMain, by the wizard
-''' (hosted in a page, which calls CheckControl and btn_Save_Click) and by the employee master to
-''' create a designation, grade, ... typed there.
+''' caller), a display name and remarks where its table holds them; the state and city masters also
+''' take their country or state, the holiday master its holiday group and date, a report's set-up
+''' its report group; the settings and templates other parts read take their columns (Fields).
+''' Opened by UserControlMain, by the wizard (hosted in a page, which calls CheckControl and
+''' btn_Save_Click) and by the employee master to create a designation, grade, ... typed there.
 ''' </summary>
 Public Class frm_CommonMaster
     Dim strMode As String
@@ -19,6 +20,32 @@ Public Class frm_CommonMaster
     Dim Dt_Parent As DataTable
     ''' <summary>True when the record intMstId is stored; a MODIFY of a record not yet stored adds it.</summary>
     Dim blnStored As Boolean
+    Dim strIdCol As String
+    Dim strNameCol As String
+    ''' <summary>The text boxes of the key's other columns (Fields), by column.</summary>
+    Dim dicFields As New Dictionary(Of String, TextBox)
+
+    ''' <summary>The column holding a record's id.</summary>
+    Friend Shared Function IdColumn(ByVal strKey As String) As String
+        If strKey = "REPORTTEMPLATE" Then Return "ReportId"
+        Return "id"
+    End Function
+
+    ''' <summary>
+    ''' The column of a record's name and the key's other columns the form shows, each
+    ''' "column|caption" (the name's caption empty: the one the caller gives).
+    ''' </summary>
+    Friend Shared Function Fields(ByVal strKey As String) As String()
+        Select Case strKey
+            Case "EMAILCONFIQ" : Return {"username|E-mail / User Name", "sender|Sender (SMTP or OUTLOOK2007)", "password|Password", "smtp_server|SMTP Server", "smtp_port|SMTP Port", "is_default|Default (YES or NO)"}
+            Case "SMSAPI" : Return {"name|", "short_name|Short Name", "api|API Address", "recipient_field|Recipient Field", "message_field|Message Field"}
+            Case "TEMPLATE" : Return {"template_details|Template", "mailheader|Message"}
+            Case "TEMPLATE_MST" : Return {"mailheader|Template Name", "template_details|Memo Text"}
+            Case "REPORTTEMPLATE" : Return {"Name|Template Name", "ReportTitle|Report Title"}
+            Case "LEAVE_APPROVAL" : Return {"employee_code|Employee Code", "is_approved|Approved (A) or Rejected (R)"}
+            Case Else : Return {"name|"}
+        End Select
+    End Function
 
 
     ''' <summary>
@@ -35,6 +62,8 @@ Public Class frm_CommonMaster
         Dt_SelectedRecord = Dt_Selected_Record
         strNewName = strName
         strDbType = strDatabaseType
+        strIdCol = IdColumn(Me.strMasterType)
+        strNameCol = Fields(Me.strMasterType)(0).Split("|"c)(0)
         InitializeComponent()
     End Sub
 
@@ -43,7 +72,8 @@ Public Class frm_CommonMaster
             Me.Text = strHeader
             lbl_Header.Text = strHeader
             lbl_Name.Text = strCaption
-            ' The state and city masters hang under a country or state, a holiday under its group.
+            ' The state and city masters hang under a country or state, a holiday under its group,
+            ' a report's set-up under its report group.
             Select Case strMasterType
                 Case "STATE"
                     strParentKey = "COUNTRY" : lbl_Parent.Text = "Country"
@@ -51,7 +81,10 @@ Public Class frm_CommonMaster
                     strParentKey = "STATE" : lbl_Parent.Text = "State"
                 Case "HOLIDAYMST"
                     strParentKey = "HOLIDAYGROUP" : lbl_Parent.Text = "Holiday Group"
+                Case "REPORTCONFIGTRA"
+                    strParentKey = "REPORTGROUPCONFIG" : lbl_Parent.Text = "Report Group"
             End Select
+            Add_Fields()
             lbl_Parent.Visible = strParentKey IsNot Nothing
             ddl_Parent.Visible = strParentKey IsNot Nothing
             lbl_Date.Visible = (strMasterType = "HOLIDAYMST")
@@ -74,6 +107,41 @@ Public Class frm_CommonMaster
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Captions the name and puts a caption and text box for each other column of Fields below
+    ''' the remarks; the display name and remarks show where the table holds them.
+    ''' The name of an Email/SMS template and of a leave entry is not changed here.
+    ''' </summary>
+    Private Sub Add_Fields()
+        Dim strFields() As String = Fields(strMasterType)
+        If strFields(0).Split("|"c)(1) <> "" Then lbl_Name.Text = strFields(0).Split("|"c)(1)
+        txt_Name.ReadOnly = (strMasterType = "TEMPLATE" Or strMasterType = "LEAVE_APPROVAL")
+        Dim dtColumns As DataTable
+        Using objMaster As New BCLCommonMaster(G_ConString, strMasterType, strDbType, intGlobalUserID)
+            dtColumns = objMaster.GetNewMasterDS.Tables("Master_info")
+        End Using
+        lbl_DispName.Visible = dtColumns.Columns.Contains("disp_name")
+        txt_DispName.Visible = lbl_DispName.Visible
+        lbl_Remarks.Visible = dtColumns.Columns.Contains("remarks")
+        txt_Remarks.Visible = lbl_Remarks.Visible
+        If strFields.Length = 1 Then Exit Sub
+        Dim intTop As Integer = txt_Remarks.Bottom + 8
+        For i As Integer = 1 To strFields.Length - 1
+            Dim strPart() As String = strFields(i).Split("|"c)
+            Dim txt As New TextBox With {.Name = "txt_" & strPart(0), .Location = New Point(txt_Name.Left, intTop), .Width = txt_Name.Width, .UseSystemPasswordChar = (strPart(0) = "password")}
+            ' Addresses and texts take several lines.
+            If {"api", "mailheader", "template_details"}.Contains(strPart(0)) Then
+                txt.Multiline = True
+                txt.Height = 50
+            End If
+            Controls.Add(New Label With {.Text = strPart(1), .Location = New Point(lbl_Name.Left, intTop + 2), .Size = lbl_Name.Size})
+            Controls.Add(txt)
+            dicFields(strPart(0)) = txt
+            intTop = txt.Bottom + 8
+        Next
+        ClientSize = New Size(ClientSize.Width, intTop + 8)
+    End Sub
+
     Private Sub Fill_Parent()
         Using objMaster As New BCLCommonMaster(G_ConString, strParentKey, strDbType, intGlobalUserID)
             Dt_Parent = objMaster.GetMaster(0, strDbType).Tables("Master_info")
@@ -90,11 +158,14 @@ Public Class frm_CommonMaster
     Private Sub Fill_Data()
         blnStored = False
         If Dt_SelectedRecord Is Nothing Then Exit Sub
-        Dim drRecord() As DataRow = Dt_SelectedRecord.Select("id=" & intMstId.ToString)
+        Dim drRecord() As DataRow = Dt_SelectedRecord.Select(strIdCol & "=" & intMstId.ToString)
         If drRecord.Length = 0 Then Exit Sub
         blnStored = True
         Dim dr As DataRow = drRecord(0)
-        txt_Name.Text = dr("name").ToString
+        txt_Name.Text = dr(strNameCol).ToString
+        For Each kv As KeyValuePair(Of String, TextBox) In dicFields
+            If dr.Table.Columns.Contains(kv.Key) Then kv.Value.Text = dr(kv.Key).ToString
+        Next
         If dr.Table.Columns.Contains("disp_name") Then txt_DispName.Text = dr("disp_name").ToString
         If dr.Table.Columns.Contains("remarks") Then txt_Remarks.Text = dr("remarks").ToString
         If dr.Table.Columns.Contains("holiday_date") AndAlso Not IsDBNull(dr("holiday_date")) Then dtp_Date.Value = CDate(dr("holiday_date"))
@@ -111,9 +182,10 @@ Public Class frm_CommonMaster
     ''' no other record of the master has it.
     ''' </summary>
     Public Function CheckControl() As Boolean
-        If IsInvalidField(txt_Name, ep, strCaption & " is Required !", "Require!") = False Then
+        If IsInvalidField(txt_Name, ep, lbl_Name.Text & " is Required !", "Require!") = False Then
             Return False
         End If
+        If txt_Name.ReadOnly Then Return True
         If strParentKey IsNot Nothing AndAlso ddl_Parent.SelectedItem Is Nothing Then
             MessageBox.Show(lbl_Parent.Text & " is Required !", "Require!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             ddl_Parent.Focus()
@@ -121,7 +193,7 @@ Public Class frm_CommonMaster
         End If
         Using objMaster As New BCLCommonMaster(G_ConString, strMasterType, strDbType, intGlobalUserID)
             If objMaster.IsAlreadyMasterName(txt_Name.Text.Trim, If(strMode.ToUpper = "NEW", 0, intMstId), 0, strDbType, Date.MinValue) Then
-                MessageBox.Show(txt_Name.Text.Trim & " already exists.", "Duplicate " & strCaption, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(txt_Name.Text.Trim & " already exists.", "Duplicate " & lbl_Name.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 txt_Name.Focus()
                 Return False
             End If
@@ -141,9 +213,19 @@ Public Class frm_CommonMaster
                 Dim dt As DataTable = objDataSet.Tables("Master_info")
                 Dim dr As DataRow = dt.NewRow
                 Dim blnNew As Boolean = (strMode.ToUpper = "NEW")
+                If blnStored Then
+                    ' The record keeps what the form does not show (a leave entry its employee, leave and day).
+                    Dim drOld As DataRow = Dt_SelectedRecord.Select(strIdCol & "=" & intMstId.ToString)(0)
+                    For Each col As DataColumn In dt.Columns
+                        If drOld.Table.Columns.Contains(col.ColumnName) Then dr(col) = drOld(col.ColumnName)
+                    Next
+                End If
                 If blnNew Then intMstId = objMaster.GetMaxMasterID(strDbType)
-                dr("id") = intMstId
-                dr("name") = txt_Name.Text.Trim
+                If dt.Columns.Contains(strIdCol) Then dr(strIdCol) = intMstId
+                If dt.Columns.Contains(strNameCol) Then dr(strNameCol) = txt_Name.Text.Trim
+                For Each kv As KeyValuePair(Of String, TextBox) In dicFields
+                    dr(kv.Key) = If(kv.Value.Text.Trim = "", DBNull.Value, CObj(kv.Value.Text.Trim))
+                Next
                 If dt.Columns.Contains("disp_name") Then dr("disp_name") = txt_DispName.Text.Trim
                 If dt.Columns.Contains("remarks") Then dr("remarks") = txt_Remarks.Text.Trim
                 If dt.Columns.Contains("holiday_date") Then dr("holiday_date") = dtp_Date.Value.Date
@@ -164,7 +246,7 @@ Public Class frm_CommonMaster
                 strMode = "MODIFY"
             End Using
             If Me.TopLevel Then
-                MessageBox.Show(strCaption & " " & txt_Name.Text.Trim & " saved.", "Save", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show(lbl_Name.Text & " " & txt_Name.Text.Trim & " saved.", "Save", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Me.DialogResult = Windows.Forms.DialogResult.OK
                 Me.Close()
             End If

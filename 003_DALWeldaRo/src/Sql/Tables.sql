@@ -165,10 +165,20 @@ GO
 INSERT INTO popup_setup (id, name, applied) VALUES (1, 'Registration help', 1)
 GO
 CREATE TABLE Emailsetup (
-    is_default nvarchar(5) NULL, sender nvarchar(100) NULL, username nvarchar(100) NULL, password nvarchar(100) NULL,
+    id int NULL, is_default nvarchar(5) NULL, sender nvarchar(100) NULL, username nvarchar(100) NULL, password nvarchar(100) NULL,
     smtp_server nvarchar(100) NULL, smtp_port int NULL)
 GO
 CREATE TABLE tbl_TemplateConfig (id int NOT NULL, Process_tag nvarchar(50) NULL, mailheader nvarchar(200) NULL, template_details nvarchar(max) NULL)
+GO
+-- The texts the punch service sends (mailheader; template_details names them for the Email/SMS
+-- template screen).
+INSERT INTO tbl_TemplateConfig (id, Process_tag, mailheader, template_details) VALUES (13, 'SMS', '', 'SMS on Punch')
+GO
+INSERT INTO tbl_TemplateConfig (id, Process_tag, mailheader, template_details) VALUES (14, 'EMAIL', '', 'E-mail on Punch')
+GO
+INSERT INTO tbl_TemplateConfig (id, Process_tag, mailheader, template_details) VALUES (15, 'SMS', '', 'SMS on Late Arrival')
+GO
+INSERT INTO tbl_TemplateConfig (id, Process_tag, mailheader, template_details) VALUES (16, 'SMS', '', 'SMS on Early Departure')
 GO
 CREATE TABLE tbl_sms_api (
     sno int NULL, id int NOT NULL, name nvarchar(100) NULL, short_name nvarchar(50) NULL, api nvarchar(500) NULL,
@@ -277,4 +287,10 @@ CREATE TABLE emp_leave_tra (
     encash decimal(10, 2) NULL)
 GO
 CREATE TABLE role_restriction (role_id int NOT NULL, form_tag nvarchar(50) NOT NULL, control_name nvarchar(100) NOT NULL)
+GO
+-- The report scheduler: the employees of a report group (emp_common_master REPORTGROUPCONFIG) and
+-- the reports set up for a group.
+CREATE TABLE rep_group_emp (grp_id int NOT NULL, emp_id int NOT NULL)
+GO
+CREATE TABLE rep_config_tra (id int NOT NULL PRIMARY KEY, name nvarchar(100) NOT NULL, grp_id int NOT NULL, remarks nvarchar(200) NULL)
 GO
