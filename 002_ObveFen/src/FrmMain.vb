@@ -58,7 +58,7 @@ Public Class FrmMain
     ''' <summary>
     ''' Codes not listed here, such as 8 and 10 to 19, are resolved by GetStringVerifyMode.
     ''' </summary>
-    Private Function getVerifymodeToString(ByVal anVerifyMode As Integer) As String
+    Friend Function getVerifymodeToString(ByVal anVerifyMode As Integer) As String
         Dim strVerifyMode As String = ""
 
 
@@ -118,7 +118,7 @@ Public Class FrmMain
     ''' leading space, so state 1 with door mode 1 gives "(  1 ) &amp;  Close Door". A door mode
     ''' above 12 keeps only the prefix.
     ''' </summary>
-    Private Function getIOmodeToString(ByVal anIoMode As Integer) As String
+    Friend Function getIOmodeToString(ByVal anIoMode As Integer) As String
 
         Dim strIoMode As String
         Dim anDoorMode As Int64
@@ -227,7 +227,7 @@ Public Class FrmMain
         Dim decvalue As UInt32
         Dim buff As String
         Dim strDate As String
-        Dim str As String()
+        Dim strParts As String()
         Dim lngId As Long
         Dim lngDeviceID As Long
 
@@ -235,7 +235,7 @@ Public Class FrmMain
         ' are zero-padded to two digits.
         strDate = Trim(Str(Year(e.anLogDate))) & "-" & _
                Format(Month(e.anLogDate), "0#") & "-" & _
-               Format(Day(e.anLogDate), "0#") & " " & _
+               Format(DateAndTime.Day(e.anLogDate), "0#") & " " & _
                Format(Hour(e.anLogDate), "0#") & ":" & _
                Format(Minute(e.anLogDate), "0#") & ":" & _
                Format(Second(e.anLogDate), "0#")
@@ -256,11 +256,11 @@ Public Class FrmMain
                "^" & "NA"
 
 
-        str = buff.ToString.Split("^")
+        strParts = buff.ToString.Split("^")
 
         ' If a field value contains "^", the split yields more than nine parts and the punch is
         ' not stored.
-        If str.Length = 9 Then
+        If strParts.Length = 9 Then
             blnqryok = insertPunchdata(buff)
             If buff.Contains("^") Then
                 lblLastPunchDtls.Text = ""
@@ -305,10 +305,10 @@ Public Class FrmMain
         ' line break, so the loop repeats until no indentation is left. The next two steps then
         ' remove the breaks and the space after each key's colon. Example: {"log_id":
         ' "5","result": "OK"} becomes {"log_id":"5","result":"OK"}.
-        While response.Contains(vbCrLf & " ")
-            response = response.Replace(vbCrLf & " ", vbCrLf)
+        While response.Contains(Environment.NewLine & " ")
+            response = response.Replace(Environment.NewLine & " ", Environment.NewLine)
         End While
-        response = response.Replace(vbCrLf, "")
+        response = response.Replace(Environment.NewLine, "")
         response = response.Replace("""" & ":" & " " & """", """" & ":" & """")
         ' Here field 6 holds the raw image string and field 7 is empty. Verify mode and io mode
         ' stay as the numbers the terminal sent, not as text.
@@ -369,10 +369,10 @@ Public Class FrmMain
             responseObj.Add("mode", "nothing")
         End Try
         Dim response As String = responseObj.ToString
-        While response.Contains(vbCrLf & " ")
-            response = response.Replace(vbCrLf & " ", vbCrLf)
+        While response.Contains(Environment.NewLine & " ")
+            response = response.Replace(Environment.NewLine & " ", Environment.NewLine)
         End While
-        response = response.Replace(vbCrLf, "")
+        response = response.Replace(Environment.NewLine, "")
         ' Unlike the text-and-image reply, this reply keeps the space after each colon, because
         ' only the line breaks and indentation are stripped.
         AxRealSvrOcxTcp1.SendRtLogResponseV3(e.astrClientIP, e.anClientPort, response)

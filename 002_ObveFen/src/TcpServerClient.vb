@@ -227,6 +227,7 @@ Public Class TcpServerClient
     Protected Overridable Sub Dispose(ByVal disposing As Boolean)
         Try
             If Not Me.disposedValue Then
+                MyServer.Disconnect()
                 MyServer = Nothing
                 VnServerPort = Nothing
             End If

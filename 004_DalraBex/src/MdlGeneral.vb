@@ -13,6 +13,19 @@ Module MdlGeneral
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Stops listening for terminals and closes their sockets. StartTcpServerClient listens again.
+    ''' </summary>
+    Sub StopTcpServerClient()
+        Try
+            If ServerClient IsNot Nothing Then
+                ServerClient.Dispose()
+            End If
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "TcpServerClient_Error_In_Stop", MessageBoxButtons.OKCancel)
+        End Try
+    End Sub
+
     Public Function CheckIt(ByVal sRef As String, ByVal sPort As Integer, ByRef lvw As ListView) As Boolean
         Try
             CheckIt = False
