@@ -124,13 +124,13 @@ Public Class frmReportsViewer
                             LoadEmployee(intCaller, m_Variable.strstaticTable, dtpFrom, dtpTo, Condition1, Condition4, Condition5, Condition6, strtemperature)
                         End If
                         ' When no rows come back, the progress form is closed and the user is
-                        ' told. This form is disposed during Load, so it is never left open with
+                        ' told. This form is closed during Load, so it is never left open with
                         ' an empty viewer.
                         If objEmpDataSet.Tables(0).Rows.Count = 0 Then
                             df.Close()
                             df.Dispose()
                             MsgBox("Sorry... No Record Found !           ", MsgBoxStyle.Exclamation, "Record not Found")
-                            Me.Dispose()
+                            Me.Close()
                             Exit Sub
                         End If
                         ' Cases 1 and 2 compare Condition4 in upper case, so any letter case
@@ -231,7 +231,7 @@ Public Class frmReportsViewer
                             df.Close()
                             df.Dispose()
                             MsgBox("Sorry... No Record Found !           ", MsgBoxStyle.Exclamation, "Record not Found")
-                            Me.Dispose()
+                            Me.Close()
                             Exit Sub
                         End If
 
@@ -251,7 +251,7 @@ Public Class frmReportsViewer
                                 df.Close()
                                 df.Dispose()
                                 MsgBox("Sorry... No Record Found !", MsgBoxStyle.Exclamation, "Record not Found")
-                                Me.Dispose()
+                                Me.Close()
                                 Exit Sub
                             End If
                             rd = New Rpt_montly_lunch
@@ -266,7 +266,7 @@ Public Class frmReportsViewer
                                 df.Close()
                                 df.Dispose()
                                 MsgBox("Sorry... No Record Found !", MsgBoxStyle.Exclamation, "Record not Found")
-                                Me.Dispose()
+                                Me.Close()
                                 Exit Sub
                             End If
                             rd = New Rpt_daily_summary
@@ -330,7 +330,7 @@ Public Class frmReportsViewer
                         ' no earning rows gets "No Record Found" even if other tables hold data.
                         If objEmpDataSet.Tables("Emp_Earning").Rows.Count = 0 Then
                             MsgBox("Sorry... No Record Found !           ", MsgBoxStyle.Exclamation, "Record not Found")
-                            Me.Dispose()
+                            Me.Close()
                             Exit Sub
                         End If
                         rd = New rptPaySlip
@@ -365,7 +365,7 @@ Public Class frmReportsViewer
                             df.Close()
                             df.Dispose()
                             MsgBox("Sorry... No Record Found !           ", MsgBoxStyle.Exclamation, "Record not Found")
-                            Me.Dispose()
+                            Me.Close()
                             Exit Sub
                         End If
                         rd = New rptSalary_Matrix
@@ -397,7 +397,7 @@ Public Class frmReportsViewer
                                 df.Close()
                                 df.Dispose()
                                 MsgBox("Sorry... No Record Found !           ", MsgBoxStyle.Exclamation, "Record not Found")
-                                Me.Dispose()
+                                Me.Close()
                                 Exit Sub
                             End If
                             rd = New rpt_MonthlyAttendance_New
@@ -418,7 +418,7 @@ Public Class frmReportsViewer
                                 df.Close()
                                 df.Dispose()
                                 MsgBox("Sorry... No Record Found !           ", MsgBoxStyle.Exclamation, "Record not Found")
-                                Me.Dispose()
+                                Me.Close()
                                 Exit Sub
                             End If
                             rd = New rpt_MonthlyAttendance_dubai
@@ -439,7 +439,7 @@ Public Class frmReportsViewer
                                 df.Close()
                                 df.Dispose()
                                 MsgBox("Sorry... No Record Found !           ", MsgBoxStyle.Exclamation, "Record not Found")
-                                Me.Dispose()
+                                Me.Close()
                                 Exit Sub
                             End If
                             rd = New Irregular_Dubai
@@ -456,7 +456,7 @@ Public Class frmReportsViewer
                                 df.Close()
                                 df.Dispose()
                                 MsgBox("Sorry... No Record Found !           ", MsgBoxStyle.Exclamation, "Record not Found")
-                                Me.Dispose()
+                                Me.Close()
                                 Exit Sub
                             End If
                             rd = New rpt_MonthlyAttendanceAMC
@@ -478,7 +478,7 @@ Public Class frmReportsViewer
                                 df.Close()
                                 df.Dispose()
                                 MsgBox("Sorry... No Record Found !           ", MsgBoxStyle.Exclamation, "Record not Found")
-                                Me.Dispose()
+                                Me.Close()
                                 Exit Sub
                             End If
                             rd = New rpt_percentage_summery
@@ -498,7 +498,7 @@ Public Class frmReportsViewer
                                 df.Close()
                                 df.Dispose()
                                 MsgBox("Sorry... No Record Found !           ", MsgBoxStyle.Exclamation, "Record not Found")
-                                Me.Dispose()
+                                Me.Close()
                                 Exit Sub
                             End If
                             rd = New rpt_Summary
@@ -518,7 +518,7 @@ Public Class frmReportsViewer
                                 df.Close()
                                 df.Dispose()
                                 MsgBox("Sorry... No Record Found !           ", MsgBoxStyle.Exclamation, "Record not Found")
-                                Me.Dispose()
+                                Me.Close()
                                 Exit Sub
                             End If
                             rd = New rpt_LateOverStay
@@ -557,7 +557,7 @@ Public Class frmReportsViewer
                                 df.Close()
                                 df.Dispose()
                                 MsgBox("Sorry... No Record Found !           ", MsgBoxStyle.Exclamation, "Record not Found")
-                                Me.Dispose()
+                                Me.Close()
                                 Exit Sub
                             End If
                             rd = New rpt_DailyAttCust
@@ -576,7 +576,7 @@ Public Class frmReportsViewer
                                 df.Close()
                                 df.Dispose()
                                 MsgBox("Sorry... No Record Found !           ", MsgBoxStyle.Exclamation, "Record not Found")
-                                Me.Dispose()
+                                Me.Close()
                                 Exit Sub
                             End If
                             rd = New rptDailyAtt3MIndia
@@ -592,7 +592,7 @@ Public Class frmReportsViewer
                                 df.Close()
                                 df.Dispose()
                                 MsgBox("Sorry... No Record Found !           ", MsgBoxStyle.Exclamation, "Record not Found")
-                                Me.Dispose()
+                                Me.Close()
                                 Exit Sub
                             End If
                             rd = New rpt_EmpOblator
@@ -609,7 +609,7 @@ Public Class frmReportsViewer
                                 df.Close()
                                 df.Dispose()
                                 MsgBox("Sorry... No Record Found !", MsgBoxStyle.Exclamation, "Record not Found")
-                                Me.Dispose()
+                                Me.Close()
                                 Exit Sub
                             End If
                             rd = New rpt_PresentCust
@@ -634,7 +634,7 @@ Public Class frmReportsViewer
                                 df.Close()
                                 df.Dispose()
                                 MsgBox("Sorry... No Record Found !           ", MsgBoxStyle.Exclamation, "Record not Found")
-                                Me.Dispose()
+                                Me.Close()
                                 Exit Sub
                             End If
                             rd = New Rpt_Individual_dubai
@@ -651,7 +651,7 @@ Public Class frmReportsViewer
                                 df.Close()
                                 df.Dispose()
                                 MsgBox("Sorry... No Record Found !           ", MsgBoxStyle.Exclamation, "Record not Found")
-                                Me.Dispose()
+                                Me.Close()
                                 Exit Sub
                             End If
                             rd = New rpt_Individual
@@ -683,7 +683,7 @@ Public Class frmReportsViewer
                             df.Close()
                             df.Dispose()
                             MsgBox("Sorry... No Record Found !           ", MsgBoxStyle.Exclamation, "Record not Found")
-                            Me.Dispose()
+                            Me.Close()
                             Exit Sub
                         End If
                         rd = New rptEmployee_Info
@@ -708,7 +708,7 @@ Public Class frmReportsViewer
                             df.Close()
                             df.Dispose()
                             MsgBox("Sorry... No Record Found !           ", MsgBoxStyle.Exclamation, "Record not Found")
-                            Me.Dispose()
+                            Me.Close()
                             Exit Sub
                         End If
                         ' The leave register layout reads two tables, so each is bound by its
@@ -743,7 +743,7 @@ Public Class frmReportsViewer
                             df.Close()
                             df.Dispose()
                             MsgBox("Sorry... No Record Found !           ", MsgBoxStyle.Exclamation, "Record not Found")
-                            Me.Dispose()
+                            Me.Close()
                             Exit Sub
                         End If
                         rd = New rpt_LeaveReport
@@ -770,7 +770,7 @@ Public Class frmReportsViewer
                             df.Close()
                             df.Dispose()
                             MsgBox("Sorry... No Record Found !           ", MsgBoxStyle.Exclamation, "Record not Found")
-                            Me.Dispose()
+                            Me.Close()
                             Exit Sub
                         End If
                         rd = New rpt_ShiftSchedule
@@ -799,7 +799,7 @@ Public Class frmReportsViewer
                             df.Close()
                             df.Dispose()
                             MsgBox("Sorry... No Record Found !           ", MsgBoxStyle.Exclamation, "Record not Found")
-                            Me.Dispose()
+                            Me.Close()
                             Exit Sub
                         End If
 
@@ -844,7 +844,7 @@ Public Class frmReportsViewer
                             df.Close()
                             df.Dispose()
                             MsgBox("Sorry... No Record Found !           ", MsgBoxStyle.Exclamation, "Record not Found")
-                            Me.Dispose()
+                            Me.Close()
                             Exit Sub
                         End If
                         rd = New rpt_Memo
@@ -872,7 +872,7 @@ Public Class frmReportsViewer
                             df.Close()
                             df.Dispose()
                             MsgBox("Sorry... No Record Found !", MsgBoxStyle.Exclamation, "Record not Found")
-                            Me.Dispose()
+                            Me.Close()
                             Exit Sub
                         End If
                         rd = New rpt_memoCont
@@ -900,7 +900,7 @@ Public Class frmReportsViewer
                             df.Close()
                             df.Dispose()
                             MsgBox("Sorry... No Record Found !", MsgBoxStyle.Exclamation, "Record not Found")
-                            Me.Dispose()
+                            Me.Close()
                             Exit Sub
                         End If
                         rd = New rpt_ContLate
@@ -928,7 +928,7 @@ Public Class frmReportsViewer
                                 df.Close()
                                 df.Dispose()
                                 MsgBox("Sorry... No Record Found !", MsgBoxStyle.Exclamation, "Record not Found")
-                                Me.Dispose()
+                                Me.Close()
                                 Exit Sub
                             End If
                             rd = New rpt_TimeLossDaily
@@ -944,7 +944,7 @@ Public Class frmReportsViewer
                                 df.Close()
                                 df.Dispose()
                                 MsgBox("Sorry... No Record Found !", MsgBoxStyle.Exclamation, "Record not Found")
-                                Me.Dispose()
+                                Me.Close()
                                 Exit Sub
                             End If
                             rd = New rpt_OverTime
@@ -967,7 +967,7 @@ Public Class frmReportsViewer
                         If objEmpDataSet.Tables(0).Rows.Count = 0 Then
 
                             MsgBox("Sorry... No Record Found ! ", MsgBoxStyle.Exclamation, "Record not Found")
-                            Me.Dispose()
+                            Me.Close()
                             Exit Sub
                         End If
                         ' Condition5 must carry at least three parts joined by "~". For example,
@@ -997,7 +997,7 @@ Public Class frmReportsViewer
                             df.Close()
                             df.Dispose()
                             MsgBox("Sorry... No Record Found !           ", MsgBoxStyle.Exclamation, "Record not Found")
-                            Me.Dispose()
+                            Me.Close()
                             Exit Sub
                         End If
                         rd = New rptLeftJoinEmp
@@ -1022,7 +1022,7 @@ Public Class frmReportsViewer
                             df.Close()
                             df.Dispose()
                             MsgBox("Sorry... No Record Found !           ", MsgBoxStyle.Exclamation, "Record not Found")
-                            Me.Dispose()
+                            Me.Close()
                             Exit Sub
                         End If
 
@@ -1045,7 +1045,7 @@ Public Class frmReportsViewer
                             df.Close()
                             df.Dispose()
                             MsgBox("Sorry... No Record Found !           ", MsgBoxStyle.Exclamation, "Record not Found")
-                            Me.Dispose()
+                            Me.Close()
                             Exit Sub
                         End If
                         rd = New rpt_Emp_Working_Left
@@ -1068,7 +1068,7 @@ Public Class frmReportsViewer
                             df.Close()
                             df.Dispose()
                             MsgBox("Sorry... No Record Found !           ", MsgBoxStyle.Exclamation, "Record not Found")
-                            Me.Dispose()
+                            Me.Close()
                             Exit Sub
                         End If
                         rd = New rpt_Count_Employee
@@ -1090,7 +1090,7 @@ Public Class frmReportsViewer
                             df.Close()
                             df.Dispose()
                             MsgBox("Sorry... No Record Found !           ", MsgBoxStyle.Exclamation, "Record not Found")
-                            Me.Dispose()
+                            Me.Close()
                             Exit Sub
                         End If
                         rd = New rptSchedulerReport
@@ -1113,7 +1113,7 @@ Public Class frmReportsViewer
                             df.Close()
                             df.Dispose()
                             MsgBox("Sorry... No Record Found !   ", MsgBoxStyle.Exclamation, "Record not Found")
-                            Me.Dispose()
+                            Me.Close()
                             Exit Sub
                         End If
                         ' Dev_1 and Dev_2 use the device layout. Any other value shows the
