@@ -14,7 +14,7 @@ Public Class EmployeeMasterTests
         Me.db = db
         m_Variable.blnSqlServer = True
         m_Variable.intGlobalUserID = 1
-        For Each strTable As String In {"employees", "emp_qualification", "emp_experience", "emp_allowance_tra", "emp_leave_opening", "emp_leave_entry", "emp_shift_schedule", "roster_master", "login_info"}
+        For Each strTable As String In {"employees", "emp_qualification", "emp_experience", "emp_allowance_tra", "emp_leave_tra", "emp_leave_entry", "emp_shift_schedule", "roster_master", "login_info", "emp_attendance_tra"}
             db.Execute("delete from " & strTable)
         Next
         For Each strSql As String In {
@@ -26,6 +26,7 @@ Public Class EmployeeMasterTests
             "insert into emp_common_master (id, name, tag_type) values (75, 'Line', 'SHIFTGROUP')",
             "insert into emp_common_master (id, name, disp_name, tag_type) values (76, 'Casual Leave', 'CL', 'LEAVETYPE')",
             "insert into emp_common_master (id, name, tag_type) values (77, 'Graduate', 'QUALIFICATION')",
+            "insert into emp_common_master (id, name, tag_type) values (79, 'Basic', 'EARNING')",
             "delete from shift_master where id=78", "insert into shift_master (id, name, shift_start, shift_end) values (78, 'First', '1900-01-01 06:00', '1900-01-01 14:00')",
             "delete from grp_master_assign where grp_id=75", "insert into grp_master_assign (grp_id, shift_id, applicable_month) values (75, 78, '2000-01-01')"}
             db.Execute(strSql)
@@ -90,6 +91,7 @@ Public Class EmployeeMasterTests
         db.Execute("insert into emp_leave_entry (employee_id, leave_id, leave_from, leave_till, is_approved) values (1, 76, '" & dtMonth.AddDays(2).ToString("yyyy-MM-dd") & "', '" & dtMonth.AddDays(3).ToString("yyyy-MM-dd") & "', 'Y')")
         db.Execute("insert into roster_master (id, name, category_id, shift_grp_id, start_date, end_date, first_weekly_off, second_weekly_off, on_days) values (5, 'Line Roster', 72, 75, '" & dtMonth.ToString("yyyy-MM-dd") & "', '" & dtMonth.AddMonths(1).AddDays(-1).ToString("yyyy-MM-dd") & "', 'Sunday', 'None', '7')")
         Dim leaveDays As List(Of String) = Nothing, shiftDays As List(Of String) = Nothing
+        Dim decBalance As Decimal
         Ui.Run(Sub()
                    Dim uc As UserControlMain = EmployeeList()
                    Ui.Click(uc, "btn_Modify")
@@ -116,7 +118,7 @@ Public Class EmployeeMasterTests
                    Ui.Click(f, "btn_SaveE")
                    tabs.SelectTab("tb_AlwDed")
                    Ui.Click(f, "btn_AlwModify")
-                   CType(Ui.Find(Of DataGridView)(f, "dgv_Earning").DataSource, DataTable).Select("alw_id=1")(0)("rate") = 15000D
+                   CType(Ui.Find(Of DataGridView)(f, "dgv_Earning").DataSource, DataTable).Select("alw_id=79")(0)("rate") = 15000D
                    Ui.Click(f, "btn_AlwSave")
                    tabs.SelectTab("tb_Leave")
                    Ui.Click(f, "btn_ModifyLeave")
@@ -126,6 +128,7 @@ Public Class EmployeeMasterTests
                    dgvL.EditingControl.Text = "12"
                    dgvL.EndEdit()
                    Ui.Click(f, "btn_SaveLeave")
+                   decBalance = CDec(CType(dgvL.DataSource, DataTable).Select("leave_id=76")(0)("balance"))
                    leaveDays = Cells(f, "dgv_LeaveCalender")
                    tabs.SelectTab("Tb_Personal_Info")
                    ' Choosing the shift group again lists its shifts and the rosters of the group.
@@ -142,9 +145,10 @@ Public Class EmployeeMasterTests
         Assert.Equal("Rao", Scalar("select employee_lname from employees where employee_id=1"))
         Assert.Equal("Graduate|Pune University", Scalar("select class_name + '|' + college_name from emp_qualification where employee_id=1"))
         Assert.Equal("Deccan Forge|3", Scalar("select previous_company + '|' + total_exp from emp_experience where employee_id=1"))
-        Assert.Equal(15000D, CDec(Scalar("select rate from emp_allowance_tra where employee_id=1 and alw_nature='E' and alw_id=1")))
+        Assert.Equal(15000D, CDec(Scalar("select rate from emp_allowance_tra where employee_id=1 and alw_nature='E' and alw_id=79")))
         ' Two days of the twelve opened are taken.
-        Assert.Equal("12|10", Scalar("select cast(cast(opening as int) as varchar(9)) + '|' + cast(cast(balance as int) as varchar(9)) from emp_leave_opening where employee_id=1 and leave_id=76"))
+        Assert.Equal(12D, CDec(Scalar("select opening from emp_leave_tra where employee_id=1 and leave_id=76 and leave_year=" & dtMonth.Year)))
+        Assert.Equal(10D, decBalance)
         Assert.Contains("3-CL", leaveDays)
         Assert.Equal(Date.DaysInMonth(dtMonth.Year, dtMonth.Month).ToString, Scalar("select count(*) from emp_shift_schedule where employee_id=1 and roster_id=5"))
         Assert.Contains(shiftDays, Function(d) d.EndsWith("-First"))
@@ -163,5 +167,49 @@ Public Class EmployeeMasterTests
         Ui.Run(Sub() Ui.Click(EmployeeList(), "btn_Delete"))
         Assert.Equal("0", Scalar("select count(*) from employees"))
         Assert.Equal("0", Scalar("select count(*) from emp_qualification"))
+    End Sub
+
+    <Fact>
+    Public Sub LeaveIsEnteredOnTheEmployeesLeaveCalendar()
+        AddEmployee()
+        Dim dtMonth As New Date(Date.Today.Year, Date.Today.Month, 1)
+        Dim leaveDays As List(Of String) = Nothing
+        Dim tabs As New List(Of String)
+        Ui.Run(Sub()
+                   Dim host As New Form With {.Size = New Size(900, 600)}
+                   Dim uc As New UserControlMain("LEAVE_ENTRY", "Employee Leave Information")
+                   host.Controls.Add(uc)
+                   host.Show()
+                   Application.DoEvents()
+                   Assert.False(Ui.Find(Of Button)(uc, "btn_New").Enabled)
+                   Ui.Click(uc, "btn_Modify")
+                   host.Close()
+               End Sub,
+               Function(f As Form)
+                   If f.Name = "frm_EmployeeMaster" Then
+                       tabs.AddRange(Ui.Find(Of TabControl)(f, "tc_EmpDetails").TabPages.Cast(Of TabPage).Select(Function(t) t.Name))
+                       ' The 10th and 11th of the month, right-clicked: Assign Leave.
+                       Dim dgv As DataGridView = Ui.Find(Of DataGridView)(f, "dgv_LeaveCalender")
+                       dgv.ClearSelection()
+                       For Each cell As DataGridViewCell In dgv.Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell))
+                           If cell.Value.ToString = "10" Or cell.Value.ToString = "11" Then cell.Selected = True
+                       Next
+                       CType(f.Controls.Find("dgv_LeaveCalender", True)(0).ContextMenuStrip.Items("AssignShiftToolStripMenuItem"), ToolStripMenuItem).PerformClick()
+                       leaveDays = Cells(f, "dgv_LeaveCalender")
+                       f.Close()
+                       Return True
+                   End If
+                   If f.Name = "frmLevEntry" Then
+                       Ui.Find(Of ComboBox)(f, "cbo_Leave").SelectedValue = 76
+                       Ui.Click(f, "btn_Save")
+                       Return True
+                   End If
+                   Return False
+               End Function)
+        ' Only the leave tab is shown.
+        Assert.Equal(New String() {"tb_Leave"}, tabs.ToArray)
+        Assert.Equal(dtMonth.AddDays(9).ToString("yyyy-MM-dd") & "|" & dtMonth.AddDays(10).ToString("yyyy-MM-dd"), Scalar("select convert(varchar(10), leave_from, 120) + '|' + convert(varchar(10), leave_till, 120) from emp_leave_entry where employee_id=1 and leave_id=76"))
+        Assert.Contains("10-CL", leaveDays)
+        Assert.Contains("11-CL", leaveDays)
     End Sub
 End Class
