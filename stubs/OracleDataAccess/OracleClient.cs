@@ -2,8 +2,9 @@
 // cannot be had here: only the members that 003_DALWeldaRo (DALBase) and 004 (ModSql) call.
 // There is no Oracle server either. Every call is handed on through SqlClient to the SQL Server
 // that holds the same data (stubs/SqlServer):
-//  - the connection string is passed on; a Data Source written the Oracle way, host:port/service,
-//    becomes Data Source=host,port;Initial Catalog=service;
+//  - the connection string is passed on; a Data Source written the Oracle way, host:port/service
+//    or a descriptor (DESCRIPTION=...(HOST=host)(PORT=port)...(SERVICE_NAME=service)), becomes
+//    Data Source=host,port;Initial Catalog=service;
 //  - bind variables :name become @name, parameters are bound by name;
 //  - a command whose text is a procedure name runs that procedure with its input parameters by
 //    name; a RefCursor output parameter is not sent: the procedure's result set is what fills;
@@ -43,6 +44,8 @@ namespace Oracle.DataAccess.Client
             if (b.TryGetValue("Data Source", out var ds))
             {
                 var m = Regex.Match(ds.ToString().Trim(), @"^([^:/,]+):(\d+)(?:/(.+))?$");
+                if (!m.Success)
+                    m = Regex.Match(ds.ToString(), @"\(HOST=([^)]+)\).*?\(PORT=(\d+)\)(?:.*?\(SERVICE_NAME=([^)]+)\))?", RegexOptions.IgnoreCase);
                 if (m.Success)
                 {
                     b["Data Source"] = m.Groups[1].Value + "," + m.Groups[2].Value;

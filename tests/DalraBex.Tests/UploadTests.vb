@@ -3,8 +3,10 @@ Imports DalraBex
 Imports Xunit
 
 ''' <summary>
-''' The integration screens that hand punches on: the FTP settings and the manual upload to an FTP
-''' or SFTP server (FileServers, on loopback), each opened directly behind the licence gate.
+''' The integration screens that hand punches on: the FTP settings, the manual upload to an FTP or
+''' SFTP server (FileServers, on loopback) and the push into a customer's Oracle table (the Oracle
+''' client stand-in hands it to a database of the SQL Server stand-in), each opened directly
+''' behind the licence gate.
 ''' </summary>
 <Collection("Database")>
 Public Class UploadTests
@@ -97,5 +99,37 @@ Public Class UploadTests
         Assert.Equal("Card_Number,Punch_Date,Device_Id,", lines(0))
         Assert.Equal(3, lines.Length)
         Assert.Equal(0, db.Query("select * from ERPstatus").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub PunchesArePushedDayByDayIntoTheCustomersOracleTable()
+        m_Variable.strSerialNo = "S21455573"
+        ' The customer's HR schema: a database of the SQL Server stand-in, reached as an Oracle service.
+        Dim csb As New SqlClient.SqlConnectionStringBuilder(m_Variable.G_ConString)
+        Dim strService As String = "ERP_HR_" & DateTime.Now.ToString("HHmmssfff")
+        Dim strMaster As String = New SqlClient.SqlConnectionStringBuilder(csb.ConnectionString) With {.InitialCatalog = "master"}.ConnectionString
+        Using cn As New SqlClient.SqlConnection(strMaster)
+            cn.Open()
+            Call New SqlClient.SqlCommand("create database [" & strService & "]", cn).ExecuteNonQuery()
+            cn.ChangeDatabase(strService)
+            Call New SqlClient.SqlCommand("create table HR_PUNCH (employee_code nvarchar(50), punch_date datetime, in_time datetime, dev_in nvarchar(50), out_time datetime, dev_out nvarchar(50), push_time datetime)", cn).ExecuteNonQuery()
+        End Using
+        Dim strHost() As String = csb.DataSource.Split(","c)
+        Assert.True(IOFunction.SaveEncriptFile(Path.Combine(strAplPath, "Oraclestart_up.ini"), String.Join("^", strHost(0), csb.UserID, csb.Password, strHost(1), strService, "HR_PUNCH")))
+        Dim seen As List(Of String) = Ui.Run(
+            Sub()
+                Dim frm As frmERPMannual = Ui.Open(New frmERPMannual)
+                Ui.Find(Of DateTimePicker)(frm, "dtp_From").Value = New Date(2024, 3, 4)
+                Ui.Find(Of DateTimePicker)(frm, "dt_to").Value = New Date(2024, 3, 5)
+                Ui.Click(frm, "btn_Apply")
+                Assert.Equal(2, CType(Ui.Find(Of DataGridView)(frm, "dgv_Data").DataSource, DataTable).Rows.Count)
+                Ui.Click(frm, "btn_Save")
+            End Sub)
+        Assert.Contains(seen, Function(s) s.Contains("Data Successfully Saved"))
+        Using cn As New SqlClient.SqlConnection(New SqlClient.SqlConnectionStringBuilder(csb.ConnectionString) With {.InitialCatalog = strService}.ConnectionString)
+            Dim dt As New DataTable
+            Call New SqlClient.SqlDataAdapter("select employee_code + '|' + convert(varchar(16), in_time, 120) + '|' + dev_in from HR_PUNCH where push_time is not null order by punch_date", cn).Fill(dt)
+            Assert.Equal({"E881|2024-03-04 09:02|3", "E882|2024-03-05 18:10|4"}, dt.Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString).ToArray)
+        End Using
     End Sub
 End Class
