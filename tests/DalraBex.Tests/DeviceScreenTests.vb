@@ -116,4 +116,261 @@ Public Class DeviceScreenTests
         Assert.Contains(seen, Function(s) s.Contains("Do you want to save attendance punch"))
     End Sub
 
+    Private Sub ThreePunches()
+        Terminal(1, "Standard", "S-B100", "SN1", "101 | 2024-03-05 09:01:00 | 1 | 0 | ", "102 | 2024-03-06 09:05:00 | 3 | 0 | ", "101 | 2024-03-06 18:00:00 | 1 | 1 | ")
+    End Sub
+
+    ''' <summary>Downloads the punches of 5-6 March from terminal 1, answering No to saving them.</summary>
+    Private Function DownloadUnsaved() As frmPunchDownload
+        Dim frm As frmPunchDownload = Ui.Open(New frmPunchDownload("SQL"))
+        Ui.Find(Of DateTimePicker)(frm, "dtpFrom").Value = New Date(2024, 3, 5)
+        Ui.Find(Of DateTimePicker)(frm, "dtpTo").Value = New Date(2024, 3, 6)
+        Tick(frm, "dgvDev", "1")
+        Ui.Click(frm, "btnDownload")
+        Return frm
+    End Function
+
+    Private Shared Function SaveNo(ByVal f As Form) As Boolean
+        If f.Text <> "Please confirm" Then Return False
+        Ui.Answer(f, "No")
+        Return True
+    End Function
+
+    <Fact>
+    Public Sub DownloadedPunchesAreSavedLaterOnce()
+        ThreePunches()
+        Ui.Run(Sub()
+                   Dim frm As frmPunchDownload = DownloadUnsaved()
+                   Assert.Equal("0", Scalar("select count(*) from Tran_DeviceAttRec"))
+                   Ui.Click(frm, "btnSave")
+                   Assert.False(Ui.Find(Of Button)(frm, "btnSave").Enabled)
+                   frm.Close()
+               End Sub, AddressOf SaveNo)
+        Assert.Equal("3", Scalar("select count(*) from Tran_DeviceAttRec"))
+        ' The terminal still holds the punches: downloaded and saved again, none is stored twice.
+        Ui.Run(Sub() DownloadUnsaved().Close())
+        Assert.Equal("3", Scalar("select count(*) from Tran_DeviceAttRec"))
+    End Sub
+
+    <Fact>
+    Public Sub PunchDownloadSearchBoxesFilterTheirGrids()
+        Ui.Run(Sub()
+                   ThreePunches()
+                   Terminal(2, "Standard", "S-B100", "SN2")
+                   Dim frm As frmPunchDownload = DownloadUnsaved()
+                   Dim dgvDev As DataGridView = Ui.Find(Of DataGridView)(frm, "dgvDev")
+                   dgvDev.CurrentCell = dgvDev.Rows(0).Cells("Dev_Name")
+                   Ui.Find(Of TextBox)(frm, "txt_Search").Text = "Gate 2"
+                   Assert.Equal(1, dgvDev.RowCount)
+                   Ui.Click(frm, "Button1")
+                   Assert.Equal(2, dgvDev.RowCount)
+                   Dim dgvData As DataGridView = Ui.Find(Of DataGridView)(frm, "dgvData")
+                   dgvData.CurrentCell = dgvData.Rows(0).Cells("Employee_Name")
+                   Ui.Find(Of TextBox)(frm, "txt_Search1").Text = "Emp 102"
+                   Assert.Equal(1, dgvData.RowCount)
+                   Ui.Click(frm, "btn_Clear")
+                   Assert.Equal("", Ui.Find(Of TextBox)(frm, "txt_Search1").Text)
+                   Assert.Equal(3, dgvData.RowCount)
+                   frm.Close()
+               End Sub, AddressOf SaveNo)
+    End Sub
+
+    ''' <summary>Opens the device controller on the only device and connects to it.</summary>
+    Private Shared Function DevAdmin() As frmDevAdmin
+        Dim frm As frmDevAdmin = Ui.Open(New frmDevAdmin("SQL"))
+        Ui.Click(frm, "btnConnect")
+        Return frm
+    End Function
+
+    <Theory>
+    <InlineData("Standard", "S-B100", True)>
+    <InlineData("Standard", "S-B8CB", True)>
+    <InlineData("Face and Finger", "S-FBD4K", True)>
+    <InlineData("Standard", "S-B7C", True)>
+    <InlineData("Face", "S-FB5K", False)>
+    Public Sub DeviceConnectsAndTellsItsCounts(ByVal strBrand As String, ByVal strProduct As String, ByVal blnInfo As Boolean)
+        Terminal(1, strBrand, strProduct, "SN1", "101 | 2024-03-05 09:01:00 | 1 | 0 | ")
+        Dim strUsers As String = "", strSerial As String = ""
+        Dim seen As List(Of String) = Ui.Run(
+            Sub()
+                Dim frm As frmDevAdmin = DevAdmin()
+                Assert.Equal("Device connected successfully", Ui.Find(Of Label)(frm, "lblMessage").Text)
+                Assert.True(Ui.Find(Of Button)(frm, "btnGetDevInfo").Enabled)
+                Ui.Click(frm, "btnGetDevInfo")
+                strUsers = Ui.Find(Of Label)(frm, "lblUserCnt").Text
+                strSerial = Ui.Find(Of TextBox)(frm, "txt_DevSno").Text.TrimEnd(Chr(0))
+                frm.Close()
+            End Sub)
+        If blnInfo Then
+            Assert.Equal("2", strUsers)
+            Assert.Equal("SN1", strSerial)
+        Else
+            Assert.Contains(seen, Function(s) s.Contains("Operation Fail"))
+        End If
+    End Sub
+
+    ''' <summary>The value of strKey in the terminal's device.txt ("" when absent).</summary>
+    Private Shared Function DeviceKey(ByVal strDir As String, ByVal strKey As String) As String
+        Dim strLine As String = File.ReadAllLines(Path.Combine(strDir, "device.txt")).FirstOrDefault(Function(l) l.StartsWith(strKey & "="))
+        Return If(strLine Is Nothing, "", strLine.Substring(strKey.Length + 1))
+    End Function
+
+    <Theory>
+    <InlineData("Standard", "S-B100")>
+    <InlineData("Face With Temperature", "S-B6CB")>
+    <InlineData("Standard", "S-B8CB")>
+    <InlineData("Face and Finger", "S-FBD4K")>
+    <InlineData("Standard", "S-B7C")>
+    Public Sub DeviceTimeIsReadAndSetToThePcClock(ByVal strBrand As String, ByVal strProduct As String)
+        Dim strDir As String = Terminal(1, strBrand, strProduct, "SN1")
+        File.AppendAllText(Path.Combine(strDir, "device.txt"), "clock=7200" & vbLf)
+        Dim strRead As String = ""
+        Dim seen As List(Of String) = Ui.Run(
+            Sub()
+                Dim frm As frmDevAdmin = DevAdmin()
+                Ui.Click(frm, "btnGetDevTime")
+                strRead = Ui.Find(Of Label)(frm, "lblCurrentTime").Text
+                Ui.Click(frm, "btnUpdateDevTime")
+                frm.Close()
+            End Sub)
+        Assert.Contains(" " & Date.Now.AddHours(2).ToString("HH") & ":", strRead)
+        Assert.InRange(CInt(DeviceKey(strDir, "clock")), -5, 5)
+        Assert.DoesNotContain(seen, Function(s) s.Contains("Fail") Or s.Contains("could not"))
+    End Sub
+
+    <Theory>
+    <InlineData("Standard", "S-B100")>
+    <InlineData("Face With Temperature", "S-B6CB")>
+    Public Sub CompanyNameIsWrittenToTheDeviceAndReadBack(ByVal strBrand As String, ByVal strProduct As String)
+        Dim strDir As String = Terminal(1, strBrand, strProduct, "SN1")
+        Dim strShown As String = ""
+        Ui.Run(Sub()
+                   Dim frm As frmDevAdmin = DevAdmin()
+                   Ui.Find(Of TextBox)(frm, "txtComp").Text = "Weld Works"
+                   Ui.Click(frm, "btnSetCompany")
+                   Ui.Find(Of TextBox)(frm, "txtCompDisp").Text = ""
+                   Ui.Click(frm, "btnGetCompany")
+                   strShown = Ui.Find(Of TextBox)(frm, "txtCompDisp").Text
+                   frm.Close()
+               End Sub)
+        Assert.Equal("Weld Works", DeviceKey(strDir, "company"))
+        Assert.Equal("Weld Works", strShown)
+    End Sub
+
+    <Theory>
+    <InlineData("Standard", "S-B100", True)>
+    <InlineData("Face With Temperature", "S-B6CB", True)>
+    <InlineData("Standard", "S-B8CB", False)>
+    <InlineData("Face and Finger", "S-FBD4K", True)>
+    <InlineData("Standard", "S-B7C", False)>
+    Public Sub AttendanceLogIsEmptiedAndTheDeletionRecorded(ByVal strBrand As String, ByVal strProduct As String, ByVal blnRecorded As Boolean)
+        Dim strDir As String = Terminal(1, strBrand, strProduct, "SN1", "101 | 2024-03-05 09:01:00 | 1 | 0 | ", "102 | 2024-03-05 09:05:00 | 1 | 0 | ")
+        Dim seen As List(Of String) = Ui.Run(Sub()
+                          Dim frm As frmDevAdmin = DevAdmin()
+                          Ui.Click(frm, "btn_ClearLog")
+                          frm.Close()
+                      End Sub)
+        Assert.Contains(seen, Function(s) s.Contains("log deleted successfully"))
+        Assert.Equal("", File.ReadAllText(Path.Combine(strDir, "glog.txt")).Trim)
+        If blnRecorded Then Assert.Equal("1|2|SN1", Scalar("select dev_id from devlog_deleted") & "|" & Scalar("select rec_count from devlog_deleted") & "|" & Scalar("select dev_sno from devlog_deleted"))
+    End Sub
+
+    <Theory>
+    <InlineData("Standard", "S-B100")>
+    <InlineData("Face With Temperature", "S-B6CB")>
+    <InlineData("Standard", "S-B8CB")>
+    <InlineData("Face and Finger", "S-FBD4K")>
+    <InlineData("Standard", "S-B7C")>
+    Public Sub DeviceIsEmptiedOfUsersAndFingerprints(ByVal strBrand As String, ByVal strProduct As String)
+        Dim strDir As String = Terminal(1, strBrand, strProduct, "SN1")
+        File.WriteAllText(Path.Combine(strDir, "templates.txt"), "101" & vbTab & "0" & vbTab & "0A0B0C" & vbLf & "102" & vbTab & "1" & vbTab & "0D0E" & vbLf)
+        Ui.Run(Sub()
+                   Dim frm As frmDevAdmin = DevAdmin()
+                   Ui.Click(frm, "btnEmptyUser")
+                   frm.Close()
+               End Sub)
+        Assert.Equal("", File.ReadAllText(Path.Combine(strDir, "templates.txt")).Trim)
+        Ui.Run(Sub()
+                   Dim frm As frmDevAdmin = DevAdmin()
+                   Ui.Click(frm, "btnClearPunch")
+                   frm.Close()
+               End Sub)
+        Assert.Equal("", File.ReadAllText(Path.Combine(strDir, "users.txt")).Trim)
+    End Sub
+
+    ''' <summary>Enrols users 101 and 102 with one record each under index intIndex (bytes 1 to 8, 9 to 16).</summary>
+    Private Shared Sub Enrol(ByVal strDir As String, ByVal intIndex As Integer)
+        File.WriteAllText(Path.Combine(strDir, "templates.txt"), "101" & vbTab & intIndex & vbTab & "0102030405060708" & vbLf & "102" & vbTab & intIndex & vbTab & "090A0B0C0D0E0F10" & vbLf)
+    End Sub
+
+    <Fact>
+    Public Sub FingerprintsAndFacesOfManyTerminalsAreBackedUp()
+        Dim families()() As String = {New String() {"Standard", "S-B100", "0"}, New String() {"Standard", "S-B8CB", "0"}, New String() {"Standard", "S-B7C", "0"},
+                                      New String() {"Face and Finger", "S-FBD4K", "0"}, New String() {"Face", "S-FB5K", "0"}, New String() {"Face", "S-F1K", "12"}}
+        For intCode As Integer = 1 To families.Length
+            Enrol(Terminal(intCode, families(intCode - 1)(0), families(intCode - 1)(1), "SN" & intCode), CInt(families(intCode - 1)(2)))
+        Next
+        Dim strStatus As String = ""
+        Ui.Run(Sub()
+                   Dim frm As frmBackUpFingre = Ui.Open(New frmBackUpFingre("SQL"))
+                   Tick(frm, "dgvDev", "1", "2", "3", "4", "5", "6")
+                   Ui.Click(frm, "cmdBackUp")
+                   strStatus = Ui.Find(Of Label)(frm, "lblStatus").Text
+                   frm.Close()
+               End Sub)
+        Assert.Equal("Backup Successfully taken", strStatus)
+        For intCode As Integer = 1 To 5
+            Assert.Equal("1", Scalar("select count(*) from Mst_DevBackup where Device_Id='" & intCode & "' and Enroll_No='102' and Finger_No=0"))
+        Next
+        Assert.Equal("1", Scalar("select count(*) from tbl_FaceBackup where Dev_Id='6' and Card_No='102'"))
+    End Sub
+
+    ''' <summary>Raises a click on the content of grid strName's cell (column 0, the row of Dev_Code strCode).</summary>
+    Private Shared Sub ClickCheck(ByVal frm As Form, ByVal strName As String, ByVal strCode As String)
+        Dim grid As DataGridView = Ui.Find(Of DataGridView)(frm, strName)
+        Dim row As DataGridViewRow = grid.Rows.Cast(Of DataGridViewRow).First(Function(r) CType(r.DataBoundItem, DataRowView)("Dev_Code").ToString = strCode)
+        row.Cells("chk").Value = 1
+        GetType(DataGridView).GetMethod("OnCellContentClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(row.Cells("chk").ColumnIndex, row.Index)})
+    End Sub
+
+    ''' <summary>The records of templates.txt, sorted, as "enroll index hex".</summary>
+    Private Shared Function Templates(ByVal strDir As String) As String
+        Dim strFile As String = Path.Combine(strDir, "templates.txt")
+        If Not File.Exists(strFile) Then Return ""
+        Return String.Join("|", File.ReadAllLines(strFile).Where(Function(l) l.Trim.Length > 0).Select(Function(l) l.ToUpper).OrderBy(Function(l) l))
+    End Function
+
+    <Theory>
+    <InlineData("Standard", "S-B100", "0")>
+    <InlineData("Face With Temperature", "S-B6CB", "0")>
+    <InlineData("Standard", "S-B8CB", "0")>
+    <InlineData("Standard", "S-B7C", "0")>
+    <InlineData("Face and Finger", "S-FBD4K", "0")>
+    <InlineData("Face", "S-FB5K", "0")>
+    <InlineData("Face", "S-F1K", "12")>
+    Public Sub BackupIsRestoredToAnotherTerminal(ByVal strBrand As String, ByVal strProduct As String, ByVal strIndex As String)
+        Dim strFrom As String = Terminal(1, strBrand, strProduct, "SN1")
+        Enrol(strFrom, CInt(strIndex))
+        Dim strTo As String = Terminal(2, strBrand, strProduct, "SN2")
+        File.WriteAllText(Path.Combine(strTo, "users.txt"), "")
+        Ui.Run(Sub()
+                   Dim frm As frmBackUpFingre = Ui.Open(New frmBackUpFingre("SQL"))
+                   Tick(frm, "dgvDev", "1")
+                   Ui.Click(frm, "cmdBackUp")
+                   frm.Close()
+               End Sub)
+        Dim seen As List(Of String) = Ui.Run(
+            Sub()
+                Dim frm As frm_BackupRestorePunch = Ui.Open(New frm_BackupRestorePunch("SQL"))
+                Ui.Click(frm, "btnLoadData")
+                ClickCheck(frm, "dgv_Device", "1")
+                Ui.Find(Of CheckBox)(frm, "chk_AllEmp").Checked = True
+                Tick(frm, "dgv_ToDevice", "2")
+                Ui.Click(frm, "btn_Save")
+                frm.Close()
+            End Sub)
+        Assert.Equal(Templates(strFrom), Templates(strTo))
+        Assert.Contains("102", File.ReadAllText(Path.Combine(strTo, "users.txt")))
+    End Sub
+
 End Class
