@@ -1,0 +1,104 @@
+Imports System.IO
+Imports System.Net.Sockets
+Imports DalraBex
+Imports Xunit
+
+''' <summary>
+''' Behind the licence gate: the login screen as TimeMain shows it (connection globals set, frmLogin
+''' opened directly), the home screen it puts into the main window and the terminal listener it starts.
+''' </summary>
+<Collection("Database")>
+Public Class LoginTests
+
+    Private ReadOnly db As Database
+
+    Public Sub New(ByVal db As Database)
+        Me.db = db
+        db.Execute("delete from login_info")
+        db.Execute("insert into login_info (id, login_name, user_password, login_type, permission_id) values (1, 'admin', '" & EncDec.EncryptData("admin@123") & "', 'admin', 1), (2, 'clerk', '" & EncDec.EncryptData("clerk#1") & "', 'user', 2)")
+    End Sub
+
+    ''' <summary>The main window's panel the home screen goes into.</summary>
+    Private Shared ReadOnly Property MainPanel As Panel
+        Get
+            Return Ui.Find(Of Panel)(myStartupForm, "pnlMain")
+        End Get
+    End Property
+
+    ''' <summary>Types the user and password into a new login screen and presses Login.</summary>
+    Private Shared Sub LogIn(ByVal strUser As String, ByVal strPassword As String)
+        Dim frm As frmLogin = Ui.Open(New frmLogin)
+        Ui.Find(Of TextBox)(frm, "txtUserName").Text = strUser
+        Ui.Find(Of TextBox)(frm, "txtPassword").Text = strPassword
+        Ui.Click(frm, "btnOk")
+        If Not frm.IsDisposed Then frm.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Posts to the thread it is made on. Mono's WinForms context posts to the first thread that ever
+    ''' made one, which in this test process is an earlier test's window thread, not this one.
+    ''' </summary>
+    Private Class ThisThreadContext
+        Inherits Threading.SynchronizationContext
+        Private ReadOnly ctlPost As New Control
+        Public Sub New()
+            ctlPost.CreateControl()
+        End Sub
+        Public Overrides Sub Post(ByVal d As Threading.SendOrPostCallback, ByVal state As Object)
+            ctlPost.BeginInvoke(d, state)
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub RightPasswordOpensTheHomeScreenAndTheTerminalListener()
+        Dim strDevices As String = Path.Combine(Path.GetTempPath(), "dalrabex-login-devices")
+        Dim strOldDevices As String = Environment.GetEnvironmentVariable("DALRABEX_DEVICES")
+        Directory.CreateDirectory(Path.Combine(strDevices, "gate7"))
+        File.WriteAllText(Path.Combine(strDevices, "gate7", "device.txt"), "machine=7" & vbLf)
+        Environment.SetEnvironmentVariable("DALRABEX_DEVICES", strDevices)
+        m_Variable.blnSqlServer = True
+        m_Variable.intGlobalUserID = 0
+        Try
+            Dim seen As List(Of String) = Ui.Run(
+                Sub()
+                    MainPanel.Controls.Clear()
+                    WindowsFormsSynchronizationContext.AutoInstall = False
+                    Threading.SynchronizationContext.SetSynchronizationContext(New ThisThreadContext)
+                    ' A wrong password is refused and leaves nobody logged in.
+                    LogIn("admin", "admin@124")
+                    Assert.Equal(0, m_Variable.intGlobalUserID)
+                    Assert.Empty(MainPanel.Controls)
+
+                    LogIn("admin", "admin@123")
+                    Assert.Equal(1, m_Variable.intGlobalUserID)
+                    Assert.Equal("admin", m_Variable.strGlobalUsertype)
+                    Assert.Equal("admin", m_Variable.strLoginUser_Name)
+                    Assert.IsType(Of UserControl_Home)(MainPanel.Controls.Cast(Of Control).Single)
+                    ' A terminal dials in on the listener the login started.
+                    Using terminal As New TcpClient("127.0.0.1", 7005)
+                        Dim hello() As Byte = Text.Encoding.ASCII.GetBytes("HELLO gate7" & vbLf)
+                        terminal.GetStream.Write(hello, 0, hello.Length)
+                        Dim dtEnd As Date = Date.Now.AddSeconds(10)
+                        Do While TcpServerClient.GridClientView.Items.Count = 0 And Date.Now < dtEnd
+                            Application.DoEvents()
+                            Threading.Thread.Sleep(50)
+                        Loop
+                    End Using
+                    Assert.Equal(New String() {"127.0.0.1|7"}, TcpServerClient.GridClientView.Items.Cast(Of ListViewItem).Select(Function(r) r.SubItems(1).Text & "|" & r.SubItems(3).Text).ToArray)
+
+                    ' A user of the other type logs in the same way, with his own type.
+                    LogIn("clerk", "clerk#1")
+                    Assert.Equal(2, m_Variable.intGlobalUserID)
+                    Assert.Equal("user", m_Variable.strGlobalUsertype)
+                End Sub)
+            Assert.Equal(New String() {"Login Fail: Invalid User or password!"}, seen.ToArray)
+        Finally
+            WindowsFormsSynchronizationContext.AutoInstall = True
+            ' The listener stops as the program's module stops it.
+            GetType(TimeMain).Assembly.GetType("DalraBex.MdlGeneral").GetMethod("StopTcpServerClient", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).Invoke(Nothing, Nothing)
+            Environment.SetEnvironmentVariable("DALRABEX_DEVICES", strOldDevices)
+            Directory.Delete(strDevices, True)
+        End Try
+    End Sub
+
+End Class
