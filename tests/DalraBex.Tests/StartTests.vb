@@ -20,6 +20,7 @@ Public Class StartTests
     Private Function Start(ByVal onDialog As Func(Of Form, Boolean)) As List(Of String)
         ' Each start is a new process: no main window is left from a start before.
         GetType(MyApplication).GetField("TimeMain", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, Nothing)
+        m_Variable.intGlobalUserID = 0
         Dim main As MethodInfo = GetType(TimeMain).Assembly.EntryPoint
         Assert.Equal("DalraBex.My.MyApplication", main.DeclaringType.FullName)
         ' Admin_Load disposes the main window when the start ends before it shows: Mono reports that as
