@@ -68,10 +68,11 @@ Partial Public Class frm_ReportCallerMonthly
 
     ''' <summary>
     ''' Run when a date changes: the range follows ddl_FilterBy (Date Wise: the From day; Period
-    ''' Wise: From to Till; Month Wise: the month of From), the pickers show it and the employee
-    ''' list is filtered again. blnDtp_To keeps the pickers' own changes from coming back here.
+    ''' Wise: From to Till; Month Wise: the month of From), the pickers show it and an employee
+    ''' list narrowed by the filter grids is filtered again for the new period. blnDtp_To keeps
+    ''' the pickers' own changes from coming back here.
     ''' </summary>
-    Private Sub ddl_DayEmpWise_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ddl_DayEmpWise_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ddl_FilterBy.SelectedIndexChanged
         Try
             blnDtp_To = True
             If ddl_FilterBy.Text.ToUpper.Trim = "PERIOD WISE" Then
@@ -92,7 +93,7 @@ Partial Public Class frm_ReportCallerMonthly
             End If
             dtp_From.Value = dt_Startval
             dtp_Till.Value = dt_Endval
-            Filter_EmployeeList()
+            If Dt_EmpList.DefaultView.RowFilter <> "" Then Filter_EmployeeList()
         Catch ex As Exception
             ShowErrorMessage(ex)
         Finally

@@ -34,6 +34,18 @@ Partial Public Class frm_ReportCallerMonthly
         End Try
     End Sub
 
+    Private Sub dgv_Company_CellValueChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgv_Company.CellValueChanged
+        Try
+            If blnLoad = True Then Exit Sub
+            If TypeOf dgv_Company.CurrentCell Is DataGridViewCheckBoxCell Then
+                dgv_Company.CommitEdit(DataGridViewDataErrorContexts.Commit)
+                Filter_EmployeeList()
+            End If
+        Catch ex As Exception
+            ShowErrorMessage(ex)
+        End Try
+    End Sub
+
     ''' <summary>
     ''' Committing in the dirty-state handler raises CellValueChanged, so one click can reach
     ''' Filter_EmployeeList through both handlers.

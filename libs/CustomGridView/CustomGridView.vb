@@ -18,9 +18,9 @@ Namespace CustomGridView
 
         Public Sub New()
             MyBase.New()
-            ' Columns come from the builders; a form that wants every data column sets
-            ' AutoGenerateColumns back to True.
-            Me.AutoGenerateColumns = False
+            ' Every data column shows, as in a DataGridView; the builders replace the columns
+            ' they name, and a form that wants only those sets AutoGenerateColumns to False.
+            Me.AutoGenerateColumns = True
         End Sub
 
         Public Sub New(ByVal container As IContainer)

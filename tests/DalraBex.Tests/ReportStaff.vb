@@ -4,12 +4,13 @@ Imports DalraBex
 ''' <summary>
 ''' The staff the report tests read, laid in again when another test has cleared it: company 21
 ''' (Report Works) with branches North (21) and South (22); employees 2101 Anil (North, Stores21,
-''' card 21001) and 2102 Bina (South, Sales21, card 21002), both Clerk21, grade G21, shift Day21
-''' (09:00-18:00), Sundays off. In the week of 3 June 2024 Anil is on time on the 3rd, 15 minutes
-''' late on the 4th, 40 minutes early on the 5th, absent on the 6th and 95 minutes over on the 7th;
-''' Bina works the 3rd only. Anil is on leave (Casual21, 10 days a year) on the 8th and on duty on the
-''' 10th; he earns Basic21 3000 less PF21 200. Chetan (North) joined on 10 June. Device 21 (Gate21),
-''' memo template 21. June is processed (ATTENDANCE_PROCESS_ALL) for both.
+''' card 21001), 2102 Bina (South, Sales21, card 21002) and 2103 Chetan (North, Stores21, joined on
+''' 10 June 2024), all Clerk21, grade G21, shift Day21 (09:00-18:00) of shift group Group21, Sundays
+''' off. In the week of 3 June Anil is on time on the 3rd, 15 minutes late on the 4th, 40 minutes
+''' early on the 5th, absent on the 6th and 95 minutes over on the 7th, on leave (Casual21, 10 days
+''' a year) on the 8th and on duty on the 10th; Bina works the 3rd only. Anil earns Basic21 3000 less
+''' PF21 200 and has a photo. Device 21 (Gate21), memo template 21. June is processed
+''' (ATTENDANCE_PROCESS_ALL) for all three.
 ''' </summary>
 Public Module ReportStaff
     Public ReadOnly June As New Date(2024, 6, 1)
@@ -26,7 +27,7 @@ Public Module ReportStaff
                                       "delete from Tran_DeviceAttRec where Emp_id in (2101,2102)", "delete from emp_attendance_tra where emp_id in (2101,2102,2103)",
                                       "delete from emp_leave_entry where employee_id=2101", "delete from emp_leave_tra where employee_id=2101",
                                       "delete from emp_allowance_tra where employee_id=2101", "delete from emp_image where employee_id=2101",
-                                      "delete from Device_info where Dev_Id=21", "delete from tbl_TemplateConfig where id=21"}
+                                      "delete from Device_info where Dev_Id=21", "delete from grp_master_assign where grp_id=2137", "delete from tbl_TemplateConfig where id=21"}
             db.Execute(strSql)
         Next
         If db.Query("select id from login_info where id=1").Rows.Count = 0 Then db.Execute("insert into login_info (id, login_name, user_password) values (1, 'admin', 'x')")
@@ -43,6 +44,9 @@ Public Module ReportStaff
         db.Execute("insert into emp_leave_entry (employee_id, leave_id, leave_from, leave_till, is_approved, reason) values (2101, 2134, '2024-06-08', '2024-06-08', 'A', 'Family'), (2101, 1006, '2024-06-10', '2024-06-10', 'A', 'Site visit')")
         db.Execute("insert into emp_allowance_tra (employee_id, alw_id, alw_nature, rate) values (2101, 2135, 'E', 3000), (2101, 2136, 'D', 200)")
         db.Execute("insert into emp_common_master (id, name, tag_type) values (2135, 'Basic21', 'ALLOWANCE'), (2136, 'PF21', 'DEDUCTION')")
+        db.Execute("insert into emp_common_master (id, name, tag_type) values (2137, 'Group21', 'SHIFTGROUP')")
+        db.Execute("insert into grp_master_assign (grp_id, shift_id, applicable_month) values (2137, 2101, '2024-06-01')")
+        db.Execute("update employees set shift_groupid=2137 where employee_id in (2101, 2102, 2103)")
         db.Execute("insert into emp_image (employee_id, img_data) values (2101, 0x89504E47)")
         db.Execute("insert into Device_info (Dev_Id, Dev_Code, Dev_Name, Dev_Location) values (21, '21', 'Gate21', 21)")
         db.Execute("insert into tbl_TemplateConfig (id, Process_tag, mailheader, template_details) values (21, 'MEMO', 'Late Memo', 'You came late.')")
