@@ -270,13 +270,13 @@ Partial Public Class frm_EmployeeMaster
 #Region "Leave"
     ''' <summary>
     ''' One row a leave type for the year of dtp_ForYear: the opening given to the employee
-    ''' (emp_leave_opening), the days taken (emp_leave_entry) and the balance left.
+    ''' (emp_leave_tra), the days taken (emp_leave_entry) and the balance left.
     ''' </summary>
     Private Sub Fill_LeaveGrid()
         Try
             Dim intYear As Integer = dtp_ForYear.Value.Year
             Dim dtLeaveType As DataTable = MasterTable("LEAVETYPE")
-            Dim dtOpening As DataTable = GetTable("select leave_id,opening from emp_leave_opening where employee_id={0} and leave_year={1}", G_ConString, strDatabaseType, intMaxEmpId, intYear)
+            Dim dtOpening As DataTable = GetTable("select leave_id,opening from emp_leave_tra where employee_id={0} and leave_year={1}", G_ConString, strDatabaseType, intMaxEmpId, intYear)
             Dim dtTaken As DataTable = GetTable("select leave_id,leave_from,leave_till from emp_leave_entry where employee_id={0}", G_ConString, strDatabaseType, intMaxEmpId)
             Dt_EmpLeave = New DataTable
             Dt_EmpLeave.Columns.Add("leave_id", GetType(Integer))
@@ -329,10 +329,12 @@ Partial Public Class frm_EmployeeMaster
             For Each drType As DataRow In dtLeaveType.Rows
                 Dt_Calender_color.Rows.Add(If(drType("disp_name").ToString = "", drType("name").ToString, drType("disp_name").ToString), "#FFA500", "#000000")
             Next
+            Dt_Calender_color.Rows.Add("OD", "#87CEEB", "#000000")
             Dim dtEntries As DataTable = GetTable("select leave_id,leave_from,leave_till from emp_leave_entry where employee_id={0} and leave_till>={1} and leave_from<{2}", G_ConString, strDatabaseType, intMaxEmpId, dtMonth, dtMonth.AddMonths(1))
             Dim days As New Dictionary(Of Integer, String)
             For Each drEntry As DataRow In dtEntries.Rows
-                Dim strName As String = ""
+                ' On duty is kept as a leave of its own id.
+                Dim strName As String = If(CInt(drEntry("leave_id")) = frmLevEntry.OnDutyLeaveId, "OD", "")
                 For Each drType As DataRow In dtLeaveType.Select("id=" & drEntry("leave_id").ToString)
                     strName = If(drType("disp_name").ToString = "", drType("name").ToString, drType("disp_name").ToString)
                 Next
@@ -392,17 +394,20 @@ Partial Public Class frm_EmployeeMaster
         btn_ModifyLeave.Enabled = False
     End Sub
 
-    ''' <summary>Stores the openings and balances of the grid for the employee and year, over those stored.</summary>
+    ''' <summary>Stores the openings of the grid for the employee and year (emp_leave_tra).</summary>
     Private Sub btn_SaveLeave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_SaveLeave.Click
         Try
             dgv_LeaveDetail.EndEdit()
             If MessageBox.Show(ConfirmationMessage(MessageBoxMessage.Update), GetCaption(Caption.Update), MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> Windows.Forms.DialogResult.Yes Then Exit Sub
             Dim intYear As Integer = dtp_ForYear.Value.Year
+            Dim dtStored As DataTable = GetTable("select leave_id from emp_leave_tra where employee_id={0} and leave_year={1}", G_ConString, strDatabaseType, intMaxEmpId, intYear)
             Dim aryCommands As New ArrayList
-            aryCommands.Add(New Object() {"delete from emp_leave_opening where employee_id={0} and leave_year={1}", intMaxEmpId, intYear})
             For Each dr As DataRow In Dt_EmpLeave.Rows
-                aryCommands.Add(New Object() {"insert into emp_leave_opening (employee_id,leave_id,leave_year,opening,balance) values ({0},{1},{2},{3},{4})",
-                                              intMaxEmpId, CInt(dr("leave_id")), intYear, CDec(Val(dr("opening").ToString)), CDec(Val(dr("balance").ToString))})
+                Dim strSql As String = "insert into emp_leave_tra (employee_id,leave_id,leave_year,opening) values ({0},{1},{2},{3})"
+                If dtStored.Select("leave_id=" & dr("leave_id").ToString).Length > 0 Then
+                    strSql = "update emp_leave_tra set opening={3} where employee_id={0} and leave_id={1} and leave_year={2}"
+                End If
+                aryCommands.Add(New Object() {strSql, intMaxEmpId, CInt(dr("leave_id")), intYear, CDec(Val(dr("opening").ToString))})
             Next
             ExecuteCommands(aryCommands, G_ConString, strDatabaseType)
             MessageBox.Show(ResultMessage(MessageBoxMessage.Update), GetCaption(Caption.Update), MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -501,8 +506,9 @@ Partial Public Class frm_EmployeeMaster
         Return ds
     End Function
 
+    ''' <summary>The salary heads of the nature: the earnings (E) or deductions (D) of emp_common_master.</summary>
     Private Function AllowanceHeads(ByVal strNature As String) As DataTable
-        Return GetTable("select id,name from allowance_master where alw_nature={0} order by id", G_ConString, strDatabaseType, strNature)
+        Return GetTable("select id,name from emp_common_master where tag_type={0} order by id", G_ConString, strDatabaseType, If(strNature = "E", "EARNING", "DEDUCTION"))
     End Function
 
     Private Sub BindAllowance(ByVal dgv As CustomGridView.CustomGridView.CustomGridView, ByVal ds As DataSet, ByVal strNature As String)

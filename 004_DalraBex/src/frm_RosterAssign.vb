@@ -49,6 +49,7 @@ Public Class frm_RosterAssign
             Dt_ShiftGroup = MasterTable("SHIFTGROUP").DefaultView.ToTable(True, "id", "name")
             FillCombo(ddl_ShiftGroup, Dt_ShiftGroup)
             Fill_Roster()
+            ddl_Roster.SelectedIndex = 0
             Dt_Employee = MasterTable("REP_EMP_LIST")
             Clear_Roster()
             blnLoad = False
