@@ -118,4 +118,32 @@ Public Module Callers
         Next
         Return lst
     End Function
+
+    ''' <summary>
+    ''' Uses the filters of a report screen: ticks every filter grid with its select-all box,
+    ''' unticks department Sales21, ticks it again and picks branch South, unticks all departments,
+    ''' and empties each search box with its clear button. Returns the employees 210x listed after
+    ''' each of the first two steps, the department ticks after the third, then "button=text left".
+    ''' </summary>
+    Public Function UseFilters(ByVal frm As Form) As List(Of String)
+        Dim lst As New List(Of String)
+        For Each strAll As String In {"chk_AllComp", "chk_AllBranch", "chk_AllDept", "chk_AllDesig", "chk_AllGrade", "chk_AllShiftGroup", "chk_AllShift"}
+            If frm.Controls.Find(strAll, True).Length = 0 Then Continue For
+            Check(frm, strAll, False)
+            Check(frm, strAll)
+        Next
+        Click(frm, "dgv_Department", "name", "Sales21", 0)
+        lst.Add(Listed(frm))
+        Click(frm, "dgv_Department", "name", "Sales21", 1)
+        Choose(frm, "ddl_Branch", "South")
+        lst.Add(Listed(frm))
+        Check(frm, "chk_AllDept", False)
+        lst.Add(String.Join(",", Shown(frm, "dgv_Department", "chk")))
+        lst.AddRange(ClearSearches(frm))
+        Return lst
+    End Function
+
+    Private Function Listed(ByVal frm As Form) As String
+        Return String.Join(",", Shown(frm, "dgv_EmpList", "employee_id").Where(Function(id) id.StartsWith("210")))
+    End Function
 End Module

@@ -133,30 +133,15 @@ Public Class MonthlyReportTests
     ''' </summary>
     <Fact>
     Public Sub Filters_NarrowTheEmployeeList()
-        Dim lst As New List(Of String)
+        Dim lst As List(Of String) = Nothing
         Dim res As ReportViewerTests.Shown = Callers.Generate(Monthly(), Sub(frm)
-                                        June(frm)
-                                        For Each strAll As String In {"chk_AllComp", "chk_AllDept", "chk_AllDesig", "chk_AllGrade", "chk_AllShiftGroup", "chk_AllShift"}
-                                            Callers.Check(frm, strAll, False)
-                                            Callers.Check(frm, strAll)
-                                        Next
-                                        Callers.Click(frm, "dgv_Department", "name", "Sales21", 0)
-                                        lst.Add(Listed(frm))
-                                        Callers.Click(frm, "dgv_Department", "name", "Sales21", 1)
-                                        Callers.Choose(frm, "ddl_Branch", "South")
-                                        lst.Add(Listed(frm))
-                                        Callers.Check(frm, "chk_AllDept", False)
-                                        lst.Add(String.Join(",", Callers.Shown(frm, "dgv_Department", "chk")))
-                                        lst.AddRange(Callers.ClearSearches(frm))
-                                    End Sub, strButton:=Nothing)
+                                                                             June(frm)
+                                                                             lst = Callers.UseFilters(frm)
+                                                                         End Sub, strButton:=Nothing)
         Assert.Empty(res.Messages)
         Assert.Equal("2101,2103", lst(0))
         Assert.Equal("2102", lst(1))
         Assert.DoesNotContain("1", lst(2))
         Assert.All(lst.Skip(3), Sub(t) Assert.EndsWith("=", t))
     End Sub
-
-    Private Shared Function Listed(ByVal frm As Form) As String
-        Return String.Join(",", Callers.Shown(frm, "dgv_EmpList", "employee_id").Where(Function(id) id.StartsWith("210")))
-    End Function
 End Class
