@@ -137,7 +137,7 @@ Partial Public Class frm_CustomRepExcel
 #Region "Click Event of Reset"
 
 #Region "Checkboxes Click Events"
-    Private Sub Chk_PrintOptionComp_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Chk_PrintOptionComp_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Chk_PrintOptionComp.CheckedChanged
         ' This ignores changes raised before the form is created, while the designer sets the
         ' initial state.
         If Me.Created = False Then Exit Sub
@@ -360,7 +360,7 @@ Partial Public Class frm_CustomRepExcel
 #End Region
 
 #Region "RefreshForm"
-    Private Sub btn_Exit_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btn_Exit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_Exit.Click
         Try
             ' Dispose follows Close so the form's resources are released when the form is closed.
             Me.Close()
@@ -564,7 +564,7 @@ Partial Public Class frm_CustomRepExcel
 #End Region
 
 #Region "chk_Company"
-    Private Sub chk_AllComp_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chk_AllComp_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk_AllComp.CheckedChanged
         Try
             ' This skips the bulk check and uncheck while the form is still loading.
             If blnLoad = True Then Exit Sub

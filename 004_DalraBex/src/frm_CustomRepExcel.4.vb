@@ -6,7 +6,7 @@ Partial Public Class frm_CustomRepExcel
     ''' Filter_EmployeeList does not read dgv_Branch, so these ticks do not narrow the list by
     ''' branch.
     ''' </summary>
-    Private Sub chk_AllBranch_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chk_AllBranch_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk_AllBranch.CheckedChanged
         Try
             ' Like every handler in this class, this returns at once while blnLoad is True.
             If blnLoad = True Then Exit Sub
@@ -28,7 +28,7 @@ Partial Public Class frm_CustomRepExcel
     ''' 1 and 0 are the values Filter_EmployeeList reads as ticked and unticked. Any other value in
     ''' chk counts as unticked there.
     ''' </summary>
-    Private Sub chk_AllDept_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chk_AllDept_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk_AllDept.CheckedChanged
         Try
             If blnLoad = True Then Exit Sub
             If chk_AllDept.Checked = True Then
@@ -45,7 +45,7 @@ Partial Public Class frm_CustomRepExcel
         End Try
     End Sub
 
-    Private Sub chk_AllDesig_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chk_AllDesig_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk_AllDesig.CheckedChanged
         Try
             If blnLoad = True Then Exit Sub
             If chk_AllDesig.Checked = True Then
@@ -62,7 +62,7 @@ Partial Public Class frm_CustomRepExcel
         End Try
     End Sub
 
-    Private Sub chk_AllGrade_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chk_AllGrade_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk_AllGrade.CheckedChanged
         Try
             If blnLoad = True Then Exit Sub
             If chk_AllGrade.Checked = True Then
@@ -79,7 +79,7 @@ Partial Public Class frm_CustomRepExcel
         End Try
     End Sub
 
-    Private Sub chk_AllShiftGroup_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chk_AllShiftGroup_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk_AllShiftGroup.CheckedChanged
         Try
             If blnLoad = True Then Exit Sub
             If chk_AllShiftGroup.Checked = True Then
@@ -96,7 +96,7 @@ Partial Public Class frm_CustomRepExcel
         End Try
     End Sub
 
-    Private Sub chk_AllShift_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chk_AllShift_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk_AllShift.CheckedChanged
         Try
             If blnLoad = True Then Exit Sub
             If chk_AllShift.Checked = True Then
@@ -113,7 +113,7 @@ Partial Public Class frm_CustomRepExcel
         End Try
     End Sub
 
-    Private Sub chk_AllEmp_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chk_AllEmp_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk_AllEmp.CheckedChanged
         Try
             If blnLoad = True Then Exit Sub
 
@@ -129,7 +129,7 @@ Partial Public Class frm_CustomRepExcel
         End Try
     End Sub
 
-    Private Sub chk_AllField_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chk_AllField_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chk_AllField.CheckedChanged
         Try
             If blnLoad = True Then Exit Sub
 
@@ -324,7 +324,7 @@ Partial Public Class frm_CustomRepExcel
     ''' The CurrentCell check limits filtering to checkbox edits. Other cell types change nothing
     ''' here.
     ''' </summary>
-    Private Sub dgv_Company_CellValueChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dgv_Company_CellValueChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgv_Company.CellValueChanged
         Try
             If blnLoad = True Then Exit Sub
 
@@ -342,7 +342,7 @@ Partial Public Class frm_CustomRepExcel
     ''' cell loses focus. That commit also raises CellValueChanged, so one click can run
     ''' Filter_EmployeeList twice.
     ''' </summary>
-    Private Sub dgv_Company_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dgv_Company_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgv_Company.CurrentCellDirtyStateChanged
         Try
             If blnLoad = True Then Exit Sub
             If TypeOf dgv_Company.CurrentCell Is DataGridViewCheckBoxCell Then
@@ -354,7 +354,7 @@ Partial Public Class frm_CustomRepExcel
         End Try
     End Sub
 
-    Private Sub dgv_Branch_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dgv_Branch_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgv_Branch.CellValueChanged
         Try
             If blnLoad = True Then Exit Sub
             If TypeOf dgv_Branch.CurrentCell Is DataGridViewCheckBoxCell Then
@@ -366,7 +366,7 @@ Partial Public Class frm_CustomRepExcel
         End Try
     End Sub
 
-    Private Sub dgv_Branch_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dgv_Branch_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgv_Branch.CurrentCellDirtyStateChanged
         Try
             If blnLoad = True Then Exit Sub
             If TypeOf dgv_Branch.CurrentCell Is DataGridViewCheckBoxCell Then
@@ -378,7 +378,7 @@ Partial Public Class frm_CustomRepExcel
         End Try
     End Sub
 
-    Private Sub dgv_Department_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dgv_Department_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgv_Department.CurrentCellDirtyStateChanged
         Try
             If blnLoad = True Then Exit Sub
             If TypeOf dgv_Department.CurrentCell Is DataGridViewCheckBoxCell Then
@@ -390,7 +390,7 @@ Partial Public Class frm_CustomRepExcel
         End Try
     End Sub
 
-    Private Sub dgv_Department_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dgv_Department_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgv_Department.CellValueChanged
         Try
             If blnLoad = True Then Exit Sub
             If TypeOf dgv_Department.CurrentCell Is DataGridViewCheckBoxCell Then
@@ -402,7 +402,7 @@ Partial Public Class frm_CustomRepExcel
         End Try
     End Sub
 
-    Private Sub dgv_Designation_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dgv_Designation_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgv_Designation.CellValueChanged
         Try
             If blnLoad = True Then Exit Sub
 
@@ -415,7 +415,7 @@ Partial Public Class frm_CustomRepExcel
         End Try
     End Sub
 
-    Private Sub dgv_Designation_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dgv_Designation_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgv_Designation.CurrentCellDirtyStateChanged
         Try
             If blnLoad = True Then Exit Sub
             If TypeOf dgv_Designation.CurrentCell Is DataGridViewCheckBoxCell Then

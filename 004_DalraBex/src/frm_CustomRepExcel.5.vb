@@ -6,7 +6,7 @@ Imports System.Drawing.Color
 Partial Public Class frm_CustomRepExcel
     Inherits System.Windows.Forms.Form
 
-    Private Sub dgv_Grade_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgv_Grade_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles dgv_Grade.CellValueChanged
         Try
             ' While blnLoad is True these handlers return at once, so filling the grids does not
             ' trigger filtering.
@@ -21,7 +21,7 @@ Partial Public Class frm_CustomRepExcel
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub dgv_Grade_ColumnWidthChanged(sender As Object, e As DataGridViewColumnEventArgs)
+    Private Sub dgv_Grade_ColumnWidthChanged(sender As Object, e As DataGridViewColumnEventArgs) Handles dgv_Grade.ColumnWidthChanged
         Try
             If blnLoad = True Then Exit Sub
             If TypeOf dgv_Grade.CurrentCell Is DataGridViewCheckBoxCell Then
@@ -32,7 +32,7 @@ Partial Public Class frm_CustomRepExcel
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub dgv_ShiftGroup_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgv_ShiftGroup_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles dgv_ShiftGroup.CellValueChanged
         Try
             If blnLoad = True Then Exit Sub
             If TypeOf dgv_ShiftGroup.CurrentCell Is DataGridViewCheckBoxCell Then
@@ -55,7 +55,7 @@ Partial Public Class frm_CustomRepExcel
     ''' A check box cell keeps its new value pending until the edit is committed. Committing here
     ''' makes the tick take effect at once instead of when the cell loses focus.
     ''' </summary>
-    Private Sub dgv_ShiftGroup_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs)
+    Private Sub dgv_ShiftGroup_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles dgv_ShiftGroup.CurrentCellDirtyStateChanged
         Try
             If blnLoad = True Then Exit Sub
             If TypeOf dgv_ShiftGroup.CurrentCell Is DataGridViewCheckBoxCell Then
@@ -70,7 +70,7 @@ Partial Public Class frm_CustomRepExcel
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub dgv_Shift_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgv_Shift_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles dgv_Shift.CellValueChanged
         Try
             If blnLoad = True Then Exit Sub
             If TypeOf dgv_Shift.CurrentCell Is DataGridViewCheckBoxCell Then
@@ -81,7 +81,7 @@ Partial Public Class frm_CustomRepExcel
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub dgv_Shift_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs)
+    Private Sub dgv_Shift_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles dgv_Shift.CurrentCellDirtyStateChanged
         Try
             If blnLoad = True Then Exit Sub
             If TypeOf dgv_Shift.CurrentCell Is DataGridViewCheckBoxCell Then
@@ -92,10 +92,10 @@ Partial Public Class frm_CustomRepExcel
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub btn_Clear_Click(sender As Object, e As EventArgs)
+    Private Sub btn_Clear_Click(sender As Object, e As EventArgs) Handles btn_Clear.Click
         txt_Search.Text = String.Empty
     End Sub
-    Private Sub txt_SearchComp_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txt_SearchComp_TextChanged(sender As Object, e As EventArgs) Handles txt_SearchComp.TextChanged
         Try
             ' Dt_SearchCompany is passed along with Dt_Company for the search on column
             ' strFieldNm.
@@ -104,7 +104,7 @@ Partial Public Class frm_CustomRepExcel
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub dgv_Company_CellEnter(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgv_Company_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles dgv_Company.CellEnter
         Try
             If blnLoad = True Then Exit Sub
             ' strFieldNm is shared by all grids. The search box typed in next filters on the
@@ -116,7 +116,7 @@ Partial Public Class frm_CustomRepExcel
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub dgv_Company_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub dgv_Company_KeyPress(sender As Object, e As KeyPressEventArgs) Handles dgv_Company.KeyPress
         Try
             ' A key typed in the company grid goes to Data_Grid_KeyPress with the company search
             ' box.
@@ -125,14 +125,14 @@ Partial Public Class frm_CustomRepExcel
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub txt_SearchBranch_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txt_SearchBranch_TextChanged(sender As Object, e As EventArgs) Handles txt_SearchBranch.TextChanged
         Try
             Call Search_Master_TextChanged(Dt_Branch, dgv_Branch, strFieldNm, txt_SearchBranch, Dt_SearchBranch)
         Catch ex As Exception
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub dgv_Branch_CellEnter(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgv_Branch_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles dgv_Branch.CellEnter
         Try
             If blnLoad = True Then Exit Sub
             strFieldNm = dgv_Branch.Columns(e.ColumnIndex).Name
@@ -141,21 +141,21 @@ Partial Public Class frm_CustomRepExcel
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub dgv_Branch_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub dgv_Branch_KeyPress(sender As Object, e As KeyPressEventArgs) Handles dgv_Branch.KeyPress
         Try
             Call Data_Grid_KeyPress(Me.txt_SearchBranch, e.KeyChar)
         Catch ex As Exception
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub txt_SearchDept_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txt_SearchDept_TextChanged(sender As Object, e As EventArgs) Handles txt_SearchDept.TextChanged
         Try
             Call Search_Master_TextChanged(Dt_Department, dgv_Department, strFieldNm, txt_SearchDept, Dt_SearchDepartment)
         Catch ex As Exception
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub dgv_Department_CellEnter(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgv_Department_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles dgv_Department.CellEnter
         Try
             If blnLoad = True Then Exit Sub
             strFieldNm = dgv_Department.Columns(e.ColumnIndex).Name
@@ -164,21 +164,21 @@ Partial Public Class frm_CustomRepExcel
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub dgv_Department_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub dgv_Department_KeyPress(sender As Object, e As KeyPressEventArgs) Handles dgv_Department.KeyPress
         Try
             Call Data_Grid_KeyPress(Me.txt_SearchDept, e.KeyChar)
         Catch ex As Exception
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub txt_SearchDesig_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txt_SearchDesig_TextChanged(sender As Object, e As EventArgs) Handles txt_SearchDesig.TextChanged
         Try
             Call Search_Master_TextChanged(Dt_Designation, dgv_Designation, strFieldNm, txt_SearchDesig, Dt_SearchDesignation)
         Catch ex As Exception
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub dgv_Designation_CellEnter(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgv_Designation_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles dgv_Designation.CellEnter
         Try
             If blnLoad = True Then Exit Sub
             strFieldNm = dgv_Designation.Columns(e.ColumnIndex).Name
@@ -187,21 +187,21 @@ Partial Public Class frm_CustomRepExcel
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub dgv_Designation_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub dgv_Designation_KeyPress(sender As Object, e As KeyPressEventArgs) Handles dgv_Designation.KeyPress
         Try
             Call Data_Grid_KeyPress(Me.txt_SearchDesig, e.KeyChar)
         Catch ex As Exception
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub txt_SearchGrade_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txt_SearchGrade_TextChanged(sender As Object, e As EventArgs) Handles txt_SearchGrade.TextChanged
         Try
             Call Search_Master_TextChanged(Dt_Grade, dgv_Grade, strFieldNm, txt_SearchGrade, Dt_SearchGrade)
         Catch ex As Exception
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub dgv_Grade_CellEnter(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgv_Grade_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles dgv_Grade.CellEnter
         Try
             If blnLoad = True Then Exit Sub
             strFieldNm = dgv_Grade.Columns(e.ColumnIndex).Name
@@ -210,21 +210,21 @@ Partial Public Class frm_CustomRepExcel
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub dgv_Grade_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub dgv_Grade_KeyPress(sender As Object, e As KeyPressEventArgs) Handles dgv_Grade.KeyPress
         Try
             Call Data_Grid_KeyPress(Me.txt_SearchGrade, e.KeyChar)
         Catch ex As Exception
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub txt_SearchShiftGroup_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txt_SearchShiftGroup_TextChanged(sender As Object, e As EventArgs) Handles txt_SearchShiftGroup.TextChanged
         Try
             Call Search_Master_TextChanged(Dt_ShiftGroup, dgv_ShiftGroup, strFieldNm, txt_SearchShiftGroup, Dt_SearchShiftGroup)
         Catch ex As Exception
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub dgv_ShiftGroup_CellEnter(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgv_ShiftGroup_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles dgv_ShiftGroup.CellEnter
         Try
             If blnLoad = True Then Exit Sub
             strFieldNm = dgv_ShiftGroup.Columns(e.ColumnIndex).Name
@@ -232,21 +232,21 @@ Partial Public Class frm_CustomRepExcel
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub dgv_ShiftGroup_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub dgv_ShiftGroup_KeyPress(sender As Object, e As KeyPressEventArgs) Handles dgv_ShiftGroup.KeyPress
         Try
             Call Data_Grid_KeyPress(Me.txt_SearchShiftGroup, e.KeyChar)
         Catch ex As Exception
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub txt_SearchShift_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txt_SearchShift_TextChanged(sender As Object, e As EventArgs) Handles txt_SearchShift.TextChanged
         Try
             Call Search_Master_TextChanged(Dt_ShiftMst, dgv_Shift, strFieldNm, txt_SearchShift, Dt_SearchShiftMst)
         Catch ex As Exception
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub dgv_Shift_CellEnter(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgv_Shift_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles dgv_Shift.CellEnter
         Try
             If blnLoad = True Then Exit Sub
             strFieldNm = dgv_Shift.Columns(e.ColumnIndex).Name
@@ -254,14 +254,14 @@ Partial Public Class frm_CustomRepExcel
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub dgv_Shift_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub dgv_Shift_KeyPress(sender As Object, e As KeyPressEventArgs) Handles dgv_Shift.KeyPress
         Try
             Call Data_Grid_KeyPress(Me.txt_SearchShift, e.KeyChar)
         Catch ex As Exception
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub txt_Search_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txt_Search_TextChanged(sender As Object, e As EventArgs) Handles txt_Search.TextChanged
         Try
             ' When the current cell is in column 0, no search runs. The RowCount check is needed
             ' because CurrentCell is only read when rows exist.
@@ -275,7 +275,7 @@ Partial Public Class frm_CustomRepExcel
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub dgv_EmpList_CellEnter(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgv_EmpList_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles dgv_EmpList.CellEnter
         Try
             If blnLoad = True Then Exit Sub
             strFieldNm = dgv_EmpList.Columns(e.ColumnIndex).Name
@@ -284,7 +284,7 @@ Partial Public Class frm_CustomRepExcel
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub dgv_EmpList_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub dgv_EmpList_KeyPress(sender As Object, e As KeyPressEventArgs) Handles dgv_EmpList.KeyPress
         Try
             ' Keys pressed while column 0 is current are not sent to the search box.
             If dgv_EmpList.RowCount > 0 Then
@@ -298,7 +298,7 @@ Partial Public Class frm_CustomRepExcel
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub dgv_PrintOption_CellEnter(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgv_PrintOption_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles dgv_PrintOption.CellEnter
         Try
             If blnLoad = True Then Exit Sub
             If dgv_PrintOption.Rows.Count > 1 Then
@@ -307,7 +307,7 @@ Partial Public Class frm_CustomRepExcel
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub dgv_PrintOption_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgv_PrintOption_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles dgv_PrintOption.CellValueChanged
         Try
             ' While blnAllChecked is True, bulk ticking does not rebuild the template once per
             ' row.
@@ -323,7 +323,7 @@ Partial Public Class frm_CustomRepExcel
             MsgBox(ex.Message)
         End Try
     End Sub
-    Private Sub dgv_PrintOption_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs)
+    Private Sub dgv_PrintOption_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles dgv_PrintOption.CurrentCellDirtyStateChanged
         Try
             If blnAllChecked = True Then Exit Sub
             If TypeOf dgv_PrintOption.CurrentCell Is DataGridViewCheckBoxCell Then
@@ -397,29 +397,29 @@ Partial Public Class frm_CustomRepExcel
             Max_Date = ob.GetMax_MinDate(caller, "MAX", "SQL")
         End Using
     End Sub
-    Private Sub btn_ClearComp_Click(sender As Object, e As EventArgs)
+    Private Sub btn_ClearComp_Click(sender As Object, e As EventArgs) Handles btn_ClearComp.Click
         ' Clearing the box changes its Text, which raises its TextChanged handler.
         txt_SearchComp.Text = String.Empty
     End Sub
-    Private Sub btn_ClearBranch_Click(sender As Object, e As EventArgs)
+    Private Sub btn_ClearBranch_Click(sender As Object, e As EventArgs) Handles btn_ClearBranch.Click
         txt_SearchBranch.Text = String.Empty
     End Sub
-    Private Sub btn_ClarDept_Click(sender As Object, e As EventArgs)
+    Private Sub btn_ClarDept_Click(sender As Object, e As EventArgs) Handles btn_ClarDept.Click
         txt_SearchDept.Text = String.Empty
     End Sub
-    Private Sub btn_ClearDesig_Click(sender As Object, e As EventArgs)
+    Private Sub btn_ClearDesig_Click(sender As Object, e As EventArgs) Handles btn_ClearDesig.Click
         txt_SearchDesig.Text = String.Empty
     End Sub
-    Private Sub btn_ClearGrade_Click(sender As Object, e As EventArgs)
+    Private Sub btn_ClearGrade_Click(sender As Object, e As EventArgs) Handles btn_ClearGrade.Click
         txt_SearchGrade.Text = String.Empty
     End Sub
-    Private Sub btn_ClearShiftGroup_Click(sender As Object, e As EventArgs)
+    Private Sub btn_ClearShiftGroup_Click(sender As Object, e As EventArgs) Handles btn_ClearShiftGroup.Click
         txt_SearchShiftGroup.Text = String.Empty
     End Sub
-    Private Sub btn_ClearShift_Click(sender As Object, e As EventArgs)
+    Private Sub btn_ClearShift_Click(sender As Object, e As EventArgs) Handles btn_ClearShift.Click
         txt_SearchShift.Text = String.Empty
     End Sub
-    Private Sub ddl_Branch_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ddl_Branch_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ddl_Branch.SelectedIndexChanged
         Try
             If blnLoad = True Then Exit Sub
             Call Filter_EmployeeList()
@@ -427,7 +427,7 @@ Partial Public Class frm_CustomRepExcel
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub dgv_EmpList_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs)
+    Private Sub dgv_EmpList_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles dgv_EmpList.CurrentCellDirtyStateChanged
         Try
             ' blnCheckAll suppresses per-cell commits while every row is ticked at once.
             If blnLoad = True Or blnCheckAll = True Then Exit Sub
@@ -438,7 +438,7 @@ Partial Public Class frm_CustomRepExcel
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub dgv_EmpList_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgv_EmpList_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles dgv_EmpList.CellValueChanged
         Try
             If blnLoad = True Or blnCheckAll = True Then Exit Sub
             If TypeOf dgv_EmpList.CurrentCell Is DataGridViewCheckBoxCell Then
@@ -464,7 +464,7 @@ Partial Public Class frm_CustomRepExcel
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub dgv_EmpList_ColumnHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs)
+    Private Sub dgv_EmpList_ColumnHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles dgv_EmpList.ColumnHeaderMouseClick
         Try
             ' Only the header of column 1 sorts, and it sorts by row_num rather than by the
             ' column's own values. Each click flips the direction, starting from whatever blnSort

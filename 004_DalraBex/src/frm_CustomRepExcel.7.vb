@@ -7,7 +7,7 @@ Partial Public Class frm_CustomRepExcel
     ''' rows A, B, C with B selected (index 1) give dropIndex 1 and fromIndex 2, and DragDrop yields
     ''' A, C, B.
     ''' </summary>
-    Private Sub btn_down_Click(sender As Object, e As EventArgs)
+    Private Sub btn_down_Click(sender As Object, e As EventArgs) Handles btn_down.Click
         Try
             ' The last row has nothing below it, so the press does nothing there.
             If fromIndex < dgv_PrintOption.Rows.Count - 1 Then
@@ -74,25 +74,25 @@ Partial Public Class frm_CustomRepExcel
             ShowErrorMessage(ex)
         End Try
     End Sub
-    Private Sub dgv_PrintOption_CellClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgv_PrintOption_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgv_PrintOption.CellClick
         ' This is the row the down button will move.
         fromIndex = Me.dgv_PrintOption.CurrentRow.Index
         dropIndex = 0
     End Sub
-    Private Sub btn_up_MouseHover(sender As Object, e As EventArgs)
+    Private Sub btn_up_MouseHover(sender As Object, e As EventArgs) Handles btn_up.MouseHover
         ToolTipupdown.SetToolTip(Me.btn_up, "Move field up")
     End Sub
 
-    Private Sub btn_down_MouseHover(sender As Object, e As EventArgs)
+    Private Sub btn_down_MouseHover(sender As Object, e As EventArgs) Handles btn_down.MouseHover
         ToolTipupdown.SetToolTip(Me.btn_down, "Move field down")
     End Sub
 
-    Private Sub dgv_PrintOption_CellContentClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgv_PrintOption_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgv_PrintOption.CellContentClick
 
     End Sub
 
 
-    Private Sub btn_ClearEmpList_Click(sender As Object, e As EventArgs)
+    Private Sub btn_ClearEmpList_Click(sender As Object, e As EventArgs) Handles btn_ClearEmpList.Click
         txt_serarchList.Text = String.Empty
     End Sub
 
