@@ -126,18 +126,18 @@ Partial Public Module DalModuleFunction
 
     ''' <summary>
     ''' The Access twin of EMP_WRK_DATA: code, card, name, shift hours and hours worked (hh:mm) of
-    ''' the employees listed in table strEmpTable over dtFrom to dtTo whose hours worked pass
-    ''' intParam hours.
+    ''' the employees listed in table strEmpTable who worked less than intParam minutes over dtFrom
+    ''' to dtTo.
     ''' </summary>
     Public Function EMP_WRK_DATA(ByVal strConstring As String, ByVal strEmpTable As String, ByVal dtFrom As Date, ByVal dtTo As Date, Optional ByVal intParam As Integer = 0) As DataTable
         Dim dtSum As New DataTable
         Using cn As New OleDbConnection(strConstring)
             Using cmd As New OleDbCommand("select e.employee_code,e.card_no,e.employee_fname & ' ' & e.employee_lname as employee_name,sum(iif(a.day_status='P',datediff('n',a.shift_start,a.shift_end),0)) as shift_min,sum(a.tot_min) as work_min from emp_attendance_tra a inner join employees e on e.employee_id=a.emp_id where a.att_month between ? and ?" &
                                           If(String.IsNullOrEmpty(strEmpTable), "", " and a.emp_id in (select employee_id from [" & strEmpTable & "])") &
-                                          " group by e.employee_code,e.card_no,e.employee_fname,e.employee_lname having sum(a.tot_min)>? order by e.employee_code", cn)
+                                          " group by e.employee_code,e.card_no,e.employee_fname,e.employee_lname having sum(a.tot_min)<? order by e.employee_code", cn)
                 cmd.Parameters.AddWithValue("?", dtFrom.Date).OleDbType = OleDbType.Date
                 cmd.Parameters.AddWithValue("?", dtTo.Date).OleDbType = OleDbType.Date
-                cmd.Parameters.AddWithValue("?", intParam * 60)
+                cmd.Parameters.AddWithValue("?", intParam)
                 Using da As New OleDbDataAdapter(cmd)
                     da.Fill(dtSum)
                 End Using

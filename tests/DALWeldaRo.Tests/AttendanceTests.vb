@@ -221,8 +221,8 @@ Public Class AttendanceTests
     <InlineData("SELVETOR_CUS_2_WITHBREAKTIMEEXCEL", "T", 0, 1, "Emp_code", "Present=2")>
     <InlineData("SELVETOR_CUS_2_WITHBREAKTIME1", "T", 0, 1, "Emp_code", "Work Hrs=07:50")>
     <InlineData("EMP_OT_WORK_HRS", "T", 0, 1, "Employee_id,row_num", "Present Days=2")>
-    <InlineData("EMP_WRK_DATA", "T", 0, 1, "Emp Code,Card No,Emp Name,Shift Hrs,Work Hrs", "Shift Hrs=16:00")>
-    <InlineData("EMP_WRK_DATA", "T", 8, 0, "", "")>
+    <InlineData("EMP_WRK_DATA", "T", 600, 1, "Emp Code,Card No,Emp Name,Shift Hrs,Work Hrs", "Shift Hrs=16:00")>
+    <InlineData("EMP_WRK_DATA", "T", 300, 0, "", "")>
     <InlineData("FENRIVO", "MISS_PUNCH~T", 0, 1, "row_num,emp_id,OrderDate", "Date=04/06/2024")>
     Public Sub CustomerExport_ReturnsTheProcessedDaysOfTheSelectedEmployees(ByVal strKey As String, ByVal strEmployees As String, ByVal intParam As Integer, ByVal intRows As Integer, ByVal strColumns As String, ByVal strCheck As String)
         If db.Query("select * from employees where employee_id=9901").Rows.Count = 0 Then

@@ -1,4 +1,5 @@
--- Employees whose hours worked over the period pass @param hours (every employee when @param is 0): code, card, name, shift hours and hours worked.
+-- Employees who worked less than @param minutes over the period (the work-hours limit of the
+-- weekly work-hours report): code, card, name, shift hours and hours worked.
 CREATE PROCEDURE EMP_WRK_DATA
     @emp_table nvarchar(max), @from_date datetime, @till_date datetime, @param int = 0
 AS
@@ -14,6 +15,6 @@ BEGIN
     FROM View_EmpAttendance v
     WHERE v.emp_id IN (SELECT employee_id FROM #emp) AND v.att_month >= @from_date AND v.att_month <= @till_date
     GROUP BY v.emp_id, v.row_num, v.employee_code, v.card_no, v.employee_name, v.department
-    HAVING SUM(v.tot_min) > @param * 60
+    HAVING SUM(v.tot_min) < @param
     ORDER BY v.row_num
 END
