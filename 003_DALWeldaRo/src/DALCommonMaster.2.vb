@@ -15,7 +15,8 @@ Partial Public Class DALCommonMaster
     ''' (0: of every employee) on the days dtFrom to dtTo; DAILY_INOUT the first and last punch of
     ''' each day dtFrom to dtTo of the employees listed in table strParam; TEAM (APPROVER) the
     ''' employees with chk 1 on those in the team of approver intParam, REPORTGROUPEMP those in
-    ''' report group intParam.
+    ''' report group intParam; LOG_REPORT the master and transaction log (tbl_log_detail) of the
+    ''' days dtFrom to dtTo, of action strParam (empty: every action).
     ''' </summary>
     Public Function Execute_StoredProcedure(ByVal strParam As String, ByVal dtFrom As Date, ByVal dtTo As Date, ByVal intParam As Integer, Optional ByVal strDbType As String = "SQL") As DataSet
         Try
@@ -45,6 +46,8 @@ Partial Public Class DALCommonMaster
                     Dim mt As MasterTable = Master()
                     Dim strIn As String = "(select " & mt.NameCol & " from " & mt.Table & " where " & mt.IdCol & "={0})"
                     SetCommand("select 1 as chk,employee_code,employee_fname,employee_lname,employee_id from employees where employee_id in " & strIn & " union all select 0 as chk,employee_code,employee_fname,employee_lname,employee_id from employees where employee_id not in " & strIn & " order by employee_code", strDbType, intParam)
+                Case "LOG_REPORT"
+                    SetCommand("select tran_date,call_type,form_name,employee_id,user_name,status,remarks from tbl_log_detail where tran_date>={0} and tran_date<{1} and ({2}='' or call_type={2}) order by tran_date", strDbType, dtFrom.Date, dtTo.Date.AddDays(1), If(strParam, ""))
                 Case "SELTEMPLATE"
                     SetCommand("select d.SelCol,d.FieldName,d.DisplayCol,d.ColName,h.ReportTitle from report_template_dtl d inner join report_template h on h.ReportId=d.ReportId where d.ReportId={0} order by d.sno", strDbType, IdValue(strParam))
                 Case Else

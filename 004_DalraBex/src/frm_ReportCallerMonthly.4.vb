@@ -264,7 +264,8 @@ Partial Public Class frm_ReportCallerMonthly
         End Try
     End Sub
 
-    Private Sub SP_EmployeeInfo()
+    Friend Shared Sub SP_EmployeeInfo()
+        Dim strSql As String
         Try
             ' The exists check means a missing procedure is not an error. If the drop fails, the
             ' message is shown and creation is still attempted.

@@ -5,12 +5,12 @@ Imports DalraBex
 ''' Drives a report screen as a user does: shows it, sets it up, presses its Generate button and
 ''' takes what opens: the report viewer (its layout and rows are kept), a save dialog (answered with
 ''' the file given), the question whether to open the file (answered No), message boxes (kept and
-''' answered OK).
+''' answered OK); onOther may take any other window first.
 ''' </summary>
 Public Module Callers
 
     Public Function Generate(ByVal frm As Form, ByVal setup As Action(Of Form), Optional ByVal strFile As String = Nothing, Optional ByVal intType As Integer = 1,
-                             Optional ByVal strButton As String = "btn_Generate") As ReportViewerTests.Shown
+                             Optional ByVal strButton As String = "btn_Generate", Optional ByVal onOther As Func(Of Form, Boolean) = Nothing) As ReportViewerTests.Shown
         Dim res As New ReportViewerTests.Shown
         Dim seen As List(Of String) = Ui.Run(
             Sub()
@@ -31,6 +31,7 @@ Public Module Callers
                     Return True
                 End If
                 If SaveAs(f, strFile, intType) Then Return True
+                If onOther IsNot Nothing AndAlso onOther(f) Then Return True
                 If f.Text.StartsWith("Record Exported") Then
                     Ui.Answer(f, "No")
                     Return True
