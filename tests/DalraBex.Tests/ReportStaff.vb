@@ -46,7 +46,7 @@ Public Module ReportStaff
         db.Execute("insert into emp_common_master (id, name, tag_type) values (2135, 'Basic21', 'ALLOWANCE'), (2136, 'PF21', 'DEDUCTION')")
         db.Execute("insert into emp_common_master (id, name, tag_type) values (2137, 'Group21', 'SHIFTGROUP')")
         db.Execute("insert into grp_master_assign (grp_id, shift_id, applicable_month) values (2137, 2101, '2024-06-01')")
-        db.Execute("update employees set shift_groupid=2137 where employee_id in (2101, 2102, 2103)")
+        db.Execute("update employees set shift_groupid=2137, left_date='1900-01-01' where employee_id in (2101, 2102, 2103)")
         db.Execute("insert into emp_image (employee_id, img_data) values (2101, 0x89504E47)")
         db.Execute("insert into Device_info (Dev_Id, Dev_Code, Dev_Name, Dev_Location) values (21, '21', 'Gate21', 21)")
         db.Execute("insert into tbl_TemplateConfig (id, Process_tag, mailheader, template_details) values (21, 'MEMO', 'Late Memo', 'You came late.')")
