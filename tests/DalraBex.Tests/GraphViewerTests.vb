@@ -43,10 +43,13 @@ Public Class GraphViewerTests
                                                                                                                Callers.Choose(frm, "ddl_Master_1", "South")
                                                                                                                lst.Add(Chart(frm))
                                                                                                            End Sub, strButton:=Nothing)
-        Assert.Equal("14:Absent : 2,Leave : 0,On Duty : 0,Present : 1", lst(0))
+        ' Other tests may add employees of company 21; Anil alone punched today.
+        Dim intLive As Integer = CInt(db.Query("select count(*) from employees where comp_id=21 and left_date='1900-01-01'").Rows(0)(0))
+        Dim intSouth As Integer = CInt(db.Query("select count(*) from employees where comp_id=21 and branch_id=22 and left_date='1900-01-01'").Rows(0)(0))
+        Assert.Equal("14:Absent : " & (intLive - 1) & ",Leave : 0,On Duty : 0,Present : 1", lst(0))
         Assert.StartsWith("0:", lst(1))
-        Assert.Equal("14:Left Employee : 0,Live Employee : 3", lst(2))
-        Assert.Equal("14:Left Employee : 0,Live Employee : 1", lst(3))
+        Assert.Equal("14:Left Employee : 0,Live Employee : " & intLive, lst(2))
+        Assert.Equal("14:Left Employee : 0,Live Employee : " & intSouth, lst(3))
     End Sub
 
     ''' <summary>A chart of the caller's query (the home's branch wise employees) redraws on Refresh.</summary>
