@@ -34,7 +34,8 @@ Public Class FrmMainTests
         Using terminal As New TcpClient
             ' The terminal dials in once the listener is up, while Start's poll waits.
             Dim dial = Task.Run(Sub()
-                                    Do Until Setup.Listening(7005)
+                                    Dim until As DateTime = DateTime.Now.AddSeconds(15)
+                                    Do Until Setup.Listening(7005) OrElse DateTime.Now > until
                                         Threading.Thread.Sleep(50)
                                     Loop
                                     terminal.Connect("127.0.0.1", 7005)
@@ -83,12 +84,12 @@ Public Class FrmMainTests
                                  Dim reader As New StreamReader(terminal.GetStream())
                                  writer.WriteLine("TEXT" & vbTab & log & "}" & vbTab)
                                  Dim answer = Task.Run(Function() reader.ReadLine())
-                                 Setup.PumpUntil(Function() answer.IsCompleted)
+                                 Assert.True(Setup.PumpUntil(Function() answer.IsCompleted))
                                  answers.Add(answer.Result)
                                  writer.WriteLine("GLOG" & vbTab & "1" & vbTab & "1001" & vbTab & "3" & vbTab & "0" & vbTab & S.Today & " 13:00:00")
                                  writer.WriteLine("DOOR" & vbTab & log.Replace("""7""", """8""") & ",""emergency"":""no""}" & vbTab & BitConverter.ToString(photo.ToArray()).Replace("-", ""))
                                  answer = Task.Run(Function() reader.ReadLine())
-                                 Setup.PumpUntil(Function() answer.IsCompleted)
+                                 Assert.True(Setup.PumpUntil(Function() answer.IsCompleted))
                                  answers.Add(answer.Result)
                                  shown = Setup.Part(Of PictureBox)(frm, "AxAxImage1").Image
                              End Using

@@ -95,7 +95,7 @@ Public Class Setup
                            End Try
                            done.Set()
                        End Sub)
-            done.Wait()
+            If Not done.Wait(TimeSpan.FromSeconds(90)) Then Throw New TimeoutException("The window work did not end (a message box may be open).")
         End Using
         If failure IsNot Nothing Then failure.Throw()
     End Sub
