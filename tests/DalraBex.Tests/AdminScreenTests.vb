@@ -119,4 +119,85 @@ Public Class AdminScreenTests
             Assert.Equal(-1, user.CanLogIn("Administrator", EncDec.EncryptData("s3cret"), intUserId, "SQL", strType))
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Answers the folder and file dialogs of Windows Forms (managed forms under Mono): the folder
+    ''' strFolder (below the home folder, which Mono's folder dialog starts from) or the file strFile.
+    ''' </summary>
+    Private Shared Function PickPath(ByVal f As Form, ByVal strFolder As String, ByVal strFile As String) As Boolean
+        Dim tree As TreeView = f.Controls.OfType(Of TreeView).FirstOrDefault
+        If tree IsNot Nothing Then
+            tree.GetType.GetProperty("SelectedPath").SetValue(tree, strFolder)
+        ElseIf f.Controls.OfType(Of Button).Any(Function(b) b.Text = "Open") Then
+            f.Controls.OfType(Of ComboBox).Where(Function(c) c.Left = f.Controls.OfType(Of ComboBox).Max(Function(x) x.Left)).OrderBy(Function(c) c.Top).First.Text = strFile
+        Else
+            Return False
+        End If
+        f.Controls.OfType(Of Button).First(Function(b) b.Text = "OK" Or b.Text = "Open").PerformClick()
+        Return True
+    End Function
+
+    <Fact>
+    Public Sub WeekOffSheetIsCheckedRowByRowAndTheCorrectRowsImported()
+        For Each strSql As String In {"delete from employees where employee_id in (791, 792)", "delete from shift_master where id=93", "delete from emp_shift_schedule where employee_id in (791, 792)",
+                                      "insert into employees (employee_id, employee_code, employee_fname, gender) values (791, 'W791', 'Ravi', 'Male')",
+                                      "insert into employees (employee_id, employee_code, employee_fname, gender) values (792, 'W792', 'Mala', 'Female')",
+                                      "insert into shift_master (id, name, disp_name) values (93, 'General', 'General')"}
+            db.Execute(strSql)
+        Next
+        ' Mono's folder dialog offers the folders below the home folder.
+        Dim strFolder As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "dalrabex_weekoff_" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(strFolder)
+        Dim strSheet As String = IO.Path.Combine(strFolder, "April.csv")
+        Dim errors As DataTable = Nothing
+        Try
+            Dim seen As List(Of String) = Ui.Run(
+                Sub()
+                    ' The screen writes and reads its dates as dd/MM/yyyy, the short dates of its users.
+                    Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+                    Dim frm As frm_ImportWeekOff = Ui.Open(New frm_ImportWeekOff("SQL"))
+                    Ui.Click(frm, "btn_Template_Down")
+                    Dim strHeader As String = IO.File.ReadAllText(IO.Path.Combine(strFolder, "Import_RosterTemplate.csv"))
+                    Assert.Equal("Emp Code,I-WO,II-WO,From Date,To Date,Shift,", strHeader)
+                    IO.File.WriteAllLines(strSheet, {strHeader.TrimEnd(","c), "W791,Saturday,Sunday,01/04/2024,30/04/2024,General", "W792,,Sunday,01/04/2024,30/04/2024,General",
+                                                     "W792,Sunday,,01/04/2024,30/04/2024,", "W792,Sunday,,15/04/2024,10/04/2024,General"})
+                    ' Mono has no OLE DB, so Jet's text driver cannot read the sheet: the rows it would
+                    ' give (a column a header name, dates as dates, blanks as nulls) are put where it
+                    ' puts them, and Browse does the rest.
+                    Dim lines() As String = IO.File.ReadAllLines(strSheet)
+                    Dim dt As New DataTable
+                    For Each strName As String In lines(0).Split(","c)
+                        dt.Columns.Add(strName, If(strName.EndsWith("Date"), GetType(Date), GetType(String)))
+                    Next
+                    For Each strLine As String In lines.Skip(1)
+                        dt.Rows.Add(strLine.Split(","c).Select(Function(v, i) If(v = "", DBNull.Value, If(dt.Columns(i).DataType Is GetType(Date), CObj(Date.ParseExact(v, "dd/MM/yyyy", Nothing)), v))).ToArray)
+                    Next
+                    Dim ds As New DataSet
+                    ds.Tables.Add(dt)
+                    GetType(frm_ImportWeekOff).GetField("Ds_Record", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(frm, ds)
+                    Ui.Click(frm, "btnOperation")
+                    Ui.Find(Of DateTimePicker)(frm, "dtpFrom").Value = New Date(2024, 4, 1)
+                    Ui.Find(Of DateTimePicker)(frm, "dtpto_date").Value = New Date(2025, 3, 31)
+                    Ui.Click(frm, "Btn_Upload")
+                    errors = CType(Ui.Find(Of DataGridView)(frm, "dgvDup").DataSource, DataTable).Copy
+                    Ui.Click(frm, "btn_Save")
+                End Sub, Function(f) PickPath(f, strFolder, strSheet))
+            Assert.Contains(seen, Function(m) m.Contains("Template has been downloaded"))
+            Assert.Contains(seen, Function(m) m.Contains("Total 1 Correct Records"))
+            Assert.Contains(seen, Function(m) m.Contains("Total 3 Duplicate/Invalid Records"))
+            Assert.Contains(seen, Function(m) m.Contains("Total  1 Records Imported"))
+        Finally
+            IO.Directory.Delete(strFolder, True)
+            ' Browse copies the sheet beside the program, with the Schema.ini for Jet.
+            IO.File.Delete(IO.Path.Combine(Application.StartupPath, "April.csv"))
+            IO.File.Delete(IO.Path.Combine(Application.StartupPath, "Schema.ini"))
+        End Try
+        Dim reasons() As String = errors.Rows.Cast(Of DataRow).Select(Function(r) r("Reason").ToString).ToArray
+        Assert.Contains("I-WO cannot be blank", reasons(0))
+        Assert.Contains("Shift cannot be blank", reasons(1))
+        Assert.Contains("End Date should be greater than start date", reasons(2))
+        ' W791's April: its Saturdays and Sundays off (shift 101), the other days on the general shift.
+        Assert.Equal("93:22,101:8", Column("select cast(shift_id as varchar(9)) + ':' + cast(count(*) as varchar(9)) from emp_shift_schedule where employee_id=791 group by shift_id order by shift_id"))
+        Assert.Equal("", Column("select shift_id from emp_shift_schedule where employee_id=792"))
+    End Sub
 End Class
