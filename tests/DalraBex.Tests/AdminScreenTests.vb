@@ -200,4 +200,59 @@ Public Class AdminScreenTests
         Assert.Equal("93:22,101:8", Column("select cast(shift_id as varchar(9)) + ':' + cast(count(*) as varchar(9)) from emp_shift_schedule where employee_id=791 group by shift_id order by shift_id"))
         Assert.Equal("", Column("select shift_id from emp_shift_schedule where employee_id=792"))
     End Sub
+
+    ''' <summary>
+    ''' Makes the program's own database DalraBex_Att current (the backup, restore and migration
+    ''' code names it), laying it out the program's way when missing; the test's database is made
+    ''' current again afterwards.
+    ''' </summary>
+    Private Sub InMainDatabase(ByVal body As Action)
+        Dim strTestDb As String = m_Variable.G_strDatabaseNm
+        Try
+            m_Variable.G_strDatabaseNm = "master"
+            ModGeneral.CheckSqlDatabaseConnection()
+            Using dbs As New BCLCreateDatabase(m_Variable.G_ConString, "SQL")
+                If dbs.GetDatabaseName("SQL", "DalraBex_Att").Tables("Dbase").Select("name='DalraBex_Att'").Length = 0 Then dbs.ExecuteQry("create database [DalraBex_Att]", "SQL")
+            End Using
+            m_Variable.G_strDatabaseNm = "DalraBex_Att"
+            ModGeneral.CheckSqlDatabaseConnection()
+            body()
+        Finally
+            m_Variable.G_strDatabaseNm = strTestDb
+            ModGeneral.CheckSqlDatabaseConnection()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MigrationTakesItsBackupAndStopsBeforeEmptyingSqlServerWhenAccessCannotBeRead()
+        Dim strFolder As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "dalrabex_migrate_" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(strFolder)
+        Dim strMdb As String = IO.Path.Combine(strFolder, "Old.mdb")
+        IO.File.WriteAllBytes(strMdb, New Byte() {})
+        Dim seen As List(Of String) = Nothing
+        Try
+            InMainDatabase(
+                Sub()
+                    db.Execute("delete from employees where employee_id=991")
+                    db.Execute("insert into employees (employee_id, employee_code, employee_fname, gender) values (991, 'M991', 'Asha', 'Female')")
+                    m_Variable.G_strAppMode = "Server"
+                    seen = Ui.Run(
+                        Sub()
+                            Dim frm As frmMigrateAccessToSql = Ui.Open(New frmMigrateAccessToSql("SQL"))
+                            Ui.Click(frm, "btn_Browse")
+                            Assert.Equal(strMdb, Ui.Find(Of Control)(frm, "txt_AccessDbPath").Text)
+                            Ui.Click(frm, "btnImport")
+                        End Sub, Function(f) PickPath(f, strFolder, strMdb))
+                    ' Mono has no OLE DB: reading the Access tables ends the migration, SQL Server's data untouched.
+                    Assert.Equal("DalraBex_Att", m_Variable.G_strDatabaseNm)
+                    Assert.Equal("M991", Column("select employee_code from employees where employee_id=991"))
+                End Sub)
+            Assert.True(IO.File.Exists(IO.Path.Combine(strFolder, Date.Today.ToString("dd-MMM-yyyy"), "DalraBex_Att.bak")))
+        Finally
+            IO.Directory.Delete(strFolder, True)
+        End Try
+        Assert.Equal({"Confirm: Pls Note --> After migration existing SQL data will be replaced, Are you sure to proceed", "Confirm: Do you wish to take data backup"}, seen.Where(Function(m) m.StartsWith("Confirm:")).ToArray)
+        Assert.Contains(seen, Function(m) m.Contains("OleDb is not implemented"))
+        Assert.DoesNotContain(seen, Function(m) m.Contains("Data migrated successfully"))
+    End Sub
 End Class
