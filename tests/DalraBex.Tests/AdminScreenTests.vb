@@ -137,6 +137,28 @@ Public Class AdminScreenTests
         Return True
     End Function
 
+    ''' <summary>
+    ''' Runs body through Ui.Run with PickPath answering the dialogs. Mono's file dialog keeps the
+    ''' names typed into it (for every later dialog of the run and in ~/.mono/mwf_config); the list
+    ''' is put back as it was.
+    ''' </summary>
+    Private Shared Function RunPicking(ByVal body As Action, ByVal strFolder As String, ByVal strFile As String) As List(Of String)
+        Dim config As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.MWFConfig")
+        Dim objNames As Object = config?.GetMethod("GetValue").Invoke(Nothing, {"FileDialog", "FileNames"})
+        Try
+            Return Ui.Run(body, Function(f) PickPath(f, strFolder, strFile))
+        Finally
+            If config IsNot Nothing Then
+                If objNames Is Nothing Then
+                    config.GetMethod("RemoveClassValue").Invoke(Nothing, {"FileDialog", "FileNames"})
+                Else
+                    config.GetMethod("SetValue").Invoke(Nothing, {"FileDialog", "FileNames", objNames})
+                End If
+                config.GetMethod("Flush").Invoke(Nothing, Nothing)
+            End If
+        End Try
+    End Function
+
     <Fact>
     Public Sub WeekOffSheetIsCheckedRowByRowAndTheCorrectRowsImported()
         For Each strSql As String In {"delete from employees where employee_id in (791, 792)", "delete from shift_master where id=93", "delete from emp_shift_schedule where employee_id in (791, 792)",
@@ -151,7 +173,7 @@ Public Class AdminScreenTests
         Dim strSheet As String = IO.Path.Combine(strFolder, "April.csv")
         Dim errors As DataTable = Nothing
         Try
-            Dim seen As List(Of String) = Ui.Run(
+            Dim seen As List(Of String) = RunPicking(
                 Sub()
                     ' The screen writes and reads its dates as dd/MM/yyyy, the short dates of its users.
                     Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
@@ -181,7 +203,7 @@ Public Class AdminScreenTests
                     Ui.Click(frm, "Btn_Upload")
                     errors = CType(Ui.Find(Of DataGridView)(frm, "dgvDup").DataSource, DataTable).Copy
                     Ui.Click(frm, "btn_Save")
-                End Sub, Function(f) PickPath(f, strFolder, strSheet))
+                End Sub, strFolder, strSheet)
             Assert.Contains(seen, Function(m) m.Contains("Template has been downloaded"))
             Assert.Contains(seen, Function(m) m.Contains("Total 1 Correct Records"))
             Assert.Contains(seen, Function(m) m.Contains("Total 3 Duplicate/Invalid Records"))
@@ -236,13 +258,13 @@ Public Class AdminScreenTests
                     db.Execute("delete from employees where employee_id=991")
                     db.Execute("insert into employees (employee_id, employee_code, employee_fname, gender) values (991, 'M991', 'Asha', 'Female')")
                     m_Variable.G_strAppMode = "Server"
-                    seen = Ui.Run(
+                    seen = RunPicking(
                         Sub()
                             Dim frm As frmMigrateAccessToSql = Ui.Open(New frmMigrateAccessToSql("SQL"))
                             Ui.Click(frm, "btn_Browse")
                             Assert.Equal(strMdb, Ui.Find(Of Control)(frm, "txt_AccessDbPath").Text)
                             Ui.Click(frm, "btnImport")
-                        End Sub, Function(f) PickPath(f, strFolder, strMdb))
+                        End Sub, strFolder, strMdb)
                     ' Mono has no OLE DB: reading the Access tables ends the migration, SQL Server's data untouched.
                     Assert.Equal("DalraBex_Att", m_Variable.G_strDatabaseNm)
                     Assert.Equal("M991", Column("select employee_code from employees where employee_id=991"))
