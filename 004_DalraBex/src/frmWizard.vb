@@ -79,6 +79,7 @@ Public Class frmWizard
                 frmBranch.TopLevel = False
                 frmBranch.Dock = DockStyle.Fill
                 frmBranch.Show()
+                pnl_Branch.Controls.Clear()
                 pnl_Branch.Controls.Add(frmBranch)
                 blnBranch = True
                 ' Back is enabled from the branch page onward and is disabled again only when Back
@@ -103,6 +104,7 @@ Public Class frmWizard
                 frmDepartment.TopLevel = False
                 frmDepartment.Dock = DockStyle.Fill
                 frmDepartment.Show()
+                pnl_Department.Controls.Clear()
                 pnl_Department.Controls.Add(frmDepartment)
                 blnDepartment = True
 
@@ -122,6 +124,7 @@ Public Class frmWizard
                 frmDesignation.TopLevel = False
                 frmDesignation.Dock = DockStyle.Fill
                 frmDesignation.Show()
+                pnl_Designation.Controls.Clear()
                 pnl_Designation.Controls.Add(frmDesignation)
                 blnDesignation = True
             ElseIf blnDesignation = True Then
@@ -140,6 +143,7 @@ Public Class frmWizard
                 frmGrade.TopLevel = False
                 frmGrade.Dock = DockStyle.Fill
                 frmGrade.Show()
+                pnl_Grade.Controls.Clear()
                 pnl_Grade.Controls.Add(frmGrade)
                 blnGrade = True
             ElseIf blnGrade = True Then
@@ -155,6 +159,7 @@ Public Class frmWizard
                 frmShift.TopLevel = False
                 frmShift.Dock = DockStyle.Fill
                 frmShift.Show()
+                pnl_Shift.Controls.Clear()
                 pnl_Shift.Controls.Add(frmShift)
                 blnShift = True
             ElseIf blnShift = True Then
@@ -171,6 +176,7 @@ Public Class frmWizard
                 frmShiftGrp.TopLevel = False
                 frmShiftGrp.Dock = DockStyle.Fill
                 frmShiftGrp.Show()
+                pnl_ShiftGroup.Controls.Clear()
                 pnl_ShiftGroup.Controls.Add(frmShiftGrp)
                 blnShiftGrp = True
 
@@ -188,6 +194,7 @@ Public Class frmWizard
                 frmEmpGroup.TopLevel = False
                 frmEmpGroup.Dock = DockStyle.Fill
                 frmEmpGroup.Show()
+                pnl_EmpGroup.Controls.Clear()
                 pnl_EmpGroup.Controls.Add(frmEmpGroup)
                 blnEmpGroup = True
             ElseIf blnEmpGroup = True Then
@@ -202,6 +209,7 @@ Public Class frmWizard
                 frmDevice.TopLevel = False
                 frmDevice.Dock = DockStyle.Fill
                 frmDevice.Show()
+                pnl_Device.Controls.Clear()
                 pnl_Device.Controls.Add(frmDevice)
                 ' This flag is lowered only after the device page is built. If building that page
                 ' throws, blnEmpGroup stays set, so the next Next saves the employee group page
@@ -282,6 +290,7 @@ Public Class frmWizard
                 frmComapany.TopLevel = False
                 frmComapany.Dock = DockStyle.Fill
                 frmComapany.Show()
+                pnl_Company.Controls.Clear()
                 pnl_Company.Controls.Add(frmComapany)
                 blnCompany = True
                 btn_back.Enabled = False
@@ -296,6 +305,7 @@ Public Class frmWizard
                 frmBranch.TopLevel = False
                 frmBranch.Dock = DockStyle.Fill
                 frmBranch.Show()
+                pnl_Branch.Controls.Clear()
                 pnl_Branch.Controls.Add(frmBranch)
                 blnBranch = True
                 btn_back.Enabled = True
@@ -315,6 +325,7 @@ Public Class frmWizard
                 frmDepartment.TopLevel = False
                 frmDepartment.Dock = DockStyle.Fill
                 frmDepartment.Show()
+                pnl_Department.Controls.Clear()
                 pnl_Department.Controls.Add(frmDepartment)
                 blnDesignation = False
             ElseIf blnGrade = True Then
@@ -331,6 +342,7 @@ Public Class frmWizard
                 frmDesignation.TopLevel = False
                 frmDesignation.Dock = DockStyle.Fill
                 frmDesignation.Show()
+                pnl_Designation.Controls.Clear()
                 pnl_Designation.Controls.Add(frmDesignation)
                 blnGrade = False
             ElseIf blnShift = True Then
@@ -347,6 +359,7 @@ Public Class frmWizard
                 frmGrade.TopLevel = False
                 frmGrade.Dock = DockStyle.Fill
                 frmGrade.Show()
+                pnl_Grade.Controls.Clear()
                 pnl_Grade.Controls.Add(frmGrade)
                 blnShift = False
             ElseIf blnShiftGrp = True Then
@@ -361,6 +374,7 @@ Public Class frmWizard
                 frmShift.TopLevel = False
                 frmShift.Dock = DockStyle.Fill
                 frmShift.Show()
+                pnl_Shift.Controls.Clear()
                 pnl_Shift.Controls.Add(frmShift)
                 blnShiftGrp = False
             ElseIf blnEmpGroup = True Then
@@ -375,6 +389,7 @@ Public Class frmWizard
                 frmShiftGrp.TopLevel = False
                 frmShiftGrp.Dock = DockStyle.Fill
                 frmShiftGrp.Show()
+                pnl_ShiftGroup.Controls.Clear()
                 pnl_ShiftGroup.Controls.Add(frmShiftGrp)
                 blnEmpGroup = False
             ElseIf blnDevice = True Then
@@ -388,6 +403,7 @@ Public Class frmWizard
                 frmEmpGroup.TopLevel = False
                 frmEmpGroup.Dock = DockStyle.Fill
                 frmEmpGroup.Show()
+                pnl_EmpGroup.Controls.Clear()
                 pnl_EmpGroup.Controls.Add(frmEmpGroup)
                 blnEmpGroup = True
                 blnDevice = False

@@ -277,4 +277,33 @@ Public Class AdminScreenTests
         Assert.Contains(seen, Function(m) m.Contains("OleDb is not implemented"))
         Assert.DoesNotContain(seen, Function(m) m.Contains("Data migrated successfully"))
     End Sub
+
+    <Fact>
+    Public Sub WizardGoesBackToThePageBeforeAsItWasSaved()
+        db.Execute("delete from company_detail")
+        db.Execute("delete from branch_master")
+        m_Variable.blnWizardOn = True
+        Dim pages As New List(Of String)
+        Ui.Run(
+            Sub()
+                Dim wizard As frmWizard = Ui.Open(New frmWizard("SQL"))
+                Dim tabs As TabControl = Ui.Find(Of TabControl)(wizard, "TabControlWizard")
+                Dim page As Func(Of Form) = Function() tabs.TabPages(0).Controls(0).Controls.OfType(Of Form).Single
+                SetText(page(), "txt_CompCode", "C01")
+                SetText(page(), "txt_CompName", "Acme Works")
+                SetText(page(), "txt_Address1", "1 Mill Road")
+                Ui.Click(wizard, "btn_next")
+                pages.Add(page().Name)
+                Ui.Click(wizard, "btn_back")
+                pages.Add(page().Name & ":" & Ui.Find(Of Control)(page(), "txt_CompName").Text & ":" & Ui.Find(Of Button)(wizard, "btn_back").Enabled)
+                SetText(page(), "txt_CompName", "Acme Foundry")
+                Ui.Click(wizard, "btn_next")
+                pages.Add(page().Name)
+                wizard.Close()
+            End Sub)
+        Assert.Equal({"frm_BranchMaster", "frm_Company:Acme Works:False", "frm_BranchMaster"}, pages.ToArray)
+        Assert.Equal("Acme Foundry", Column("select company_nm from company_detail"))
+        Assert.True(m_Variable.blnWizardOn)
+        m_Variable.blnWizardOn = False
+    End Sub
 End Class
