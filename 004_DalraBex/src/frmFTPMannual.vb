@@ -73,6 +73,8 @@ Public Class frmFTPMannual
 
             btn_Save.Enabled = False
             GetConnection()
+            AddHandler Me.Paint, AddressOf BorderPaint
+            AddHandler Me.Resize, AddressOf Invalidate
 
             ' This licence hides the period group, and its export file name is fixed as "Punch"
             ' plus yyyyMMddHHmm.
@@ -455,7 +457,7 @@ Public Class frmFTPMannual
         System.GC.Collect()
     End Sub
     Private Sub Invalidate(sender As System.Object, e As System.EventArgs)
-        Me.Invalidate(sender, e)
+        MyBase.Invalidate()
     End Sub
 
     <System.Runtime.InteropServices.DllImportAttribute("user32.dll")> _
