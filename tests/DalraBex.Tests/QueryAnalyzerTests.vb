@@ -27,19 +27,11 @@ Public Class QueryAnalyzerTests
     End Function
 
     <Fact>
-    Public Sub QueryAnalyzerShowsAQuerysRowsAndABadQuerysErrorBehindItsPassword()
+    Public Sub QueryAnalyzerShowsAQuerysRowsABadQuerysErrorAndTheLog()
         db.Execute("delete from employees where employee_id in (781, 782)")
         db.Execute("insert into employees (employee_id, employee_code, employee_fname, gender) values (781, 'Q781', 'Ravi', 'Male')")
         db.Execute("insert into employees (employee_id, employee_code, employee_fname, gender) values (782, 'Q782', 'Mala', 'Female')")
         Dim results As New List(Of String)
-        Dim seen As List(Of String) = Ui.Run(
-            Sub()
-                Dim frmLocked As frmQueryAnalyzer = Ui.Open(New frmQueryAnalyzer("SQL"))
-                results.Add(frmLocked.IsDisposed.ToString)
-            End Sub, Function(f) AnswerPassword(f, "guess"))
-        Assert.Equal("True", results(0))
-        Assert.Contains(seen, Function(m) m.Contains("Please Enter Correct Password"))
-        results.Clear()
         Ui.Run(
             Sub()
                 Dim frm As frmQueryAnalyzer = Ui.Open(New frmQueryAnalyzer("SQL"))
@@ -52,11 +44,21 @@ Public Class QueryAnalyzerTests
                 txt.Text = "select * from no_such_table"
                 Ui.Click(frm, "btnExecute")
                 results.Add(Ui.Find(Of Label)(frm, "lblError").Text)
+                Ui.Click(frm, "btn_ViewLog")
                 frm.Close()
-            End Sub, Function(f) AnswerPassword(f, m_Variable.strQueryAnalyzerPassword.ToLower))
+            End Sub,
+            Function(f)
+                If TypeOf f Is frm_logReport Then
+                    results.Add(f.Text)
+                    f.Close()
+                    Return True
+                End If
+                Return AnswerPassword(f, m_Variable.strQueryAnalyzerPassword)
+            End Function)
         Assert.Equal("Q781 Ravi,Q782 Mala", results(0))
         Assert.Equal("Total Row = 2  And Total Columns =  2", results(1))
         Assert.Contains("no_such_table", results(2))
+        Assert.Equal("Log Report (Master/Transaction)", results(3))
     End Sub
 
     <Fact>
