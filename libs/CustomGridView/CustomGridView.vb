@@ -4,8 +4,7 @@ Namespace CustomGridView
 
     ''' <summary>
     ''' The data grid of the suite's forms. Columns are made by the Create* builders after the
-    ''' DataSource is set: each builder binds a column to the data column of the same name, so the
-    ''' grid shows only the columns the form builds, in the order it builds them.
+    ''' DataSource is set: each builder binds a column to the data column of the same name.
     ''' </summary>
     Public Class CustomGridView
         Inherits DataGridView
@@ -155,16 +154,13 @@ Namespace CustomGridView
         End Sub
 
         ''' <summary>
-        ''' A builder called again for the same name (the forms rebuild their columns on every
-        ''' refresh) replaces the earlier column.
+        ''' A builder replaces the column of the same name (the generated data column, or its own
+        ''' column when the form rebuilds on every refresh) and puts it after the columns built
+        ''' before it, so a form that builds every column shows them in the order it builds them.
         ''' </summary>
         Private Sub AddColumn(ByVal col As DataGridViewColumn, ByVal strName As String, ByVal strHeader As String,
                               ByVal intWidth As Integer, ByVal blnReadOnly As Boolean, ByVal blnVisible As Boolean)
-            Dim index As Integer = Me.Columns.Count
-            If Me.Columns.Contains(strName) Then
-                index = Me.Columns(strName).Index
-                Me.Columns.Remove(strName)
-            End If
+            If Me.Columns.Contains(strName) Then Me.Columns.Remove(strName)
             col.Name = strName
             col.DataPropertyName = strName
             col.HeaderText = strHeader
@@ -172,7 +168,7 @@ Namespace CustomGridView
             If intWidth >= col.MinimumWidth Then col.Width = intWidth
             col.ReadOnly = blnReadOnly
             col.Visible = blnVisible
-            Me.Columns.Insert(index, col)
+            Me.Columns.Add(col)
         End Sub
 
     End Class
