@@ -27,8 +27,6 @@ Public Class RegistrationTests
         Try
             Dim seen As List(Of String) = Ui.Run(
                 Sub()
-                    ' The pointer stays off the window: moving over it drags the window through user32.
-                    Cursor.Position = Point.Empty
                     Using frm As frmRegistration = Ui.Open(New frmRegistration("SQL"))
                         strSystemId = Ui.Find(Of TextBox)(frm, "txt_SystemId").Text
                         Ui.Click(frm, "btn_SaveKey")
