@@ -7,7 +7,7 @@ Imports Xunit
 ''' each opened directly behind the licence gate and driven through its own buttons.
 ''' </summary>
 <Collection("Database")>
-Public Class AdminScreenTests
+Partial Public Class AdminScreenTests
     Private ReadOnly db As Database
 
     Public Sub New(ByVal db As Database)
