@@ -9,7 +9,9 @@ Imports Xunit
 ''' </summary>
 <Collection("Database")>
 Public Class DeviceScreenTests
+    Implements IDisposable
     Private ReadOnly db As Database
+    Private Shared ReadOnly MdlGeneral As Type = Type.GetType("DalraBex.MdlGeneral, DalraBex")
     Private Shared ReadOnly Root As String = Path.Combine(Path.GetTempPath, "dalrabex_devices_" & Process.GetCurrentProcess.Id)
     ''' <summary>The FP_CLOCK control is TimeMain's, and TimeMain cannot be made while its navigation images are missing (TimeMain.resx).</summary>
     Private Const FpClockWaits As String = "TimeMain.resx holds no imlNavigation images yet"
@@ -23,10 +25,8 @@ Public Class DeviceScreenTests
         m_Variable.blnAccess = False
         m_Variable.blnOracle = False
         m_Variable.intGlobalUserID = 1
-        ' The program starts its terminal server at start-up; the FK connects look it up.
-        If Type.GetType("DalraBex.MdlGeneral, DalraBex").GetField("ServerClient").GetValue(Nothing) Is Nothing Then
-            Type.GetType("DalraBex.MdlGeneral, DalraBex").GetMethod("StartTcpServerClient").Invoke(Nothing, Nothing)
-        End If
+        ' The program starts its terminal server at login; the FK connects look it up.
+        MdlGeneral.GetMethod("StartTcpServerClient").Invoke(Nothing, Nothing)
         For Each strTable As String In {"Device_info", "Tran_DeviceAttRec", "employees", "branch_master", "company_detail", "category_master_tra", "emp_attendance_tra",
                                         "Mst_DevBackup", "tbl_FaceBackup", "devlog_deleted", "tbl_fkdevice_status"}
             db.Execute("delete from " & strTable)
@@ -42,8 +42,18 @@ Public Class DeviceScreenTests
         Next
     End Sub
 
+    ''' <summary>The terminal server is stopped and its port closed, for the next test that starts one.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Dim client As Object = MdlGeneral.GetField("ServerClient").GetValue(Nothing)
+        If client Is Nothing Then Exit Sub
+        Dim server As Object = client.GetType.GetField("_MyServer", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(client)
+        If server IsNot Nothing Then server.GetType.GetMethod("Disconnect").Invoke(server, Nothing)
+        MdlGeneral.GetMethod("StopTcpServerClient").Invoke(Nothing, Nothing)
+        MdlGeneral.GetField("ServerClient").SetValue(Nothing, Nothing)
+    End Sub
+
     ''' <summary>
-    ''' A terminal folder named strName and its Device_info row (code intCode, port 5000 + code):
+    ''' A terminal folder (t + code) and its Device_info row (code intCode, port 5000 + code):
     ''' brand strBrand, model strProduct, serial strSerial; glog lines "card time verify inout".
     ''' </summary>
     Private Function Terminal(ByVal intCode As Integer, ByVal strBrand As String, ByVal strProduct As String, ByVal strSerial As String, ByVal ParamArray strLogs() As String) As String
