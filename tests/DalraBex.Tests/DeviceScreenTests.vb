@@ -42,8 +42,14 @@ Public Class DeviceScreenTests
         Next
     End Sub
 
-    ''' <summary>The terminal server is stopped and its port closed, for the next test that starts one.</summary>
+    ''' <summary>
+    ''' The terminal server is stopped and its port closed, for the next test that starts one. The
+    ''' test's windows are finalized now, while no window is in use (libgdiplus frees fonts unsafely
+    ''' beside a working window thread).
+    ''' </summary>
     Public Sub Dispose() Implements IDisposable.Dispose
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
         Dim client As Object = MdlGeneral.GetField("ServerClient").GetValue(Nothing)
         If client Is Nothing Then Exit Sub
         Dim server As Object = client.GetType.GetField("_MyServer", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(client)
