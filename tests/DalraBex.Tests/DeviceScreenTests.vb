@@ -13,8 +13,6 @@ Public Class DeviceScreenTests
     Private ReadOnly db As Database
     Private Shared ReadOnly MdlGeneral As Type = Type.GetType("DalraBex.MdlGeneral, DalraBex")
     Private Shared ReadOnly Root As String = Path.Combine(Path.GetTempPath, "dalrabex_devices_" & Process.GetCurrentProcess.Id)
-    ''' <summary>The FP_CLOCK control is TimeMain's, and TimeMain cannot be made while its navigation images are missing (TimeMain.resx).</summary>
-    Private Const FpClockWaits As String = "TimeMain.resx holds no imlNavigation images yet"
 
     Public Sub New(ByVal db As Database)
         Me.db = db
@@ -90,7 +88,7 @@ Public Class DeviceScreenTests
     <InlineData("Standard", "S-B100")>
     <InlineData("Face With Temperature", "S-B6CB")>
     <InlineData("Standard", "S-B8CB")>
-    <InlineData("Face and Finger", "S-FBD4K", Skip:=FpClockWaits)>
+    <InlineData("Face and Finger", "S-FBD4K")>
     <InlineData("Face", "S-FB5K")>
     <InlineData("Standard", "S-B7C")>
     Public Sub NewPunchesAreDownloadedSavedAndProcessed(ByVal strBrand As String, ByVal strProduct As String)
@@ -115,7 +113,7 @@ Public Class DeviceScreenTests
     <InlineData("Standard", "S-B100")>
     <InlineData("Face With Temperature", "S-B6CB")>
     <InlineData("Standard", "S-B8CB")>
-    <InlineData("Face and Finger", "S-FBD4K", Skip:=FpClockWaits)>
+    <InlineData("Face and Finger", "S-FBD4K")>
     <InlineData("Face", "S-FB5K")>
     <InlineData("Standard", "S-B7C")>
     <InlineData("Face", "S-F1K")>
@@ -203,7 +201,7 @@ Public Class DeviceScreenTests
     <Theory>
     <InlineData("Standard", "S-B100", True)>
     <InlineData("Standard", "S-B8CB", True)>
-    <InlineData("Face and Finger", "S-FBD4K", True, Skip:=FpClockWaits)>
+    <InlineData("Face and Finger", "S-FBD4K", True)>
     <InlineData("Standard", "S-B7C", True)>
     <InlineData("Face", "S-FB5K", False)>
     Public Sub DeviceConnectsAndTellsItsCounts(ByVal strBrand As String, ByVal strProduct As String, ByVal blnInfo As Boolean)
@@ -237,7 +235,7 @@ Public Class DeviceScreenTests
     <InlineData("Standard", "S-B100")>
     <InlineData("Face With Temperature", "S-B6CB")>
     <InlineData("Standard", "S-B8CB")>
-    <InlineData("Face and Finger", "S-FBD4K", Skip:=FpClockWaits)>
+    <InlineData("Face and Finger", "S-FBD4K")>
     <InlineData("Standard", "S-B7C")>
     Public Sub DeviceTimeIsReadAndSetToThePcClock(ByVal strBrand As String, ByVal strProduct As String)
         Dim strDir As String = Terminal(1, strBrand, strProduct, "SN1")
@@ -279,7 +277,7 @@ Public Class DeviceScreenTests
     <InlineData("Standard", "S-B100", True)>
     <InlineData("Face With Temperature", "S-B6CB", True)>
     <InlineData("Standard", "S-B8CB", False)>
-    <InlineData("Face and Finger", "S-FBD4K", True, Skip:=FpClockWaits)>
+    <InlineData("Face and Finger", "S-FBD4K", True)>
     <InlineData("Standard", "S-B7C", False)>
     Public Sub AttendanceLogIsEmptiedAndTheDeletionRecorded(ByVal strBrand As String, ByVal strProduct As String, ByVal blnRecorded As Boolean)
         Dim strDir As String = Terminal(1, strBrand, strProduct, "SN1", "101 | 2024-03-05 09:01:00 | 1 | 0 | ", "102 | 2024-03-05 09:05:00 | 1 | 0 | ")
@@ -297,7 +295,7 @@ Public Class DeviceScreenTests
     <InlineData("Standard", "S-B100")>
     <InlineData("Face With Temperature", "S-B6CB")>
     <InlineData("Standard", "S-B8CB")>
-    <InlineData("Face and Finger", "S-FBD4K", Skip:=FpClockWaits)>
+    <InlineData("Face and Finger", "S-FBD4K")>
     <InlineData("Standard", "S-B7C")>
     Public Sub DeviceIsEmptiedOfUsersAndFingerprints(ByVal strBrand As String, ByVal strProduct As String)
         Dim strDir As String = Terminal(1, strBrand, strProduct, "SN1")
@@ -363,7 +361,7 @@ Public Class DeviceScreenTests
     <InlineData("Face With Temperature", "S-B6CB", "0")>
     <InlineData("Standard", "S-B8CB", "0")>
     <InlineData("Standard", "S-B7C", "0")>
-    <InlineData("Face and Finger", "S-FBD4K", "0", Skip:=FpClockWaits)>
+    <InlineData("Face and Finger", "S-FBD4K", "0")>
     <InlineData("Face", "S-FB5K", "0")>
     <InlineData("Face", "S-F1K", "12")>
     Public Sub BackupIsRestoredToAnotherTerminal(ByVal strBrand As String, ByVal strProduct As String, ByVal strIndex As String)

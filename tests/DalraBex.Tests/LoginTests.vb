@@ -49,6 +49,20 @@ Public Class LoginTests
         End Sub
     End Class
 
+    ''' <summary>
+    ''' Stops the terminal listener an earlier test of this process left running: a start of the
+    ''' program has none until the login starts it.
+    ''' </summary>
+    Private Shared Sub StopListener()
+        Dim fldClient As Reflection.FieldInfo = GetType(TimeMain).Assembly.GetType("DalraBex.MdlGeneral").GetField("ServerClient")
+        Dim client As Object = fldClient.GetValue(Nothing)
+        If client IsNot Nothing Then
+            Dim server As Object = client.GetType.GetProperty("MyServer", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(client)
+            If server IsNot Nothing Then CType(server, TCPServer).Disconnect()
+        End If
+        fldClient.SetValue(Nothing, Nothing)
+    End Sub
+
     <Fact>
     Public Sub RightPasswordOpensTheHomeScreenAndTheTerminalListener()
         Dim strDevices As String = Path.Combine(Path.GetTempPath(), "dalrabex-login-devices")
@@ -58,6 +72,7 @@ Public Class LoginTests
         Environment.SetEnvironmentVariable("DALRABEX_DEVICES", strDevices)
         m_Variable.blnSqlServer = True
         m_Variable.intGlobalUserID = 0
+        StopListener()
         Try
             Dim seen As List(Of String) = Ui.Run(
                 Sub()
@@ -94,8 +109,7 @@ Public Class LoginTests
             Assert.Equal(New String() {"Login Fail: Invalid User or password!"}, seen.ToArray)
         Finally
             WindowsFormsSynchronizationContext.AutoInstall = True
-            ' The listener stops as the program's module stops it.
-            GetType(TimeMain).Assembly.GetType("DalraBex.MdlGeneral").GetMethod("StopTcpServerClient", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).Invoke(Nothing, Nothing)
+            StopListener()
             Environment.SetEnvironmentVariable("DALRABEX_DEVICES", strOldDevices)
             Directory.Delete(strDevices, True)
         End Try

@@ -13,13 +13,19 @@ Public Class QueryLoginTests
         Dim blnShown As Boolean
         seen = Ui.Run(
             Sub()
-                ' The pointer stays off the window: moving over it drags the window through user32.
+                ' The pointer stays off the window while it shows: moving over it drags the window
+                ' through user32.
+                Dim ptOld As Point = Cursor.Position
                 Cursor.Position = Point.Empty
-                Dim frm As New frmQueryAnalyzer("SQL")
-                frm.Show()
-                Application.DoEvents()
-                blnShown = Not frm.IsDisposed AndAlso Ui.Find(Of Control)(frm, "txtQuery").Visible
-                If Not frm.IsDisposed Then frm.Dispose()
+                Try
+                    Dim frm As New frmQueryAnalyzer("SQL")
+                    frm.Show()
+                    Application.DoEvents()
+                    blnShown = Not frm.IsDisposed AndAlso Ui.Find(Of Control)(frm, "txtQuery").Visible
+                    If Not frm.IsDisposed Then frm.Dispose()
+                Finally
+                    Cursor.Position = ptOld
+                End Try
             End Sub,
             Function(f)
                 If Not TypeOf f Is frmQueryLogin Then Return False

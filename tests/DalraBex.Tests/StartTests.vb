@@ -46,6 +46,8 @@ Public Class StartTests
         Dim strIni As String = Path.Combine(Application.StartupPath, "start_up.ini")
         File.Delete(strIni)
         Assert.False(File.Exists(Path.Combine(Application.StartupPath, "Lic.ini")))
+        ' A clean machine: no DalraBex_Att, and no connection of this process left open on one.
+        Data.SqlClient.SqlConnection.ClearAllPools()
         Using db As New BCLCreateDatabase("Data Source=" & Server & ";Initial Catalog=master;User ID=" & User & ";Password=" & Password, "SQL")
             If db.GetDatabaseName("SQL", "DalraBex_Att").Tables("Dbase").Select("name='DalraBex_Att'").Length > 0 Then db.ExecuteQry("drop database [DalraBex_Att]", "SQL")
         End Using

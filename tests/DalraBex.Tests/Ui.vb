@@ -55,6 +55,10 @@ Public Module Ui
         thread.SetApartmentState(ApartmentState.STA)
         thread.Start()
         If Not thread.Join(TimeSpan.FromMinutes(2)) Then Throw New TimeoutException("The window did not finish: " & String.Join(" | ", seen))
+        ' The test's windows are finalized while no window thread works (libgdiplus frees fonts
+        ' unsafely beside one).
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
         If errBody IsNot Nothing Then ExceptionDispatchInfo.Capture(errBody).Throw()
         Return seen
     End Function
