@@ -9,7 +9,15 @@ namespace Autodown
         [STAThread]
         static void Main()
         {
-            Application.Run(new frmPunchDetails());
+            try
+            {
+                Application.Run(new frmPunchDetails());
+            }
+            catch (ObjectDisposedException)
+            {
+                // The first start ends in the window's Load (Application.Exit once the Database
+                // Configuration is written); Mono then goes on to show the closed window.
+            }
         }
     }
 }
