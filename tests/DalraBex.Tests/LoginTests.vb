@@ -101,7 +101,9 @@ Public Class LoginTests
                     End Using
                     Assert.Equal(New String() {"127.0.0.1|7"}, TcpServerClient.GridClientView.Items.Cast(Of ListViewItem).Select(Function(r) r.SubItems(1).Text & "|" & r.SubItems(3).Text).ToArray)
 
-                    ' A user of the other type logs in the same way, with his own type.
+                    ' A user of the other type logs in the same way, with his own type, as after a new
+                    ' start: the listener of the first login is stopped first.
+                    StopListener()
                     LogIn("clerk", "clerk#1")
                     Assert.Equal(2, m_Variable.intGlobalUserID)
                     Assert.Equal("user", m_Variable.strGlobalUsertype)
