@@ -40,20 +40,9 @@ Public Class DeviceScreenTests
         Next
     End Sub
 
-    ''' <summary>
-    ''' The terminal server is stopped and its port closed, for the next test that starts one. The
-    ''' test's windows are finalized now, while no window is in use (libgdiplus frees fonts unsafely
-    ''' beside a working window thread).
-    ''' </summary>
+    ''' <summary>The terminal server is stopped and its port closed, for the next test that starts one.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        GC.Collect()
-        GC.WaitForPendingFinalizers()
-        Dim client As Object = MdlGeneral.GetField("ServerClient").GetValue(Nothing)
-        If client Is Nothing Then Exit Sub
-        Dim server As Object = client.GetType.GetField("_MyServer", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(client)
-        If server IsNot Nothing Then server.GetType.GetMethod("Disconnect").Invoke(server, Nothing)
-        MdlGeneral.GetMethod("StopTcpServerClient").Invoke(Nothing, Nothing)
-        MdlGeneral.GetField("ServerClient").SetValue(Nothing, Nothing)
+        StopListener()
     End Sub
 
     ''' <summary>

@@ -49,20 +49,6 @@ Public Class LoginTests
         End Sub
     End Class
 
-    ''' <summary>
-    ''' Stops the terminal listener an earlier test of this process left running: a start of the
-    ''' program has none until the login starts it.
-    ''' </summary>
-    Private Shared Sub StopListener()
-        Dim fldClient As Reflection.FieldInfo = GetType(TimeMain).Assembly.GetType("DalraBex.MdlGeneral").GetField("ServerClient")
-        Dim client As Object = fldClient.GetValue(Nothing)
-        If client IsNot Nothing Then
-            Dim server As Object = client.GetType.GetProperty("MyServer", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(client)
-            If server IsNot Nothing Then CType(server, TCPServer).Disconnect()
-        End If
-        fldClient.SetValue(Nothing, Nothing)
-    End Sub
-
     <Fact>
     Public Sub RightPasswordOpensTheHomeScreenAndTheTerminalListener()
         Dim strDevices As String = Path.Combine(Path.GetTempPath(), "dalrabex-login-devices")

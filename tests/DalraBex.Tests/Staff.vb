@@ -3,7 +3,8 @@ Imports DalraBex
 ''' <summary>
 ''' A small company for the screen tests: one branch, the General shift (09:00-18:00), an employee
 ''' group off on Sundays, and employees 1 (E101, card 101) and 2 (E102, card 102); and, beside Ui,
-''' a user control shown in a window, a grid's table and row, a click answered No.
+''' a user control shown in a window, a grid's table and row, a click answered No, the terminal
+''' listener stopped.
 ''' </summary>
 Public Module Staff
     Private ReadOnly Tables() As String = {"employees", "branch_master", "company_detail", "grp_master_assign", "emp_shift_schedule",
@@ -82,5 +83,19 @@ Public Module Staff
             End If
         Next
         Throw New ArgumentException("no row with " & strColumn & " = " & value.ToString)
+    End Sub
+
+    ''' <summary>
+    ''' Stops the terminal listener an earlier test of this process left running and forgets it: a
+    ''' start of the program has none until the login starts it.
+    ''' </summary>
+    Public Sub StopListener()
+        Dim fldClient As Reflection.FieldInfo = GetType(TimeMain).Assembly.GetType("DalraBex.MdlGeneral").GetField("ServerClient")
+        Dim client As Object = fldClient.GetValue(Nothing)
+        If client IsNot Nothing Then
+            Dim server As Object = client.GetType.GetProperty("MyServer", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(client)
+            If server IsNot Nothing Then CType(server, TCPServer).Disconnect()
+        End If
+        fldClient.SetValue(Nothing, Nothing)
     End Sub
 End Module
