@@ -11,6 +11,7 @@
 #include <stdio.h>
 #include <stdlib.h>
 #include <string.h>
+#include <sys/socket.h>
 #include <time.h>
 #include <unistd.h>
 
@@ -372,14 +373,23 @@ static void outstr(char **p, const char *s) { free(*p); *p = dupstr(s); }
 /* ---------------------------------------------------------------- terminals that dial in */
 
 /* A terminal that connects to the program's server sends "HELLO <folder name>" first. The
- * name is remembered per socket so FK_GetMACAddress, FK_GetDeviceID and FK_ConnectNet_CS can
+ * name is remembered per connection (socket and peer address: a closed socket's number comes
+ * back for the next connection) so FK_GetMACAddress, FK_GetDeviceID and FK_ConnectNet_CS can
  * all ask. */
-static struct { long fd; char name[256]; } hello[64];
+static struct { long fd; struct sockaddr_storage peer; socklen_t len; char name[256]; } hello[64];
 
 static const char *hellofor(long fd)
 {
-    int slot = -1;
-    for (int i = 0; i < 64; i++) if (hello[i].fd == fd && hello[i].name[0]) slot = i;
+    int slot = -1, same = -1;
+    struct sockaddr_storage peer;
+    socklen_t len = sizeof peer;
+    memset(&peer, 0, sizeof peer);
+    getpeername((int)fd, (struct sockaddr *)&peer, &len);
+    for (int i = 0; i < 64; i++)
+        if (hello[i].fd == fd && hello[i].name[0]) {
+            same = i;
+            if (hello[i].len == len && !memcmp(&hello[i].peer, &peer, len)) slot = i;
+        }
     struct pollfd p = { .fd = (int)fd, .events = POLLIN };
     if (poll(&p, 1, slot >= 0 ? 0 : 3000) > 0 && (p.revents & POLLIN)) {
         char line[300];
@@ -388,9 +398,12 @@ static const char *hellofor(long fd)
         line[n] = 0;
         line[strcspn(line, "\r")] = 0;
         if (!strncmp(line, "HELLO ", 6)) {
+            slot = same;
             if (slot < 0) for (int i = 0; i < 64 && slot < 0; i++) if (!hello[i].name[0]) slot = i;
             if (slot < 0) slot = (int)(fd % 64);
             hello[slot].fd = fd;
+            hello[slot].peer = peer;
+            hello[slot].len = len;
             snprintf(hello[slot].name, sizeof hello[slot].name, "%s", line + 6);
         }
     }
