@@ -161,7 +161,7 @@ Partial Public Class DALDevice
                 ElseIf strTagtype.ToUpper = "RESTORE_DEVICE" Then
                     AddParameter(":strpara_1", OracleDbType.Varchar2, 30, strpara_1, ParameterDirection.Input)
                     AddParameter(":strCur", OracleDbType.RefCursor, ParameterDirection.Output)
-                ElseIf strTagtype.ToUpper = "RESTORE" Or strTagtype.ToUpper = "RESTORE" Or strTagtype.ToUpper = "DELETEADMIN" Or strTagtype.ToUpper = "NA" Or strTagtype.ToUpper = "BLANK" Then
+                ElseIf strTagtype.ToUpper = "RESTORE" Or strTagtype.ToUpper = "RESTOREFACE" Or strTagtype.ToUpper = "DELETEADMIN" Or strTagtype.ToUpper = "NA" Or strTagtype.ToUpper = "BLANK" Then
                     AddParameter(":strpara_1", OracleDbType.Varchar2, 30, strpara_1, ParameterDirection.Input)
                     AddParameter(":strTagtype", OracleDbType.Varchar2, 30, strTagtype, ParameterDirection.Input)
                     AddParameter(":strCur", OracleDbType.RefCursor, ParameterDirection.Output)

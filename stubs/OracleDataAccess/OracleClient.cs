@@ -9,7 +9,8 @@
 //  - a command whose text is a procedure name runs that procedure with its input parameters by
 //    name; a RefCursor output parameter is not sent: the procedure's result set is what fills;
 //  - the few Oracle forms that the callers' SQL text uses (NVL, ||, FROM DUAL, SYSDATE,
-//    NUMBER(n), LENGTH) are rewritten to their T-SQL equivalents.
+//    NUMBER(n), LENGTH; TO_CHAR and TO_DATE with the masks they pass, LPAD, RPAD, TRANSLATE,
+//    CAST(text AS DATE)) are rewritten to their T-SQL equivalents.
 using System;
 using System.Collections.Generic;
 using System.Data;
@@ -160,7 +161,121 @@ namespace Oracle.DataAccess.Client
             (new Regex(@"(?<![:\w]):(?=[A-Za-z_])"), "@"),
         };
 
-        // Rewrites the parts of the text outside '...' literals; the literals pass unchanged.
+        // TO_CHAR(date, mask) by its mask, as the T-SQL that writes the same text.
+        static readonly Dictionary<string, string> ToChar = new Dictionary<string, string>
+        {
+            ["dd-mm-yyyy"] = "CONVERT(varchar(10), {0}, 105)",
+            ["dd/mm/yyyy"] = "CONVERT(varchar(10), {0}, 103)",
+            ["hh24:mi"] = "CONVERT(varchar(5), {0}, 108)",
+            ["yyyy"] = "CONVERT(varchar(4), {0}, 112)",
+            ["mm"] = "RIGHT(CONVERT(varchar(6), {0}, 112), 2)",
+            ["dd"] = "RIGHT(CONVERT(varchar(8), {0}, 112), 2)",
+            ["month"] = "CONVERT(char(9), DATENAME(month, {0}))",  // Oracle pads the name to nine
+        };
+
+        // TO_DATE(text, mask) by its mask, as the CONVERT style that reads the same text.
+        static readonly Dictionary<string, int> ToDate = new Dictionary<string, int>
+        {
+            ["dd-mm-yyyy"] = 105,
+            ["dd/mm/yyyy"] = 103,
+        };
+
+        static readonly Regex Call = new Regex(@"\G(TO_CHAR|TO_DATE|LPAD|RPAD|TRANSLATE|CAST)\s*\(", RegexOptions.IgnoreCase);
+
+        // Rewrites the Oracle function calls of the text, their arguments first; a call of a form
+        // not listed stays as it is.
+        static string Calls(string text)
+        {
+            var sb = new StringBuilder();
+            for (int i = 0; i < text.Length;)
+            {
+                if (text[i] == '\'')
+                {
+                    int end = LiteralEnd(text, i);
+                    sb.Append(text, i, end - i);
+                    i = end;
+                    continue;
+                }
+                var m = Call.Match(text, i);
+                if (m.Success && (i == 0 || !(char.IsLetterOrDigit(text[i - 1]) || text[i - 1] == '_')))
+                {
+                    var args = Arguments(text, m.Index + m.Length, out int end);
+                    string to = args == null ? null : Rewrite(m.Groups[1].Value.ToUpperInvariant(), args.ConvertAll(Calls));
+                    if (to != null)
+                    {
+                        sb.Append(to);
+                        i = end;
+                        continue;
+                    }
+                }
+                sb.Append(text[i++]);
+            }
+            return sb.ToString();
+        }
+
+        static string Rewrite(string name, List<string> a)
+        {
+            string Literal(int k) => a.Count > k && a[k].Length > 1 && a[k][0] == '\'' ? a[k].Substring(1, a[k].Length - 2).Replace("''", "'") : null;
+            switch (name)
+            {
+                case "TO_CHAR":
+                    return a.Count == 2 && ToChar.TryGetValue(Literal(1)?.ToLowerInvariant() ?? "", out var f) ? string.Format(f, a[0]) : null;
+                case "TO_DATE":
+                    return a.Count == 2 && ToDate.TryGetValue(Literal(1)?.ToLowerInvariant() ?? "", out var st) ? $"CONVERT(datetime, {a[0]}, {st})" : null;
+                case "LPAD":
+                    return a.Count == 3 ? $"RIGHT(REPLICATE({a[2]}, {a[1]}) + LEFT({a[0]}, {a[1]}), {a[1]})" : null;
+                case "RPAD":
+                    return a.Count == 3 ? $"LEFT({a[0]} + REPLICATE({a[2]}, {a[1]}), {a[1]})" : null;
+                case "CAST":
+                    // Text cast to DATE is read in the session's date format, which the callers
+                    // take to be DD-MM-YYYY (they cast TO_CHAR(d, 'dd-mm-yyyy') back, default '01-01-1900').
+                    var c = a.Count == 1 ? Regex.Match(a[0], @"^(.+?)\s+AS\s+DATE$", RegexOptions.IgnoreCase | RegexOptions.Singleline) : Match.Empty;
+                    return c.Success ? $"CONVERT(datetime, {c.Groups[1].Value}, 105)" : null;
+                default: // TRANSLATE
+                    // Each character of the second list becomes the one at its place in the third,
+                    // or is dropped past the third's end; Oracle yields NULL for an empty result.
+                    string from = Literal(1), into = Literal(2);
+                    if (a.Count != 3 || from == null || into == null || into.IndexOfAny(from.ToCharArray()) >= 0) return null;
+                    string r = a[0];
+                    for (int k = 0; k < from.Length; k++)
+                        r = $"REPLACE({r}, '{from[k].ToString().Replace("'", "''")}', '{(k < into.Length ? into[k].ToString().Replace("'", "''") : "")}')";
+                    return $"NULLIF({r}, '')";
+            }
+        }
+
+        // The top-level arguments of a call whose '(' ends before start, and where its ')' ends.
+        static List<string> Arguments(string text, int start, out int end)
+        {
+            var args = new List<string>();
+            int depth = 0, from = start;
+            for (int j = start; j < text.Length; j++)
+            {
+                char c = text[j];
+                if (c == '\'') { j = LiteralEnd(text, j) - 1; continue; }
+                if (c == '(') depth++;
+                else if (c == ',' && depth == 0) { args.Add(text.Substring(from, j - from).Trim()); from = j + 1; }
+                else if (c == ')' && depth-- == 0)
+                {
+                    args.Add(text.Substring(from, j - from).Trim());
+                    end = j + 1;
+                    return args;
+                }
+            }
+            end = text.Length;
+            return null;
+        }
+
+        // Where the '...' literal that opens at q ends.
+        static int LiteralEnd(string text, int q)
+        {
+            int end = q + 1;
+            while (end < text.Length && (text[end] != '\'' || (end + 1 < text.Length && text[end + 1] == '\'')))
+                end += text[end] == '\'' ? 2 : 1;
+            return Math.Min(end + 1, text.Length);
+        }
+
+        // Rewrites the parts of the text outside '...' literals (the literals pass unchanged), then
+        // the function calls.
         static string ToTSql(string text)
         {
             var sb = new StringBuilder();
@@ -172,14 +287,11 @@ namespace Oracle.DataAccess.Client
                 foreach (var (re, to) in Dialect) code = re.Replace(code, to);
                 sb.Append(code);
                 if (q < 0) break;
-                int end = q + 1;
-                while (end < text.Length && (text[end] != '\'' || (end + 1 < text.Length && text[end + 1] == '\'')))
-                    end += text[end] == '\'' ? 2 : 1;
-                end = Math.Min(end + 1, text.Length);
+                int end = LiteralEnd(text, q);
                 sb.Append(text, q, end - q);
                 i = end;
             }
-            return sb.ToString();
+            return Calls(sb.ToString());
         }
     }
 

@@ -37,11 +37,40 @@ Public Class OracleModeTests
             Dim emp As DataTable = dev.GetDeviceBackupEmployee("81", "ORACLE").Tables("EmpMst")
             Assert.Equal("Ravi Kumar", emp.Rows.Cast(Of DataRow).Single()("Emp_Name"))
 
-            db.Execute("if exists (select * from sysobjects where name='Tran_DeviceAttTmp') begin drop table Tran_DeviceAttTmp end select * into Tran_DeviceAttTmp from Tran_DeviceAttRec where 1=2")
+            ' frm_BackupRestorePunch's grid of the device's backup, then frmPunchDownload's staging table.
+            Dim restore As DataTable = dev.ExecuteProcedure("sp_GetEmpForRestoreByDevID", "RESTORE", "ORACLE", "81", "", "").Tables(0)
+            Assert.Equal("E811", restore.Rows.Cast(Of DataRow).Single()("employee_code"))
+            Assert.Equal(New Byte() {8}, restore.Rows(0)("FP_Data"))
+            db.Execute("insert into tbl_FaceBackup (Dev_Id,Card_No,Face_Data) values ('81','8101','FACE8101')")
+            Assert.Equal("FACE8101", dev.ExecuteProcedure("sp_GetEmpForRestoreByDevID", "RESTOREFACE", "ORACLE", "81", "", "").Tables(0).Rows(0)("Face_Data"))
+            db.Execute("if not exists (select * from sysobjects where name='Tran_DeviceAttTmp') select * into Tran_DeviceAttTmp from Tran_DeviceAttRec where 1=2 insert into Tran_DeviceAttTmp (Card_Number) values ('old')")
+            dev.DeleteBackup("SP_Create_Tran_DeviceAttTmp", "ORACLE")
             Dim punches As DataTable = BackupAndPunchTests.PunchTable("81", New Object() {811, "2024-08-01 09:30", "8101"})
             Assert.Equal(1, dev.BulkRecordInsertPunchDownload(punches, "Tran_DeviceAttTmp", "ORACLE"))
         End Using
         Assert.Equal("8101", db.Query("select Card_Number from Tran_DeviceAttTmp").Rows(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub Devices_AreListedNumbersFirstInOracleMode()
+        db.Execute("delete from Device_info where Dev_Id between 821 and 823")
+        db.Execute("insert into Device_info (Dev_Id, Dev_Code, Dev_Name, Dev_Location) values (821, '10', 'Gate', 1), (822, 'A1', 'Gate', 1), (823, '9', 'Gate', 1)")
+        Using dev As New BCLDevice(db.OracleConString(), 0, "ORACLE")
+            ' Device Master's list: numeric codes in number order, then the others.
+            Dim rows As DataRow() = dev.GetDevice("ORACLE").Tables("Device").Rows.Cast(Of DataRow).Where(Function(r) CInt(r("Dev_Id")) > 820 And CInt(r("Dev_Id")) < 824).ToArray
+            Assert.Equal({"9", "10", "A1"}, rows.Select(Function(r) r("Dev_Code").ToString))
+            Assert.Equal("A1" & New String("0"c, 47), rows(2)("Row_Num"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LatestLeaveDay_IsReadInOracleMode()
+        db.Execute("insert into emp_leave_entry (employee_id,leave_id,leave_from,leave_till,is_approved) values (811,1,'2099-08-16','2099-08-17 10:00','A')")
+        Using dev As New BCLDevice(db.OracleConString(), 0, "ORACLE")
+            ' The end of the report callers' date range: the day of the latest leave.
+            Assert.Equal(New Date(2099, 8, 17), dev.GetMax_MinDate(8, "MAX", "ORACLE"))
+        End Using
+        db.Execute("delete from emp_leave_entry where leave_till>='2099-01-01'")
     End Sub
 
     <Fact>

@@ -270,6 +270,44 @@ Public Class HomeTests
         Assert.Equal(New Boolean() {True, False}, blnVisible.ToArray)
     End Sub
 
+    <Fact>
+    Public Sub HomeChartsShowTheirFiguresInOracleMode()
+        Staff.Reset(db)
+        db.Execute("insert into branch_master (id, name) values (2, 'North')")
+        Staff.Employee(db, 3, "E103", "103", "Mala", "Iyer")
+        Staff.Employee(db, 4, "E104", "104", "Joe", "Das")
+        db.Execute("update employees set branch_id=case when employee_id>2 then 2 else 1 end, left_date=case when employee_id=4 then '2024-05-01' else '1900-01-01' end")
+        db.Execute("insert into emp_leave_entry (employee_id, leave_id, leave_from, leave_till, is_approved) values (3, 1, cast(getdate() as date), cast(getdate() as date), 'A')")
+        Staff.Punch(db, "101", Date.Now.ToString("yyyy-MM-dd HH:mm"))
+        ' Oracle mode as start_up.ini's Oracle layout sets it: the database is the service at host:port.
+        Dim strServer As String = m_Variable.G_strServerNm
+        m_Variable.G_strDbServer = "ORACLE" : m_Variable.blnSqlServer = False : m_Variable.blnOracle = True
+        m_Variable.G_strServerNm = strServer.Split(","c)(0) : m_Variable.strOracle_Port = strServer.Split(","c)(1) : m_Variable.G_strInstanceNm = db.Name
+        Dim lstCharts As New List(Of String)
+        Try
+            Assert.True(ModGeneral.CheckSqlDatabaseConnection())
+            Assert.Empty(Ui.Run(
+                Sub()
+                    Using frm As Form = Staff.Host(New UserControl_Home)
+                        For Each strChart As String In {"Chart1", "Chart2", "Chart3"}
+                            Dim ch As AxMSChart20Lib.AxMSChart = Ui.Find(Of AxMSChart20Lib.AxMSChart)(frm, strChart)
+                            Dim lst As New List(Of String)
+                            For i As Short = 1 To ch.ColumnCount
+                                ch.Column = i
+                                lst.Add(ch.ColumnLabel)
+                            Next
+                            lstCharts.Add(String.Join(",", lst))
+                        Next
+                    End Using
+                End Sub))
+        Finally
+            m_Variable.G_strDbServer = "SQL" : m_Variable.blnSqlServer = True : m_Variable.blnOracle = False
+            m_Variable.G_strServerNm = strServer : m_Variable.G_strInstanceNm = "NO"
+            Assert.True(ModGeneral.CheckSqlDatabaseConnection())
+        End Try
+        Assert.Equal({"Head Office : 2,North : 2", "Absent : 1,Leave : 1,On Duty : 0,Present : 1", "Left Employee : 1,Live Employee : 3"}, lstCharts)
+    End Sub
+
     Private Shared Function AllButtons(ByVal parent As Control) As List(Of Button)
         Dim lst As New List(Of Button)
         For Each c As Control In parent.Controls
