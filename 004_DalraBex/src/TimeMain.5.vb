@@ -168,6 +168,8 @@ Partial Public Class TimeMain
     Sub Common_Master_Call(ByVal strFrmTag As String, ByVal strFrmHeader As String, ByVal strTextShowDisplay As String)
         Test = ""
         TextShow(strTextShowDisplay)
+        ' The home screen is left, so Home opens it again.
+        m_Variable.blnHome = True
         Dim FrmDS As New UserControlMain(strFrmTag, strFrmHeader)
         If m_Variable.intGlobalUserID <> 1 Then
             Dim Access_Check As New UserAccess(34, m_Variable.intGlobalUserID, strDbtype)

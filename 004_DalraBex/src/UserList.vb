@@ -30,16 +30,34 @@ Public Class UserList
     Sub MenuEnable()
         ' With adding rows switched off, a count of one means a single listed account, which
         ' cannot be deleted.
-        If dgUser.Rows.Count = 1 Then
-            DeleteUser.Enabled = False
-            EditUser.Enabled = True
-        ElseIf dgUser.Rows.Count <= 1 Then
+        DeleteUser.Enabled = (dgUser.Rows.Count <> 1)
+        EditUser.Enabled = True
+    End Sub
 
-        End If
+    ''' <summary>
+    ''' Opens the user of the current row (none for NEW) on the master form, which keeps him
+    ''' through BCLUser, and lists the users again after it closes.
+    ''' </summary>
+    Private Sub OpenUser(ByVal strMode As String)
+        Try
+            Dim intId As Integer
+            If strMode <> "NEW" Then intId = CInt(dgUser.CurrentRow.Cells(0).Value)
+            Dim dtUsers As DataTable
+            Using objUser As BCLUser = New BCLUser(G_ConString, "SQL")
+                dtUsers = objUser.GetUser_Info("SQL").Tables("Users_info")
+            End Using
+            Using frm As New frm_CommonMaster(strMode, Label1.Text, "Login Name", "USER", intId, dtUsers, "", "SQL")
+                frm.ShowInTaskbar = False
+                frm.ShowDialog()
+            End Using
+            LoadUser()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString)
+        End Try
     End Sub
 
     Private Sub EditUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditUser.Click
-
+        OpenUser("MODIFY")
     End Sub
 
     Private Sub DeleteUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteUser.Click
@@ -66,7 +84,7 @@ Public Class UserList
     End Sub
 
     Private Sub NewUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewUser.Click
-
+        OpenUser("NEW")
     End Sub
 
 End Class

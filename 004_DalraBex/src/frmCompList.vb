@@ -167,6 +167,8 @@ Public Class frmCompList
     End Function
     Public Function AddUser() As Boolean
         Using objUser As New BCLWeldaRo.BCLUser(m_Variable.G_ConString, "SQL")
+            ' The schema's first administrator (user 1) gives way to the one typed here.
+            objUser.DeleteUser(1, "SQL")
 
             objDataSet = objUser.GetUser_Info("SQL")
             Dim objDataRow As DataRow = objDataSet.Tables("Users_info").NewRow

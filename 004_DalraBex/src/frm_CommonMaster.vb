@@ -3,9 +3,11 @@ Imports BCLWeldaRo
 ''' One record of a master that BCLCommonMaster keeps by key: a name (its caption given by the
 ''' caller), a display name and remarks where its table holds them; the state and city masters also
 ''' take their country or state, the holiday master its holiday group and date, a report's set-up
-''' its report group; the settings and templates other parts read take their columns (Fields).
-''' Opened by UserControlMain, by the wizard (hosted in a page, which calls CheckControl and
-''' btn_Save_Click) and by the employee master to create a designation, grade, ... typed there.
+''' its report group; the settings and templates other parts read take their columns (Fields); a
+''' login (USER, kept through BCLUser) its password, type, e-mail and mobile number; a role what it
+''' may not use. Opened by UserControlMain, by the user list, by the wizard (hosted in a page, which
+''' calls CheckControl and btn_Save_Click) and by the employee master to create a designation,
+''' grade, ... typed there.
 ''' </summary>
 Public Class frm_CommonMaster
     Dim strMode As String
@@ -24,6 +26,9 @@ Public Class frm_CommonMaster
     Dim strNameCol As String
     ''' <summary>The text boxes of the key's other columns (Fields), by column.</summary>
     Dim dicFields As New Dictionary(Of String, TextBox)
+    ''' <summary>ROLE: what the role may be kept from (UserAccess.RoleChoices), ticked in clb_Restriction.</summary>
+    Dim Dt_Restriction As DataTable
+    Dim clb_Restriction As CheckedListBox
 
     ''' <summary>The column holding a record's id.</summary>
     Friend Shared Function IdColumn(ByVal strKey As String) As String
@@ -43,6 +48,7 @@ Public Class frm_CommonMaster
             Case "TEMPLATE_MST" : Return {"mailheader|Template Name", "template_details|Memo Text"}
             Case "REPORTTEMPLATE" : Return {"Name|Template Name", "ReportTitle|Report Title"}
             Case "LEAVE_APPROVAL" : Return {"employee_code|Employee Code", "is_approved|Approved (A) or Rejected (R)"}
+            Case "USER" : Return {"login_name|Login Name", "user_password|Password", "login_type|Type (admin or user)", "user_emailid|E-mail", "mobile_no|Mobile No"}
             Case Else : Return {"name|"}
         End Select
     End Function
@@ -124,11 +130,22 @@ Public Class frm_CommonMaster
         txt_DispName.Visible = lbl_DispName.Visible
         lbl_Remarks.Visible = dtColumns.Columns.Contains("remarks")
         txt_Remarks.Visible = lbl_Remarks.Visible
+        If strMasterType = "ROLE" Then
+            ' What the role may not use, kept where UserAccess reads it.
+            Dt_Restriction = UserAccess.RoleChoices(intMstId, strDbType)
+            clb_Restriction = New CheckedListBox With {.Name = "clb_Restriction", .Location = New Point(txt_Name.Left, txt_Remarks.Bottom + 8), .Size = New Size(txt_Name.Width, 300), .CheckOnClick = True}
+            For Each dr As DataRow In Dt_Restriction.Rows
+                clb_Restriction.Items.Add(dr("caption"), CBool(dr("held")))
+            Next
+            Controls.Add(New Label With {.Text = "May not use", .Location = New Point(lbl_Name.Left, clb_Restriction.Top + 2), .Size = lbl_Name.Size})
+            Controls.Add(clb_Restriction)
+            ClientSize = New Size(ClientSize.Width, clb_Restriction.Bottom + 8)
+        End If
         If strFields.Length = 1 Then Exit Sub
         Dim intTop As Integer = txt_Remarks.Bottom + 8
         For i As Integer = 1 To strFields.Length - 1
             Dim strPart() As String = strFields(i).Split("|"c)
-            Dim txt As New TextBox With {.Name = "txt_" & strPart(0), .Location = New Point(txt_Name.Left, intTop), .Width = txt_Name.Width, .UseSystemPasswordChar = (strPart(0) = "password")}
+            Dim txt As New TextBox With {.Name = "txt_" & strPart(0), .Location = New Point(txt_Name.Left, intTop), .Width = txt_Name.Width, .UseSystemPasswordChar = strPart(0).EndsWith("password")}
             ' Addresses and texts take several lines.
             If {"api", "mailheader", "template_details"}.Contains(strPart(0)) Then
                 txt.Multiline = True
@@ -166,6 +183,8 @@ Public Class frm_CommonMaster
         For Each kv As KeyValuePair(Of String, TextBox) In dicFields
             If dr.Table.Columns.Contains(kv.Key) Then kv.Value.Text = dr(kv.Key).ToString
         Next
+        ' A login's password is stored encrypted: it is typed anew.
+        If dicFields.ContainsKey("user_password") Then dicFields("user_password").Text = ""
         If dr.Table.Columns.Contains("disp_name") Then txt_DispName.Text = dr("disp_name").ToString
         If dr.Table.Columns.Contains("remarks") Then txt_Remarks.Text = dr("remarks").ToString
         If dr.Table.Columns.Contains("holiday_date") AndAlso Not IsDBNull(dr("holiday_date")) Then dtp_Date.Value = CDate(dr("holiday_date"))
@@ -183,6 +202,9 @@ Public Class frm_CommonMaster
     ''' </summary>
     Public Function CheckControl() As Boolean
         If IsInvalidField(txt_Name, ep, lbl_Name.Text & " is Required !", "Require!") = False Then
+            Return False
+        End If
+        If dicFields.ContainsKey("user_password") AndAlso IsInvalidField(dicFields("user_password"), ep, "Password is Required !", "Require!") = False Then
             Return False
         End If
         If txt_Name.ReadOnly Then Return True
@@ -236,12 +258,26 @@ Public Class frm_CommonMaster
                 End If
                 dt.Rows.Add(dr)
                 Dim blnSaved As Boolean
-                If blnNew Or Not blnStored Then
+                If strMasterType = "USER" Then
+                    ' A login is kept through BCLUser as frmCompList's AddUser keeps one, its password
+                    ' as frmLogin compares it.
+                    dr("user_password") = EncDec.EncryptData(dicFields("user_password").Text.Trim)
+                    dt.TableName = "Users_info"
+                    Using objUser As New BCLUser(G_ConString, strDbType)
+                        blnSaved = If(blnNew Or Not blnStored, objUser.AddUser(objDataSet, strDbType), objUser.UpdateUser(objDataSet, strDbType))
+                    End Using
+                ElseIf blnNew Or Not blnStored Then
                     blnSaved = objMaster.AddMaster(objDataSet, strDbType)
                 Else
                     blnSaved = objMaster.UpdateMaster(objDataSet, strDbType)
                 End If
                 If Not blnSaved Then Throw New Exception("Saving " & strHeader & " failed")
+                If clb_Restriction IsNot Nothing Then
+                    For i As Integer = 0 To Dt_Restriction.Rows.Count - 1
+                        Dt_Restriction.Rows(i)("held") = clb_Restriction.GetItemChecked(i)
+                    Next
+                    UserAccess.SaveRole(intMstId, Dt_Restriction, strDbType)
+                End If
                 blnStored = True
                 strMode = "MODIFY"
             End Using

@@ -31,6 +31,10 @@ Public Class BCLUser
         Return objUser.AddUser(User, strDbType)
     End Function
 
+    Public Function UpdateUser(ByVal User As DataSet, Optional ByVal strDbType As String = "SQL") As Boolean
+        Return objUser.UpdateUser(User, strDbType)
+    End Function
+
     Public Function DeleteUser(ByVal intUserId As Integer, Optional ByVal strDbType As String = "SQL", Optional ByVal strLoginName As String = "") As Boolean
         Return objUser.DeleteUser(intUserId, strDbType, strLoginName)
     End Function

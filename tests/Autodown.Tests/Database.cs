@@ -39,6 +39,7 @@ namespace Autodown.Tests
                 insert into tbl_fkdevice_status (device_id, device_name, connected, last_update_time, last_update_fk_time, dev_sno)
                 values ('1', 'Main Gate', 0, '1900-01-01', '1900-01-01', 'SN1'), ('2', 'Back Door', 0, '1900-01-01', '1900-01-01', 'SN2'),
                        ('3', 'Canteen', 0, '1900-01-01', '1900-01-01', '');
+                delete from login_info;
                 insert into login_info (id, login_name, user_password, mobile_no, user_emailid) values (1, 'manager', 'x', '9876543210', 'manager@localhost');
                 insert into tbl_team (App_id, emp_id) values (1, 1);");
         }

@@ -217,6 +217,18 @@ Public Class HomeTests
     End Sub
 
     <Fact>
+    Public Sub HomeOpensAgainAfterAHomeMenuMaster()
+        Dim lstResult As New List(Of String)
+        Ui.Run(
+            Sub()
+                lstResult.Add(Opened(myStartupForm, "btn_Home"))
+                lstResult.Add(Opened(MainPanel.Controls(0), "btn_Department"))
+                lstResult.Add(Opened(myStartupForm, "btn_Home"))
+            End Sub, AddressOf RecordDialog)
+        Assert.Equal(New String() {"btn_Home=UserControl_Home", "btn_Department=UserControlMain:DEPARTMENT", "btn_Home=UserControl_Home"}, lstResult.ToArray)
+    End Sub
+
+    <Fact>
     Public Sub LogOutEndsTheProgramWhenConfirmed()
         Dim answers As New Queue(Of String)(New String() {"No", "Yes"})
         Dim blnOpenAfterNo As Boolean

@@ -103,4 +103,85 @@ Public Class LoginTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub TheFirstAdministratorLogsInToANewDatabase()
+        Dim strTestDb As String = m_Variable.G_strDatabaseNm
+        m_Variable.blnSqlServer = True
+        m_Variable.intGlobalUserID = 0
+        StopListener()
+        Try
+            m_Variable.G_strDatabaseNm = "master"
+            ModGeneral.CheckSqlDatabaseConnection()
+            Using dbs As New BCLWeldaRo.BCLCreateDatabase(m_Variable.G_ConString, "SQL")
+                dbs.ExecuteQry("create database [" & strTestDb & "_New]", "SQL")
+            End Using
+            m_Variable.G_strDatabaseNm = strTestDb & "_New"
+            ModGeneral.CheckSqlDatabaseConnection()
+            ' Create Database also asks for the set-up wizard, which the first login opens.
+            m_Variable.blnWizardOn = True
+            Dim seen As List(Of String) = Ui.Run(Sub() LogIn("admin", "admin"))
+            Assert.Equal(1, m_Variable.intGlobalUserID)
+            Assert.Equal("admin", m_Variable.strGlobalUsertype)
+            Assert.Contains(seen, Function(s) s.EndsWith("frmWizard"))
+        Finally
+            m_Variable.blnWizardOn = False
+            StopListener()
+            m_Variable.G_strDatabaseNm = strTestDb
+            ModGeneral.CheckSqlDatabaseConnection()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AUserAddedOnTheUserListLogsIn()
+        m_Variable.blnSqlServer = True
+        m_Variable.intGlobalUserID = 1
+        StopListener()
+        Dim names As New List(Of String)
+        Try
+            Dim seen As List(Of String) = Ui.Run(
+                Sub()
+                    Dim list As New UserList
+                    Staff.Host(list)
+                    Dim menu As ContextMenuStrip = Ui.Find(Of DataGridView)(list, "dgUser").ContextMenuStrip
+                    menu.Items("NewUser").PerformClick()
+                    names.AddRange(Staff.GridTable(list, "dgUser").Rows.Cast(Of DataRow).Select(Function(r) r("login_name").ToString))
+                    LogIn("meena", "gate#7")
+                    Assert.Equal(3, m_Variable.intGlobalUserID)
+                    Assert.Equal("user", m_Variable.strGlobalUsertype)
+
+                    ' Edit User changes her password.
+                    StopListener()
+                    Staff.SelectRow(list, "dgUser", "login_name", "meena")
+                    menu.Items("EditUser").PerformClick()
+                    m_Variable.intGlobalUserID = 0
+                    LogIn("meena", "gate#8")
+                    Assert.Equal(3, m_Variable.intGlobalUserID)
+                    list.FindForm.Close()
+                End Sub,
+                Function(f)
+                    If Not TypeOf f Is frm_CommonMaster Then Return False
+                    Dim txtName As TextBox = Ui.Find(Of TextBox)(f, "txt_Name")
+                    If txtName.Text = "" Then
+                        txtName.Text = "meena"
+                        ' Without a password she is refused.
+                        Ui.Click(f, "btn_Save")
+                        Ui.Find(Of TextBox)(f, "txt_user_password").Text = "gate#7"
+                        Ui.Find(Of TextBox)(f, "txt_login_type").Text = "user"
+                        Ui.Find(Of TextBox)(f, "txt_user_emailid").Text = "meena@example.org"
+                        Ui.Find(Of TextBox)(f, "txt_mobile_no").Text = "9845012345"
+                    Else
+                        Ui.Find(Of TextBox)(f, "txt_user_password").Text = "gate#8"
+                    End If
+                    Ui.Click(f, "btn_Save")
+                    Return True
+                End Function)
+            Assert.Equal(New String() {"admin", "clerk", "meena"}, names.ToArray)
+            Assert.Equal(New String() {"User Information: frm_CommonMaster", "Require!: Password is Required !", "Save: Login Name meena saved.", "User Information: frm_CommonMaster", "Save: Login Name meena saved."}, seen.ToArray)
+            Dim dt As DataTable = db.Query("select user_emailid, mobile_no from login_info where login_name='meena'")
+            Assert.Equal("meena@example.org|9845012345", dt.Rows(0)(0).ToString & "|" & dt.Rows(0)(1).ToString)
+        Finally
+            StopListener()
+        End Try
+    End Sub
+
 End Class

@@ -37,4 +37,33 @@ Public Class RoleTests
         Assert.Equal("95", Scalar("select permission_id from login_info where id=97"))
         Assert.Equal("", Scalar("select permission_id from login_info where id=96"))
     End Sub
+
+    <Fact>
+    Public Sub RoleMasterKeepsTheRolesUserFromAHomeEntry()
+        db.Execute("delete from emp_common_master where tag_type='ROLE'")
+        db.Execute("delete from role_restriction")
+        db.Execute("delete from login_info where id=98")
+        db.Execute("insert into login_info (id, login_name, user_password) values (98, 'ravi', 'x')")
+        Dim blnVisible As Boolean
+        Ui.Run(Sub()
+                   Dim frm As frm_CommonMaster = Ui.Open(New frm_CommonMaster("NEW", "Access Role", "Name", "ROLE"))
+                   SetText(frm, "txt_Name", "Gatekeeper")
+                   Dim clb As CheckedListBox = Ui.Find(Of CheckedListBox)(frm, "clb_Restriction")
+                   clb.SetItemChecked(clb.Items.IndexOf("Home: Department"), True)
+                   Ui.Click(frm, "btn_Save")
+               End Sub)
+        db.Execute("update login_info set permission_id=(select id from emp_common_master where name='Gatekeeper' and tag_type='ROLE') where id=98")
+        Ui.Run(Sub()
+                   m_Variable.intGlobalUserID = 98
+                   Using host As New Form
+                       Dim home As New UserControl_Home
+                       host.Controls.Add(home)
+                       host.Show()
+                       Application.DoEvents()
+                       blnVisible = Ui.Find(Of Button)(home, "btn_Department").Visible
+                   End Using
+               End Sub)
+        m_Variable.intGlobalUserID = 1
+        Assert.False(blnVisible)
+    End Sub
 End Class

@@ -15,6 +15,10 @@ CREATE TABLE login_info (
     login_type nvarchar(50) NULL, permission_id int NULL, emp_id int NULL, mobile_no nvarchar(50) NULL,
     user_emailid nvarchar(100) NULL)
 GO
+-- The first administrator (user 1, whom no role restricts): login admin, password admin, stored as
+-- frmLogin compares it (EncDec.EncryptData).
+INSERT INTO login_info (id, login_name, user_password, login_type, permission_id) VALUES (1, 'admin', 'e2NBqeg7vPk=', 'admin', 0)
+GO
 CREATE TABLE user_app_permission (sno int NULL, userid int NOT NULL, master_id int NOT NULL, tag nvarchar(50) NOT NULL)
 GO
 CREATE TABLE country_state_city (
