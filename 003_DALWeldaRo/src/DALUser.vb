@@ -70,27 +70,29 @@ Public Class DALUser
 
     ''' <summary>Stores the rows added to User.Tables("Users_info").</summary>
     Public Function AddUser(ByVal User As DataSet, Optional ByVal strDbType As String = "SQL") As Boolean
-        Try
-            Dim intRows As Integer
-            For Each row As DataRow In User.Tables("Users_info").Rows
-                If row.RowState <> DataRowState.Added Then Continue For
-                SQL = "insert into login_info (id,login_name,user_password,login_type,permission_id,user_emailid,mobile_no) values (@id,@login_name,@user_password,@login_type,@permission_id,@user_emailid,@mobile_no)"
-                AddUserParameters(row, strDbType)
-                intRows += ExecuteStoredProcedure(strDbType)
-            Next
-            Return intRows > 0
-        Catch ex As Exception
-            Throw New Exception(ex.Message, ex.InnerException)
-        End Try
+        Return StoreUsers(User, "insert into login_info (id,login_name,user_password,login_type,permission_id,user_emailid,mobile_no) values (@id,@login_name,@user_password,@login_type,@permission_id,@user_emailid,@mobile_no)", True, strDbType)
     End Function
 
     ''' <summary>Writes the rows of User.Tables("Users_info") over the users of the same id.</summary>
     Public Function UpdateUser(ByVal User As DataSet, Optional ByVal strDbType As String = "SQL") As Boolean
+        Return StoreUsers(User, "update login_info set login_name=@login_name,user_password=@user_password,login_type=@login_type,permission_id=@permission_id,user_emailid=@user_emailid,mobile_no=@mobile_no where id=@id", False, strDbType)
+    End Function
+
+    ''' <summary>Runs strSql for each row of User.Tables("Users_info"), with blnAddedOnly only for the added ones.</summary>
+    Private Function StoreUsers(ByVal User As DataSet, ByVal strSql As String, ByVal blnAddedOnly As Boolean, ByVal strDbType As String) As Boolean
         Try
             Dim intRows As Integer
             For Each row As DataRow In User.Tables("Users_info").Rows
-                SQL = "update login_info set login_name=@login_name,user_password=@user_password,login_type=@login_type,permission_id=@permission_id,user_emailid=@user_emailid,mobile_no=@mobile_no where id=@id"
-                AddUserParameters(row, strDbType)
+                If blnAddedOnly AndAlso row.RowState <> DataRowState.Added Then Continue For
+                SQL = strSql
+                InitializeCommand(strDbType)
+                AddParameter("@id", SqlDbType.Int, 32, row("id"))
+                AddParameter("@login_name", SqlDbType.NVarChar, 50, row("login_name"))
+                AddParameter("@user_password", SqlDbType.NVarChar, 50, row("user_password"))
+                AddParameter("@login_type", SqlDbType.NVarChar, 50, row("login_type"))
+                AddParameter("@permission_id", SqlDbType.Int, 32, row("permission_id"))
+                AddParameter("@user_emailid", SqlDbType.NVarChar, 100, row("user_emailid"))
+                AddParameter("@mobile_no", SqlDbType.NVarChar, 50, row("mobile_no"))
                 intRows += ExecuteStoredProcedure(strDbType)
             Next
             Return intRows > 0
@@ -98,17 +100,6 @@ Public Class DALUser
             Throw New Exception(ex.Message, ex.InnerException)
         End Try
     End Function
-
-    Private Sub AddUserParameters(ByVal row As DataRow, ByVal strDbType As String)
-        InitializeCommand(strDbType)
-        AddParameter("@id", SqlDbType.Int, 32, row("id"))
-        AddParameter("@login_name", SqlDbType.NVarChar, 50, row("login_name"))
-        AddParameter("@user_password", SqlDbType.NVarChar, 50, row("user_password"))
-        AddParameter("@login_type", SqlDbType.NVarChar, 50, row("login_type"))
-        AddParameter("@permission_id", SqlDbType.Int, 32, row("permission_id"))
-        AddParameter("@user_emailid", SqlDbType.NVarChar, 100, row("user_emailid"))
-        AddParameter("@mobile_no", SqlDbType.NVarChar, 50, row("mobile_no"))
-    End Sub
 
     Public Function DeleteUser(ByVal intUserId As Integer, Optional ByVal strDbType As String = "SQL", Optional ByVal strLoginName As String = "") As Boolean
         Try

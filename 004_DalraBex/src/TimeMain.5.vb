@@ -152,6 +152,7 @@ Partial Public Class TimeMain
         Test = ""
         Test = "Device Master"
         TextShow()
+        m_Variable.blnHome = True
         Dim FrmTeamJobPosition As New UserControlMain("DEVICE", "Device Configuration")
         If m_Variable.intGlobalUserID <> 1 Then
             Dim Access_Check As New UserAccess(28, m_Variable.intGlobalUserID, strDbtype)
@@ -184,6 +185,7 @@ Partial Public Class TimeMain
     Public Sub Shift_Group(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Test = ""
         TextShow("Shift Group Details")
+        m_Variable.blnHome = True
         Dim frmShift_Group As New UserControlMain("SHIFTGROUP", "Shift Group Details")
         pnlMain.Controls.Clear()
         pnlMain.Controls.Add(frmShift_Group)
@@ -192,6 +194,7 @@ Partial Public Class TimeMain
     Public Sub Shift_Master(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Test = ""
         TextShow("Shift Master")
+        m_Variable.blnHome = True
         Dim frmShiftmaster As New UserControlMain("SHIFTMASTER", "Shift Details")
         pnlMain.Controls.Clear()
         pnlMain.Controls.Add(frmShiftmaster)
@@ -285,6 +288,7 @@ Partial Public Class TimeMain
     Public Sub ShiftRoster_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Test = ""
         TextShow("Shift Roster Master")
+        m_Variable.blnHome = True
         Dim frmShiftRoster As New UserControlMain("ROSTERMASTER", "Shift Roster Details")
         pnlMain.Controls.Clear()
         pnlMain.Controls.Add(frmShiftRoster)
@@ -641,6 +645,7 @@ Partial Public Class TimeMain
     Sub Common_TeamManagement_Call(ByVal strFrmTag As String, ByVal strFrmHeader As String, ByVal strTextShowDisplay As String)
         Test = ""
         TextShow(strTextShowDisplay)
+        m_Variable.blnHome = True
         Dim FrmDS As New UserControl_TeamManageMent(strFrmTag, strFrmHeader)
 
         pnlMain.Controls.Clear()
