@@ -160,8 +160,8 @@ Partial Public Class DALCommonMaster
     ''' <summary>
     ''' DROP_EMP_SELECTED (SQL Server, Access) and DROP_ALL_TEMP_TABLE (Oracle): drops the
     ''' employee-selection tables (EMP_SELECTED_...; on Oracle also the RANDOM_... work tables), or
-    ''' only strTable when one is named. DELETE_ALL_TRAN: deletes the punches and the processed
-    ''' attendance of the days dtFrom to dtTo.
+    ''' only strTable when one is named. DELETE_ALL_TRAN: deletes the punches, the processed
+    ''' attendance and the period totals (month_date) of the days dtFrom to dtTo.
     ''' </summary>
     Public Function DML_Punch(ByVal strTable As String, ByVal dtFrom As Date, ByVal dtTo As Date, Optional ByVal strDbType As String = "SQL", Optional ByVal intParam As Integer = 0) As Boolean
         Try
@@ -169,6 +169,8 @@ Partial Public Class DALCommonMaster
                 SetCommand("delete from Tran_DeviceAttRec where Att_PunchRecDate>={0} and Att_PunchRecDate<{1}", strDbType, dtFrom.Date, dtTo.Date.AddDays(1))
                 ExecuteStoredProcedure(strDbType)
                 SetCommand("delete from emp_attendance_tra where att_month>={0} and att_month<{1}", strDbType, dtFrom.Date, dtTo.Date.AddDays(1))
+                ExecuteStoredProcedure(strDbType)
+                SetCommand("delete from emp_working_tra where month_date>={0} and month_date<{1}", strDbType, dtFrom.Date, dtTo.Date.AddDays(1))
                 ExecuteStoredProcedure(strDbType)
                 Return True
             End If

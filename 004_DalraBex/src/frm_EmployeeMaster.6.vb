@@ -356,7 +356,7 @@ Partial Public Class frm_EmployeeMaster
     End Sub
 
     Private Sub dtp_ShiftMonth_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtp_ShiftMonth.ValueChanged
-        Fill_ShiftCalender()
+        Fill_ShiftCalender() : Fill_Combo_ShiftSchedule()
     End Sub
 
     Private Sub ToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem1.Click

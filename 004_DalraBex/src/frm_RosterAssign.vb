@@ -51,9 +51,10 @@ Public Class frm_RosterAssign
             Fill_Roster()
             ddl_Roster.SelectedIndex = 0
             Dt_Employee = MasterTable("REP_EMP_LIST")
+            Dim intChosen As Integer = intRosterId
             Clear_Roster()
             blnLoad = False
-            If intRosterId <> 0 Then ddl_Roster.Text = NameOfRoster(intRosterId)
+            If intChosen <> 0 Then ddl_Roster.Text = NameOfRoster(intChosen)
         Catch ex As Exception
             blnLoad = False
             MsgBox(ex.Message)

@@ -25,10 +25,11 @@ Public Class AttendanceTests
         db.Execute("insert into shift_master (id,name,shift_start,shift_end,shift_minute,expected_minute) values (9602,'N9','19000101 22:00','19000101 06:00',480,480)")
         db.Execute("insert into category_master_tra (id,name,first_weekly_off) values (9601,'Att group','Sunday')")
         db.Execute("insert into holiday_master (id,name,holiday_date,grp_id) values (9601,'Festival','20240309',9601)")
-        For Each e As Object() In {New Object() {9601, "9601", 9601, "Yes"}, New Object() {9602, "9602", 9602, "Yes"}, New Object() {9603, "9603", 9601, "No"}}
+        For Each e As Object() In {New Object() {9601, "9601", 9601, "Yes"}, New Object() {9602, "9602", 9602, "Yes"}, New Object() {9603, "9603", 9601, "No"}, New Object() {9604, "9604", 9601, "Yes"}}
             db.Execute("insert into employees (employee_id,employee_code,employee_fname,gender,branch_id,card_no,shift_id,category_id,holiday_group,ot_alwd,join_date,left_date) values (" &
                        e(0) & ",'A" & e(0) & "','Att','M',1,'" & e(1) & "'," & e(2) & ",9601,9601,'" & e(3) & "','20240101','19000101')")
         Next
+        db.Execute("insert into emp_shift_schedule (employee_id,month_date,shift_id) values (9604,'20240304',9602)")
         db.Execute("insert into emp_leave_entry (employee_id,leave_id,leave_from,leave_till,is_approved) values (9601,1006,'20240311','20240311','A')")
         db.Execute("insert into emp_leave_entry (employee_id,leave_id,leave_from,leave_till,is_approved) values (9601,2001,'20240312','20240312','A')")
 
@@ -41,13 +42,14 @@ Public Class AttendanceTests
             New Object() {9601, "2024-03-09 10:00", "9601"}, New Object() {9601, "2024-03-09 12:00", "9601"},
             New Object() {9601, "2024-03-13 09:05", "9601"},
             New Object() {9602, "2024-03-04 21:55", "9602"}, New Object() {9602, "2024-03-05 06:05", "9602"},
-            New Object() {9603, "2024-03-04 09:00", "9603"}, New Object() {9603, "2024-03-04 19:00", "9603"})
+            New Object() {9603, "2024-03-04 09:00", "9603"}, New Object() {9603, "2024-03-04 19:00", "9603"},
+            New Object() {9604, "2024-03-04 22:00", "9604"}, New Object() {9604, "2024-03-05 06:00", "9604"})
         Using att As New BCLCommonMaster(db.ConString(), "ATTENDANCE", "SQL", 1)
-            Assert.Equal(16, att.InsertFromTableReturn(punches, "SQL").Tables("Attendance_info").Rows.Count)
+            Assert.Equal(18, att.InsertFromTableReturn(punches, "SQL").Tables("Attendance_info").Rows.Count)
             Assert.Equal(0, att.InsertFromTableReturn(punches, "SQL").Tables("Attendance_info").Rows.Count)
         End Using
 
-        SelectEmployees("EMP_SELECTED_ATT96", 9601, 9602)
+        SelectEmployees("EMP_SELECTED_ATT96", 9601, 9602, 9604)
         Dim dt As DataTable
         Using proc As New BCLCommonMaster(db.ConString(), "ATTENDANCE_PROCESS_ALL", "SQL", 1)
             dt = proc.Execute_StoredProcedure("EMP_SELECTED_ATT96", #3/4/2024#, #3/13/2024#, 0, "SQL").Tables("Attendance_info")
@@ -73,8 +75,11 @@ Public Class AttendanceTests
         ' The night shift's punches fall on the day it starts.
         check(day(9602, #3/4/2024#), "P", 490, 0, 0, 10)
         Assert.Equal("A", day(9602, #3/5/2024#)("day_status"))
+        ' A night set on a day-shift day: its out-punch does not count for the next day.
+        check(day(9604, #3/4/2024#), "P", 480, 0, 0, 0)
+        Assert.Equal("A", day(9604, #3/5/2024#)("day_status"))
         ' Only the selected employees are processed.
-        Assert.Equal(20, dt.Rows.Count)
+        Assert.Equal(30, dt.Rows.Count)
         Assert.Equal(0, db.Query("select * from emp_attendance_tra where emp_id=9603").Rows.Count)
 
         Dim totals As DataRow = db.Query("select * from emp_working_tra where employee_id=9601 and month_date='20240304'").Rows(0)

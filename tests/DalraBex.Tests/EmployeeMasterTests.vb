@@ -91,7 +91,7 @@ Public Class EmployeeMasterTests
         db.Execute("insert into emp_leave_entry (employee_id, leave_id, leave_from, leave_till, is_approved) values (1, 76, '" & dtMonth.AddDays(2).ToString("yyyy-MM-dd") & "', '" & dtMonth.AddDays(3).ToString("yyyy-MM-dd") & "', 'Y')")
         db.Execute("insert into roster_master (id, name, category_id, shift_grp_id, start_date, end_date, first_weekly_off, second_weekly_off, on_days) values (5, 'Line Roster', 72, 75, '" & dtMonth.ToString("yyyy-MM-dd") & "', '" & dtMonth.AddMonths(1).AddDays(-1).ToString("yyyy-MM-dd") & "', 'Sunday', 'None', '7')")
         Dim leaveDays As List(Of String) = Nothing, shiftDays As List(Of String) = Nothing
-        Dim decBalance As Decimal
+        Dim decBalance As Decimal, intRosters As Integer
         Ui.Run(Sub()
                    Dim uc As UserControlMain = EmployeeList()
                    Ui.Click(uc, "btn_Modify")
@@ -139,6 +139,11 @@ Public Class EmployeeMasterTests
                    tabs.SelectTab("tb_Shift")
                    Ui.Click(f, "btn_Roster")
                    shiftDays = Cells(f, "dgv_ShiftCalender")
+                   ' A month chosen in the picker, as with the < > buttons, lists that month's rosters.
+                   Dim dtpShift As DateTimePicker = Ui.Find(Of DateTimePicker)(f, "dtp_ShiftMonth")
+                   dtpShift.Value = dtpShift.Value.AddMonths(1)
+                   dtpShift.Value = dtpShift.Value.AddMonths(-1)
+                   intRosters = Ui.Find(Of ComboBox)(f, "ddl_ShiftScheduler").Items.Count
                    Ui.Click(f, "btn_Save")
                    Return True
                End Function)
@@ -153,6 +158,7 @@ Public Class EmployeeMasterTests
         Assert.Equal(Date.DaysInMonth(dtMonth.Year, dtMonth.Month).ToString, Scalar("select count(*) from emp_shift_schedule where employee_id=1 and roster_id=5"))
         Assert.Contains(shiftDays, Function(d) d.EndsWith("-First"))
         Assert.Contains(shiftDays, Function(d) d.EndsWith("-WO"))
+        Assert.Equal(1, intRosters)
     End Sub
 
     <Fact>

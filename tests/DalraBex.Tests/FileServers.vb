@@ -22,11 +22,11 @@ Public Class FileServers
     Private ReadOnly servers As New List(Of Process)
 
     Public Sub New()
-        ' sshd refuses a root folder below a folder others may write to (such as /tmp).
-        Folder = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "servers_" & Process.GetCurrentProcess.Id)
+        ' sshd refuses a root folder below a folder others may write to (such as /tmp, which may hold
+        ' the checkout): every parent of /var/lib is root's and closed to others.
+        Folder = Path.Combine("/var/lib", "dalrabex-test-servers_" & Guid.NewGuid.ToString("N"))
         FtpFolder = Path.Combine(Folder, "ftp")
         SftpFolder = Path.Combine(Folder, "sftp")
-        If Directory.Exists(Folder) Then Directory.Delete(Folder, True)
         Directory.CreateDirectory(FtpFolder)
         Directory.CreateDirectory(Path.Combine(SftpFolder, "uploads_direct_dialogue"))
         Run("/bin/sh", "-c ""id " & User & " >/dev/null 2>&1 && usermod -d '" & FtpFolder & "' " & User & " || useradd -M -s /bin/sh -d '" & FtpFolder & "' " & User & """")

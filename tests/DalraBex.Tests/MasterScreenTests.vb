@@ -173,6 +173,23 @@ Public Class MasterScreenTests
         Assert.Equal("26", Scalar("select count(*) from emp_shift_schedule where employee_id=802 and shift_id=43"))
         Assert.Equal("0", Scalar("select count(*) from emp_shift_schedule where employee_id=801"))
         Assert.Equal(strRoster, Scalar("select shift_roasterid from employees where employee_id=802"))
+        ' Modify on the roster list opens the chosen roster, and saving changes it.
+        Dim strShown As String = Nothing
+        Ui.Run(Sub()
+                   Dim uc As Control = Staff.Host(New UserControlMain("ROSTERMASTER", "Shift Roster")).Controls(0)
+                   Ui.Click(uc, "btn_Modify")
+                   uc.FindForm.Close()
+               End Sub,
+               Function(f As Form)
+                   If TypeOf f IsNot frm_RosterAssign Then Return False
+                   strShown = Ui.Find(Of Control)(f, "txt_Name").Text
+                   SetText(f, "txt_Name", "March Line")
+                   Ui.Click(f, "btn_Save")
+                   f.Close()
+                   Return True
+               End Function)
+        Assert.Equal("March Plant", strShown)
+        Assert.Equal("1|March Line", Scalar("select cast(count(*) as varchar(9)) + '|' + max(name) from roster_master"))
     End Sub
 
     <Fact>

@@ -66,6 +66,8 @@ Public Class UtilityScreenTests
         Staff.Punch(db, "101", "2024-03-03 09:00", "2024-03-04 09:00", "2024-03-05 23:59", "2024-03-06 00:00")
         db.Execute("insert into emp_attendance_tra (att_month, emp_id, day_status) values ('2024-03-04', 1, 'P')")
         db.Execute("insert into emp_attendance_tra (att_month, emp_id, day_status) values ('2024-03-06', 1, 'P')")
+        db.Execute("insert into emp_working_tra (employee_id, month_date, tot_present) values (1, '2024-03-04', 1)")
+        db.Execute("insert into emp_working_tra (employee_id, month_date, tot_present) values (1, '2024-03-06', 1)")
         Ui.Run(Sub()
                    Dim frm As Form = Ui.Open(New frmDeleteAllTran)
                    Ui.Find(Of DateTimePicker)(frm, "dtp_From").Value = New Date(2024, 3, 4)
@@ -79,6 +81,8 @@ Public Class UtilityScreenTests
         Assert.Equal(2, Count("select count(*) from Tran_DeviceAttRec"))
         Assert.Equal(1, Count("select count(*) from emp_attendance_tra where att_month='2024-03-06'"))
         Assert.Equal(1, Count("select count(*) from emp_attendance_tra"))
+        Assert.Equal(1, Count("select count(*) from emp_working_tra where month_date='2024-03-06'"))
+        Assert.Equal(1, Count("select count(*) from emp_working_tra"))
     End Sub
 
     <Fact>

@@ -76,6 +76,10 @@ BEGIN
     UPDATE #att SET win_from = att_month, win_till = DATEADD(day, 1, att_month)
     UPDATE #att SET win_from = DATEADD(hour, -4, shift_start), win_till = DATEADD(hour, 4, shift_end)
     WHERE shift_start IS NOT NULL AND shift_end >= DATEADD(day, 1, att_month)
+    -- The previous day's out-punch (the last of two or more in its window) does not count for this day.
+    UPDATE a SET win_from = p.win_till FROM #att a INNER JOIN #att p ON p.emp_id = a.emp_id AND p.att_month = DATEADD(day, -1, a.att_month)
+    WHERE p.win_till > a.win_from AND (SELECT COUNT(*) FROM Tran_DeviceAttRec q
+          WHERE q.Card_Number = a.card_number AND q.Att_PunchRecDate >= p.win_from AND q.Att_PunchRecDate < p.win_till) > 1
 
     -- First and last punch of the window.
     UPDATE a SET
