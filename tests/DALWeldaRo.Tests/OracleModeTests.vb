@@ -64,6 +64,16 @@ Public Class OracleModeTests
     End Sub
 
     <Fact>
+    Public Sub MasterReportList_IsOrderedByNameInOracleMode()
+        db.Execute("delete from country_state_city where id in (831,832)")
+        db.Execute("insert into country_state_city (id,name,parent_id,tag_type) values (831,'zambia',0,'COUNTRY'),(832,'Yemen',0,'COUNTRY')")
+        Using dev As New BCLDevice(db.OracleConString(), 0, "ORACLE")
+            Dim names As String() = dev.GetReport_DataSet(11, Cond1:="COUNTRY", strDbtype:="ORACLE").Tables("Master").Rows.Cast(Of DataRow).Select(Function(r) r("name").ToString).ToArray
+            Assert.True(Array.IndexOf(names, "Yemen") < Array.IndexOf(names, "zambia"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub LatestLeaveDay_IsReadInOracleMode()
         db.Execute("insert into emp_leave_entry (employee_id,leave_id,leave_from,leave_till,is_approved) values (811,1,'2099-08-16','2099-08-17 10:00','A')")
         Using dev As New BCLDevice(db.OracleConString(), 0, "ORACLE")
