@@ -355,7 +355,7 @@ Public Class frmPunchDetails
 
             d = MessageBox.Show("Do you want to exit?", "Confirm", MessageBoxButtons.YesNo)
             If d = DialogResult.Yes Then
-                Me.Dispose()
+                Me.Close() : Me.Dispose()
             End If
         Catch ex As Exception
 

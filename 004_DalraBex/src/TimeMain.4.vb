@@ -1308,6 +1308,7 @@ Partial Public Class TimeMain
                 MessageBox.Show("Please restart application....", "Restart DalraBex", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 strLicpath = G_AplPath
                 Application.Exit()
+                Exit Sub
             End If
 
             dtValidity = dtValid

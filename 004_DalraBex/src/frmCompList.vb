@@ -351,7 +351,7 @@ Public Class frmCompList
             blnNew = False
             blnEdit = False
         Else
-            Dispose()
+            Close() : Dispose()
         End If
     End Sub
 

@@ -21,9 +21,9 @@ Partial Public Class frmDevAdmin
         If (strProduct = "S-B8CB" Or strProduct = "S-B251CB" Or strProduct = "S-B20CB" Or strProduct = "S-B25CB" Or strProduct = "F7" Or strProduct = "F30") And btnConnect.Text = "&Dis-Connect" Then
             FK_DisConnect(strDevCode)
 
-            Me.Dispose()
+            Me.Close() : Me.Dispose()
         Else
-            Me.Dispose()
+            Me.Close() : Me.Dispose()
         End If
     End Sub
 

@@ -63,7 +63,7 @@ Public Class frmERPMannual
             If Not File.Exists(G_AplPath & "\" & "Oraclestart_up.ini") Then
                 myactionStatus = False
                 MessageBox.Show("Oracle Db Setting ini not found", "Require", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                Dispose()
+                Close()
                 Exit Sub
             End If
 
@@ -218,7 +218,7 @@ Public Class frmERPMannual
                 btn_Exit.Text = "Exit"
                 Exit Sub
             Else
-                Me.Dispose()
+                Me.Close() : Me.Dispose()
             End If
         Catch ex As Exception
             ShowErrorMessage(ex)

@@ -1024,7 +1024,7 @@ Public Class frmEmpUpDown
                         End If
                     End Using
                     ' Dispose closes the form once the backup has been saved or found empty.
-                    Me.Dispose()
+                    Me.Close() : Me.Dispose()
                     Exit Sub
                 End If
             ElseIf strOpTag = "RESTORE" Then
@@ -1062,7 +1062,7 @@ Public Class frmEmpUpDown
                             Else
                                 MessageBox.Show("Selected Fingerprint Not Restore Successfully...!", "Record Save", MessageBoxButtons.OK, MessageBoxIcon.Information)
                             End If
-                            Me.Dispose()
+                            Me.Close() : Me.Dispose()
                             Exit Sub
                         ElseIf strProduct = "S-B7C" Or strProduct = "S-B10CB" Then
                             Dim Dt_Tge As New DataTable
@@ -1072,7 +1072,7 @@ Public Class frmEmpUpDown
                             Dt_Tge = Restore_Hseries(Convert.ToDouble(strDevCode), strIpAddress, strCommunication,
                                                     intPortNum, intPassword, intCommPort, intbaudRate, strBrand, strProduct, Dt_Temp.DefaultView.Table, Dt_Tge)
                             MessageBox.Show("Selected Fingerprint Restore Successfully...!", "Record Save", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                            Me.Dispose()
+                            Me.Close() : Me.Dispose()
                             Exit Sub
                         ElseIf strProduct = "S-FBD4K" Then
                             Dim objF As Boolean = Connect_TimmySecurEye(strDevCode, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand)
@@ -1090,7 +1090,7 @@ Public Class frmEmpUpDown
                                 Else
                                     MessageBox.Show("Selected Fingerprint Not Restore Successfully...!", "Record Save", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                 End If
-                                Me.Dispose()
+                                Me.Close() : Me.Dispose()
                                 Exit Sub
                             End If
                         Else
@@ -1115,7 +1115,7 @@ Public Class frmEmpUpDown
                             dbEnrollTble = dsEnrolls.Tables(0)
                             Dt_Tge = Restore_PelviVel(1, dbEnrollTble, Dt_Tge)
                             MessageBox.Show("Selected Fingerprint Restore Successfully...!", "Record Save", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                            Me.Dispose()
+                            Me.Close() : Me.Dispose()
                             Exit Sub
                         Else
                             objFrm = New frmDeviceSdk()
@@ -1145,7 +1145,7 @@ Public Class frmEmpUpDown
                     End If
 
                     MessageBox.Show("Selected Fingerprint Restore Successfully...!", "Record Save", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    Me.Dispose()
+                    Me.Close() : Me.Dispose()
                     Exit Sub
                 End If
 
@@ -1256,7 +1256,7 @@ Public Class frmEmpUpDown
                         End If
                     End If
                 End If
-                Me.Dispose()
+                Me.Close() : Me.Dispose()
                 Exit Sub
             ElseIf strOpTag = "UPLOAD" Then
                 dsEnrolls.Tables(0).AcceptChanges()
@@ -1306,7 +1306,7 @@ Public Class frmEmpUpDown
                                 Set_EmployeeName_Timmy(Integer.Parse(strDevCode), Dt_Temp.DefaultView.Table)
                                 TimeMain.AxFP_CLOCK.CloseCommPort()
                                 MessageBox.Show("Employee Name uploaded successfully..", "Confirmation", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                                Me.Dispose()
+                                Me.Close() : Me.Dispose()
                                 Exit Sub
                             Else
                                 Exit Sub
@@ -1390,7 +1390,7 @@ Public Class frmEmpUpDown
                         End If
                     End If
                 End If
-                Me.Dispose()
+                Me.Close() : Me.Dispose()
                 Exit Sub
             ElseIf strOpTag = "ADMIN" Then
                 Ds_Permission.Tables(0).AcceptChanges()
@@ -1419,7 +1419,7 @@ Public Class frmEmpUpDown
                     End If
                     MessageBox.Show("Permission Set Successfully", "Result", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
-                    Me.Dispose()
+                    Me.Close() : Me.Dispose()
                 ElseIf strProduct = "S-B10CB" Then
                     Dim dsemp As New DataSet
                     Dim dv As DataView
@@ -1434,7 +1434,7 @@ Public Class frmEmpUpDown
                         SetAdmin_Sylvia(1, 0, strDatabaseType, dsemp, dtfail)
                     End If
                     MessageBox.Show("Permission Set Successfully", "Result", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    Me.Dispose()
+                    Me.Close() : Me.Dispose()
                 ElseIf strProduct = "S-B6CB" Then
                     If cbAdmin.Checked Then
                         Set_Permission_SB6CB(1)
@@ -1456,7 +1456,7 @@ Public Class frmEmpUpDown
                     Grid_Permission()
                     Fill_PermissionGrid()
                     Get_permission()
-                    Me.Dispose()
+                    Me.Close() : Me.Dispose()
                 End If
             ElseIf strOpTag = "SET_DURATION" Then
                 ' Only these products are sent a validity period. For any other product the
@@ -1494,7 +1494,7 @@ Public Class frmEmpUpDown
                     objF.Dispose()
                 Else
                     MessageBox.Show("Duration Cannot be Set with Selected Device!!", "Result", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    Me.Dispose()
+                    Me.Close() : Me.Dispose()
                 End If
             End If
 
@@ -1510,7 +1510,7 @@ Public Class frmEmpUpDown
     End Sub
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
         ' Dispose closes the form, the same way every completed operation ends.
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 #Region "SetName_ALL"
 

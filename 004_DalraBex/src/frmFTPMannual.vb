@@ -40,7 +40,7 @@ Public Class frmFTPMannual
 
             If Not IO.File.Exists(m_Variable.G_AplPath & "\FTPstart_up.ini") Then
                 MessageBox.Show("FTP Setting ini not found", "Require", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                Me.Dispose()
+                Me.Close()
                 Exit Sub
             End If
 
@@ -108,7 +108,7 @@ Public Class frmFTPMannual
 
     Private Sub btn_Exit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Exit.Click
 
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
 
     End Sub
     Private Sub btn_Save_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Save.Click
@@ -140,7 +140,7 @@ Public Class frmFTPMannual
             ' InsertLog has its own serial list, which differs from the export list above, so only
             ' licences outside that list write a row.
             InsertLog()
-            Me.Dispose()
+            Me.Close() : Me.Dispose()
         Catch ex As Exception
             ModGeneral.ShowErrorMessage(ex)
         End Try

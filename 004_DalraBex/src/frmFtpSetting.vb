@@ -99,7 +99,7 @@ Public Class frmFtpSetting
 
 
     Private Sub btn_Exit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Exit.Click
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     Private Sub btn_Save_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Save.Click
@@ -133,7 +133,7 @@ Public Class frmFtpSetting
                 Exit Sub
             End If
             MessageBox.Show("FTP Settings Save Successfully...!", "Record saved", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            Me.Dispose()
+            Me.Close() : Me.Dispose()
 
         Catch ex As Exception
             ShowErrorMessage(ex)

@@ -365,7 +365,7 @@ Public Class frmGraphViewer
 
     Private Sub btn_Exit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Exit.Click
         ' A disposed form cannot be shown again; callers need a new instance.
-        Dispose()
+        Close() : Dispose()
     End Sub
 
 

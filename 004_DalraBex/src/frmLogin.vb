@@ -28,10 +28,10 @@ Public Class frmLogin
                 ' compared only after EncDec.EncryptData, so stored passwords must use the same
                 ' encryption.
                 If objUser.CanLogIn(txtUserName.Text.Trim(), EncDec.EncryptData(txtPassword.Text.Trim()), intGlobalUserID, strDbtype, strGlobalUsertype) = -1 Then
-                    ' Read the user name before Me.Dispose below. Nothing after the dispose should
+                    ' Read the user name before Me.Close below. Nothing after the close should
                     ' touch this form's controls.
                     strLoginUser_Name = txtUserName.Text.Trim
-                    Me.Dispose()
+                    Me.Close()
                     Dim userhome As UserControl_Home
                     ' The wizard is modal, so the home screen and the server start wait until it
                     ' closes.
@@ -72,7 +72,7 @@ Public Class frmLogin
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     Private Sub lbl_Setting_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)

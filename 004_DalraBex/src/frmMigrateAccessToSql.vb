@@ -45,7 +45,7 @@ Public Class frmMigrateAccessToSql
             ' keeps the form open.
             If Not strDatabaseType = "SQL" Then
                 MessageBox.Show(("Please configure DalraBex with SQL Server for migration Access to SQL"), "Require", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                Me.Dispose()
+                Me.Close()
             End If
             ' Process stays disabled until a file is chosen through Browse.
             btnImport.Enabled = False
@@ -98,7 +98,7 @@ Public Class frmMigrateAccessToSql
                     End If
                     df.Dispose()
                     MessageBox.Show("Data migrated successfully", "Migrated", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    Me.Dispose()
+                    Me.Close() : Me.Dispose()
                 End If
             End If
         Catch ex As Exception
@@ -354,7 +354,7 @@ Public Class frmMigrateAccessToSql
     End Sub
 
     Private Sub btn_Exit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_Exit.Click
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     Private Sub btn_Browse_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_Browse.Click

@@ -552,7 +552,7 @@ Partial Public Class frmPunchDownload
             Else
                 ' blnDownload is set before the form is disposed.
                 blnDownload = True
-                Dispose()
+                Close() : Dispose()
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)

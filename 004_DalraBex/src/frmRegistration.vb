@@ -425,11 +425,11 @@ Partial Public Class frmRegistration
 
         ElseIf strActStatus = String.Empty Then
 
-            Me.Dispose()
+            Me.Close() : Me.Dispose()
 
         ElseIf strActStatus = "A" Then
 
-            Me.Dispose()
+            Me.Close() : Me.Dispose()
 
         End If
 

@@ -84,7 +84,7 @@ Public Class frmReportsViewer
 
         ' Disposing the form also closes it. The designer Dispose then releases the viewer and the
         ' other controls.
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     Private Sub LoadEmployee(ByVal intCaller As Integer, Optional ByVal strEmpID As String = "", Optional ByVal dtpFrom As Date = Nothing, Optional ByVal dtTo As Date = Nothing, _

@@ -226,7 +226,7 @@ Public Class frmWizard
                 blnDevice = False
                 ' Closes the wizard after the device page is saved. blnWizardOn has already been
                 ' cleared.
-                Dispose()
+                Close() : Dispose()
             End If
         Catch ex As Exception
             ' Any exception on any page clears blnWizardOn and shows only the message. The page

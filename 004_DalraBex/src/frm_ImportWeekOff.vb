@@ -555,6 +555,6 @@ Public Class frm_ImportWeekOff
 
     End Sub
     Private Sub btn_Exit_Click(sender As Object, e As EventArgs) Handles btnExit.Click
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 End Class

@@ -52,6 +52,25 @@ Public Class GraphViewerTests
         Assert.Equal("14:Left Employee : 0,Live Employee : " & intSouth, lst(3))
     End Sub
 
+    ''' <summary>Exit ends the viewer the home's chart buttons show with ShowDialog, and the window behind it works again.</summary>
+    <Fact>
+    Public Sub Exit_EndsTheDialogAndEnablesTheWindowBehind()
+        Dim blnEnabled As Boolean
+        Ui.Run(Sub()
+                   Using main As Form = Ui.Open(New Form)
+                       Call New frmGraphViewer("TODAY_PRESENT", "Today Present/Absent", True, True, "SQL").ShowDialog()
+                       blnEnabled = main.Enabled
+                   End Using
+               End Sub,
+               Function(f)
+                   If Not TypeOf f Is frmGraphViewer Then Return False
+                   ' No DoEvents after it: that would take the message that ends the dialog's loop.
+                   Ui.Find(Of Button)(f, "btn_Exit").PerformClick()
+                   Return True
+               End Function)
+        Assert.True(blnEnabled)
+    End Sub
+
     ''' <summary>A chart of the caller's query (the home's branch wise employees) redraws on Refresh.</summary>
     <Fact>
     Public Sub QueryChart_ShowsTheQuerysRows()

@@ -7,7 +7,7 @@ Imports Xunit
 ''' <summary>
 ''' The start of DalraBex (My.Application with TimeMain as main form, TimeMain.Admin_Load) on a machine
 ''' without start_up.ini and without licence: the database configuration dialog, then the licence gate,
-''' which stays closed.
+''' which stays closed; and on one whose database refuses the login: the request to restart.
 ''' </summary>
 <Collection("Database")>
 Public Class StartTests
@@ -23,16 +23,14 @@ Public Class StartTests
         m_Variable.intGlobalUserID = 0
         Dim main As MethodInfo = GetType(TimeMain).Assembly.EntryPoint
         Assert.Equal("DalraBex.My.MyApplication", main.DeclaringType.FullName)
-        ' Admin_Load disposes the main window when the start ends before it shows: Mono reports that as
-        ' ObjectDisposedException out of Application.Run.
-        Return Ui.Run(Sub() Assert.Throws(Of ObjectDisposedException)(
-                          Sub()
-                              Try
-                                  main.Invoke(Nothing, New Object() {New String() {}})
-                              Catch ex As TargetInvocationException
-                                  Throw ex.InnerException
-                              End Try
-                          End Sub), onDialog)
+        ' The start ends in Admin_Load, before the main window shows; the program ends without an exception.
+        Return Ui.Run(Sub()
+                          Try
+                              main.Invoke(Nothing, New Object() {New String() {}})
+                          Catch ex As TargetInvocationException
+                              Throw ex.InnerException
+                          End Try
+                      End Sub, onDialog)
     End Function
 
     Private Function Count(ByVal strTable As String) As Integer
@@ -40,6 +38,20 @@ Public Class StartTests
             Return CInt(dev.ExecuteProcedure("select count(*) from " & strTable, "SQL").Rows(0)(0))
         End Using
     End Function
+
+    ''' <summary>A start whose database refuses the login asks for a restart and ends.</summary>
+    <Fact>
+    Public Sub ADatabaseThatCannotBeReachedEndsTheProgram()
+        Dim strIni As String = Path.Combine(Application.StartupPath, "start_up.ini")
+        IOFunction.SaveEncriptFile(strIni, "SQL^SQL SERVER^NO^" & Server & "^" & User & "^wrong^Server")
+        Dim strGlobals() As String = {m_Variable.G_strDbPassword, m_Variable.G_strDatabaseNm, m_Variable.G_ConString}
+        Try
+            Assert.Equal({"Restart DalraBex: Please restart application...."}, Start(Nothing))
+        Finally
+            File.Delete(strIni)
+            m_Variable.G_strDbPassword = strGlobals(0) : m_Variable.G_strDatabaseNm = strGlobals(1) : m_Variable.G_ConString = strGlobals(2)
+        End Try
+    End Sub
 
     <Fact>
     Public Sub ConfiguresTheDatabaseFromNothingAndStopsAtTheLicenceGate()

@@ -22,5 +22,11 @@ Namespace My
         Protected Overrides Sub OnCreateSplashScreen()
             Me.SplashScreen = Global.DalraBex.frmSplash
         End Sub
+
+        ' Where TimeMain's Load ends the program (Me.Dispose, Application.Exit), Mono then goes on to
+        ' show the closed window. Any other failure still ends the program.
+        Private Sub MyApplication_UnhandledException(ByVal sender As Object, ByVal e As Global.Microsoft.VisualBasic.ApplicationServices.UnhandledExceptionEventArgs) Handles Me.UnhandledException
+            If Not TypeOf e.Exception Is ObjectDisposedException Then Global.System.Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(e.Exception).Throw()
+        End Sub
     End Class
 End Namespace
