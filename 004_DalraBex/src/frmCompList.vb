@@ -353,7 +353,7 @@ Public Class frmCompList
             blnNew = False
             blnEdit = False
         Else
-            Dispose()
+            Close() : Dispose()
         End If
     End Sub
 
