@@ -87,7 +87,7 @@ Public Class frmAutoDown
             Dim dtLog As Date
             Dim blnRead As Boolean
             If objSdk Is Nothing Then
-                blnRead = (mdlPublic.FK_LoadGeneralLogData(1, 0) = 1)
+                blnRead = (mdlPublic.FK_LoadGeneralLogData(1, 1) = 1)
             Else
                 blnRead = objSdk.AxSBXPC.ReadGeneralLogData(intMachine)
             End If

@@ -430,16 +430,17 @@ Partial Public Class frmPunchDownload
     End Function
 
     ''' <summary>
-    ''' Downloads the log of an S-F1K or S-F2K face terminal: the records of the picked days, asked for
-    ''' with Download_hanvonLog's GetRecord command, each added as one Emp_Punch and one Tbl_Punch
-    ''' row as Download_Punch adds them. Returns False when the terminal does not answer.
+    ''' Downloads the log of an S-F1K or S-F2K face terminal: its new records with "New Punch" ticked,
+    ''' else the records of the picked days, asked for with Download_hanvonLog's GetRecord command,
+    ''' each added as one Emp_Punch and one Tbl_Punch row as Download_Punch adds them. Returns False
+    ''' when the terminal does not answer.
     ''' </summary>
     Private Function Download_HanvonPunch(ByVal strIpAddress As String, ByVal intPortNum As Integer, ByVal intPassword As String) As Boolean
         Dim retStr As String = ""
         Dim retLen As UInt32 = 0
         Dim Total_cnt As Integer = 0
         Dim devInfo As String = mHanFace.GetDeviceInfo(strIpAddress, intPortNum, intPassword)
-        Dim cmdStr As String = "GetRecord(start_time= """ & dtpFrom.Value.Date.ToString("yyyy-MM-dd HH:mm:ss") & """end_time=""" & dtpTo.Value.Date.AddDays(1).AddSeconds(-1).ToString("yyyy-MM-dd HH:mm:ss") & """)"
+        Dim cmdStr As String = If(blnNewRec, "GetRecord()", "GetRecord(start_time= """ & dtpFrom.Value.Date.ToString("yyyy-MM-dd HH:mm:ss") & """end_time=""" & dtpTo.Value.Date.AddDays(1).AddSeconds(-1).ToString("yyyy-MM-dd HH:mm:ss") & """)")
         Try
             lblMessage.Visible = True
             LabelTotal.Visible = True

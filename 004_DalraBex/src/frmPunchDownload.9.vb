@@ -494,9 +494,9 @@ Partial Public Class frmPunchDownload
             ' cbxNew only picks the log set requested from the device. Whether the date range
             ' applies below depends on blnNewRec.
             If cbxNew.Checked = True Then
-                LastLogCond = 1 'DF_ALL_LOG_DATA
+                LastLogCond = 1 'DF_NEW_LOG_DATA
             Else
-                LastLogCond = 0 ' DF_NEW_LOG_DATA
+                LastLogCond = 0 ' DF_ALL_LOG_DATA
             End If
 
 

@@ -18,8 +18,8 @@ namespace zkemkeeper
         public bool GetLastError(ref int dwErrorCode) { N._GetLastError(ref dwErrorCode, 0); return true; }
         public bool RefreshData(int dwMachineNumber) => N._EnableDevice(dwMachineNumber, 1);
 
-        public bool ReadGeneralLogData(int dwMachineNumber) => N.FK_LoadGeneralLogData(0, 0) == 1;
-        public bool ReadAllGLogData(int dwMachineNumber) => N.FK_LoadGeneralLogData(0, 1) == 1;
+        public bool ReadGeneralLogData(int dwMachineNumber) => N.FK_LoadGeneralLogData(0, 1) == 1;
+        public bool ReadAllGLogData(int dwMachineNumber) => N.FK_LoadGeneralLogData(0, 0) == 1;
 
         public bool SSR_GetGeneralLogData(int dwMachineNumber, ref string dwEnrollNumber, ref int dwVerifyMode, ref int dwInOutMode, ref int dwYear, ref int dwMonth, ref int dwDay, ref int dwHour, ref int dwMinute, ref int dwSecond, ref int dwWorkCode)
         {

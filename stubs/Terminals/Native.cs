@@ -39,7 +39,7 @@ namespace Terminals
         [DllImport(Lib)] public static extern void _XML_AddInt([MarshalAs(UnmanagedType.LPStr)] ref string xml, string tag, int value);
         [DllImport(Lib)] public static extern bool _XML_ParseBinaryLong(string xml, string tag, IntPtr buf, int len);
 
-        [DllImport(Lib)] public static extern int FK_LoadGeneralLogData(int h, int all);
+        [DllImport(Lib)] public static extern int FK_LoadGeneralLogData(int h, int mark);
         [DllImport(Lib)] public static extern int FK_GetGeneralLogData(int h, ref int enroll, ref int verify, ref int inout, ref double date);
         [DllImport(Lib)] public static extern int FK_GetEnrollPhoto(int h, int enroll, IntPtr data, ref int size);
         [DllImport(Lib)] public static extern int FK_SetEnrollPhoto(int h, int enroll, IntPtr data, int size);

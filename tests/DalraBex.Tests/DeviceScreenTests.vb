@@ -80,6 +80,7 @@ Public Class DeviceScreenTests
     <InlineData("Face and Finger", "S-FBD4K")>
     <InlineData("Face", "S-FB5K")>
     <InlineData("Standard", "S-B7C")>
+    <InlineData("Face", "S-F1K")>
     Public Sub NewPunchesAreDownloadedSavedAndProcessed(ByVal strBrand As String, ByVal strProduct As String)
         Dim strDir As String = Terminal(1, strBrand, strProduct, "SN1",
                                         "101 | 2024-03-05 09:01:00 | 1 | 0 | ", "102 | 2024-03-05 09:05:00 | 1 | 0 | ", "101 | 2024-03-05 18:02:00 | 1 | 1 | ")
@@ -478,6 +479,28 @@ Public Class DeviceScreenTests
                    Return True
                End Function
     End Function
+
+    <Theory>
+    <InlineData("Standard", "S-B100")>
+    <InlineData("Standard", "S-B8CB")>
+    Public Sub BackupAfterTheDeviceInfoListsEveryEnrolment(ByVal strBrand As String, ByVal strProduct As String)
+        Enrol(Terminal(1, strBrand, strProduct, "SN1"), 0)
+        Dim intRows As Integer = -1
+        Ui.Run(Sub()
+                   Dim frm As frmDevAdmin = DevAdmin()
+                   Ui.Click(frm, "btnGetDevInfo")
+                   Ui.Click(frm, "btnDownloadEmp")
+                   frm.Close()
+               End Sub, Function(f)
+                            If Not TypeOf f Is frmEmpUpDown Then Return False
+                            f.BeginInvoke(Sub()
+                                              intRows = Ui.Find(Of DataGridView)(f, "dgvDisp").Rows.Count
+                                              f.Close()
+                                          End Sub)
+                            Return True
+                        End Function)
+        Assert.Equal(2, intRows)
+    End Sub
 
     <Theory>
     <InlineData("Standard", "S-B100", "0")>

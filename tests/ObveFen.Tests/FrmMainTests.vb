@@ -55,13 +55,21 @@ Public Class FrmMainTests
     End Sub
 
     <Fact>
-    Public Sub StartPollsEveryTerminalAndStoresTodaysLogs()
+    Public Sub StartPollsEveryTerminalAndStoresTodaysLogsOnce()
         S.Execute("delete from Tran_DeviceAttRec")
+        S.Terminals()
         Dim lastPunch As String = Nothing
         Setup.OnUiThread(Sub()
                              Using frm As New FrmMain
                                  Setup.Raise(frm, "cmdStartMonitoring_Click")
                                  lastPunch = Setup.Part(Of Label)(frm, "lblLastPunchDtls").Text
+                                 Setup.Raise(frm, "cmdStopMonitoring_Click")
+                             End Using
+                         End Sub)
+        ' A second poll finds no new logs on the terminals and stores nothing again.
+        Setup.OnUiThread(Sub()
+                             Using frm As New FrmMain
+                                 Setup.Raise(frm, "cmdStartMonitoring_Click")
                                  Setup.Raise(frm, "cmdStopMonitoring_Click")
                              End Using
                          End Sub)

@@ -37,12 +37,8 @@ Public Class Setup
                 "(3,'3','Lab',1,'IN','COMM PORT','FP','',0,9600,0,3,'Active','F7','')," &
                 "(4,'4','Dock',1,'IN','NETWORK','FP','127.0.0.1',5006,0,0,0,'Active','F7','')")
 
-        ' Terminal 4 has no address of its own: it is reached only over the connection it dials in.
         devices = Path.Combine(Path.GetTempPath(), Name)
-        Terminal(devices, "door1", "machine=1|ip=127.0.0.1|port=5005", "1001|2020-01-01 08:00:00|1|0", "1001|" & Today & " 08:07:09|1|0")
-        Terminal(devices, "usb2", "machine=2|usb=1", "1002|" & Today & " 09:00:00|3|1")
-        Terminal(devices, "com3", "machine=3|comport=3", "1003|" & Today & " 10:00:00|2|0")
-        Terminal(devices, "door4", "machine=4", "1004|" & Today & " 11:00:00|1|0")
+        Terminals()
         Environment.SetEnvironmentVariable("DALRABEX_DEVICES", devices)
 
         Dim variables As New Autodown.mVariable
@@ -53,6 +49,15 @@ Public Class Setup
     Public Sub Dispose() Implements IDisposable.Dispose
         File.Delete(Application.StartupPath & "\start_up.ini")
         Directory.Delete(devices, True)
+    End Sub
+
+    ''' <summary>Writes the terminals' folders afresh, none of their logs read yet.</summary>
+    Public Sub Terminals()
+        ' Terminal 4 has no address of its own: it is reached only over the connection it dials in.
+        Terminal(devices, "door1", "machine=1|ip=127.0.0.1|port=5005", "1001|2020-01-01 08:00:00|1|0", "1001|" & Today & " 08:07:09|1|0")
+        Terminal(devices, "usb2", "machine=2|usb=1", "1002|" & Today & " 09:00:00|3|1")
+        Terminal(devices, "com3", "machine=3|comport=3", "1003|" & Today & " 10:00:00|2|0")
+        Terminal(devices, "door4", "machine=4", "1004|" & Today & " 11:00:00|1|0")
     End Sub
 
     Private Shared Sub Terminal(ByVal root As String, ByVal name As String, ByVal device As String, ByVal ParamArray logs As String())

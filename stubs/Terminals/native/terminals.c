@@ -367,7 +367,9 @@ static long logphoto(long pos, unsigned char **out)
 
 static char *dupstr(const char *s) { char *r = malloc(strlen(s) + 1); strcpy(r, s); return r; }
 
-/* Hands a string back through a ByRef String (LPStr) parameter. */
+/* Hands a string back through a ByRef String (LPStr) parameter. Mono passes in a copy it made
+ * with malloc and, after the call, frees with free whatever the parameter then points to: the
+ * copy passed in is the callee's to free, the one handed back Mono's. */
 static void outstr(char **p, const char *s) { free(*p); *p = dupstr(s); }
 
 /* ---------------------------------------------------------------- terminals that dial in */
@@ -469,7 +471,8 @@ int FK_GetMACAddress(intptr_t sock, char **mac)
 
 int FK_EnableDevice(int h, int flag) { return cur[0] ? FK_OK : FK_FAIL; }
 
-int FK_LoadGeneralLogData(int h, int all) { return cur[0] && loadlogs(all == 0) ? FK_OK : FK_FAIL; }
+/* Read mark 1 hands out the new logs (moving readmark), 0 every log. */
+int FK_LoadGeneralLogData(int h, int mark) { return cur[0] && loadlogs(mark == 1) ? FK_OK : FK_FAIL; }
 
 int FK_GetGeneralLogData(int h, int *enroll, int *verify, int *inout, double *date)
 {
@@ -1258,7 +1261,8 @@ static void rput(const char *fmt, const char *a, const char *b)
 
 /* Answers one text command: GetDeviceInfo(), GetEmployeeID(), GetEmployee(id=""),
  * SetEmployee(...), SetNameTable(id="name" ...), InitDeviceAdmin(), GetRecord(start_time=""
- * end_time=""). The answer is Return(result="success" ...) or Return(result="failed"). */
+ * end_time="") (without a time range: the new records, moving readmark). The answer is
+ * Return(result="success" ...) or Return(result="failed"). */
 int HwDev_Execute(const char *devinfo, int devlen, const char *send, int sendlen, char **recv, unsigned int *recvlen, void *done)
 {
     char ip[64] = "", port[16] = "", v[256], cmd[65536], *face = NULL;
@@ -1311,7 +1315,7 @@ int HwDev_Execute(const char *devinfo, int devlen, const char *send, int sendlen
         char from[32] = "", to[32] = "", t[32];
         hval(cmd, "start_time", from, sizeof from);
         hval(cmd, "end_time", to, sizeof to);
-        loadlogs(0);
+        loadlogs(!*from && !*to);
         for (int i = 0; i < nls; i++) {
             fmttime(ls[i].t, t, sizeof t);
             if ((*from && strcmp(t, from) < 0) || (*to && strcmp(t, to) > 0)) continue;
