@@ -476,6 +476,7 @@ namespace Autodown
                     try
                     {
                         cn.Open();
+                        blnConnected = true;
                     }
                     catch (OleDbException)
                     {
@@ -486,7 +487,7 @@ namespace Autodown
                         MessageBox.Show("Sorry...! Could Connect to server", "Try Again", MessageBoxButtons.OK);
                     }
                 }
-                return true;
+                return blnConnected;
             }
             if (G_strDbServer.ToUpper() == "SQL")
             {
@@ -882,7 +883,7 @@ namespace Autodown
                         if (strSender == "SMTP" )
                             SendEmail(strEmailHost, strEmailUser, strEmailPwd, email, "", "", "DalraBex Real Time Attendance", strTmplOutput, "", ref strErrMsg,s_PunchDateReformat, Convert.ToInt32(strEmailPort), "DalraBex-No-Reply");
                         else if (strSender == "OUTLOOK2007")
-                        sendEMailOutlook7(strEmailUser, "DalraBex Real Time Attendance", strTmplOutput, "", ref strErrMsg, s_PunchDateReformat, "DalraBex-No-Reply");
+                        sendEMailOutlook7(email, "DalraBex Real Time Attendance", strTmplOutput, "", ref strErrMsg, s_PunchDateReformat, "DalraBex-No-Reply");
                     }
                 }
             }
@@ -1487,7 +1488,7 @@ namespace Autodown
                 trans = cn.BeginTransaction();
                 cmd.Connection = cn;
                 cmd.Transaction = trans;
-                cmd.Parameters.Add("@punch_img", OleDbType.LongVarBinary, 8032).Value = punch_img;
+                cmd.Parameters.Add("@punch_img", OleDbType.LongVarBinary, punch_img.Length).Value = punch_img;
 
                 cmd.CommandText = "select iif(isnull(employee_id),0,employee_id) as employee_id,iif(isnull(comp_id),0,comp_id) as comp_id,iif(isnull(shift_id),0,shift_id) as shift_id from employees where card_no='" + cardno.ToString() + "'";
                 InitializeDataAdapter(cmd, "ACCESS");

@@ -46,7 +46,7 @@ namespace Autodown.Tests
             db.Execute(@"delete from App_Config; delete from tbl_TemplateConfig; delete from tbl_sms_api; delete from tbl_smsapi_tran; delete from Emailsetup;
                 insert into tbl_sms_api (sno, id, name, short_name, api) values (1, 1, 'Local', 'LOC', '" + gatewayUrl + @"send?to=MOBILE&text=MESSAGE');
                 insert into tbl_smsapi_tran (sno, mst_id, tag, field_name, is_fixed) values (1, 1, 'Recipient', 'MOBILE', 0), (2, 1, 'Message', 'MESSAGE', 0);
-                insert into Emailsetup (is_default, sender, username, password, smtp_server, smtp_port) values ('YES', 'OUTLOOK2007', 'manager@localhost', 'x', '127.0.0.1', 25);");
+                insert into Emailsetup (is_default, sender, username, password, smtp_server, smtp_port) values ('YES', 'OUTLOOK2007', 'attendance@localhost', 'x', '127.0.0.1', 25);");
         }
 
         public void Dispose()
