@@ -399,6 +399,8 @@ namespace Autodown
                 this.LblTotalRecords.Text = "Total Rec.: " + p_dsPunch.Tables[0].Rows.Count.ToString();
                 this.LblTotalNormalRecords.Text = "Normal Temperature Rec.: " + p_dsPunch.Tables[0].Rows.Count.ToString();
                 this.LblTotalAbnormalRecords.Text = "Abnormal Temperature Rec.: " + p_dsPunchUnverifed.Tables[0].Rows.Count.ToString();
+                this.listViewNormal.Items.Clear();
+                this.listViewAbNormal.Items.Clear();
                 if (p_dsPunch.Tables[0].Rows.Count > 0)
                 {
                     

@@ -97,6 +97,10 @@ namespace Autodown.Tests
                     Assert.Equal("Temperature :37°C", Ui.Find<ListView>(form, "listViewNormal").Items[0].SubItems[2].Text);
 
                     grid["chk", 2].Value = 0;
+                    grid["chk", 1].Value = 1;
+                    Ui.Tick(form, "timerControl");
+                    Assert.Empty(Ui.Find<ListView>(form, "listViewNormal").Items);
+                    grid["chk", 1].Value = 0;
                     Ui.Tick(form, "timerControl");
                 }
             });
