@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 
 ' The row-change delegates of every table of MyReport_New and the row event classes that the
-' other pieces do not hold (MyReport_New.41.Designer.vb ends after Dt_PercentageRowChangeEvent).
+' other pieces do not hold (MyReport_New.IrregularRow.RowChangeEvents.Designer.vb ends after Dt_PercentageRowChangeEvent).
 Partial Public Class MyReport_New
     Inherits Global.System.Data.DataSet
     
