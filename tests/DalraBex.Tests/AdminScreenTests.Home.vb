@@ -1,7 +1,7 @@
 Imports DalraBex
 Imports Xunit
 
-' The database backup and restore of the home screen (UserControl_Home.4.vb).
+' The database backup and restore of the home screen (UserControl_Home.BackupRestore.vb).
 Partial Public Class AdminScreenTests
 
     <Fact>
