@@ -70,10 +70,10 @@ Public Class DALCompany
 
     Public Function GetMaxCompanyID(Optional ByVal strDbType As String = "SQL") As Integer
         Try
-            Dim maxID As New DataSet
+            Dim dsCompany As New DataSet
             SQL = "Select Max(id) as MaxID from company_detail"
-            FillDataSet(maxID, "Company", strDbType)
-            Return CInt(Val(maxID.Tables("Company").Rows(0)("MaxID").ToString()) + 1)
+            FillDataSet(dsCompany, "Company", strDbType)
+            Return CInt(Val(dsCompany.Tables("Company").Rows(0)("MaxID").ToString()) + 1)
         Catch ex As Exception
             Throw New Exception(ex.Message, ex.InnerException)
         End Try
