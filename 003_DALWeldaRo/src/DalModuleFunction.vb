@@ -42,7 +42,7 @@ Public Module DalModuleFunction
 
     ''' <summary>The condition keeping on strCol the employees of strEmpID (a table name or a list of ids).</summary>
     Private Function EmpIn(ByVal strCol As String, ByVal strEmpID As String) As String
-        Dim strList As String = Convert.ToString(strEmpID).Trim.TrimEnd(","c)
+        Dim strList As String = strEmpID.Trim.TrimEnd(","c)
         Dim strIds As String = IdList(strList)
         If strIds <> "" Then Return strCol & " in (" & strIds & ")"
         Return strCol & " in (select employee_id from [" & strList & "])"
@@ -50,22 +50,22 @@ Public Module DalModuleFunction
 
     ''' <summary>strList as a list of integers, or "" when it is not one.</summary>
     Private Function IdList(ByVal strList As String) As String
-        Dim aryIds() As String = Convert.ToString(strList).Split(","c)
+        Dim aryIds() As String = strList.Split(","c)
         Dim intId As Integer
-        If Convert.ToString(strList).Trim = "" OrElse Not Array.TrueForAll(aryIds, Function(s) Integer.TryParse(s.Trim, intId)) Then Return ""
+        If strList.Trim = "" OrElse Not Array.TrueForAll(aryIds, Function(s) Integer.TryParse(s.Trim, intId)) Then Return ""
         Return String.Join(",", Array.ConvertAll(aryIds, Function(s) CInt(s.Trim).ToString))
     End Function
 
     ''' <summary>" and strCol=?" with strValue added to values, or "" when strValue is empty or ALL.</summary>
     Private Function AndIs(ByVal strCol As String, ByVal strValue As String, ByVal values As List(Of Object)) As String
-        If Convert.ToString(strValue).Trim = "" OrElse strValue.Trim.ToUpper = "ALL" Then Return ""
+        If strValue.Trim = "" OrElse strValue.Trim.ToUpper = "ALL" Then Return ""
         values.Add(strValue)
         Return " and " & strCol & "=?"
     End Function
 
     ''' <summary>" and strCol in (ids)" for a list of ids in strIds, or "" when it is empty, 0 or ALL.</summary>
     Private Function AndIn(ByVal strCol As String, ByVal strIds As String) As String
-        Dim strList As String = IdList(Convert.ToString(strIds).Trim.TrimEnd(","c))
+        Dim strList As String = IdList(strIds.Trim.TrimEnd(","c))
         If strList = "" OrElse strList = "0" Then Return ""
         Return " and " & strCol & " in (" & strList & ")"
     End Function
@@ -132,7 +132,7 @@ Public Module DalModuleFunction
 
     ''' <summary>When strCond5 is F, turns the Celsius temperatures in the columns into Fahrenheit.</summary>
     Private Sub ToFahrenheit(ByVal dt As DataTable, ByVal strCond5 As String, ByVal ParamArray aryCols() As String)
-        If Not Convert.ToString(strCond5).Trim.ToUpper.StartsWith("F") Then Return
+        If Not strCond5.Trim.ToUpper.StartsWith("F") Then Return
         For Each row As DataRow In dt.Rows
             For Each strCol As String In aryCols
                 Dim dblC As Double
@@ -204,7 +204,7 @@ Public Module DalModuleFunction
     Public Function sp_GetEmployee4Restore(ByVal strConstring As String, ByVal deviceID As String, ByVal strTag As String, Optional ByVal strDbType As String = "ACCESS") As DataTable
         Const strWho As String = "0 as chk,iif(isnull(e.employee_code),'',e.employee_code) as employee_code,"
         Const strName As String = "iif(isnull(e.employee_fname),'NA',e.employee_fname & ' ' & e.employee_lname) as name,iif(isnull(b.name),'',b.name) as location,iif(isnull(e.dev_admin),'USER',e.dev_admin) as dev_admin,"
-        Select Case Convert.ToString(strTag).ToLower
+        Select Case strTag.ToLower
             Case "restore"
                 Const strRow As String = "iif(isnumeric(m.Enroll_No),right(string(49,'0') & m.Enroll_No,49),m.Enroll_No)"
                 Return JetTable(strConstring, "Emp", "select " & strWho & "m.Enroll_No as card_no," & strName & strRow & " as row_num,m.Device_Id,m.Enroll_No,m.Finger_No,iif(isnull(m.Privilige_),0,m.Privilige_) as Privilige," &
@@ -217,7 +217,7 @@ Public Module DalModuleFunction
             Case Else
                 Const strRow As String = "iif(isnumeric(e.employee_code),right(string(49,'0') & e.employee_code,49),e.employee_code)"
                 Return JetTable(strConstring, "Emp", "select 0 as chk,e.employee_code,e.card_no,e.employee_fname & ' ' & e.employee_lname as name,iif(isnull(b.name),'',b.name) as location,iif(isnull(e.dev_admin),'USER',e.dev_admin) as dev_admin," & strRow & " as row_num" &
-                    " from employees e left join branch_master b on e.branch_id=b.id where ?='na' or e.card_no in (select Enroll_No from Mst_DevBackup where Device_Id=?) order by " & strRow, Convert.ToString(strTag).ToLower, deviceID)
+                    " from employees e left join branch_master b on e.branch_id=b.id where ?='na' or e.card_no in (select Enroll_No from Mst_DevBackup where Device_Id=?) order by " & strRow, strTag.ToLower, deviceID)
         End Select
     End Function
 
@@ -844,7 +844,7 @@ Public Module DalModuleFunction
 
     ''' <summary>True when leave type intLeaveId is of Cond2 (all types when it is empty or 0).</summary>
     Private Function OfType(ByVal intLeaveId As Integer, ByVal Cond2 As String) As Boolean
-        Dim strType As String = Convert.ToString(Cond2).Trim
+        Dim strType As String = Cond2.Trim
         Return strType = "" OrElse strType = "0" OrElse intLeaveId.ToString = strType
     End Function
 
@@ -1174,7 +1174,7 @@ Public Module DalModuleFunction
             " where " & EmpIn("a.employee_id", strEmpID) & " order by " & ROW_NUM)
         Dim dt As DataTable = AddColumns(New DataTable("Salary_Report"), "sno", GetType(Integer), "Field_Name", GetType(String), "Field_Value", GetType(String), "employee_id", GetType(Integer), "Employee Code", GetType(String),
                                          "VBranch", GetType(String), "VDepartment", GetType(String), "VDesignation", GetType(String), "VMachine No", GetType(String))
-        Dim aryFields() As String = Array.ConvertAll(Convert.ToString(Cond1).Split(","c), Function(s) s.Trim.Trim("["c, "]"c))
+        Dim aryFields() As String = Array.ConvertAll(Cond1.Split(","c), Function(s) s.Trim.Trim("["c, "]"c))
         For Each row As DataRow In dtEmp.Rows
             For i As Integer = 0 To aryFields.Length - 1
                 If Not dtEmp.Columns.Contains(aryFields(i)) OrElse IsDBNull(row(aryFields(i))) Then Continue For
