@@ -1,5 +1,5 @@
 // Stand-in for the Oracle data provider Oracle.DataAccess.Client (unmanaged ODP.NET), which
-// cannot be had here: only the members that 003_DALWeldaRo (DALBase) and 004 (ModSql) call.
+// cannot be had here: only the members that DALWeldaRo (DALBase) and DalraBex (ModSql) call.
 // There is no Oracle server either. Every call is handed on through SqlClient to the SQL Server
 // that holds the same data (stubs/SqlServer):
 //  - the connection string is passed on; a Data Source written the Oracle way, host:port/service
