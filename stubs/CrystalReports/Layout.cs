@@ -212,7 +212,7 @@ namespace CrystalDecisions
                 {
                     rtf.Append(@"\trowd\trgaph60");
                     for (int c = 0; c < line.Cells.Length; c++)
-                        rtf.Append(@"\cellx").Append((int)((c + 1 < line.X.Length ? line.X[c + 1] : line.X[c] + 60 * FontSize * 0.6) * 20));
+                        rtf.Append(@"\cellx").Append((int)((c + 1 < line.X.Length ? line.X[c + 1] : line.X[c] + 60 * FontSize * CharWidth) * 20));
                     foreach (var cell in line.Cells)
                         rtf.Append(@"\pard\intbl").Append(line.Bold ? @"\b " : " ").Append(RtfText(cell)).Append(line.Bold ? @"\b0" : "").Append(@"\cell");
                     rtf.Append("\\row\n");
