@@ -484,7 +484,7 @@ int FK_GetGeneralLogData(int h, int *enroll, int *verify, int *inout, double *da
     *verify = (int)l->verify;
     *inout = (int)l->inout;
     localtime_r(&l->t, &tm);                  /* OLE date: days since 1899-12-30 */
-    *date = (double)(timegm(&tm) / 86400.0) + 25569.0;
+    *date = timegm(&tm) / 86400.0 + 25569.0;
     return FK_OK;
 }
 
@@ -632,7 +632,7 @@ int FK_GetDeviceTime(int h, double *date)
     time_t t = devnow();
     if (!cur[0]) return FK_FAIL;
     localtime_r(&t, &tm);
-    *date = (double)(timegm(&tm) / 86400.0) + 25569.0;
+    *date = timegm(&tm) / 86400.0 + 25569.0;
     return FK_OK;
 }
 
