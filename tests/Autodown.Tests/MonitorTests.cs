@@ -76,7 +76,7 @@ namespace Autodown.Tests
                 {
                     form.Show();
                     var tabs = Ui.Find<TabControl>(form, "TB_ControlMain");
-                    tabs.SelectedTab = (TabPage)Ui.Find<Control>(form, "tp_Device");
+                    tabs.SelectedTab = Ui.Find<TabPage>(form, "tp_Device");
                     var grid = Ui.Find<DataGridView>(form, "dgvDev");
                     var search = Ui.Find<TextBox>(form, "txt_SearchDev");
                     var total = Ui.Find<Label>(form, "lbl_TotDev");
