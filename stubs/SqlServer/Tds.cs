@@ -36,8 +36,7 @@ sealed class TdsConnection : ISink
     const byte TokColMeta = 0x81, TokRow = 0xD1, TokDone = 0xFD, TokDoneProc = 0xFE, TokDoneInProc = 0xFF, TokError = 0xAA,
         TokInfo = 0xAB, TokEnv = 0xE3, TokLoginAck = 0xAD, TokRetStatus = 0x79, TokRetValue = 0xAC;
     static readonly byte[] Collation = { 0x09, 0x04, 0xD0, 0x00, 0x34 }; // LCID 1033, case-insensitive, sort 52 (code page 1252)
-    static readonly Encoding Ansi;
-    static TdsConnection() { Encoding.RegisterProvider(CodePagesEncodingProvider.Instance); Ansi = Encoding.GetEncoding(1252); }
+    static TdsConnection() { Encoding.RegisterProvider(CodePagesEncodingProvider.Instance); } // code page 1252 for TypeInfoIn
 
     readonly NetworkStream net;
     readonly Server server;
