@@ -272,7 +272,7 @@ Public Class FrmMain
 
     Private Sub AxRealSvrOcxTcp1_OnReceiveGLogTextAndImage(ByVal sender As System.Object, ByVal e As AxRealSvrOcxTcpLib._DRealSvrOcxTcpEvents_OnReceiveGLogTextAndImageEvent) Handles AxRealSvrOcxTcp1.OnReceiveGLogTextAndImage
         '--- Save the punch log
-        Dim jason As Newtonsoft.Json.Linq.JObject = Newtonsoft.Json.Linq.JObject.Parse(e.astrLogText)
+        Dim json As Newtonsoft.Json.Linq.JObject = Newtonsoft.Json.Linq.JObject.Parse(e.astrLogText)
         Dim Query As String
         Dim intval As Integer
         Dim blnqryok As Boolean
@@ -284,14 +284,14 @@ Public Class FrmMain
         Dim str As String()
         Dim lngId As Long
         Dim lngDeviceID As Long
-        ' A missing key makes jason(...) return Nothing, so ToString throws. The handler then
+        ' A missing key makes json(...) return Nothing, so ToString throws. The handler then
         ' exits before the terminal gets any response.
-        Dim log_id As String = jason("log_id").ToString()
-        Dim fk_user_id As String = jason("user_id").ToString()
-        Dim fk_device_id As String = jason("fk_device_id").ToString()
-        Dim verify_mode As String = jason("verify_mode").ToString()
-        Dim io_mode As String = jason("io_mode").ToString()
-        Dim io_time As String = jason("io_time").ToString()
+        Dim log_id As String = json("log_id").ToString()
+        Dim fk_user_id As String = json("user_id").ToString()
+        Dim fk_device_id As String = json("fk_device_id").ToString()
+        Dim verify_mode As String = json("verify_mode").ToString()
+        Dim io_mode As String = json("io_mode").ToString()
+        Dim io_time As String = json("io_time").ToString()
 
         ' io_time must be at least 14 characters in yyyyMMddHHmmss order, or Substring throws. It
         ' is rewritten as yyyy-MM-dd HH:mm:ss.
@@ -339,13 +339,13 @@ Public Class FrmMain
 
     Private Sub AxRealSvrOcxTcp1_OnReceiveGLogTextOnDoorOpen(ByVal sender As System.Object, ByVal e As AxRealSvrOcxTcpLib._DRealSvrOcxTcpEvents_OnReceiveGLogTextOnDoorOpenEvent) Handles AxRealSvrOcxTcp1.OnReceiveGLogTextOnDoorOpen
         '--- Save the punch log
-        Dim jason As Newtonsoft.Json.Linq.JObject = Newtonsoft.Json.Linq.JObject.Parse(e.astrLogText)
-        Dim log_id As String = jason("log_id")
-        Dim fk_user_id As String = jason("user_id")
-        Dim fk_device_id As String = jason("fk_device_id")
-        Dim verify_mode As String = jason("verify_mode")
-        Dim io_mode As String = jason("io_mode")
-        Dim io_time As String = jason("io_time")
+        Dim json As Newtonsoft.Json.Linq.JObject = Newtonsoft.Json.Linq.JObject.Parse(e.astrLogText)
+        Dim log_id As String = json("log_id")
+        Dim fk_user_id As String = json("user_id")
+        Dim fk_device_id As String = json("fk_device_id")
+        Dim verify_mode As String = json("verify_mode")
+        Dim io_mode As String = json("io_mode")
+        Dim io_time As String = json("io_time")
         Dim strDate As String
         strDate = io_time.Substring(0, 4) & "-" & io_time.Substring(4, 2) & "-" & io_time.Substring(6, 2) & " " & io_time.Substring(8, 2) & ":" & io_time.Substring(10, 2) & ":" & io_time.Substring(12, 2)
         showLogImage(e.astrLogImage)
@@ -359,8 +359,8 @@ Public Class FrmMain
         ' If "emergency" is missing, the Equals call on Nothing throws and the Catch adds mode
         ' "nothing". The "mode" key is left out only when emergency is exactly "yes".
         Try
-            emergency = jason("emergency")
-            is_support_string_id = jason("is_support_string_id")
+            emergency = json("emergency")
+            is_support_string_id = json("is_support_string_id")
             If emergency.Equals("yes") Then
             Else
                 responseObj.Add("mode", "nothing")
