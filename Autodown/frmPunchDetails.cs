@@ -404,8 +404,6 @@ namespace Autodown
                 if (p_dsPunch.Tables[0].Rows.Count > 0)
                 {
                     
-                    this.listViewNormal.Items.Clear();
-                    this.listViewAbNormal.Items.Clear();
                     this.listViewNormal.View = System.Windows.Forms.View.Tile;
                     this.listViewNormal.Sorting = System.Windows.Forms.SortOrder.Ascending;
                     System.Windows.Forms.ImageList ilNormal = new System.Windows.Forms.ImageList();
@@ -470,7 +468,6 @@ namespace Autodown
                 if (p_dsPunchUnverifed.Tables[0].Rows.Count > 0)
                 {
                     
-                    this.listViewAbNormal.Items.Clear();
                     this.listViewAbNormal.View = System.Windows.Forms.View.LargeIcon;
                     this.listViewAbNormal.CheckBoxes = false;
                     this.listViewAbNormal.FullRowSelect = true;
