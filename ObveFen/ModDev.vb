@@ -6,8 +6,8 @@ Imports System.Net
 Module ModDev
 
     Function Connect_PelvivelLocalAndRemote(ByRef mTcpList As List(Of Net.Sockets.TcpClient), lngDeviceCode As Long, strIpAddress As String, strCommunicationType As String, intPortNum As Int32, intPassword As UInt32, intCommPort As Integer, intbaudRate As Integer, strBrandNm As String, intLic As Int32, blnModem As Boolean) As Boolean
-        ' Starts at 1, so an unrecognised communication type reports success.
-        Dim lngHandle As Integer = 1
+        ' Starts at 0, so an unrecognised communication type reports failure.
+        Dim lngHandle As Integer = 0
         Dim strConnPass As String = "801"
         Dim lngDiallDelay As Long = 20
         Dim lngTimeout As Long = 3000
