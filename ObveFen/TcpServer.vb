@@ -79,6 +79,12 @@ Public Class TCPServer
                 ' Returning here ends the accept chain.
                 Return
 
+            Catch ex As SocketException
+
+                ' A client that drops while being accepted does not end the accept chain.
+                server.BeginAcceptTcpClient(AddressOf DoAccept, server)
+                Return
+
             End Try
             ' Post is asynchronous, so the handler may run after the next accept has already
             ' started.
@@ -140,12 +146,12 @@ Public Class TCPServer
             isConnected = False
             If Not IsNothing(server) Then
                 server.Stop()
-            End If
-            With server
-                .Stop()
+                With server
+                    .Stop()
 
-                isConnected = False
-            End With
+                    isConnected = False
+                End With
+            End If
         Catch ex As Exception
             isConnected = True
             MessageBox.Show(ex.Message, "TcpServer_Error_In_Disconnect", MessageBoxButtons.OKCancel)
@@ -159,9 +165,11 @@ Public Class TCPServer
     ' IDisposable
     Protected Overridable Sub Dispose(ByVal disposing As Boolean)
         Try
-            ' Only references are dropped here. The listener is stopped by Disconnect, not by this
-            ' method.
+            ' The listener is stopped here too, after isConnected is cleared so a pending DoAccept
+            ' callback returns early, and then the references are dropped.
             If Not Me.disposedValue Then
+                isConnected = False
+                If Not IsNothing(server) Then server.Stop()
                 sc = Nothing
                 server = Nothing
                 isConnected = False
