@@ -135,6 +135,7 @@ Public Class TcpServerClient
                         GridClientView.Items(i).SubItems(2).Text = VsPort
                         ' RemoveAt followed by Insert at the same index keeps the list position
                         ' matched to grid row i.
+                        MdlGeneral.ServerClient.TcpList(i).Close()
                         MdlGeneral.ServerClient.TcpList.RemoveAt(i)
                         MdlGeneral.ServerClient.TcpList.Insert(i, tcp)
                         Exit For
@@ -163,7 +164,7 @@ Public Class TcpServerClient
         ' lookup is tried again on the next connection.
         Dim StrMac As String = "00:00:00:00:00:00"
         For Each strEntry As String In mIPList
-            If Not strEntry.Contains(strIP) Then
+            If Not strEntry.StartsWith(strIP & " ") Then
                 Continue For
             End If
             ' Index 1 is the MAC because entries are written as IP, a space, then MAC.
@@ -415,6 +416,7 @@ Public Class TcpServerClient
                     ' skipped rather than stored.
                     If punchParts.Length = 9 Then
                         Dim blnInserted As Boolean = mVariable.insertPunchdata(strPunchData)
+                        ' A stored record comes back rewritten as the punch details, without carets.
                         If strPunchData.Contains("^") Then
                             My.Forms.FrmMain.lblLastPunchDtls.Text = ""
                         Else
