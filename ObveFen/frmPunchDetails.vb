@@ -12,7 +12,9 @@ Public Class frmPunchDetails
     Private Sub BorderPaint(sender As Object, e As PaintEventArgs)
         Dim ctrl As Control = DirectCast(sender, Control)
         If ctrl.Name = Me.Name Then
-            e.Graphics.DrawRectangle(New Pen(Color.Blue), New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
+            Using p As New Pen(Color.Blue)
+                e.Graphics.DrawRectangle(p, New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
+            End Using
         End If
         GC.Collect()
     End Sub
@@ -333,7 +335,7 @@ Public Class frmPunchDetails
 
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
@@ -343,7 +345,7 @@ Public Class frmPunchDetails
             func_RefreshGrid()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub btnMinimise_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMinimise.Click
