@@ -81,12 +81,12 @@ Partial Public Class DALDevice
 
                     Case 3 'frmAttData
                         If Convert.ToString(Cond4).ToUpper = "HALFDAY" Then
-                            SQL = "Exec MySP_DailyAttendance_Session '" & strEmpID & "','" & dtpFrom.ToString("MM/dd/yyyy HH:mm:ss") & "','" & dtTo.ToString("MM/dd/yyyy HH:mm:ss") & "','" + Cond1 + "','" + Cond2 + "','" + Cond3 + "' "
+                            SQL = "Exec MySP_DailyAttendance_Session '" & SqlText(strEmpID) & "','" & dtpFrom.ToString("MM/dd/yyyy HH:mm:ss") & "','" & dtTo.ToString("MM/dd/yyyy HH:mm:ss") & "','" + SqlText(Cond1) + "','" + SqlText(Cond2) + "','" + SqlText(Cond3) + "' "
 
                         ElseIf Convert.ToString(Cond4).ToUpper = "CARDWISE" Then
-                            SQL = "Exec MySP_DailyAttendance '" & strEmpID & "','" & dtpFrom.ToString("MM/dd/yyyy HH:mm:ss") & "','" & dtTo.ToString("MM/dd/yyyy HH:mm:ss") & "','" & Cond1 & "','" & Cond2 & "','" & Cond3 & "','CARDWISE' "
+                            SQL = "Exec MySP_DailyAttendance '" & SqlText(strEmpID) & "','" & dtpFrom.ToString("MM/dd/yyyy HH:mm:ss") & "','" & dtTo.ToString("MM/dd/yyyy HH:mm:ss") & "','" & SqlText(Cond1) & "','" & SqlText(Cond2) & "','" & SqlText(Cond3) & "','CARDWISE' "
                         ElseIf Convert.ToString(Cond4).ToUpper = "UPA" Then
-                            SQL = "Exec MySP_DailyAttendance '" & strEmpID & "','" & dtpFrom.ToString("MM/dd/yyyy HH:mm:ss") & "','" & dtTo.ToString("MM/dd/yyyy HH:mm:ss") & "','" & Cond1 & "','" & Cond2 & "','" & Cond3 & "','SUMMARY'"
+                            SQL = "Exec MySP_DailyAttendance '" & SqlText(strEmpID) & "','" & dtpFrom.ToString("MM/dd/yyyy HH:mm:ss") & "','" & dtTo.ToString("MM/dd/yyyy HH:mm:ss") & "','" & SqlText(Cond1) & "','" & SqlText(Cond2) & "','" & SqlText(Cond3) & "','SUMMARY'"
                         ElseIf Cond4 = "ARMY" Then
                             SQL = "Exec sp_presentarmycust'" & dtpFrom.ToString("MM/dd/yyyy HH:mm") & "', '" & dtTo.ToString("MM/dd/yyyy HH:mm") & "'," & strEmpID & " "
                             InitializeCommand("SQL")
@@ -97,21 +97,21 @@ Partial Public Class DALDevice
                             SQL = "Exec sp_AttendanceBRIRETRO " & strEmpID & ", '" & dtpFrom.ToString("MM/dd/yyyy HH:mm") & "', '" & dtTo.ToString("MM/dd/yyyy HH:mm") & "' "
 
                         ElseIf Convert.ToString(Cond4).ToUpper = "NORVATIA" Then
-                            SQL = "Exec MySP_DailyAttendanceNORVATIA '" + strEmpID + "','" + dtpFrom.ToString("MM/dd/yyyy HH:mm:ss") + "','" + dtTo.ToString("MM/dd/yyyy HH:mm:ss") + "','" + Cond1 + "','" + Cond2 + "','" + Cond3 + "','" + Cond4 + "' "
+                            SQL = "Exec MySP_DailyAttendanceNORVATIA '" + SqlText(strEmpID) + "','" + dtpFrom.ToString("MM/dd/yyyy HH:mm:ss") + "','" + dtTo.ToString("MM/dd/yyyy HH:mm:ss") + "','" + SqlText(Cond1) + "','" + SqlText(Cond2) + "','" + SqlText(Cond3) + "','" + SqlText(Cond4) + "' "
 
                         ElseIf Convert.ToString(Cond4).ToUpper = "MONTHLY_DETAILED_LUNCH" Then
-                            SQL = "exec  [Mysp_dailyattendance_shift_lunch] '" + strEmpID + "','" + dtpFrom.ToString("MM/dd/yyyy HH:mm:ss") + "','" + dtTo.ToString("MM/dd/yyyy HH:mm:ss") + "','" + Cond1 + "','" + Cond2 + "','" + Cond3 + "','" + Cond4 + "','" + Cond5 + "'"
+                            SQL = "exec  [Mysp_dailyattendance_shift_lunch] '" + SqlText(strEmpID) + "','" + dtpFrom.ToString("MM/dd/yyyy HH:mm:ss") + "','" + dtTo.ToString("MM/dd/yyyy HH:mm:ss") + "','" + SqlText(Cond1) + "','" + SqlText(Cond2) + "','" + SqlText(Cond3) + "','" + SqlText(Cond4) + "','" + SqlText(Cond5) + "'"
 
 
                         ElseIf Convert.ToString(Cond4).ToUpper = "MONTHLY_DETAILED_LUNCH_SUMMARY" Then
-                            SQL = "exec  [Mysp_dailyattendance_shift_Summary] '" + strEmpID + "','" + dtpFrom.ToString("MM/dd/yyyy HH:mm:ss") + "','" + dtTo.ToString("MM/dd/yyyy HH:mm:ss") + "','" + Cond1 + "','" + Cond2 + "','" + Cond3 + "','" + Cond4 + "','" + Cond5 + "'"
+                            SQL = "exec  [Mysp_dailyattendance_shift_Summary] '" + SqlText(strEmpID) + "','" + dtpFrom.ToString("MM/dd/yyyy HH:mm:ss") + "','" + dtTo.ToString("MM/dd/yyyy HH:mm:ss") + "','" + SqlText(Cond1) + "','" + SqlText(Cond2) + "','" + SqlText(Cond3) + "','" + SqlText(Cond4) + "','" + SqlText(Cond5) + "'"
 
                         ElseIf Cond4 = "DAILYDUTY" Then
 
-                            SQL = "Exec Mysp_DailyattendanceDubai '" + strEmpID + "','" + dtpFrom.ToString("MM/dd/yyyy HH:mm:ss") + "','" + dtTo.ToString("MM/dd/yyyy HH:mm:ss") + "','" + Cond1 + "','" + Cond2 + "','" + Cond3 + "','" + Cond4 + "' "
+                            SQL = "Exec Mysp_DailyattendanceDubai '" + SqlText(strEmpID) + "','" + dtpFrom.ToString("MM/dd/yyyy HH:mm:ss") + "','" + dtTo.ToString("MM/dd/yyyy HH:mm:ss") + "','" + SqlText(Cond1) + "','" + SqlText(Cond2) + "','" + SqlText(Cond3) + "','" + SqlText(Cond4) + "' "
 
                         Else
-                            SQL = "Exec MySP_DailyAttendance '" & strEmpID & "','" & dtpFrom.ToString("MM/dd/yyyy HH:mm:ss") & "','" & dtTo.ToString("MM/dd/yyyy HH:mm:ss") & "','" & Cond1 & "','" & Cond2 & "','" & Cond3 & "','" & Cond4 & "','" & Cond5 & "'"
+                            SQL = "Exec MySP_DailyAttendance '" & SqlText(strEmpID) & "','" & dtpFrom.ToString("MM/dd/yyyy HH:mm:ss") & "','" & dtTo.ToString("MM/dd/yyyy HH:mm:ss") & "','" & SqlText(Cond1) & "','" & SqlText(Cond2) & "','" & SqlText(Cond3) & "','" & SqlText(Cond4) & "','" & SqlText(Cond5) & "'"
                         End If
                         If Convert.ToString(Cond4).ToUpper = "MONTHLY_DETAILED_LUNCH" Then
                             InitializeCommand("SQL")
@@ -944,6 +944,8 @@ Partial Public Class DALDevice
                             InitializeCommand(strDbtype)
                             AddParameter(":Cond1", OracleDbType.Varchar2, 300, Cond1, ParameterDirection.Input)
                             AddParameter(":strCur", OracleDbType.RefCursor, ParameterDirection.Output)
+                            FillDataSet(dsTemp, "Master", strDbtype)
+                            GoTo alpha
                         End If
                         InitializeCommand(strDbtype)
                         FillDataSet(dsTemp, "Master", strDbtype)
@@ -978,7 +980,7 @@ Partial Public Class DALDevice
                         AddParameter(":Cond2", OracleDbType.Int32, 32, Convert.ToInt32(Cond2), ParameterDirection.Input)
                         AddParameter(":strCur", OracleDbType.RefCursor, ParameterDirection.Output)
                         FillDataSet(dsTemp, "Template", strDbtype)
-                    Case 21
+                    Case 21, 22
                         SQL = "MySP_OverTime_Register"
                         InitializeCommand(strDbtype)
                         AddParameter(":strFrom", OracleDbType.Date, 16, strfrom, ParameterDirection.Input)
@@ -1042,6 +1044,11 @@ Partial Public Class DALDevice
 
 alpha:
         Return dsTemp
+    End Function
+
+    Private Function SqlText(ByVal strValue As String) As String
+        If strValue Is Nothing Then Return ""
+        Return strValue.Replace("'", "''")
     End Function
 #End Region
 

@@ -70,6 +70,8 @@ Public Class OracleModeTests
         Using dev As New BCLDevice(db.OracleConString(), 0, "ORACLE")
             Dim names As String() = dev.GetReport_DataSet(11, Cond1:="COUNTRY", strDbtype:="ORACLE").Tables("Master").Rows.Cast(Of DataRow).Select(Function(r) r("name").ToString).ToArray
             Assert.True(Array.IndexOf(names, "Yemen") < Array.IndexOf(names, "zambia"))
+            ' A master the report does not query itself goes to sp_Get_Master with its tag.
+            Assert.NotNull(dev.GetReport_DataSet(11, Cond1:="DEPARTMENT", strDbtype:="ORACLE").Tables("Master"))
         End Using
     End Sub
 
