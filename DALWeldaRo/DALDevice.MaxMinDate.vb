@@ -106,29 +106,28 @@ Partial Public Class DALDevice
                     ' than Punch_RawDate.
                     Case 0, 1, 2, 3, 6
                         If strMaxMin.ToUpper() = "MIN" Then
-                            ' The To_Char mask keeps only day, month and year before the cast back
-                            ' to Date.
-                            SQL = "Select nvl(cast(To_Char(min(att_punchrecdate),'dd-mm-yyyy') as Date),'01-01-1900') as GetDate from Tran_DeviceAttRec"
+                            ' Trunc keeps only day, month and year and drops the time of day.
+                            SQL = "Select nvl(trunc(min(att_punchrecdate)),to_date('01-01-1900','dd-mm-yyyy')) as GetDate from Tran_DeviceAttRec"
                         ElseIf strMaxMin.ToUpper() = "MAX" Then
-                            SQL = "Select nvl(cast(To_Char(Max(att_punchrecdate),'dd-mm-yyyy') as Date),'01-01-1900') as GetDate from Tran_DeviceAttRec"
+                            SQL = "Select nvl(trunc(Max(att_punchrecdate)),to_date('01-01-1900','dd-mm-yyyy')) as GetDate from Tran_DeviceAttRec"
                         End If
                     Case 8, 9
                         If strMaxMin.ToUpper() = "MIN" Then
-                            SQL = "Select  nvl(cast(To_Char(min(leave_from),'dd-mm-yyyy') as Date),'01-01-1900') as GetDate from emp_leave_entry"
+                            SQL = "Select  nvl(trunc(min(leave_from)),to_date('01-01-1900','dd-mm-yyyy')) as GetDate from emp_leave_entry"
                         ElseIf strMaxMin.ToUpper() = "MAX" Then
-                            SQL = "Select  nvl(cast(To_Char(max(leave_till),'dd-mm-yyyy') as Date),'01-01-1900') as GetDate from emp_leave_entry"
+                            SQL = "Select  nvl(trunc(max(leave_till)),to_date('01-01-1900','dd-mm-yyyy')) as GetDate from emp_leave_entry"
                         End If
                     Case 10
                         If strMaxMin.ToUpper() = "MIN" Then
-                            SQL = "Select  nvl(cast(To_Char(min(month_date),'dd-mm-yyyy') as Date),'01-01-1900')  as GetDate from emp_shift_schedule"
+                            SQL = "Select  nvl(trunc(min(month_date)),to_date('01-01-1900','dd-mm-yyyy'))  as GetDate from emp_shift_schedule"
                         ElseIf strMaxMin.ToUpper() = "MAX" Then
-                            SQL = "Select nvl(cast(To_Char(max(month_date),'dd-mm-yyyy') as Date),'01-01-1900')  as GetDate from emp_shift_schedule"
+                            SQL = "Select nvl(trunc(max(month_date)),to_date('01-01-1900','dd-mm-yyyy'))  as GetDate from emp_shift_schedule"
                         End If
                     Case 24
                         If strMaxMin.ToUpper() = "MIN" Then
-                            SQL = "Select nvl(cast(To_Char(min(join_date),'dd-mm-yyyy') as Date),'01/01/1900') as GetDate from employees"
+                            SQL = "Select nvl(trunc(min(join_date)),to_date('01-01-1900','dd-mm-yyyy')) as GetDate from employees"
                         ElseIf strMaxMin.ToUpper() = "MAX" Then
-                            SQL = "Select nvl(cast(To_Char(sysdate,'dd-mm-yyyy') as Date),'01/01/1900') as GetDate from dual"
+                            SQL = "Select nvl(trunc(sysdate),to_date('01-01-1900','dd-mm-yyyy')) as GetDate from dual"
                         End If
                 End Select
             End If

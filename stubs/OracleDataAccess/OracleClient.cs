@@ -10,7 +10,7 @@
 //    name; a RefCursor output parameter is not sent: the procedure's result set is what fills;
 //  - the few Oracle forms that the callers' SQL text uses (NVL, ||, FROM DUAL, SYSDATE,
 //    NUMBER(n), LENGTH; TO_CHAR and TO_DATE with the masks they pass, LPAD, RPAD, TRANSLATE,
-//    CAST(text AS DATE), INITCAP in ORDER BY) are rewritten to their T-SQL equivalents.
+//    TRUNC of a date, INITCAP in ORDER BY) are rewritten to their T-SQL equivalents.
 using System;
 using System.Collections.Generic;
 using System.Data;
@@ -180,7 +180,7 @@ namespace Oracle.DataAccess.Client
             ["dd/mm/yyyy"] = 103,
         };
 
-        static readonly Regex Call = new Regex(@"\G(TO_CHAR|TO_DATE|LPAD|RPAD|TRANSLATE|CAST|INITCAP)\s*\(", RegexOptions.IgnoreCase);
+        static readonly Regex Call = new Regex(@"\G(TO_CHAR|TO_DATE|LPAD|RPAD|TRANSLATE|INITCAP|TRUNC)\s*\(", RegexOptions.IgnoreCase);
 
         // Rewrites the Oracle function calls of the text, their arguments first; a call of a form
         // not listed stays as it is.
@@ -226,11 +226,9 @@ namespace Oracle.DataAccess.Client
                     return a.Count == 3 ? $"RIGHT(REPLICATE({a[2]}, {a[1]}) + LEFT({a[0]}, {a[1]}), {a[1]})" : null;
                 case "RPAD":
                     return a.Count == 3 ? $"LEFT({a[0]} + REPLICATE({a[2]}, {a[1]}), {a[1]})" : null;
-                case "CAST":
-                    // Text cast to DATE is read in the session's date format, which the callers
-                    // take to be DD-MM-YYYY (they cast TO_CHAR(d, 'dd-mm-yyyy') back, default '01-01-1900').
-                    var c = a.Count == 1 ? Regex.Match(a[0], @"^(.+?)\s+AS\s+DATE$", RegexOptions.IgnoreCase | RegexOptions.Singleline) : Match.Empty;
-                    return c.Success ? $"CONVERT(datetime, {c.Groups[1].Value}, 105)" : null;
+                case "TRUNC":
+                    // A date cut to its day.
+                    return a.Count == 1 ? $"CONVERT(date, {a[0]})" : null;
                 case "INITCAP":
                     // The callers only order by it, and it orders as LOWER does.
                     return a.Count == 1 ? $"LOWER({a[0]})" : null;
