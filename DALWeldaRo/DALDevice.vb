@@ -117,6 +117,8 @@ Partial Public Class DALDevice
                 AddParameter(":Product", OracleDbType.NVarchar2, 50, Device.Tables("Device").Rows(0).Item("Product"), ParameterDirection.Input)
                 AddParameter(":server_ip", OracleDbType.NVarchar2, 30, Device.Tables("Device").Rows(0).Item("server_ip"), ParameterDirection.Input)
                 AddParameter(":UniqueId", OracleDbType.NVarchar2, 50, Device.Tables("Device").Rows(0).Item("UniqueId"), ParameterDirection.Input)
+                AddParameter(":dev_sno", OracleDbType.NVarchar2, 50, Device.Tables("Device").Rows(0).Item("dev_sno"), ParameterDirection.Input)
+                AddParameter(":dev_for", OracleDbType.NVarchar2, 50, Device.Tables("Device").Rows(0).Item("dev_for"), ParameterDirection.Input)
             End If
 
             Return ExecuteStoredProcedure(strDbType)

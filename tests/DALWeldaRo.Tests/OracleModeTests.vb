@@ -14,6 +14,7 @@ Public Class OracleModeTests
     Public Sub Devices_AreAddedUpdatedLookedUpAndCheckedInOracleMode()
         Using dev As New BCLDevice(db.OracleConString(), 0, "ORACLE")
             Assert.True(dev.AddDevice(DeviceTests.DeviceSet(801, "801", "Oracle Gate", "127.8.0.1"), "ORACLE"))
+            Assert.Equal("SN801|Attendance", db.Query("select dev_sno + '|' + dev_for from Device_info where Dev_Id=801").Rows(0)(0))
             Assert.True(dev.UpdateDevice(DeviceTests.DeviceSet(801, "802", "Oracle Gate", "127.8.0.2", "801"), "ORACLE"))
 
             Dim row As DataRow = dev.GetDeviceOrderByID(801, "ORACLE").Tables("Device").Rows(0)
