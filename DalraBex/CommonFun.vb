@@ -118,9 +118,9 @@ Class CommonFun
     End Function
 
     Public Shared Function isValidIPPort(ByVal strIPPort As String) As Boolean
-        ' The pattern is not anchored, so Integer.Parse judges the whole string. Text that is not
-        ' a number throws. Only 1025 through 65534 are accepted.
-        If Regex.IsMatch(strIPPort, "[0-9]{1,6}") Then
+        ' The pattern is anchored, so only one to six digits reach Integer.Parse. Only 1025
+        ' through 65534 are accepted.
+        If Regex.IsMatch(strIPPort, "^[0-9]{1,6}$") Then
             If (Integer.Parse(strIPPort) > 1024) Then
                 If (Integer.Parse(strIPPort) < 65535) Then
                     Return True
@@ -136,7 +136,7 @@ Class CommonFun
         If (strPwd = "") Then
             Return True
         End If
-        If (Regex.IsMatch(strPwd, "[0-9]{1,8}")) Then
+        If (Regex.IsMatch(strPwd, "^[0-9]{1,8}$")) Then
             Return True
         End If
         Return False
