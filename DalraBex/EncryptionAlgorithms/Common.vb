@@ -6,12 +6,12 @@ Friend Class Common
         Dim alphabetPos As Integer = 0
         Select Case mode__1
             Case Mode.Encrypt
-                alphabetPos = (textPosition + keyPosition) Mod 37
+                alphabetPos = (textPosition + keyPosition) Mod 38
                 Exit Select
             Case Mode.Decrypt
-                alphabetPos = textPosition - keyPosition Mod 37
+                alphabetPos = textPosition - keyPosition Mod 38
                 If alphabetPos < 0 Then
-                    alphabetPos += 37
+                    alphabetPos += 38
                 End If
                 Exit Select
         End Select
