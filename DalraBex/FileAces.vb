@@ -73,12 +73,12 @@ Class FileAces
         fileName = strPath + "\\" + strPicName
 
         ' Create overwrites any picture that already has the same name.
-        Dim iFileStream4 As New FileStream(fileName, FileMode.Create)
-        Dim iStreamWriter As New StreamWriter(iFileStream4)
-        iStreamWriter.Write(pImageData, nImageSize)
-        iStreamWriter.Flush()
-        iStreamWriter.Close()
-        iFileStream4.Close()
+        Using iFileStream4 As New FileStream(fileName, FileMode.Create), iStreamWriter As New StreamWriter(iFileStream4)
+            iStreamWriter.Write(pImageData.ToCharArray(), 0, CInt(nImageSize))
+            iStreamWriter.Flush()
+            iStreamWriter.Close()
+            iFileStream4.Close()
+        End Using
     End Sub
 
 
