@@ -37,13 +37,13 @@ Partial Module ModDev
 #Region "Enroll data backup & restore in SB6CB Fingures"
 
     Public Function Backup_Employee_SB6CB_Series(ByVal AxSBXPC As AxSBXPCLib.AxSBXPC, ByVal dbEnrollTble As DataTable, ByVal intDevId As Integer, Optional ByVal strCloudId As String = "", Optional ByVal blnCloud As Boolean = False, Optional ByVal strDbType As String = "SQL") As DataTable
+      Dim gch2 As System.Runtime.InteropServices.GCHandle
       Try
         Dim id, dev, FingerNo, priv, Enrolled, Password, intTemp As Integer
         Dim pi() As Integer = New Integer(6918 - 1) {}
         Dim lfpdata() As Byte = New Byte(34586 - 1) {}
         Dim errstr As String = ""
         Dim dbRow As DataRow
-        Dim gch2 As System.Runtime.InteropServices.GCHandle
         ' pi is pinned so that the address given to GetEnrollData1 stays fixed while the SDK
         ' writes the template into it.
         gch2 = System.Runtime.InteropServices.GCHandle.Alloc(pi, System.Runtime.InteropServices.GCHandleType.Pinned)
@@ -209,7 +209,15 @@ likha:
           Return dbEnrollTble
         End If
       Catch ex As Exception
+        Try
+          AxSBXPC.EnableDevice(intDevId, -1)
+          AxSBXPC.Disconnect()
+        Catch
+        End Try
+        ShowErrorMessage(ex)
         Return dbEnrollTble
+      Finally
+        If gch2.IsAllocated Then gch2.Free()
       End Try
     End Function
     Public Function Backup_Employee_SB6CB_Series_NotUsed(ByVal dbEnrollTble As DataTable, ByVal intDevId As Integer, Optional ByVal strCloudId As String = "", Optional ByVal blnCloud As Boolean = False, Optional ByVal strDbType As String = "SQL") As DataTable
@@ -377,13 +385,13 @@ likha:
     ''' into the 354-value buffer, and only fingers 10 and 11 store a password.
     ''' </summary>
     Public Function Backup_Employee_FaceFinger(ByVal AxSBXPC As AxSBXPCLib.AxSBXPC, ByVal dbEnrollTble As DataTable, ByVal intDevId As Integer, Optional ByVal strCloudId As String = "", Optional ByVal blnCloud As Boolean = False, Optional ByVal strDbType As String = "SQL") As DataTable
+      Dim gch2 As System.Runtime.InteropServices.GCHandle
       Try
         Dim id, dev, FingerNo, priv, Enrolled, Password, intTemp As Integer
         Dim pi() As Integer = New Integer(354) {} '1770 / 5 = 354
         Dim lfpdata() As Byte = New Byte(1770) {}
         Dim errstr As String = ""
         Dim dbRow As DataRow
-        Dim gch2 As System.Runtime.InteropServices.GCHandle
         gch2 = System.Runtime.InteropServices.GCHandle.Alloc(pi, System.Runtime.InteropServices.GCHandleType.Pinned)
         Dim pin As System.IntPtr
         pin = gch2.AddrOfPinnedObject
@@ -494,8 +502,15 @@ likha:
           Return dbEnrollTble
         End If
       Catch ex As Exception
-
+        Try
+          AxSBXPC.EnableDevice(intDevId, -1)
+          AxSBXPC.Disconnect()
+        Catch
+        End Try
+        ShowErrorMessage(ex)
         Return dbEnrollTble
+      Finally
+        If gch2.IsAllocated Then gch2.Free()
       End Try
     End Function
 
@@ -505,11 +520,11 @@ likha:
     ''' cannot be disabled or an exception is raised.
     ''' </summary>
     Public Function Restore_Employee_temperature_SB6CB(ByVal intDevId As Integer, ByVal dbEnrollTble As DataTable, Dt_Emp_Failed As DataTable, Optional ByVal blnCloud As Boolean = False) As DataTable
+      Dim gch2 As System.Runtime.InteropServices.GCHandle
       Try
         Dim pi() As Integer = New Integer(6918 - 1) {}
         Dim lfpdata() As Byte = New Byte(34586 - 1) {}
         Dim dbRow As DataRow
-        Dim gch2 As System.Runtime.InteropServices.GCHandle
         gch2 = System.Runtime.InteropServices.GCHandle.Alloc(pi, System.Runtime.InteropServices.GCHandleType.Pinned)
         Dim pin As System.IntPtr
         pin = gch2.AddrOfPinnedObject
@@ -558,7 +573,7 @@ likha:
                 pi(i) = -pi(i)
               End If
             Next
-          ElseIf (FinGer < 10) Then
+          ElseIf (FinGer < 10) OrElse (FinGer > 11 AndAlso FinGer <> 15 AndAlso FinGer < 50) Then
             FpData = CType(dbRow("FP_Data"), System.Byte())
             For i = 0 To 353
               pi(i) = FpData(i * 5 + 1)
@@ -570,6 +585,7 @@ likha:
               End If
             Next
           End If
+          If gch2.IsAllocated Then gch2.Free()
           gch2 = System.Runtime.InteropServices.GCHandle.Alloc(pi, System.Runtime.InteropServices.GCHandleType.Pinned)
           pin = gch2.AddrOfPinnedObject
           ' A return of -1 means the terminal accepted the row. Any other result adds the row to
@@ -604,7 +620,13 @@ Close_Device:
         SBXPCDLL.EnableDevice(lon, 255)
         Return Dt_Emp_Failed
       Catch ex As Exception
+        Try
+          SBXPCDLL.EnableDevice(intDevId, 255)
+        Catch
+        End Try
         ShowErrorMessage(ex)
+      Finally
+        If gch2.IsAllocated Then gch2.Free()
       End Try
     End Function
 
