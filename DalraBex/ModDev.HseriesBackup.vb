@@ -43,9 +43,8 @@ Partial Module ModDev
 
             iResult = H_Bio.CmdSetDeviceTime(intYear, cMonth, cDay, cWeek, cHour, cMinute, cSecond)
             H_Bio.CloseCom()
-            ' The return value reflects the connection only; the CmdSetDeviceTime result is
-            ' replaced here.
-            iResult = True
+            ' The return value reflects both the connection and the CmdSetDeviceTime result.
+            iResult = (iResult = 0)
         Else
             iResult = False
         End If
@@ -133,6 +132,7 @@ Partial Module ModDev
     Public Function Backup_Hseries(dbEnrollTble As DataTable, lngDeviceCode As Long, strIpAddress As String, strCommunicationType As String, intPortNum As Integer, intPassword As UInteger,
                                 intCommPort As Integer, intbaudRate As Integer, strBrandNm As String, Optional strDbType As String = "SQL") As DataTable
         Dim dr As DataRow
+        Dim blnConnected As Boolean = False
         Dim EnrolldataH As H_Bio.SyFingerTemplate
         Dim iResult As Integer = 0
         Dim MachineNumber As UShort = 0
@@ -152,6 +152,7 @@ Partial Module ModDev
                 ds_EmployeeNames = objdevice.GetDeviceEmployee(strDbType)
             End Using
             If Connect_HSeries(lngDeviceCode, strIpAddress, strCommunicationType, intPortNum, intPassword, intCommPort, intbaudRate, strBrandNm) Then
+                blnConnected = True
                 iResult = H_Bio.CmdGetCount(MachineNumber)
                 If MachineNumber > 0 And iResult = 0 Then
                     ' Allocates count + 1 slots, all zero. A zero ID ends the scan through the
@@ -230,6 +231,7 @@ Partial Module ModDev
                                     ' 0-based slot. Restore_Hseries writes templates as 1, 2, … in
                                     ' row order, so slots 0 and 3 come back as indices 1 and 2.
                                     iResult = H_Bio.CmdGetUserFingerPrint(EnrolldataH, MachineNumber, intJ + 1)
+                                    If (iResult <> 0) Then Continue For
                                     Dim strUserName As String
                                     ds_EmployeeNames.Tables(0).DefaultView.RowFilter() = "CardNo='" + CType(MachineNumber, String) + "'"
                                     If (ds_EmployeeNames.Tables(0).DefaultView.ToTable().Rows.Count > 0) Then
@@ -261,6 +263,8 @@ Partial Module ModDev
             H_Bio.CloseCom()
             Return dbEnrollTble
         Catch ex As Exception
+            Cursor.Current = Cursors.Default
+            If blnConnected Then H_Bio.CloseCom()
             Return dbEnrollTble
         End Try
 
@@ -271,6 +275,7 @@ Partial Module ModDev
     Public Function Backup_HseriesSylvia(dbEnrollTble As DataTable, lngDeviceCode As Long, strIpAddress As String, strCommunicationType As String, intPortNum As Integer, intPassword As UInteger,
                                 intCommPort As Integer, intbaudRate As Integer, strBrandNm As String, strProduct As String, Optional strDbType As String = "SQL") As DataTable
         Dim dr As DataRow
+        Dim blnConnected As Boolean = False
         Dim EnrolldataH As H_Bio.SyFingerTemplate
         Dim iResult As Integer = 0
         Dim MachineNumber As UShort = 0
@@ -288,6 +293,7 @@ Partial Module ModDev
                 ds_EmployeeNames = objdevice.GetDeviceEmployee(strDbType)
             End Using
             If Connect_HSeries(lngDeviceCode, strIpAddress, strCommunicationType, intPortNum, intPassword, intCommPort, intbaudRate, strBrandNm, strProduct) Then
+                blnConnected = True
                 iResult = H_Bio.CmdGetCount(MachineNumber)
                 If MachineNumber > 0 And iResult = 0 Then
                     ReDim EnrollNoArr(MachineNumber)
@@ -350,6 +356,7 @@ Partial Module ModDev
                             For intJ As Integer = 0 To 4
                                 If udi.sUserInfo.MbIndex(intJ) > 0 Then
                                     iResult = H_Bio.CmdGetUserFingerPrint(EnrolldataH, MachineNumber, intJ + 1)
+                                    If (iResult <> 0) Then Continue For
                                     Dim strUserName As String
                                     ds_EmployeeNames.Tables(0).DefaultView.RowFilter() = "CardNo='" + CType(MachineNumber, String) + "'"
                                     If (ds_EmployeeNames.Tables(0).DefaultView.ToTable().Rows.Count > 0) Then
@@ -381,6 +388,8 @@ Partial Module ModDev
             H_Bio.CloseCom()
             Return dbEnrollTble
         Catch ex As Exception
+            Cursor.Current = Cursors.Default
+            If blnConnected Then H_Bio.CloseCom()
             Return dbEnrollTble
         End Try
 
@@ -406,6 +415,7 @@ Partial Module ModDev
         Dim strLagBioPwrd As String = "15:30:45"
         Dim intLivenessCheck As Byte = 0
         Dim intRecCount As Integer = 0
+        Dim blnConnected As Boolean = False
         EnrolldataH = New H_Bio.SyFingerTemplate
 
         Try
@@ -414,6 +424,7 @@ Partial Module ModDev
             Cursor.Current = Cursors.WaitCursor
             Application.DoEvents()
             If Connect_HSeries(lngDeviceCode, strIpAddress, strCommunicationType, intPortNum, intPassword, intCommPort, intbaudRate, strBrandNm) Then
+                blnConnected = True
 
                 ' The first row seeds the current user, so an empty table throws here and ends in
                 ' the message box.
@@ -438,8 +449,6 @@ Partial Module ModDev
                     ' previous user is written.
                     If (newMachineNumber = Convert.ToUInt16(intEnl_Enroll_No) And Not (iRow = dbEnrollTble.Rows.Count)) Then
 
-                        intPassWrd = 0
-                        intCard_PassWrd = 0
                         If (intEnl_Finger_Id = 10 AndAlso intEnl_Password <> 0) Then
                             intPassWrd = intEnl_Password
                         End If
@@ -470,8 +479,8 @@ Partial Module ModDev
                         udi.sUserInfo.cValidTime = New Byte(3 - 1) {}
                         udi.sUserInfo.MbIndex = New UShort(5 - 1) {}
                         udi.sUserInfo.wUserID = newMachineNumber
-                        udi.sUserInfo.sUserType = intEnl_Privilege
-                        udi.sUserInfo.cVerifyType = intEnl_Privilege
+                        udi.sUserInfo.sUserType = dbEnrollTble.Rows(iRow - 1).Item("Privilige")
+                        udi.sUserInfo.cVerifyType = dbEnrollTble.Rows(iRow - 1).Item("Privilige")
                         Try
                             udi.dwCardID = intCard_PassWrd
                         Catch ex As Exception
@@ -511,6 +520,7 @@ Partial Module ModDev
                         End If
                         bytPrivilege = lstBioData.Count
                         bytPasswd = 0
+                        strBioData = 0
                         If (udi.dwPws > 0) Then
                             bytPasswd = 1
                             strBioData = 2
@@ -534,6 +544,11 @@ Partial Module ModDev
                         ' fits a byte only while the fingerprint count stays below 16.
                         udi.sUserInfo.sEnrollStatus = bytPrivilege + bytPasswd * 16 + bytCardPasswd * 32 + intLivenessCheck * 64
                         ret = H_Bio.CmdSetUserInfo(udi, udi.sUserInfo.wUserID)
+                        If (ret <> 0) Then
+                            For Each drFailed As DataRow In dbEnrollTble.Rows
+                                If Convert.ToUInt16(drFailed("Enroll_No")) = newMachineNumber Then Dt_Emp_Failed.ImportRow(drFailed)
+                            Next
+                        End If
 
                         intRecCount = intRecCount + 1
                         lstBioData.Clear()
@@ -554,7 +569,10 @@ Partial Module ModDev
             End If
             Cursor.Current = Cursors.Default
             H_Bio.CloseCom()
+            If blnConnected Then Return Dt_Emp_Failed
         Catch ex As Exception
+            Cursor.Current = Cursors.Default
+            If blnConnected Then H_Bio.CloseCom()
             MsgBox(ex.Message.ToString())
         End Try
 
@@ -565,6 +583,7 @@ Partial Module ModDev
     ''' </summary>
     Public Function Restore_TimmyEmployee(ByVal intDevId As Integer, ByVal dbEnrollTble As DataTable, ByVal Dt_Emp_Failed As DataTable,
                                           Optional ByVal blnCloud As Boolean = False) As DataTable
+        Dim ptr As IntPtr = IntPtr.Zero
         Try
             Dim dr As DataRow
             Dim templateData(354), templateData2(471) As Integer
@@ -572,7 +591,7 @@ Partial Module ModDev
             Dim tmp As Object = 0
             Dim setFlag As Boolean
             Dim buffer(400799) As Integer
-            Dim ptr As IntPtr = Runtime.InteropServices.Marshal.AllocHGlobal(buffer.Length)
+            ptr = Runtime.InteropServices.Marshal.AllocHGlobal(buffer.Length)
             Dim iDevNumber As Integer = intDevId
             Application.DoEvents()
             Dim iMachineNumber As Integer
@@ -646,6 +665,11 @@ Partial Module ModDev
             Return Dt_Emp_Failed
         Catch ex As Exception
             ShowErrorMessage(ex)
+            Cursor.Current = Cursors.Default
+            My.Forms.TimeMain.AxFP_CLOCK.EnableDevice(intDevId, True)
+            Return Dt_Emp_Failed
+        Finally
+            Runtime.InteropServices.Marshal.FreeHGlobal(ptr)
         End Try
     End Function
 
