@@ -70,6 +70,8 @@ Partial Module ModDev
                     Dim in_F_User_level As Integer = dtrEnrollSingle("Privilige")
                     If IsDBNull(dtrEnrollSingle("Password")) = False Then
                         pwd_In = dtrEnrollSingle("Password")
+                    Else
+                        pwd_In = 0
                     End If
                     Try
                         strUsrNm = dtrEnrollSingle("Emp_Name")
@@ -84,8 +86,6 @@ Partial Module ModDev
                     ' leaves i unchanged, so the same row is read again on the next pass as the
                     ' first row of the new user.
                     If in_User_ID_PRO = ToUInt16(In_Emp_ID) And i <> dbEnrollTble.Rows.Count Then
-                        pwd_out = 0
-                        Card_out = 0
                         If In_Card_No = 10 Then
                             If pwd_In <> 0 Then
                                 pwd_out = pwd_In
@@ -129,8 +129,8 @@ Partial Module ModDev
                         UserInfoM.sUserInfo.MbIndex = New UShort(4) {}
                         UserInfoM.sUserInfo.wUserID = in_User_ID_PRO
                         ' The Privilige value sets both the user type and the verify type.
-                        UserInfoM.sUserInfo.sUserType = in_F_User_level
-                        UserInfoM.sUserInfo.cVerifyType = in_F_User_level
+                        UserInfoM.sUserInfo.sUserType = dbEnrollTble.Rows(i - 1)("Privilige")
+                        UserInfoM.sUserInfo.cVerifyType = dbEnrollTble.Rows(i - 1)("Privilige")
                         Try
                             UserInfoM.dwCardID = Card_out
                         Catch ex As Exception
@@ -194,6 +194,11 @@ Partial Module ModDev
                         ' 0 + 192 = 210. More than 15 templates would spill into the password bit.
                         UserInfoM.sUserInfo.sEnrollStatus = in_FingerCnt + in_Enroll_passwd * 16 + in_Enroll_Card * 32 + in_verfication * 64
                         iResult = CmdSetUserInfo(UserInfoM, UserInfoM.sUserInfo.wUserID)
+                        If iResult <> 0 Then
+                            Dim dtrFailed As DataRow = Dt_Emp_Failed.NewRow
+                            dtrFailed.ItemArray = dbEnrollTble.Rows(i - 1).ItemArray
+                            Dt_Emp_Failed.Rows.Add(dtrFailed)
+                        End If
                         FPS = FPS + 1
                         ' Clears the collected credentials so the next user starts with none.
                         Fingers.Clear()
@@ -210,9 +215,11 @@ Partial Module ModDev
                 End While
             End If
             Cursor.Current = Cursors.Default
-            CloseCom()
+            Return Dt_Emp_Failed
         Catch Ex As Exception
             MsgBox(Ex.Message.ToString)
+        Finally
+            CloseCom()
         End Try
     End Function
 
@@ -243,11 +250,12 @@ Partial Module ModDev
                     Dim in_Emp_code As Integer = dtrEnrollSingle("card_No")
                     Try
                         User.sUserInfo.wUserID = in_Emp_code
-                        User.dwCardID = 8447174
+                        lngErrorCode = CmdGetUserInfo(User, User.sUserInfo.wUserID)
                         User.sUserInfo.strName = dtrEnrollSingle("name")
                     Catch ex As Exception
+                        lngErrorCode = 1
                     End Try
-                    lngErrorCode = CmdSetUserInfo(User, User.sUserInfo.wUserID)
+                    If lngErrorCode = 0 Then lngErrorCode = CmdSetUserInfo(User, User.sUserInfo.wUserID)
                     If lngErrorCode <> 0 Then
                         Dim dtrEnrollFp As DataRow
                         dtrEnrollFp = Dt_Emp_Failed.NewRow
@@ -259,10 +267,11 @@ Partial Module ModDev
                 End While
             End If
             Cursor.Current = Cursors.Default
-            CloseCom()
             Return Dt_Emp_Failed
         Catch ex As Exception
             MsgBox(ex.Message.ToString)
+        Finally
+            CloseCom()
         End Try
 
     End Function
@@ -290,11 +299,12 @@ Partial Module ModDev
                     Dim in_Emp_code As Integer = dtrEnrollSingle("card_No")
                     Try
                         User.sUserInfo.wUserID = in_Emp_code
-                        User.dwCardID = 8447174
+                        lngErrorCode = CmdGetUserInfo(User, User.sUserInfo.wUserID)
                         User.sUserInfo.strName = dtrEnrollSingle("name")
                     Catch ex As Exception
+                        lngErrorCode = 1
                     End Try
-                    lngErrorCode = CmdSetUserInfo(User, User.sUserInfo.wUserID)
+                    If lngErrorCode = 0 Then lngErrorCode = CmdSetUserInfo(User, User.sUserInfo.wUserID)
                     If lngErrorCode <> 0 Then
                         Dim dtrEnrollFp As DataRow
                         dtrEnrollFp = Dt_Emp_Failed.NewRow
@@ -306,10 +316,11 @@ Partial Module ModDev
                 End While
             End If
             Cursor.Current = Cursors.Default
-            CloseCom()
             Return Dt_Emp_Failed
         Catch ex As Exception
             MsgBox(ex.Message.ToString)
+        Finally
+            CloseCom()
         End Try
 
     End Function
@@ -333,6 +344,7 @@ Partial Module ModDev
         Dim iResult As Int32
         If Connect_HSeries(lngDeviceCode, strIpAddress, strCommunicationType, intPortNum, intPassword, intCommPort, intbaudRate, strBrandNm) = True Then
             in_Count = 0
+            Try
             For i = 0 To Ds_Permission.Tables(0).Rows.Count - 1
                 cardno = Ds_Permission.Tables(0).Rows(i)("card_no")
                 in_Count = 0
@@ -378,7 +390,9 @@ Partial Module ModDev
                     Dt_Emp_Failed.Rows.Add(Fail)
                 End If
             Next
-            CloseCom()
+            Finally
+                CloseCom()
+            End Try
         End If
         Return Dt_Emp_Failed
     End Function
@@ -395,6 +409,7 @@ Partial Module ModDev
         Dim iResult As Int32
         If Connect_HSeries(lngDeviceCode, strIpAddress, strCommunicationType, intPortNum, intPassword, intCommPort, intbaudRate, strBrandNm, strProduct) = True Then
             in_Count = 0
+            Try
             For i = 0 To Ds_Permission.Tables(0).Rows.Count - 1
                 cardno = Ds_Permission.Tables(0).Rows(i)("card_no")
                 in_Count = 0
@@ -435,7 +450,9 @@ Partial Module ModDev
                     Dt_Emp_Failed.Rows.Add(Fail)
                 End If
             Next
-            CloseCom()
+            Finally
+                CloseCom()
+            End Try
         End If
         Return Dt_Emp_Failed
     End Function
@@ -509,6 +526,7 @@ Partial Module ModDev
                                         strEmpCode = "0"
                                         strCardID = iDwEnrollNumber.ToString
                                         strname = "NA"
+                                        strLocn = ""
 
                                     End If
 
@@ -550,6 +568,7 @@ Partial Module ModDev
                                         strEmpCode = "0"
                                         strCardID = iDwEnrollNumber.ToString
                                         strname = "NA"
+                                        strLocn = ""
                                     End If
 
                                 End With
@@ -590,6 +609,7 @@ Partial Module ModDev
                                             strEmpCode = "0"
                                             strCardID = iDwEnrollNumber.ToString
                                             strname = "NA"
+                                            strLocn = ""
                                         End If
 
                                     End With

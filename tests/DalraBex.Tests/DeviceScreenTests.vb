@@ -357,6 +357,8 @@ Public Class DeviceScreenTests
     Public Sub BackupIsRestoredToAnotherTerminal(ByVal strBrand As String, ByVal strProduct As String, ByVal strIndex As String)
         Dim strFrom As String = Terminal(1, strBrand, strProduct, "SN1")
         Enrol(strFrom, CInt(strIndex))
+        ' User 101 is an administrator with a card and a password.
+        File.WriteAllText(Path.Combine(strFrom, "users.txt"), "101" & vbTab & "Emp 101" & vbTab & "1" & vbTab & "1" & vbTab & "3391022" & vbTab & "1234" & vbLf & "102" & vbTab & "Emp 102" & vbTab & "0" & vbTab & "1" & vbTab & vbTab & vbLf)
         Dim strTo As String = Terminal(2, strBrand, strProduct, "SN2")
         File.WriteAllText(Path.Combine(strTo, "users.txt"), "")
         Ui.Run(Sub()
@@ -377,6 +379,7 @@ Public Class DeviceScreenTests
             End Sub)
         Assert.Equal(Templates(strFrom), Templates(strTo))
         Assert.Contains("102", File.ReadAllText(Path.Combine(strTo, "users.txt")))
+        Assert.Equal("1|3391022|1234", UserField(strTo, "101", 2) & "|" & UserField(strTo, "101", 4) & "|" & UserField(strTo, "101", 5))
     End Sub
 
     Private Shared Function AllControls(ByVal ctl As Control) As IEnumerable(Of Control)
