@@ -74,6 +74,7 @@ Partial Module ModDev
                                     strEmpId = "0"
                                     strCardId = dw.ToString
                                     strEmpName = "NA"
+                                    strLocation = ""
 
                                 End If
                                 Trow = Ds_Permission.Tables(0).NewRow
@@ -108,6 +109,7 @@ Partial Module ModDev
                                     strEmpId = "0"
                                     strCardId = dw.ToString
                                     strEmpName = "NA"
+                                    strLocation = ""
 
                                 End If
                                 Trow1 = Ds_Permission.Tables(0).NewRow
@@ -139,6 +141,7 @@ Partial Module ModDev
                                     strEmpId = "0"
                                     strCardId = dw.ToString
                                     strEmpName = "NA"
+                                    strLocation = ""
 
                                 End If
                                 Trow2 = Ds_Permission.Tables(0).NewRow
@@ -178,7 +181,7 @@ Partial Module ModDev
     ''' </summary>
     Public Function Connect_PelvivelLocalAndRemote(ByRef mTcpList As List(Of TcpClient), ByVal lngDeviceCode As Long, ByVal strIpAddress As String, ByVal strCommunicationType As String, ByVal intPortNum As Integer, ByVal intPassword As UInteger,
                         ByVal intCommPort As Integer, ByVal intbaudRate As Integer, ByVal strBrandNm As String, ByVal intLic As Integer, ByVal blnModem As Boolean) As Boolean
-        Dim ReturnValue As Integer = 1
+        Dim ReturnValue As Integer = 0
         Dim strModm As String = "801", lgTimeOut As Long = 20, fgTCP As Long = 5000, intTncn As Integer = 0
         Dim objTcpClient As IPEndPoint
         Dim blnIsTrue As Boolean = False
@@ -234,6 +237,8 @@ Partial Module ModDev
                             lngDeviceCode = lngDeviceCode
                             objTcpClient = CType(mTcpList(intTncn).Client.RemoteEndPoint, IPEndPoint)
                             ReturnValue = FK_ConnectNet_CS(lngDeviceCode, mTcpList(intTncn).Client.Handle, strIpAddress, intPortNum, fgTCP, 0, intPassword, intLic)
+                        Else
+                            ReturnValue = 0
                         End If
                     Else
                         ReturnValue = FK_ConnectNet(lngDeviceCode, strIpAddress, intPortNum, fgTCP, 0, intPassword, intLic)
@@ -514,6 +519,7 @@ Partial Module ModDev
                         Exit Do
                     End If
 
+                    intTemplateNo = 0
                     While True
                         retvalue = 0
                         iImageSize = 0
