@@ -326,7 +326,7 @@ GET_ENROLL_DATA:
         ' port is closed.
         blnRes = TimeMain.AxFP_CLOCK.EnableDevice(intDevId, 0)
         If Not (blnRes) Then Return dbEnrollTble
-        ikvn = TimeMain.AxFP_CLOCK.ReadAllUserID(intDevId)
+        blnRes = TimeMain.AxFP_CLOCK.ReadAllUserID(intDevId)
 
         If Not (blnRes) Then
             TimeMain.AxFP_CLOCK.GetLastError(iLastError)
@@ -485,9 +485,17 @@ GET_ENROLL_DATA:
             dbEnrollTble.Rows.Add(drErow)
             dbEnrollTble.AcceptChanges()
 EMPLOYE_EXISTING:
+            If lpTaskOp <> IntPtr.Zero Then
+                Marshal.FreeHGlobal(lpTaskOp)
+                lpTaskOp = IntPtr.Zero
+            End If
             Application.DoEvents()
         Loop
         intiFlag = False
+        If lpTaskOp <> IntPtr.Zero Then
+            Marshal.FreeHGlobal(lpTaskOp)
+            lpTaskOp = IntPtr.Zero
+        End If
 
         Cursor.Current = Cursors.Default
         Application.DoEvents()
@@ -574,6 +582,7 @@ EMPLOYE_EXISTING:
             Dim intPasswordInfo As Integer
             Dim intCntForDeleteData As Integer = 0
             Dim intCnt As Integer = 0
+            Dim lstPut As New List(Of DataRow)
             'End set up the varialbles
             Application.DoEvents()
             ' The terminal must be disabled before enrollments can be put. If that fails, nothing
@@ -600,6 +609,7 @@ EMPLOYE_EXISTING:
                         intPasswordInfo = 0
                     End If
                     ' regarding fp data
+                    Try
                     If intFingerNo = 10 Or intFingerNo = 11 Then        'Fp as password
                         ' Sizes match the backup: 40 bytes for 10 and 11, 20080 for 12, 3080 for
                         ' 20.
@@ -622,6 +632,9 @@ EMPLOYE_EXISTING:
                     intCntForDeleteData += 1
 
                     intCnt = FK_PutEnrollData(intDevStat, intAllUsrEnrollNo, intFingerNo, intAllPrivilege, abytData, intPasswordInfo)
+                    Catch exRow As Exception
+                        intCnt = 0
+                    End Try
                     If intCnt <> 1 Then
                         ' ItemArray copies values by position, so Dt_Emp_Failed needs the same
                         ' columns in the same order as dbEnrollTble.
@@ -631,6 +644,8 @@ EMPLOYE_EXISTING:
                         Dt_Emp_Failed.Rows.Add(drr)
                         Dt_Emp_Failed.AcceptChanges()
                         GoTo Save
+                    Else
+                        lstPut.Add(drErow)
                     End If
 Save:
                     Application.DoEvents()
@@ -640,8 +655,15 @@ Save:
             Cursor.Current = Cursors.Default
             blnFlag = False
             Application.DoEvents()
-            ' Saved once after all rows are put, then the terminal is enabled again.
+            ' Saved once after all rows are put, then the terminal is enabled again. A failed save
+            ' commits nothing, so the rows the terminal accepted are listed as failed too.
             intCnt = FK_SaveEnrollData(intDevStat)
+            If intCnt <> 1 Then
+                For Each drErow In lstPut
+                    Dt_Emp_Failed.Rows.Add(drErow.ItemArray)
+                Next
+                Dt_Emp_Failed.AcceptChanges()
+            End If
             intCnt = FK_EnableDevice(intDevStat, 1)
             If Not IsNothing(Dt_Emp_Failed) Then
                 Return Dt_Emp_Failed
