@@ -25,6 +25,7 @@ Partial Module ModDev
         Dim intOK As Boolean
         Dim intPassWord As Integer
         Dim intSuccess As Integer = 0
+        Dim lstPut As New List(Of DataRow)
         ' One 602371-byte buffer is shared by all rows. Each branch overwrites only the length its
         ' finger number uses, and a finger number that matches no branch sends the buffer as the
         ' previous row left it.
@@ -67,8 +68,8 @@ Partial Module ModDev
                     ' Lengths per finger number: 10 and 11 copy 40 bytes, 0 to 9 copy 1680
                     ' converted bytes, 12 copies 20080, 20 copies 3080, 30 copies 40080, and 50 or
                     ' more copy the whole stored photo. A stored value shorter than its length
-                    ' throws, and the Catch then ends the restore before the save and the
-                    ' re-enable, returning Nothing.
+                    ' throws, and the Catch then ends the restore before the save, enables the
+                    ' device again and returns Nothing.
                     If intFingNo = 10 Or intFingNo = 11 Then
                         abytTemp2 = dbEnrollRow("FP_Data")
                         Array.Copy(abytTemp2, abytEmpPicture, 40)
@@ -119,6 +120,8 @@ Partial Module ModDev
                         Dt_Emp_Failed.Rows.Add(drownew)
                         ' AcceptChanges leaves the copied rows Unchanged rather than Added.
                         Dt_Emp_Failed.AcceptChanges()
+                    Else
+                        lstPut.Add(dbEnrollRow)
                     End If
                     Application.DoEvents()
                 Next
@@ -128,14 +131,22 @@ Partial Module ModDev
             intOK = False
 
             Application.DoEvents()
-            ' The save result is overwritten by the enable call.
+            ' A failed save commits nothing, so the rows the device accepted are listed as failed
+            ' too.
             lngRetVal = FK_SaveEnrollData(intDevStat)
+            If lngRetVal <> 1 Then
+                For Each dbEnrollRow In lstPut
+                    Dt_Emp_Failed.Rows.Add(dbEnrollRow.ItemArray)
+                Next
+                Dt_Emp_Failed.AcceptChanges()
+            End If
 
             lngRetVal = FK_EnableDevice(intDevStat, 1)
             If Not IsNothing(Dt_Emp_Failed) Then
                 Return Dt_Emp_Failed
             End If
         Catch ex As Exception
+            If intOK Then FK_EnableDevice(intDevStat, 1)
             ShowErrorMessage(ex)
         End Try
     End Function
@@ -222,9 +233,9 @@ Partial Module ModDev
             FK_EnableDevice(intDevStat, 1)
 
             Application.DoEvents()
-            ' Converting Integer to Boolean makes any nonzero code True, negative codes included.
-            ' The same applies to the other PelviVel functions that return lngRetVal.
-            Return lngRetVal   'if any value returned other than 0 then OK
+            ' Only a result of 1 counts as success; negative codes return False.
+            ' The same applies to the other PelviVel functions that return a device result.
+            Return lngRetVal = 1   'only 1 means OK
         Catch ex As Exception
             ShowErrorMessage(ex)
         End Try
@@ -357,7 +368,7 @@ Partial Module ModDev
             FK_EnableDevice(intDevStat, 1)
 
             Application.DoEvents()
-            Return lngRetVal   'if any value returned other than 0 then OK
+            Return lngRetVal = 1   'only 1 means OK
         Catch ex As Exception
             ShowErrorMessage(ex)
         End Try
@@ -407,7 +418,7 @@ Partial Module ModDev
             FK_EnableDevice(intDevStat, 1)
 
             Application.DoEvents()
-            Return lngRetVal   'if any value returned other than 0 then OK
+            Return lngRetVal = 1   'only 1 means OK
         Catch ex As Exception
             ShowErrorMessage(ex)
         End Try
@@ -578,9 +589,8 @@ Partial Module ModDev
             For intRowCnt As Integer = 0 To Ds_Permission.Tables(0).Rows.Count - 1
                 intCardNo = Ds_Permission.Tables(0).Rows(intRowCnt)("card_no")
                 intNormalPrevilage = 0
-                ' Assigning the Integer result to a Boolean makes any nonzero code count as
-                ' success.
-                intOK = FK_ModifyPrivilege(intDevStat, intCardNo, intNormalPrevilage, intAdminPrevilage)
+                ' Only a result of 1 counts as success.
+                intOK = (FK_ModifyPrivilege(intDevStat, intCardNo, intNormalPrevilage, intAdminPrevilage) = 1)
                 If intOK Then
                     intBatchCnt = intBatchCnt + 1
                     ' The employees table is updated only after the device accepts the privilege,
@@ -822,7 +832,7 @@ Partial Module ModDev
 
             Application.DoEvents()
 
-            Return lngRetVal   'if any value returned other than 0 then OK
+            Return lngRetVal = 1   'only 1 means OK
         Catch ex As Exception
             ShowErrorMessage(ex)
         End Try
