@@ -18,8 +18,8 @@ Partial Module ModDev
             ' Re-enabled whether or not the clear succeeded.
             FK_EnableDevice(intDevStat, 1)
             Application.DoEvents()
-            ' A nonzero count converts to True.
-            EmptyDevice_PelviVel = counts
+            ' Only a count of 1 converts to True.
+            EmptyDevice_PelviVel = (counts = 1)
         Catch ex As Exception
             ShowErrorMessage(ex)
         End Try
@@ -61,20 +61,23 @@ Partial Module ModDev
             Dim intFingerNo As Integer
             Dim blnRet As Boolean
             'DELETE EMPLOYEE FINGER PRINT
-            blnRet = FK_EnableDevice(intDevStat, 0)
+            blnRet = (FK_EnableDevice(intDevStat, 0) = 1)
             If Not blnRet Then
                 DeleteFinger_PelviVel = blnRet
                 Exit Function
             End If
             Application.DoEvents()
-            ' Only the last row's delete result is returned. An empty table returns True from the
+            ' False is returned if any row's delete fails. An empty table returns True from the
             ' enable step.
-            For i = 0 To dbEnrollTble.Rows.Count - 1
-                intEnrollNo = dbEnrollTble.Rows(i).Item("Enroll_No")
-                intFingerNo = dbEnrollTble.Rows(i).Item("Finger_No")
-                blnRet = FK_DeleteEnrollData(intDevStat, intEnrollNo, intFingerNo)
-            Next
-            FK_EnableDevice(intDevStat, 1)
+            Try
+                For i = 0 To dbEnrollTble.Rows.Count - 1
+                    intEnrollNo = dbEnrollTble.Rows(i).Item("Enroll_No")
+                    intFingerNo = dbEnrollTble.Rows(i).Item("Finger_No")
+                    blnRet = (FK_DeleteEnrollData(intDevStat, intEnrollNo, intFingerNo) = 1) And blnRet
+                Next
+            Finally
+                FK_EnableDevice(intDevStat, 1)
+            End Try
             Application.DoEvents()
             DeleteFinger_PelviVel = blnRet
         Catch ex As Exception
