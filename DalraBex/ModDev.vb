@@ -83,8 +83,9 @@ Partial Module ModDev
         ' The DNS lookup is outside the Try block, so a resolution failure reaches the caller.
         ' Only the first address is tried, and the socket is IPv4.
         server = Dns.GetHostAddresses(hostname)(0)
+        Dim s As Socket = Nothing
         Try
-            Dim s As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
+            s = New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
             s.Connect(server, portnum)
             If s.Connected Then
                 s.Close()
@@ -97,6 +98,10 @@ Partial Module ModDev
                 Return False
             End If
             Return False
+        Finally
+            If s IsNot Nothing Then
+                s.Close()
+            End If
         End Try
     End Function
     ''' <summary>
@@ -382,6 +387,7 @@ Partial Module ModDev
                         End If
 
                     Next
+                    strMsg = "NA"
                     dsTemp.Tables(0).DefaultView.RowFilter = "CardNo='" & lngEmpId & "'"
                     ' If no employee matches, the name is stored as "NA".
                     If dsTemp.Tables(0).DefaultView.ToTable.Rows.Count > 0 Then
