@@ -8,13 +8,15 @@ Module ModSql
   Public Function GetDataTable(strSql As String, strConStr As String) As DataTable
     ' On any failure the message is shown and the function returns Nothing.
     Try
-      Dim mySqlConnection As New SqlConnection(strConStr)
+      Using mySqlConnection As New SqlConnection(strConStr)
       Dim myCommand As New SqlCommand(strSql, mySqlConnection)
       If mySqlConnection.State = ConnectionState.Closed Then mySqlConnection.Open()
-      Dim mydatareader As SqlDataReader = myCommand.ExecuteReader
+      Using mydatareader As SqlDataReader = myCommand.ExecuteReader
       Dim dt As New DataTable
       dt.Load(mydatareader)
       Return dt
+      End Using
+      End Using
     Catch ex As Exception
       MessageBox.Show(ex.Message.ToString)
     End Try
@@ -30,7 +32,7 @@ Module ModSql
 
       GetdataSet = Nothing
       If strDbtype.Trim.ToUpper = "SQL" Then
-        Dim mySqlConnection As New SqlConnection(strConStr)
+        Using mySqlConnection As New SqlConnection(strConStr)
         Dim myCommand As New SqlCommand(strSql, mySqlConnection)
         ' A timeout of 0 lets the query run with no time limit.
         myCommand.CommandTimeout = 0
@@ -41,9 +43,10 @@ Module ModSql
         dataAdapter.Fill(dataSet)
         mySqlConnection.Close()
         GetdataSet = dataSet
+        End Using
 
       ElseIf strDbtype.Trim.ToUpper = "ACCESS" Then
-        Dim mySqlConnection As New OleDb.OleDbConnection(strConStr)
+        Using mySqlConnection As New OleDb.OleDbConnection(strConStr)
         Dim myCommand As New OleDb.OleDbCommand(strSql, mySqlConnection)
         myCommand.CommandTimeout = 0
         Dim dataAdapter As New OleDb.OleDbDataAdapter
@@ -53,8 +56,9 @@ Module ModSql
         dataAdapter.Fill(dataSet)
         mySqlConnection.Close()
         GetdataSet = dataSet
+        End Using
       Else
-        Dim mySqlConnection As New OracleConnection(strConStr)
+        Using mySqlConnection As New OracleConnection(strConStr)
         Dim myCommand As New OracleCommand(strSql, mySqlConnection)
         myCommand.CommandTimeout = 0
         Dim dataAdapter As New OracleDataAdapter
@@ -64,6 +68,7 @@ Module ModSql
         dataAdapter.Fill(dataSet)
         mySqlConnection.Close()
         GetdataSet = dataSet
+        End Using
       End If
       GetdataSet = GetdataSet
 
@@ -91,6 +96,8 @@ Module ModSql
       myCommand.Dispose()
     Catch ex As Exception
       MessageBox.Show(ex.Message.ToString)
+    Finally
+      mySqlConnection.Dispose()
     End Try
   End Function
 
