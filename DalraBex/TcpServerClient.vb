@@ -86,6 +86,7 @@ Public Class TcpServerClient
                         If IsRemoteDeviceIPChanging = False Then
                             If GridClientView.Items(i).SubItems(1).Text = clientIP And GridClientView.Items(i).SubItems(3).Text = vDevId Then
                                 GridClientView.Items(i).SubItems(2).Text = clientPort
+                                TcpList(i).Close()
                                 TcpList.RemoveAt(i)
                                 TcpList.Insert(i, client)
                                 Exit For
@@ -93,6 +94,7 @@ Public Class TcpServerClient
                         Else
                             If GridClientView.Items(i).SubItems(3).Text = vDevId Then
                                 GridClientView.Items(i).SubItems(2).Text = clientPort
+                                TcpList(i).Close()
                                 TcpList.RemoveAt(i)
                                 TcpList.Insert(i, client)
                                 Exit For
@@ -112,7 +114,7 @@ Public Class TcpServerClient
         Dim vMacAddress As String = "00:00:00:00:00:00"
 
         For Each mEachMacAddress As String In mIPList
-            If Not mEachMacAddress.Contains(clientIP) Then
+            If mEachMacAddress.Split(" ")(0) <> clientIP Then
                 Continue For
             Else
                 Dim vArray As String() = mEachMacAddress.Split(" ")
