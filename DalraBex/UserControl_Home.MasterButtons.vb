@@ -105,5 +105,6 @@ Partial Public Class UserControl_Home
         Dim objPunchDown As New frmPunchDownload(strDbtype)
         ' ShowDialog blocks until the download form closes, and then the dashboard is still shown.
         objPunchDown.ShowDialog()
+        objPunchDown.Dispose()
     End Sub
 End Class
