@@ -635,7 +635,7 @@ Partial Public Class UserControl_Home
     Private Sub btn_Help_Click(sender As System.Object, e As System.EventArgs) Handles btn_Help.Click
         ' The help file name is relative, so it resolves against the current directory. ParentForm
         ' becomes the owner of the help window.
-        Help.ShowHelp(Me.ParentForm, "DalraBex.chm", HelpNavigator.TopicId, "Introduction")
+        Help.ShowHelp(Me.ParentForm, "DalraBex.chm", HelpNavigator.KeywordIndex, "Introduction")
     End Sub
 
     Private Sub chk_Support_CheckedChanged(sender As Object, e As EventArgs) Handles chk_Support.CheckedChanged
