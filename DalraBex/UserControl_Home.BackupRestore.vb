@@ -299,12 +299,16 @@ Partial Public Class UserControl_Home
             End If
         Catch ex As Exception
             Me.Cursor = Cursors.Default
-            df.Dispose()
+            If df IsNot Nothing Then df.Dispose()
             MessageBox.Show(ex.Message.ToString)
             MessageBox.Show("Sorry could not connect to sql server. Please try again...!", "Start Sql Server", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
+            If G_strDatabaseNm = "master" Then
+                G_strDatabaseNm = "DalraBex_Att"
+                CheckSqlDatabaseConnection()
+            End If
             Me.Cursor = Cursors.Default
-            df.Dispose()
+            If df IsNot Nothing Then df.Dispose()
         End Try
     End Sub
     ''' <summary>
@@ -354,7 +358,7 @@ Partial Public Class UserControl_Home
                     Application.Exit()
                 Else
                     Me.Cursor = Cursors.Default
-                    df.Dispose()
+                    If df IsNot Nothing Then df.Dispose()
                     MessageBox.Show("Could not Restore Database...!", "Canceled by User")
                 End If
             Else
@@ -362,8 +366,13 @@ Partial Public Class UserControl_Home
             End If
         Catch ex As Exception
             Me.Cursor = Cursors.Default
-            df.Dispose()
+            If df IsNot Nothing Then df.Dispose()
             MessageBox.Show(ex.Message.ToString)
+        Finally
+            If G_strDatabaseNm = "master" Then
+                G_strDatabaseNm = "DalraBex_Att"
+                CheckSqlDatabaseConnection()
+            End If
         End Try
 
     End Sub
@@ -442,12 +451,14 @@ Partial Public Class UserControl_Home
                         Application.Exit()
                     End If
                 Catch ex As Exception
+                    Me.Cursor = Cursors.Default
+                    If df IsNot Nothing Then df.Dispose()
                     MessageBox.Show(ex.Message)
                 End Try
             End If
         Catch ex As Exception
             Me.Cursor = Cursors.Default
-            df.Dispose()
+            If df IsNot Nothing Then df.Dispose()
             MessageBox.Show(ex.Message.ToString)
         End Try
     End Sub
@@ -612,7 +623,7 @@ Partial Public Class UserControl_Home
             ctrlCheced.Text = "Utility 2(-)"
         Else
             ctrl_CheckedPanel.AutoSize = False
-            ctrl_CheckedPanel.Height = cbxAppConfig.Height + 6
+            ctrl_CheckedPanel.Height = chk_Utility2.Height + 6
             ctrlCheced.Text = "Utility 2(+)"
         End If
     End Sub

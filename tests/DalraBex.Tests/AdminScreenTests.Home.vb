@@ -30,6 +30,16 @@ Partial Public Class AdminScreenTests
                                                  Ui.Click(home, "btnBackup")
                                              End Sub, strFolder, ""))
                     Assert.True(IO.File.Exists(IO.Path.Combine(strDay, "DalraBex_Att.bak")))
+                    ' Answered No, the restore leaves the program on the attendance database.
+                    Ui.Run(Sub()
+                               openHome()
+                               Ui.Click(home, "btnRestore")
+                           End Sub, Function(f)
+                                        If f.Text <> "Please Confirm" Then Return PickPath(f, strDay, "")
+                                        Ui.Answer(f, "No")
+                                        Return True
+                                    End Function)
+                    Assert.Equal("DalraBex_Att", m_Variable.G_strDatabaseNm)
                     db.Execute("update employees set employee_code='CHANGED' where employee_id=992")
                     seen.AddRange(RunPicking(Sub()
                                                  openHome()
