@@ -53,6 +53,7 @@ Public Class frmCompList
                 Return objCompany.GetMaxCompanyID("SQL")
             Catch ex As Exception
                 MessageBox.Show(ex.Message.ToString)
+                Throw
             End Try
         End Using
     End Function
@@ -69,6 +70,7 @@ Public Class frmCompList
                 objCreateDb.ExecuteQry(StrQry, "SQL")
             Catch ex As Exception
                 MessageBox.Show(ex.Message.ToString)
+                Throw
             End Try
         End Using
 
@@ -126,6 +128,7 @@ Public Class frmCompList
                     Catch ex As Exception
 
                         MessageBox.Show(ex.Message.ToString)
+                        Throw
                     End Try
                 End Using
             Next
@@ -137,6 +140,7 @@ Public Class frmCompList
             df.Close()
             df.Dispose()
             MsgBox(ex.Message)
+            Throw
         End Try
 
     End Sub
@@ -215,7 +219,9 @@ Public Class frmCompList
     End Function
     Public Function DeleteCompany(ByVal Company_ID As Integer) As Boolean
         Try
-            Return objCompany.DeleteCompany(CStr(Company_ID), "SQL")
+            Using objCompany As New BCLWeldaRo.BCLCompany(m_Variable.G_ConString, "SQL", 1)
+                Return objCompany.DeleteCompany(CStr(Company_ID), "SQL")
+            End Using
         Catch ex As Exception
             Throw New Exception(ex.Message, ex.InnerException)
         End Try
