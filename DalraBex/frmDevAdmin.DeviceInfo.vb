@@ -25,6 +25,7 @@ Partial Public Class frmDevAdmin
         Dim intRetVal As Integer, iRet As Integer, stateInfo(0) As Integer
         Dim lngRet As Long
         Dim StrName As String = ""
+        Dim securD As frmDeviceSdk = Nothing
         Try
             ' The status comparison ignores case; any other status only shows the offline message.
             If strDevStatus.ToUpper = "ONLINE" Then
@@ -64,6 +65,11 @@ Partial Public Class frmDevAdmin
                             End If
                         End If
                         intResult = FK_GetDeviceStatus(1, i, intStatusPara)
+                        If intResult <> 1 Then
+                            FK_EnableDevice(1, 1)
+                            df.Dispose()
+                            Return False
+                        End If
                         Select Case i
                             Case 1
                                 lblManagerCnt.Text = intStatusPara
@@ -134,8 +140,8 @@ Partial Public Class frmDevAdmin
                         lblVerifyMod.Text = "--"
                     End If
                     df.Dispose()
-                    ' Returns True whether or not CmdGetSystemInfo returned 0.
-                    Return True
+                    ' Returns True only when CmdGetSystemInfo returned 0.
+                    Return intResult = 0
                 ElseIf strProduct = "S-FBD4K" Then
                     Dim intret As Boolean = ModDev.Connect_TimmySecurEye(strDevCode, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand)
                     If intret = False Then
@@ -197,6 +203,7 @@ Partial Public Class frmDevAdmin
                             ' -1 re-enables the terminal that was disabled with 0 before the
                             ' status reads.
                             intret = TimeMain.AxFP_CLOCK.EnableDevice(Integer.Parse(strDevCode), -1)
+                            TimeMain.AxFP_CLOCK.CloseCommPort()
                             df.Dispose()
                             Return True
                         End If
@@ -204,7 +211,7 @@ Partial Public Class frmDevAdmin
                 ElseIf ((strBrand = "Standard") Or (strBrand = "Picture") Or (strBrand = "Face and Finger") Or (strBrand = "Face With Temperature")) And (strUniqueId.Length = 0) Then
                     ' The form is created only to host the AxSBXPC control; each Return below
                     ' disposes it.
-                    Dim securD As New frmDeviceSdk
+                    securD = New frmDeviceSdk
                     securD.AxSBXPC.DotNET()
                     ' The connection is opened by device code here; the cloud branch passes
                     ' strUniqueId instead.
@@ -348,7 +355,7 @@ Partial Public Class frmDevAdmin
                         End If
                     End If
                 ElseIf ((strBrand = "Cloud") Or (strBrand = "Face With Temperature")) And strUniqueId.Length > 0 Then
-                    Dim securD As New frmDeviceSdk
+                    securD = New frmDeviceSdk
                     securD.AxSBXPC.DotNET()
                     Dim intret As Boolean = ModDev.Connect_SecurEye(securD.AxSBXPC, strUniqueId, strIpAddress, strCommunication, intPortNum, intPassword, intCommPort, intbaudRate, strBrand)
                     If intret = False Then
@@ -533,12 +540,14 @@ Partial Public Class frmDevAdmin
 
                         ElseIf intret = True Then
                             axCZKEM1.Disconnect()
+                            df.Dispose()
                             Exit Function
                         End If
                     ElseIf (strProduct = "S-F1k") Or (strProduct = "S-F2k") Then
 
                     End If
                 End If
+                df.Dispose()
             Else
                 ' No SDK call is made for an offline device; the function returns the default
                 ' False.
@@ -546,6 +555,15 @@ Partial Public Class frmDevAdmin
             End If
         Catch ex As Exception
             df.Dispose()
+            If securD IsNot Nothing Then
+                If strUniqueId.Length > 0 Then
+                    securD.AxSBXPC.EnableDevice(intDeviceCode, -1)
+                ElseIf Integer.TryParse(strDevCode, intRetVal) Then
+                    securD.AxSBXPC.EnableDevice(intRetVal, -1)
+                End If
+                securD.AxSBXPC.Disconnect()
+                securD.Dispose()
+            End If
             Call ShowErrorMessage(ex)
             Return False
         End Try

@@ -203,6 +203,7 @@ Public Class DeviceScreenTests
                 Assert.Equal("Device connected successfully", Ui.Find(Of Label)(frm, "lblMessage").Text)
                 Assert.True(Ui.Find(Of Button)(frm, "btnGetDevInfo").Enabled)
                 Ui.Click(frm, "btnGetDevInfo")
+                Assert.Empty(Application.OpenForms.OfType(Of MyProgress))
                 strUsers = Ui.Find(Of Label)(frm, "lblUserCnt").Text
                 strSerial = Ui.Find(Of TextBox)(frm, "txt_DevSno").Text.TrimEnd(Chr(0))
                 frm.Close()
