@@ -33,6 +33,7 @@ Partial Public Class frmDevAdmin
                 ' including the & mnemonic marker.
                 If btnConnect.Text = "&Connect" Then
                     df.show_data("Please Wait ...")
+                    blnDevConStat = False
                     ' Models in this list use other connection routines and are handled in the
                     ' ElseIf strBrand <> "Cloud" and Else branches below, so this branch only sees
                     ' the remaining models.
@@ -163,7 +164,7 @@ Partial Public Class frmDevAdmin
 
                         ' With the "Cloud" brand only these models are checked, using the unique
                         ' id and the database type. S-BC70, S-B7C and S-B10CB call nothing here,
-                        ' so blnDevConStat keeps its earlier value.
+                        ' so blnDevConStat stays False.
                         If strProduct = "S-B251CB" Or strProduct = "S-B20CB" Or strProduct = "S-B25CB" Or strProduct = "F7" Or strProduct = "F30" Then
                             Select Case Connect_PelvivelLocalAndRemote(strUniqueId, strDatatbaseType)
                                 Case False
@@ -178,7 +179,7 @@ Partial Public Class frmDevAdmin
                     
                     ' blnDevConStat is a form field, not a local. A path that calls no connect
                     ' routine (for example S-F1k or S-F2k, or a brand no branch matches) leaves
-                    ' the value from the previous attempt in place.
+                    ' it False, as set before the connect attempt.
                     If blnDevConStat = True Then
                         btnConnect.Text = "&Dis-Connect"
                         lblMessage.Text = "Device connected successfully"

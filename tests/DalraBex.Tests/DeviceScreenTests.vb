@@ -196,6 +196,7 @@ Public Class DeviceScreenTests
     <InlineData("Face", "S-FB5K", False)>
     Public Sub DeviceConnectsAndTellsItsCounts(ByVal strBrand As String, ByVal strProduct As String, ByVal blnInfo As Boolean)
         Terminal(1, strBrand, strProduct, "SN1", "101 | 2024-03-05 09:01:00 | 1 | 0 | ")
+        Terminal(2, "Face", "S-F1k", "SN2")
         Dim strUsers As String = "", strSerial As String = ""
         Dim seen As List(Of String) = Ui.Run(
             Sub()
@@ -206,6 +207,11 @@ Public Class DeviceScreenTests
                 Assert.Empty(Application.OpenForms.OfType(Of MyProgress))
                 strUsers = Ui.Find(Of Label)(frm, "lblUserCnt").Text
                 strSerial = Ui.Find(Of TextBox)(frm, "txt_DevSno").Text.TrimEnd(Chr(0))
+                ' After a disconnect, a model this screen has no connect for is not shown as connected.
+                Ui.Click(frm, "btnConnect")
+                Ui.Find(Of ComboBox)(frm, "cboDeviceName").SelectedIndex = 1
+                Ui.Click(frm, "btnConnect")
+                Assert.Equal("Sorry could not connect to device...!", Ui.Find(Of Label)(frm, "lblMessage").Text)
                 frm.Close()
             End Sub)
         If blnInfo Then
