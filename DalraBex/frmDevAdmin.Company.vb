@@ -156,6 +156,7 @@ Partial Public Class frmDevAdmin
                     ElseIf strProduct = "S-F1k" Or strProduct = "S-F2k" Then
 
                     End If
+                    EnableDisable(True)
 
                 ElseIf strBrand = "Face With Temperature" Then
 
@@ -309,6 +310,7 @@ Partial Public Class frmDevAdmin
 
                         blnDevConStat = False
                         frmnew.Dispose()
+                        EnableDisable(True)
 
                     Else
 
@@ -400,7 +402,9 @@ Partial Public Class frmDevAdmin
                     Else
                         SBXPCDLL.Disconnect(intDeviceCode)
                     End If
-                Else
+                End If
+                EnableDisable(True)
+            Else
                     btnConnect.Text = "&Connect"
 
                     lblMessage.Text = "Device is offline ...!"                                          'notice
@@ -410,7 +414,6 @@ Partial Public Class frmDevAdmin
                     EnableDisable(False)
                     cboDeviceName.Enabled = True
 
-                End If
             End If
         Catch ex As Exception
             ShowErrorMessage(ex)
@@ -539,14 +542,14 @@ Partial Public Class frmDevAdmin
             If Result = True Then
                 lblMessage.Text = "Company Name Update successfully"
             Else
-                SBXPCDLL.GetLastError(intCode, intErrorCode)
+                SBXPCDLL.GetLastError(intErrorCode, intCode)
                 lblMessage.Text = ErrorPrint(intErrorCode)
 
-                Result = SBXPCDLL.EnableDevice(intCode, 0)
+                Result = SBXPCDLL.EnableDevice(intCode, &HFF)
                 Return False
             End If
 
-            Result = SBXPCDLL.EnableDevice(intCode, 0)
+            Result = SBXPCDLL.EnableDevice(intCode, &HFF)
 
             lblMessage.Text = "Success!"
             Return True
@@ -555,7 +558,7 @@ Partial Public Class frmDevAdmin
             ShowErrorMessage(ex)
 
             Dim ResultDisconnect As Boolean
-            ResultDisconnect = SBXPCDLL.EnableDevice(intCode, 0)
+            ResultDisconnect = SBXPCDLL.EnableDevice(intCode, &HFF)
 
             Return False
         End Try
@@ -664,7 +667,7 @@ Partial Public Class frmDevAdmin
             If Result = True Then
                 txtCompDisp.Text = strCmpName
             Else
-                SBXPCDLL.GetLastError(intCode, intErrorCode)
+                SBXPCDLL.GetLastError(intErrorCode, intCode)
                 lblMessage.Text = ErrorPrint(intErrorCode)
 
                 SBXPCDLL.EnableDevice(intCode, &HFF)
