@@ -32,6 +32,7 @@ Public NotInheritable Class SBXPCDLL
     Public Declare Function ModifyPrivilege Lib "SBXPCDLL.dll" Alias "_ModifyPrivilege" (ByVal dwMachineNumber As Integer, ByVal dwEnrollNumber As Integer, ByVal dwEMachineNumber As Integer, ByVal dwBackupNumber As Integer, ByVal dwPrivilege As Integer) As Boolean
     Public Declare Function SetUserName1 Lib "SBXPCDLL.dll" Alias "_SetUserName1" (ByVal dwMachineNumber As Integer, ByVal dwEnrollNumber As Integer, ByVal lpszUserName As String) As Boolean
     Public Declare Function ClearKeeperData Lib "SBXPCDLL.dll" Alias "_ClearKeeperData" (ByVal dwMachineNumber As Integer) As Boolean
+    Public Declare Function EmptyEnrollData Lib "SBXPCDLL.dll" Alias "_EmptyEnrollData" (ByVal dwMachineNumber As Integer) As Boolean
 
     Public Declare Function GetCompanyName1 Lib "SBXPCDLL.dll" Alias "_GetCompanyName1" (ByVal dwMachineNumber As Integer, <MarshalAs(UnmanagedType.LPStr)> ByRef lpszCompanyName As String) As Boolean
     Public Declare Function SetCompanyName1 Lib "SBXPCDLL.dll" Alias "_SetCompanyName1" (ByVal dwMachineNumber As Integer, ByVal vKind As Integer, ByVal lpszCompanyName As String) As Boolean

@@ -155,9 +155,9 @@ Partial Public Class frmDevAdmin
                                 Exit Sub
                             End If
                             If strBrand.ToUpper = "CLOUD" Then
-                                ChkFuncRet = frmDeviceSdk.AxSBXPC.ClearKeeperData(ModDev.intDeviceCode) 'begin clear data
+                                ChkFuncRet = obj.AxSBXPC.ClearKeeperData(ModDev.intDeviceCode) 'begin clear data
                             Else
-                                ChkFuncRet = frmDeviceSdk.AxSBXPC.ClearKeeperData(Convert.ToInt32(strDevCode)) 'begin clear data
+                                ChkFuncRet = obj.AxSBXPC.ClearKeeperData(Convert.ToInt32(strDevCode)) 'begin clear data
                             End If
                             ' This branch reports success only on the label. Unlike the S-FBD4K
                             ' branch, no message box is shown.
@@ -166,21 +166,22 @@ Partial Public Class frmDevAdmin
                                 EnableDisable(True)
                             Else
                                 Dim errorValue As Integer
-                                frmDeviceSdk.AxSBXPC.GetLastError(errorValue)
+                                obj.AxSBXPC.GetLastError(errorValue)
                                 lblMessage.Text = ModDev.ErrorPrint(errorValue)
                                 If strBrand.ToUpper = "CLOUD" Then
-                                    frmDeviceSdk.AxSBXPC.EnableDevice(ModDev.intDeviceCode, True) 'enable end of enable or no success
+                                    obj.AxSBXPC.EnableDevice(ModDev.intDeviceCode, True) 'enable end of enable or no success
                                 Else
-                                    frmDeviceSdk.AxSBXPC.EnableDevice(Convert.ToInt32(strDevCode), True) 'enable end of enable or no success
+                                    obj.AxSBXPC.EnableDevice(Convert.ToInt32(strDevCode), True) 'enable end of enable or no success
                                 End If
                                 obj.AxSBXPC.Disconnect()
                                 obj.Dispose()
                                 EnableDisable(True)
+                                Exit Sub
                             End If
                             If strBrand.ToUpper = "CLOUD" Then
-                                frmDeviceSdk.AxSBXPC.EnableDevice(ModDev.intDeviceCode, True) 'enable end of enable or no success
+                                obj.AxSBXPC.EnableDevice(ModDev.intDeviceCode, True) 'enable end of enable or no success
                             Else
-                                frmDeviceSdk.AxSBXPC.EnableDevice(Convert.ToInt32(strDevCode), True) 'enable end of enable or no success
+                                obj.AxSBXPC.EnableDevice(Convert.ToInt32(strDevCode), True) 'enable end of enable or no success
                             End If
                             obj.AxSBXPC.Disconnect()
                             obj.Dispose()
@@ -236,7 +237,7 @@ endoffunc:
                             ChkFuncRet = SBXPCDLL.EnableDevice(intDeviceCode, 0) 'start-disable
                             If ChkFuncRet = False Then
                                 lblMessage.Text = m_Variable.gstrNoDevice
-                                SBXPCDLL.Disconnect(Integer.Parse(strDevCode))
+                                SBXPCDLL.Disconnect(intDeviceCode)
                                 EnableDisable(True)
                                 Exit Sub
                             End If
@@ -282,6 +283,7 @@ endoffunc:
             End If
             Exit Sub
         Catch ex As Exception
+            EnableDisable(True)
             Call ModGeneral.ShowErrorMessage(ex)
         End Try
     End Sub
@@ -418,30 +420,31 @@ endoffunc:
                                     Exit Sub
                                 End If
                                 If strBrand.ToUpper = "CLOUD" Then
-                                    ChkFuncRet = frmDeviceSdk.AxSBXPC.EmptyEnrollData(ModDev.intDeviceCode)
+                                    ChkFuncRet = obj.AxSBXPC.EmptyEnrollData(ModDev.intDeviceCode)
                                 Else
-                                    ChkFuncRet = frmDeviceSdk.AxSBXPC.EmptyEnrollData(Convert.ToInt32(strDevCode))
+                                    ChkFuncRet = obj.AxSBXPC.EmptyEnrollData(Convert.ToInt32(strDevCode))
                                 End If
                                 If ChkFuncRet = True Then 'end of empty enroll data success
                                     lblMessage.Text = "Success!"
                                     EnableDisable(True)
                                 Else
                                     Dim errorValue As Integer
-                                    frmDeviceSdk.AxSBXPC.GetLastError(errorValue)
+                                    obj.AxSBXPC.GetLastError(errorValue)
                                     lblMessage.Text = ModDev.ErrorPrint(errorValue)
                                     If strBrand.ToUpper = "CLOUD" Then
-                                        frmDeviceSdk.AxSBXPC.EnableDevice(ModDev.intDeviceCode, True) 'enable end of enable or no success
+                                        obj.AxSBXPC.EnableDevice(ModDev.intDeviceCode, True) 'enable end of enable or no success
                                     Else
-                                        frmDeviceSdk.AxSBXPC.EnableDevice(Convert.ToInt32(strDevCode), True) 'enable end of enable or no success
+                                        obj.AxSBXPC.EnableDevice(Convert.ToInt32(strDevCode), True) 'enable end of enable or no success
                                     End If
                                     obj.AxSBXPC.Disconnect()
                                     obj.Dispose()
                                     EnableDisable(True)
+                                    Exit Sub
                                 End If
                                 If strBrand.ToUpper = "CLOUD" Then
-                                    frmDeviceSdk.AxSBXPC.EnableDevice(ModDev.intDeviceCode, True) 'enable end of enable or no success
+                                    obj.AxSBXPC.EnableDevice(ModDev.intDeviceCode, True) 'enable end of enable or no success
                                 Else
-                                    frmDeviceSdk.AxSBXPC.EnableDevice(Convert.ToInt32(strDevCode), True) 'enable end of enable or no success
+                                    obj.AxSBXPC.EnableDevice(Convert.ToInt32(strDevCode), True) 'enable end of enable or no success
                                 End If
                                 obj.AxSBXPC.Disconnect()
                                 obj.Dispose()
@@ -487,17 +490,17 @@ endoffunc:
                                 ChkFuncRet = SBXPCDLL.EnableDevice(intDeviceCode, 0) 'start-disable
                                 If ChkFuncRet = False Then
                                     lblMessage.Text = m_Variable.gstrNoDevice
-                                    SBXPCDLL.Disconnect(Integer.Parse(strDevCode))
+                                    SBXPCDLL.Disconnect(intDeviceCode)
                                     EnableDisable(True)
                                     Exit Sub
                                 End If
-                                ChkFuncRet = frmDeviceSdk.AxSBXPC.EmptyEnrollData(intDeviceCode)
+                                ChkFuncRet = SBXPCDLL.EmptyEnrollData(intDeviceCode)
                                 If ChkFuncRet = True Then 'end of empty enroll data success
                                     lblMessage.Text = "Success!"
                                     EnableDisable(True)
                                 Else
                                     Dim errorValue As Integer
-                                    frmDeviceSdk.AxSBXPC.GetLastError(errorValue)
+                                    SBXPCDLL.GetLastError(errorValue, 0)
                                     lblMessage.Text = ModDev.ErrorPrint(errorValue)
                                     SBXPCDLL.EnableDevice(intDeviceCode, True) 'enable end of enable or no success
                                     SBXPCDLL.Disconnect(intDeviceCode)
