@@ -123,8 +123,9 @@ Partial Public Class frmDevAdmin
             EnableDisable(False)
             ' CInt throws on a password outside Integer range, and the catch then re-enables the
             ' controls.
-            Dim frmUp As New frmEmpUpDown(strDevCode, strCommunication, strIpAddress, intPortNum, CInt(intPassword), intCommPort, intbaudRate, strDevStatus, strBrand, strProduct, "SET_DURATION", strUniqueId, strDatatbaseType)
-            frmUp.ShowDialog()
+            Using frmUp As New frmEmpUpDown(strDevCode, strCommunication, strIpAddress, intPortNum, CInt(intPassword), intCommPort, intbaudRate, strDevStatus, strBrand, strProduct, "SET_DURATION", strUniqueId, strDatatbaseType)
+                frmUp.ShowDialog()
+            End Using
             EnableDisable(True)
         Catch ex As Exception
             ShowErrorMessage(ex)
