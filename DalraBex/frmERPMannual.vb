@@ -71,7 +71,7 @@ Public Class frmERPMannual
                 myactionStatus = True
                 ' The decrypted file holds six '^'-separated fields in this fixed order: server,
                 ' user, password, port, service name, table. With fewer fields the index throws,
-                ' the empty Catch absorbs it, and ORA_ConString stays Nothing.
+                ' the Catch reports it, and ORA_ConString stays Nothing.
                 strSplitData = ReadDecriptFile(G_AplPath & "\" & "Oraclestart_up.ini").ToString.Split("^")
                 If strSplitData.Length > 0 Then
                     If strSplitData.Length > 0 Then
@@ -91,7 +91,8 @@ Public Class frmERPMannual
             End If
             ''-------------------------
         Catch ex As Exception
-
+            myactionStatus = False
+            ShowErrorMessage(ex)
         End Try
     End Sub
 
@@ -441,7 +442,9 @@ Public Class frmERPMannual
         If ctrl.Name = Me.Name Then
             ' Width - 1 and Height - 1 are used because DrawRectangle covers one pixel more than
             ' the given size. This keeps the frame inside the client area.
-            e.Graphics.DrawRectangle(New Pen(Color.Blue), New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
+            Using borderPen As New Pen(Color.Blue)
+                e.Graphics.DrawRectangle(borderPen, New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
+            End Using
         End If
         GC.Collect()
     End Sub
