@@ -26,7 +26,9 @@ Public Class frmFtpSetting
         If ctrl.Name = Me.Name Then
             ' Width - 1 and Height - 1 keep the right and bottom edges inside the form, because
             ' DrawRectangle spans one pixel more than its size.
-            e.Graphics.DrawRectangle(New System.Drawing.Pen(Drawing.Color.Blue), New System.Drawing.Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
+            Using penBorder As New System.Drawing.Pen(Drawing.Color.Blue)
+                e.Graphics.DrawRectangle(penBorder, New System.Drawing.Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
+            End Using
         End If
         GC.Collect()
     End Sub
@@ -124,11 +126,23 @@ Public Class frmFtpSetting
                 End If
             End If
 
+            Dim strBackupPath As String = m_Variable.G_AplPath & "\FTPstart_up.ini.bak"
+            Dim blnSaved As Boolean = False
             If System.IO.File.Exists(m_Variable.G_AplPath & "\FTPstart_up.ini") Then
+                System.IO.File.Copy(m_Variable.G_AplPath & "\FTPstart_up.ini", strBackupPath, True)
                 System.IO.File.Delete(m_Variable.G_AplPath & "\FTPstart_up.ini")
             End If
 
-            If Not IOFunction.SaveEncriptFile(m_Variable.G_AplPath & "\FTPstart_up.ini", strFTP_ServerInfo) Then
+            Try
+                blnSaved = IOFunction.SaveEncriptFile(m_Variable.G_AplPath & "\FTPstart_up.ini", strFTP_ServerInfo)
+            Finally
+                If System.IO.File.Exists(strBackupPath) Then
+                    If Not blnSaved Then System.IO.File.Copy(strBackupPath, m_Variable.G_AplPath & "\FTPstart_up.ini", True)
+                    System.IO.File.Delete(strBackupPath)
+                End If
+            End Try
+
+            If Not blnSaved Then
                 MessageBox.Show("Sorry...! FTP Settings not applied...!", "Try again", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             End If
