@@ -159,10 +159,13 @@ Public Class frmGraphViewer
                     strSqlQeryString = "select 'Present' as objName,count(a.employee_id ) as ObjCnt from employees a where To_Date(To_Char(a.left_date,'DD-MM-YYYY'),'DD-MM-YYYY') =To_Date('01/01/1900','DD-MM-YYYY') and a.employee_id in (select distinct emp_id from tran_DeviceAttRec where To_Char(Punch_RawDate,'DD-MM-yyyy') = To_Char(Sysdate,'DD-MM-YYYY')) " & strCondition & _
                            " union  select 'Absent' as objName,count(a.employee_id ) as ObjCnt from employees a  where To_Date(To_Char(left_date,'DD-MM-YYYY'),'DD-MM-YYYY') =To_Date('01/01/1900','DD-MM-YYYY')  and a.employee_id not in (select distinct emp_id from tran_DeviceAttRec where To_Char(Punch_RawDate,'DD-MM-YYYY') = To_Char(sysdate,'DD-MM-YYYY')) " & _
                            " and a.employee_id not in(select employee_id from emp_leave_entry where is_approved='A' and  To_Date(To_Char(leave_from,'DD-MM-YYYY'),'DD-MM-YYYY')<=To_Date(To_Char(SYSdate,'DD-MM-YYYY'),'DD-MM-YYYY') and  To_Date(To_Char(leave_till,'DD-MM-YYYY'),'DD-MM-YYYY') >= To_Date(To_Char(sysdate,'DD-MM-YYYY'),'DD-MM-YYYY')) " & strCondition & _
-                           " union select 'Leave' as objName, count(distinct a.employee_id) as ObjCnt from employees a inner join emp_leave_entry b on a.employee_id=b.employee_id where leave_id<>1006 and is_approved='A' and leave_from<=To_Date(To_Char(sysdate,'dd-MM-YYYY'),'DD-MM-YYYY') and To_Date(To_Char(leave_till,'DD-MM-YYYY'),'DD-MM-YYYY')>=To_Date(To_Char(sysdate,'DD-MM-YYYY'),'DD-MM-YYYY') " & strCondition & _
+                           " union select 'Leave' as objName, count(distinct a.employee_id) as ObjCnt from employees a inner join emp_leave_entry b on a.employee_id=b.employee_id where leave_id<>1006 and is_approved='A' and To_Date(To_Char(leave_from,'DD-MM-YYYY'),'DD-MM-YYYY')<=To_Date(To_Char(sysdate,'dd-MM-YYYY'),'DD-MM-YYYY') and To_Date(To_Char(leave_till,'DD-MM-YYYY'),'DD-MM-YYYY')>=To_Date(To_Char(sysdate,'DD-MM-YYYY'),'DD-MM-YYYY') " & strCondition & _
                            " union select 'On Duty' as objName, count(distinct a.employee_id) as ObjCnt from employees a  inner join emp_leave_entry b on a.employee_id=b.employee_id where leave_id=1006 and is_approved='A' and To_Date(To_Char(leave_from,'DD-MM-YYYY'),'DD-MM-YYYY')<=To_Date(To_CHar(sysdate,'DD-MM-YYYY'),'DD-MM-YYYY') and To_Date(To_Char(leave_till,'DD-MM-YYYY'),'DD-MM-YYYY')>=To_Date(To_CHar(sysdate,'DD-MM-YYYY') ,'DD-MM-YYYY') " & strCondition & " "
                 ElseIf strQuery.ToUpper = "WORKING_STATUS" Then
                     strSqlQeryString = "select 'Live Employee' as objName,count(employee_id) as ObjCnt from employees where To_Date(To_Char(left_date,'DD-MM-YYYY'),'DD-MM-YYYY') =To_Date('01/01/1900','DD-MM-YYYY') " & strCondition & " union select 'Left Employee' as objName,count(employee_id) as ObjCnt from employees  where To_Date(To_Char(left_date,'DD-MM-YYYY'),'DD-MM-YYYY') <>To_Date('01/01/1900','DD-MM-YYYY')" & strCondition & " "
+                ElseIf strQuery.ToUpper = "TEMPERATURE_STATUS" Then
+                    strSqlQeryString = "select 'AbNormal' as objName,count(a.employee_id ) as ObjCnt from employees a where To_Date(To_Char(a.left_date,'DD-MM-YYYY'),'DD-MM-YYYY') =To_Date('01/01/1900','DD-MM-YYYY') and a.employee_id in (select distinct emp_id from tran_DeviceAttRec where temperature > 37.5 and To_Char(att_punchrecdate,'DD-MM-YYYY') = To_Char(Sysdate,'DD-MM-YYYY')) " & strCondition & _
+                           " union select 'Normal' as objName,count(a.employee_id ) as ObjCnt from employees a where To_Date(To_Char(a.left_date,'DD-MM-YYYY'),'DD-MM-YYYY') =To_Date('01/01/1900','DD-MM-YYYY') and a.employee_id in (select distinct emp_id from tran_DeviceAttRec where temperature <= 37.5 and To_Char(att_punchrecdate,'DD-MM-YYYY') = To_Char(Sysdate,'DD-MM-YYYY')) " & strCondition & " "
                 End If
             End If
 
@@ -326,7 +329,9 @@ Public Class frmGraphViewer
         Dim ctrl As Control = sender
         Dim g As Graphics = e.Graphics
         If ctrl.Name = Me.Name Then
-            g.DrawRectangle(New Pen(Color.Blue), New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
+            Using borderPen As New Pen(Color.Blue)
+                g.DrawRectangle(borderPen, New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
+            End Using
         End If
         GC.Collect()
     End Sub

@@ -29,7 +29,7 @@ Public Class GraphViewerTests
     <Fact>
     Public Sub HomeCharts_CountByCompanyAndBranch_InTheChosenType()
         db.Execute("delete from Tran_DeviceAttRec where Emp_id=2101 and Att_PunchRecDate>='2025-01-01'")
-        db.Execute("insert into Tran_DeviceAttRec (Emp_id, Card_Number, Att_PunchRecDate, Punch_RawDate, Dev_Id, Punch_Tag) values (2101, '21001', getdate(), getdate(), '21', 'Device')")
+        db.Execute("insert into Tran_DeviceAttRec (Emp_id, Card_Number, Att_PunchRecDate, Punch_RawDate, Dev_Id, Punch_Tag, temperature) values (2101, '21001', getdate(), getdate(), '21', 'Device', 38.2)")
         Dim lst As New List(Of String)
         Callers.Generate(New frmGraphViewer("TODAY_PRESENT", "Today Present/Absent", True, True, "SQL"), Sub(frm)
                                                                                                              Callers.Choose(frm, "ddl_Company", "Report Works")
@@ -43,6 +43,11 @@ Public Class GraphViewerTests
                                                                                                                Callers.Choose(frm, "ddl_Master_1", "South")
                                                                                                                lst.Add(Chart(frm))
                                                                                                            End Sub, strButton:=Nothing)
+        ' An Oracle database gets the temperature chart in its own dialect.
+        Callers.Generate(New frmGraphViewer("TEMPERATURE_STATUS", "Temperature Status", True, True, "ORACLE"), Sub(frm)
+                                                                                                               Callers.Choose(frm, "ddl_Company", "Report Works")
+                                                                                                               lst.Add(Chart(frm))
+                                                                                                           End Sub, strButton:=Nothing)
         ' Other tests may add employees of company 21; Anil alone punched today.
         Dim intLive As Integer = CInt(db.Query("select count(*) from employees where comp_id=21 and left_date='1900-01-01'").Rows(0)(0))
         Dim intSouth As Integer = CInt(db.Query("select count(*) from employees where comp_id=21 and branch_id=22 and left_date='1900-01-01'").Rows(0)(0))
@@ -50,6 +55,7 @@ Public Class GraphViewerTests
         Assert.StartsWith("0:", lst(1))
         Assert.Equal("14:Left Employee : 0,Live Employee : " & intLive, lst(2))
         Assert.Equal("14:Left Employee : 0,Live Employee : " & intSouth, lst(3))
+        Assert.Equal("14:AbNormal : 1,Normal : 0", lst(4))
     End Sub
 
     ''' <summary>Exit ends the viewer the home's chart buttons show with ShowDialog, and the window behind it works again.</summary>
