@@ -114,6 +114,7 @@ Public Class frmLogin
                     My.Computer.FileSystem.CreateDirectory(strTempBackupPath)
                 End If
                 G_strDatabaseNm = "master"
+                Try
                 If CheckSqlDatabaseConnection() = True Then
 
                     ExecuteSQL("backup log " & strFileName & " with truncate_only", G_ConString)
@@ -132,11 +133,24 @@ Public Class frmLogin
                 Else
                     MessageBox.Show("Sorry could not connect to sql server. Please try again...!", "Start Sql Server", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End If
+                Finally
+                    If G_strDatabaseNm = "master" Then
+                        G_strDatabaseNm = "DalraBex_Att"
+                        CheckSqlDatabaseConnection()
+                    End If
+                End Try
 
             Else
-                Shell("exp " & G_strDbUserNm.Trim & "/" & G_strDbPassword & "@" & _
-                  G_strServerNm & " buffer=4096 grants=Y file=" & strBackupPath, AppWinStyle.NormalFocus)
-                Call MessageBox.Show("Database Backup Completed Successfully.", "File Saved to Path", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Dim strDumpPath As String = strBackupPath & "\" & strFileName & ".dmp"
+                Using prcExp As System.Diagnostics.Process = System.Diagnostics.Process.Start("exp", G_strDbUserNm.Trim & "/" & G_strDbPassword & "@" & _
+                  G_strServerNm & " buffer=4096 grants=Y file=""" & strDumpPath & """")
+                    prcExp.WaitForExit()
+                    If prcExp.ExitCode = 0 Then
+                        Call MessageBox.Show("Database Backup Completed Successfully.", "File Saved to Path", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    Else
+                        MessageBox.Show("Database Backup Failed.", "Backup", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    End If
+                End Using
 
             End If
 
@@ -154,6 +168,7 @@ Public Class frmLogin
                 strBackupPath = FBD.SelectedPath
             Else
                 strBackupPath = ""
+                Exit Sub
             End If
             If strDbtype.ToUpper = "SQL" Then
                 Dim strSourcePath As String
@@ -201,12 +216,17 @@ Public Class frmLogin
                     Dim ANSWER As DialogResult = MessageBox.Show("Do you want replace dataBase..!", "Please Confirm", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                     If ANSWER = Windows.Forms.DialogResult.Yes Then
                         Shell("imp " & G_strDbUserNm.Trim & "/" & G_strDbPassword & "@" & _
-                        G_strServerNm & " buffer=4096 grants=Y file=" & strBackupPath, AppWinStyle.NormalFocus)
+                        G_strServerNm & " buffer=4096 grants=Y file=""" & strBackupPath & "\DalraBex_Att.dmp""", AppWinStyle.NormalFocus)
                     End If
                 End If
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
+        Finally
+            If G_strDatabaseNm = "master" Then
+                G_strDatabaseNm = "DalraBex_Att"
+                CheckSqlDatabaseConnection()
+            End If
         End Try
 
     End Sub
