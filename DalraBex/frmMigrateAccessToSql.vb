@@ -8,12 +8,15 @@ Public Class frmMigrateAccessToSql
     Dim StrFullBackupPath As String
     Dim strBackupFolder As String
     Dim df As New MyProgress
+    Dim blnRestored As Boolean
     Private Sub BorderPaint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
         Dim ctl As Control = DirectCast(sender, Control)
         ' The blue border is drawn only when the sender is the form itself.
         If ctl.Name = Name Then
-            e.Graphics.DrawRectangle(New Pen(Color.Blue), _
-            New Rectangle(0, 0, Width - 1, Height - 1))
+            Using borderPen As New Pen(Color.Blue)
+                e.Graphics.DrawRectangle(borderPen, _
+                New Rectangle(0, 0, Width - 1, Height - 1))
+            End Using
         End If
         GC.Collect()
     End Sub
@@ -81,7 +84,11 @@ Public Class frmMigrateAccessToSql
                     If DbBackup Then
                         Restore_SQL_Database()
                         df.Dispose()
-                        MessageBox.Show("DataBase restored again due to migration failure...!", "Restart Application", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        If blnRestored Then
+                            MessageBox.Show("DataBase restored again due to migration failure...!", "Restart Application", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        Else
+                            MessageBox.Show("DataBase migration failed and the database could not be restored...!", "Restart Application", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        End If
                         ' The tables may now be partly imported or restored, so the application
                         ' exits instead of returning to the form.
                         Application.Exit()
@@ -183,6 +190,10 @@ Public Class frmMigrateAccessToSql
             MessageBox.Show("Sorry could not connect to sql server. Please try again...!", "Start Sql Server", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             Me.Cursor = Cursors.Default
+            If G_strDatabaseNm = "master" Then
+                G_strDatabaseNm = "DalraBex_Att"
+                CheckSqlDatabaseConnection()
+            End If
         End Try
 
     End Function
@@ -194,6 +205,7 @@ Public Class frmMigrateAccessToSql
         Try
             Dim Que As String = ""
             Dim bkPath As String
+            blnRestored = False
             bkPath = StrFullBackupPath & "\" & "DalraBex_Att.bak"
             G_strDatabaseNm = "master"
             If File.Exists(StrFullBackupPath & "\" & "DalraBex_Att.bak") = False Then
@@ -229,6 +241,7 @@ Public Class frmMigrateAccessToSql
                     DevicePunch.DeleteBackup(Que, "SQL")
                 End Using
                 G_strDatabaseNm = "DalraBex_Att"
+                blnRestored = True
                 Me.Cursor = Cursors.Default
                 If Directory.Exists(StrFullBackupPath) = True Then
                     Directory.Delete(StrFullBackupPath, True)
@@ -314,6 +327,8 @@ Public Class frmMigrateAccessToSql
                         cmd.ExecuteNonQuery()
                     Catch ex As Exception
                         TransactionSql.Rollback()
+                        scn.Close()
+                        cmd.Dispose()
                         ShowErrorMessage(ex)
                         Exit Function
                     Finally
