@@ -102,17 +102,17 @@ Partial Public Class frmPunchDownload
                     strDevLocation = dtSelectedRec.Rows(intRowCount)("Dev_Location").ToString.Trim
                     ' Branch_id text is converted to Integer here, and the numeric columns below
                     ' are assigned unconverted, so an empty, non-numeric or null value throws and
-                    ' ends the whole loop.
+                    ' ends the whole loop; a null port number, com port or baud rate is read as 0.
                     intDevLocation = dtSelectedRec.Rows(intRowCount)("Branch_id").ToString.Trim
                     strDevDirection = dtSelectedRec.Rows(intRowCount)("Dev_Direction").ToString.Trim
                     strBrand = dtSelectedRec.Rows(intRowCount)("Dev_Type").ToString.Trim
                     strProduct = dtSelectedRec.Rows(intRowCount)("Product").ToString.Trim
                     strCommunication = dtSelectedRec.Rows(intRowCount)("Dev_ConType").ToString.Trim
                     strIpAddress = dtSelectedRec.Rows(intRowCount)("Dev_Ip").ToString.Trim
-                    intPortNum = dtSelectedRec.Rows(intRowCount)("Dev_PortNum")
+                    intPortNum = If(IsDBNull(dtSelectedRec.Rows(intRowCount)("Dev_PortNum")), 0, dtSelectedRec.Rows(intRowCount)("Dev_PortNum"))
                     intPassword = dtSelectedRec.Rows(intRowCount)("Dev_Pwd")
-                    intCommPort = dtSelectedRec.Rows(intRowCount)("Dev_ComPort")
-                    intbaudRate = dtSelectedRec.Rows(intRowCount)("Dev_BaudRate")
+                    intCommPort = If(IsDBNull(dtSelectedRec.Rows(intRowCount)("Dev_ComPort")), 0, dtSelectedRec.Rows(intRowCount)("Dev_ComPort"))
+                    intbaudRate = If(IsDBNull(dtSelectedRec.Rows(intRowCount)("Dev_BaudRate")), 0, dtSelectedRec.Rows(intRowCount)("Dev_BaudRate"))
                     strDevStatus = dtSelectedRec.Rows(intRowCount)("Dev_WorkingStat").ToString.Trim
                     strUniqueId = dtSelectedRec.Rows(intRowCount)("UniqueId").ToString.Trim
                     strDevSrGot = dtSelectedRec.Rows(intRowCount)("dev_sno").ToString.Trim

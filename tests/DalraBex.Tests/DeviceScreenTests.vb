@@ -84,6 +84,8 @@ Public Class DeviceScreenTests
     Public Sub NewPunchesAreDownloadedSavedAndProcessed(ByVal strBrand As String, ByVal strProduct As String)
         Dim strDir As String = Terminal(1, strBrand, strProduct, "SN1",
                                         "101 | 2024-03-05 09:01:00 | 1 | 0 | ", "102 | 2024-03-05 09:05:00 | 1 | 0 | ", "101 | 2024-03-05 18:02:00 | 1 | 1 | ")
+        ' A network terminal keeps no serial settings.
+        db.Execute("update Device_info set Dev_ComPort=null, Dev_BaudRate=null")
         Dim seen As List(Of String) = Ui.Run(
             Sub()
                 Dim frm As frmPunchDownload = Ui.Open(New frmPunchDownload("SQL"))
