@@ -186,6 +186,7 @@ Partial Public Class frmPunchDownload
                         LabelTotal.Visible = False
                     Else
                         MessageBox.Show("Insert Employee Punch Failed", "Try again", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        GoTo lblDone
                     End If
                 End Using
             Else
@@ -193,9 +194,11 @@ Partial Public Class frmPunchDownload
                 Me.Cursor = Cursors.Default
                 btnDownload.Enabled = True
                 MessageBox.Show("Sorry no records for download", "Try Again", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                GoTo lblDone
             End If
 lblExit:
             lblMessage.Text = "Success!"
+lblDone:
             Me.Cursor = Cursors.Default
             Dim datagrid As CustomGridView.CustomGridView.CustomGridView
             datagrid = dgvDev
