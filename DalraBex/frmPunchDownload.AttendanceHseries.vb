@@ -156,6 +156,7 @@ Partial Public Class frmPunchDownload
                             Else
                                 lblMessage.Visible = False
                                 LabelTotal.Visible = False
+                                CloseCom()
                                 Return False
                             End If
                         Else
@@ -171,7 +172,6 @@ Partial Public Class frmPunchDownload
                         Case False
                             Return False
                         Case BtnStaus
-                            Return True
                     End Select
             End Select
             ' Locks the device while records are read. This is paired with CmdUnLockDevice in both
@@ -232,9 +232,9 @@ Partial Public Class frmPunchDownload
                             End Select
                             ' The punch month is always dated the 1st of the punch's month, e.g.
                             ' 2024/03/01.
-                            strpunchmonth = (yearr) & "/" + String.Format(monthh, "0#") & "/" & String.Format(1, "0#")
-                            strPunchDateTime = (yearr) & "/" + String.Format(monthh, "0#") & "/" & String.Format(day, "0#") & ((" ") & String.Format(hour, "0#") & (":") & String.Format(min, "0#"))
-                            strRawDate = (yearr) & "/" + String.Format(monthh, "0#") & "/" & String.Format(day, "0#")
+                            strpunchmonth = (yearr) & "/" + String.Format("{0:00}", monthh) & "/" & String.Format("{0:00}", 1)
+                            strPunchDateTime = (yearr) & "/" + String.Format("{0:00}", monthh) & "/" & String.Format("{0:00}", day) & ((" ") & String.Format("{0:00}", hour) & (":") & String.Format("{0:00}", min))
+                            strRawDate = (yearr) & "/" + String.Format("{0:00}", monthh) & "/" & String.Format("{0:00}", day)
                             ' The bar wraps after 100 so it keeps moving without knowing how many
                             ' records there are.
                             If pbDisp.Value = 100 Then
@@ -278,11 +278,11 @@ Partial Public Class frmPunchDownload
                                     ' before that day belongs to the period that began last month.
                                     ' With start_day 21, a punch on 2024/03/05 gives dt_start
                                     ' 2024/02/21, and one on 2024/03/25 gives 2024/03/21.
-                                    ' start_day must be a valid day in the punch's month, or New
-                                    ' DateTime throws.
+                                    ' A start_day past the end of the previous month falls on
+                                    ' that month's last day.
                                     If CDate(strPunchDateTime).Day < intStartDay Then
-                                        Dim dt_month = New DateTime(CDate(strPunchDateTime).Year, CDate(strPunchDateTime).Month, intStartDay)
-                                        dt_start = dt_month.AddMonths(-1)
+                                        Dim dt_month = New DateTime(CDate(strPunchDateTime).Year, CDate(strPunchDateTime).Month, 1).AddMonths(-1)
+                                        dt_start = dt_month.AddDays(Math.Min(intStartDay, DateTime.DaysInMonth(dt_month.Year, dt_month.Month)) - 1)
                                     Else
                                         Dim dt_month = New DateTime(CDate(strPunchDateTime).Year, CDate(strPunchDateTime).Month, intStartDay)
                                         dt_start = dt_month
@@ -382,6 +382,7 @@ Partial Public Class frmPunchDownload
         Catch ex As Exception
             CmdUnLockDevice()
             CloseCom()
+            ShowErrorMessage(ex)
             Download_HseriesPunch = False
         End Try
         Return Download_HseriesPunch
