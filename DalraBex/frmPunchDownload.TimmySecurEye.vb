@@ -165,13 +165,13 @@ Partial Public Class frmPunchDownload
                     If m_blnRet = False Then
                         Exit Do
                     End If
-                    ' String.Format takes the number as its format string, so parts come out
-                    ' unpadded. For example 2024, 3, 5, 9, 7 gives "2024/3/5 9:7". Seconds are
-                    ' read but left out, so every punch time below has minute precision and is
-                    ' parsed by CDate under the current culture.
-                    strDtTime = CStr(m_intYear) & "/" & String.Format(m_IntMonth, "0#") & "/" & String.Format(m_IntDay, "0#") & " " & String.Format(m_IntHour, "0#") & ":" & String.Format(m_IntMinute, "0#")
-                    strPunchMonth = CStr(m_intYear) & "/" & String.Format(m_IntMonth, "0#") & "/" & String.Format(1, "0#")
-                    strPunchDt = CStr(m_intYear) & "/" & String.Format(m_IntMonth, "0#") & "/" & String.Format(m_IntDay, "0#")
+                    ' Each part is padded to two digits. For example 2024, 3, 5, 9, 7 gives
+                    ' "2024/03/05 09:07". Seconds are read but left out, as in the other
+                    ' downloads, so every punch time below has minute precision and is parsed by
+                    ' CDate under the current culture.
+                    strDtTime = CStr(m_intYear) & "/" & m_IntMonth.ToString("00") & "/" & m_IntDay.ToString("00") & " " & m_IntHour.ToString("00") & ":" & m_IntMinute.ToString("00")
+                    strPunchMonth = CStr(m_intYear) & "/" & m_IntMonth.ToString("00") & "/" & "01"
+                    strPunchDt = CStr(m_intYear) & "/" & m_IntMonth.ToString("00") & "/" & m_IntDay.ToString("00")
 
                     ' The bar counts up to 100 and then wraps, so it shows activity rather than
                     ' the share of records done.
@@ -202,13 +202,13 @@ Partial Public Class frmPunchDownload
 
                     ' The raw value is packed. The part above intDiv is the anti-passback flag,
                     ' the part from 256 up is the attendance status, and the low 8 bits are the
-                    ' verify mode. The division is floating-point and CInt rounds to nearest
-                    ' rather than truncating: 259/256 gives status 1 with mode 3 (Card), but
-                    ' 400/256 gives status 2 with remainder 144. intDiv must be nonzero, or the
-                    ' Mod throws and the Catch ends the download.
-                    intAntipass = CInt(m_IntVerifyMode / intDiv)
+                    ' verify mode. The division is integer division and truncates: 259/256
+                    ' gives status 1 with mode 3 (Card), and 400/256 gives status 1 with
+                    ' remainder 144. intDiv must be nonzero, or the division throws and the
+                    ' Catch ends the download.
+                    intAntipass = m_IntVerifyMode \ intDiv
                     m_IntVerifyMode = m_IntVerifyMode Mod intDiv
-                    intAttStatus = CInt(m_IntVerifyMode / 256)                'for attendence status
+                    intAttStatus = m_IntVerifyMode \ 256                'for attendence status
                     m_IntVerifyMode = m_IntVerifyMode Mod 256
                     ' Codes not listed fall through to "--".
                     If m_IntVerifyMode = 1 Then
@@ -316,10 +316,11 @@ Partial Public Class frmPunchDownload
                             ' Pay period runs from start_day to the day before start_day of the
                             ' next month. With start_day 21, a punch on 10 March gives 21 Feb to
                             ' 20 Mar, and a punch on 25 March gives 21 Mar to 20 Apr. A start_day
-                            ' of 0, or one beyond the length of the punch month, throws and ends
-                            ' the whole download in the Catch.
-                            Dim dt As New DateTime(CDate(strDtTime).Year, CDate(strDtTime).Month, intStartDay)
-                            dt_start = dt.AddMonths(-1)
+                            ' beyond the length of the previous month uses its last day. A
+                            ' start_day of 0 throws and ends the whole download in the Catch.
+                            Dim dt As New DateTime(CDate(strDtTime).Year, CDate(strDtTime).Month, 1)
+                            dt = dt.AddMonths(-1)
+                            dt_start = dt.AddDays(Math.Min(intStartDay, DateTime.DaysInMonth(dt.Year, dt.Month)) - 1)
                         Else
                             Dim dt As New DateTime(CDate(strDtTime).Year, CDate(strDtTime).Month, intStartDay)
                             dt_start = dt

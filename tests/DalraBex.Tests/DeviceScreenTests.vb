@@ -124,6 +124,22 @@ Public Class DeviceScreenTests
         Assert.Contains(seen, Function(s) s.Contains("Do you want to save attendance punch"))
     End Sub
 
+    <Theory>
+    <InlineData("Face and Finger", "S-FBD4K")>
+    Public Sub PunchesBeforeALateStartDayAreDownloaded(ByVal strBrand As String, ByVal strProduct As String)
+        ' The pay period starts on the 31st; April has 30 days.
+        db.Execute("update category_master_tra set att_start_date='2024-01-31' where id=1")
+        Terminal(1, strBrand, strProduct, "SN1", "101 | 2024-03-05 09:01:00 | 1 | 0 | ", "102 | 2024-04-05 09:05:00 | 1 | 0 | ")
+        Ui.Run(Sub()
+                   Dim frm As frmPunchDownload = Ui.Open(New frmPunchDownload("SQL"))
+                   Ui.Find(Of CheckBox)(frm, "cbxNew").Checked = True
+                   Tick(frm, "dgvDev", "1")
+                   Ui.Click(frm, "btnDownload")
+                   frm.Close()
+               End Sub)
+        Assert.Equal("2", Scalar("select count(*) from Tran_DeviceAttRec"))
+    End Sub
+
     Private Sub ThreePunches()
         Terminal(1, "Standard", "S-B100", "SN1", "101 | 2024-03-05 09:01:00 | 1 | 0 | ", "102 | 2024-03-06 09:05:00 | 3 | 0 | ", "101 | 2024-03-06 18:00:00 | 1 | 1 | ")
     End Sub
