@@ -132,6 +132,7 @@ Partial Public Class frmPunchDownload
 
                                 lblMessage.Visible = False
                                 LabelTotal.Visible = False
+                                H_Bio.CloseCom()
                                 Return False
                             End If
                         Else
@@ -150,7 +151,7 @@ Partial Public Class frmPunchDownload
                     If blnOpenFail = False Then
                         Return False
                     ElseIf blnOpenFail = True Then
-                        Return True
+                        m_BlnMachineOpenStat = True
                     End If
 
             End Select
@@ -218,13 +219,13 @@ Partial Public Class frmPunchDownload
                                     strDevVerify_Mode = ""
                             End Select
 
-                            RetStr3 = System.Convert.ToString(dwYear) & "/" & String.Format(dwMonth, "0#") & "/" & String.Format(1, "0#")
+                            RetStr3 = System.Convert.ToString(dwYear) & "/" & String.Format("{0:00}", dwMonth) & "/" & String.Format("{0:00}", 1)
                             ' Seconds are dropped here, so two punches in the same minute get the
                             ' same Punch_Time and Punch_RawDate. RetStr3 always names day 1 of the
                             ' punch month and is stored as Punch_month.
-                            RetStr2 = System.Convert.ToString(dwYear) & "/" & String.Format(dwMonth, "0#") & "/" & String.Format(dwDay, "0#") & " " & String.Format(dwHour, "0#") & ":" & String.Format(dwMinute, "0#")
+                            RetStr2 = System.Convert.ToString(dwYear) & "/" & String.Format("{0:00}", dwMonth) & "/" & String.Format("{0:00}", dwDay) & " " & String.Format("{0:00}", dwHour) & ":" & String.Format("{0:00}", dwMinute)
 
-                            RetStr = System.Convert.ToString(dwYear) & "/" & String.Format(dwMonth, "0#") & "/" & String.Format(dwDay, "0#")
+                            RetStr = System.Convert.ToString(dwYear) & "/" & String.Format("{0:00}", dwMonth) & "/" & String.Format("{0:00}", dwDay)
 
                             ' The total number of punches is not known in advance, so the bar
                             ' wraps from 100 back to 0 and is forced to 100 once reading ends.
@@ -278,12 +279,11 @@ Partial Public Class frmPunchDownload
                                     ' 20th of the punch month. A punch on the 25th gives the 21st
                                     ' of this month to the 20th of the next.
                                     If CDate(RetStr2).Day < intStartDay Then
-                                        ' start_day must exist in the punch month. A value such as
-                                        ' 31 in a 30-day month makes the Date constructor throw,
-                                        ' and the outer Catch then ends the whole download with
-                                        ' False.
-                                        Dim dtMonst1 As New Date(CDate(RetStr2).Year, CDate(RetStr2).Month, intStartDay)
-                                        dt_start = dtMonst1.AddMonths(-1)
+                                        ' A start_day beyond the length of the previous month is
+                                        ' taken as that month's last day.
+                                        Dim dtMonst1 As New Date(CDate(RetStr2).Year, CDate(RetStr2).Month, 1)
+                                        dtMonst1 = dtMonst1.AddMonths(-1)
+                                        dt_start = dtMonst1.AddDays(Math.Min(intStartDay, Date.DaysInMonth(dtMonst1.Year, dtMonst1.Month)) - 1)
                                     Else
                                         Dim dtMonst2 As New Date(CDate(RetStr2).Year, CDate(RetStr2).Month, intStartDay)
                                         dt_start = dtMonst2
@@ -378,6 +378,7 @@ Partial Public Class frmPunchDownload
                     End If
 
                     intRecIndex = intRecIndex + vLogsPerCmd
+                    vLogRecCnt = vLogRecCnt - vLogsPerCmd
                 Loop
             End If
 
@@ -398,6 +399,7 @@ Partial Public Class frmPunchDownload
         Catch ex As Exception
             H_Bio.CmdUnLockDevice()
             H_Bio.CloseCom()
+            ShowErrorMessage(ex)
             Return False
         End Try
 
@@ -540,7 +542,7 @@ Partial Public Class frmPunchDownload
                     ' The result is written to the temperature column of every row, and the last
                     ' step matches the Celsius-to-Fahrenheit formula. For example, a mode of 4
                     ' gives (356 + 4) / 10 = 36, then 3.6, then 3.6 * 1.8 + 32, about 38.48.
-                    If (v4 < 256) Or (v4 > 0) Then
+                    If (v4 < 256) And (v4 > 0) Then
                         v4 = (356 + v4) / 10
                         v4 = v4 / 10
                         v4 = v4 * 1.8F + 32
@@ -599,10 +601,10 @@ Partial Public Class frmPunchDownload
                     End If
 
 
-                    RetStr3 = System.Convert.ToString(dtLogTime.Year) & "/" & String.Format(dtLogTime.Month, "0#") & "/" & String.Format(1, "0#")
-                    RetStr2 = System.Convert.ToString(dtLogTime.Year) & "/" & String.Format(dtLogTime.Month, "0#") & "/" & String.Format(dtLogTime.Day, "0#") & " " & String.Format(dtLogTime.Hour, "0#") & ":" & String.Format(dtLogTime.Minute, "0#")
+                    RetStr3 = System.Convert.ToString(dtLogTime.Year) & "/" & String.Format("{0:00}", dtLogTime.Month) & "/" & String.Format("{0:00}", 1)
+                    RetStr2 = System.Convert.ToString(dtLogTime.Year) & "/" & String.Format("{0:00}", dtLogTime.Month) & "/" & String.Format("{0:00}", dtLogTime.Day) & " " & String.Format("{0:00}", dtLogTime.Hour) & ":" & String.Format("{0:00}", dtLogTime.Minute)
 
-                    RetStr = System.Convert.ToString(dtLogTime.Year) & "/" & String.Format(dtLogTime.Month, "0#") & "/" & String.Format(dtLogTime.Day, "0#")
+                    RetStr = System.Convert.ToString(dtLogTime.Year) & "/" & String.Format("{0:00}", dtLogTime.Month) & "/" & String.Format("{0:00}", dtLogTime.Day)
 
                     If pbDisp.Value = 100 Then pbDisp.Value = 0
 
@@ -643,12 +645,13 @@ Partial Public Class frmPunchDownload
 
 
                             ' Same pay-period rule as the H-series download. A day before
-                            ' start_day means the period opened in the previous month. start_day
-                            ' must be a valid day of the punch month, or the constructor throws
-                            ' into the Catch.
+                            ' start_day means the period opened in the previous month. A start_day
+                            ' beyond the length of the previous month is taken as that month's
+                            ' last day.
                             If CDate(RetStr2).Day < intStartDay Then
-                                Dim dtMonst1 As New Date(CDate(RetStr2).Year, CDate(RetStr2).Month, intStartDay)
-                                dt_start = dtMonst1.AddMonths(-1)
+                                Dim dtMonst1 As New Date(CDate(RetStr2).Year, CDate(RetStr2).Month, 1)
+                                dtMonst1 = dtMonst1.AddMonths(-1)
+                                dt_start = dtMonst1.AddDays(Math.Min(intStartDay, Date.DaysInMonth(dtMonst1.Year, dtMonst1.Month)) - 1)
                             Else
                                 Dim dtMonst2 As New Date(CDate(RetStr2).Year, CDate(RetStr2).Month, intStartDay)
                                 dt_start = dtMonst2
@@ -760,6 +763,7 @@ Partial Public Class frmPunchDownload
         Catch ex As Exception
             mdlPublic.FK_EnableDevice(1, 1)
             If strProduct = "S-BC70" Then mdlPublic.FK_DisConnect(strDevCode) Else mdlPublic.FK_DisConnect(1)
+            ShowErrorMessage(ex)
             Return False
         End Try
 

@@ -125,7 +125,9 @@ Public Class DeviceScreenTests
     End Sub
 
     <Theory>
+    <InlineData("Standard", "S-B8CB")>
     <InlineData("Face and Finger", "S-FBD4K")>
+    <InlineData("Standard", "S-B7C")>
     Public Sub PunchesBeforeALateStartDayAreDownloaded(ByVal strBrand As String, ByVal strProduct As String)
         ' The pay period starts on the 31st; April has 30 days.
         db.Execute("update category_master_tra set att_start_date='2024-01-31' where id=1")
