@@ -128,14 +128,17 @@ Public Class frmQueryAnalyzer
 
             ' With no form border, a gray 1px frame is drawn. Width-1 and Height-1 keep it inside
             ' the form, so 800x500 gives a frame from 0,0 to 799,499.
-            e.Graphics.DrawRectangle(New Pen(Color.Gray), New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
+            Using borderPen As New Pen(Color.Gray)
+                e.Graphics.DrawRectangle(borderPen, New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
+            End Using
 
         End If
 
         System.GC.Collect()
     End Sub
     Private Sub Invalidate(ByVal sender As Object, e As EventArgs)
-        ' Repainting is skipped once the minimise button has set this flag.
+        ' Repainting is skipped while the form stays minimised after the minimise button set this flag.
+        If blnWindowState = True And Me.WindowState <> FormWindowState.Minimized Then blnWindowState = False
         If blnWindowState = True Then : Exit Sub : End If
         MyBase.Invalidate()
     End Sub
@@ -156,10 +159,12 @@ Public Class frmQueryAnalyzer
 
 #End Region
     ''' <summary>
-    ''' Despite its name, this handles MouseMove on the form and header label. It releases the mouse
-    ''' capture and tells Windows the caption was pressed, so the borderless form can be dragged.
+    ''' Despite its name, this handles MouseMove on the form and header label. While the left button
+    ''' is held, it releases the mouse capture and tells Windows the caption was pressed, so the
+    ''' borderless form can be dragged.
     ''' </summary>
     Private Sub pnl_Header_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove, Lbl_Header.MouseMove
+        If e.Button <> MouseButtons.Left Then : Exit Sub : End If
         ReleaseCapture()
         SendMessage(Me.Handle, WM_NCLBUTTONDOWN, HT_CAPTION, 0)
     End Sub
