@@ -97,7 +97,7 @@ Public Class frmReportsViewer
                 ' If this call throws, objEmpDataSet is left as the empty DataSet created above,
                 ' with no tables. Each caller then reads Tables(0) or a table by name, and that
                 ' throws into the caller's own Catch. So a load failure shows two messages.
-                objEmpDataSet = bcl.GetReport_DataSet(intCaller, strEmpID, dtpFrom, dtpTo, Cond1, Cond2, Cond3, Cond4, Cond5, strDatabaseType)
+                objEmpDataSet = bcl.GetReport_DataSet(intCaller, strEmpID, dtpFrom, dtTo, Cond1, Cond2, Cond3, Cond4, Cond5, strDatabaseType)
             Catch ex As Exception
                 MessageBox.Show(ex.Message.ToString)
             End Try
@@ -1204,6 +1204,11 @@ Public Class frmReportsViewer
     Private Sub btn_Summary_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Summary.Click
         Try
             Condition4 = "FORM12_SUMMARY"
+            If Not rd Is Nothing Then
+                crReports.ReportSource = Nothing
+                rd.Close()
+                rd.Dispose()
+            End If
             rd = New rpt_Form_Summary12
             Me.Cursor = Cursors.WaitCursor
             rd.SetDataSource(objEmpDataSet.Tables("Emp_Info_Payslip"))
@@ -1226,6 +1231,11 @@ Public Class frmReportsViewer
     Private Sub btn_detail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_detail.Click
         Try
             Condition4 = "FORM12_DTL"
+            If Not rd Is Nothing Then
+                crReports.ReportSource = Nothing
+                rd.Close()
+                rd.Dispose()
+            End If
             rd = New rpt_Form_Detail12
             Me.Cursor = Cursors.WaitCursor
             rd.SetDataSource(objEmpDataSet.Tables("Salary_Report"))
@@ -1329,6 +1339,14 @@ Public Class frmReportsViewer
             ElseIf SfD.FilterIndex = 3 Then
                 crExportType.ExportFormatType = CrystalDecisions.Shared.ExportFormatType.WordForWindows
                 ExportCrystolReport(StrExportFile, CrOptWord, crExportType)
+
+            ElseIf SfD.FilterIndex = 4 Then
+                crExportType.ExportFormatType = CrystalDecisions.Shared.ExportFormatType.CharacterSeparatedValues
+                ExportCrystolReport(StrExportFile, New CrystalDecisions.Shared.CharacterSeparatedValuesFormatOptions(), crExportType)
+
+            ElseIf SfD.FilterIndex = 5 Then
+                crExportType.ExportFormatType = CrystalDecisions.Shared.ExportFormatType.Text
+                ExportCrystolReport(StrExportFile, New CrystalDecisions.Shared.TextFormatOptions(), crExportType)
 
             ElseIf SfD.FilterIndex = 6 Then
                 crExportType.ExportFormatType = CrystalDecisions.Shared.ExportFormatType.HTML40

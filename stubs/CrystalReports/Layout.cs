@@ -1,8 +1,8 @@
 // Stand-in for the Crystal Reports engine's layout and export: with the .rpt designs missing, a
 // report is laid out as plain text lines (its name, its parameter values, then each bound table
 // with a header row and one line per data row), cut into pages. The viewer and the printer draw
-// these pages; Export writes the same lines as PDF (PDFsharp), Excel (ClosedXML), Word (RTF) or
-// HTML.
+// these pages; Export writes the same lines as PDF (PDFsharp), Excel (ClosedXML), Word (RTF),
+// HTML, CSV or plain text.
 using System;
 using System.Collections.Generic;
 using System.Data;
@@ -150,6 +150,8 @@ namespace CrystalDecisions
                 case ExportFormatType.Excel: layout.WriteExcel(fileName); break;
                 case ExportFormatType.WordForWindows: layout.WriteRtf(fileName); break;
                 case ExportFormatType.HTML40: layout.WriteHtml(fileName); break;
+                case ExportFormatType.CharacterSeparatedValues: layout.WriteCsv(fileName); break;
+                case ExportFormatType.Text: File.WriteAllLines(fileName, layout.Lines.Select(l => string.Join("  ", l.Cells)), Encoding.UTF8); break;
                 default: throw new InvalidOperationException("Invalid export options: no export format is set.");
             }
         }
@@ -263,6 +265,15 @@ namespace CrystalDecisions
             if (inTable) html.Append("</table>\n");
             File.WriteAllText(fileName, html.Append("</body></html>\n").ToString(), Encoding.UTF8);
         }
+
+        void WriteCsv(string fileName)
+        {
+            var rows = Lines.Where(l => l.Kind == LineKind.Header || l.Kind == LineKind.Row)
+                .Select(l => string.Join(",", (l.Values ?? l.Cells).Select(v => CsvText(Convert.ToString(v, CultureInfo.CurrentCulture)))));
+            File.WriteAllLines(fileName, rows, Encoding.UTF8);
+        }
+
+        static string CsvText(string text) => text.IndexOfAny(new[] { ',', '"', '\r', '\n' }) < 0 ? text : "\"" + text.Replace("\"", "\"\"") + "\"";
     }
 
     /// <summary>PDFsharp takes its fonts from a resolver: this one hands it a sans-serif TrueType

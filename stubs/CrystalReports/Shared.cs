@@ -10,6 +10,8 @@ namespace CrystalDecisions.Shared
         Excel = 4,
         PortableDocFormat = 5,
         HTML40 = 7,
+        Text = 8,
+        CharacterSeparatedValues = 9,
     }
 
     public enum ExportDestinationType
@@ -40,4 +42,8 @@ namespace CrystalDecisions.Shared
     public class PdfRtfWordFormatOptions : ExportFormatOptions { }
 
     public class HTMLFormatOptions : ExportFormatOptions { }
+
+    public class CharacterSeparatedValuesFormatOptions : ExportFormatOptions { }
+
+    public class TextFormatOptions : ExportFormatOptions { }
 }

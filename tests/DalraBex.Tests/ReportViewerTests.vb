@@ -171,8 +171,8 @@ Public Class ReportViewerTests
     End Sub
 
     ''' <summary>
-    ''' Export writes a PDF (through the viewer's own export) and an Excel and a Word file (through
-    ''' the form's file dialog) that open and hold the report's rows.
+    ''' Export writes a PDF (through the viewer's own export) and an Excel, a Word, a CSV and a text
+    ''' file (through the form's file dialog) that open and hold the report's rows.
     ''' </summary>
     <Fact>
     Public Sub Export_WritesPdfExcelAndWordFiles()
@@ -201,6 +201,12 @@ Public Class ReportViewerTests
             Dim strRtf As String = IO.File.ReadAllText(strDoc)
             Assert.StartsWith("{\rtf1", strRtf)
             Assert.Contains("Day21", strRtf)
+
+            For Each strExt As String In {"csv", "txt"}
+                Dim strOut As String = IO.Path.Combine(strDir, "shift." & strExt)
+                Export(New frmReportsViewer(10, "", ReportStaff.June, ReportStaff.June.AddMonths(1).AddDays(-1), "Report Works", "Mill Road", "", "", "", "", "", Nothing, "", "SQL", ""), strOut, If(strExt = "csv", 4, 5))
+                Assert.Contains("Day21", IO.File.ReadAllText(strOut))
+            Next
         Finally
             IO.Directory.Delete(strDir, True)
         End Try
