@@ -237,9 +237,9 @@ Public Class frmStandAlon
                     Me.Cursor = Cursors.Hand
                     System.IO.File.Copy(strFileNm, strFilepath & Path.GetFileName(strFileNm))
                     Fill_Record()
-                    ' AllowUserToAddRows is False, so Import is enabled only when at least two
-                    ' punch rows were read.
-                    If dgvData.RowCount - 1 > 0 Then
+                    ' AllowUserToAddRows is False, so Import is enabled only when at least one
+                    ' punch row was read.
+                    If dgvData.RowCount > 0 Then
                         btnImport.Enabled = True
                     End If
                     df.Dispose()
@@ -397,7 +397,7 @@ Public Class frmStandAlon
 
                     If DtExlSheet.Rows.Count > j Then
                         strPunchData = DtExlSheet.Rows(j)("F" & I).ToString().Trim()
-                        If strPunchData.Trim <> "" Or strPunchData.Trim <> "UserID:" Or strPunchData.Trim <> "Name:" Or strPunchData.Trim <> "Dept.:" Then
+                        If strPunchData.Trim <> "" And strPunchData.Trim <> "UserID:" And strPunchData.Trim <> "Name:" And strPunchData.Trim <> "Dept.:" Then
                             If strPunchData.Length >= 5 Then
 
                                 ' A cell holds one or two times of 5 characters each. For example,
@@ -697,9 +697,11 @@ Public Class frmStandAlon
     Private Sub BorderPaint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
         Dim c As Control = CType(sender, Control)
         If c.Name = Me.Name Then
-            e.Graphics.DrawRectangle(New Pen(Color.Blue), _
-                                    New Rectangle(0, 0, _
-                                    Me.Width - 1, Me.Height - 1))
+            Using borderPen As New Pen(Color.Blue)
+                e.Graphics.DrawRectangle(borderPen, _
+                                        New Rectangle(0, 0, _
+                                        Me.Width - 1, Me.Height - 1))
+            End Using
         End If
         GC.Collect()
     End Sub
@@ -730,7 +732,7 @@ Public Class frmStandAlon
     ''' </summary>
     Private Shared Function UnProtectSheet(ByVal FileName As String, ByVal Password As String) As String
         Dim App As New Microsoft.Office.Interop.Excel.Application
-        Dim tempFileName As String = FileName.Replace("."c, "_"c) & DateTime.Now.ToString("ddMMyyyyHHMMssss") & ".xls"
+        Dim tempFileName As String = FileName.Replace("."c, "_"c) & DateTime.Now.ToString("ddMMyyyyHHmmssss") & ".xls"
         Dim BookClass = App.Workbooks.Open(FileName, 0, False, 5, Nothing, "", True, Type.Missing, vbTab, True, False, 0, True, 1, 0)
         Dim workSheet As Microsoft.Office.Interop.Excel.Worksheet = DirectCast(App.ActiveSheet, Microsoft.Office.Interop.Excel.Worksheet)
         workSheet.Unprotect(Password)
@@ -758,8 +760,8 @@ Public Class frmStandAlon
     ''' <summary>
     ''' Makes an empty workbook under G_AplPath, then pastes the values of the source's first sheet
     ''' into a newly added sheet. Worksheets.Add puts that sheet in front of the active one and
-    ''' makes it active, and UnProtectSheet later acts on ActiveSheet. Errors are swallowed, and
-    ''' both workbooks, the source included, are saved in Finally.
+    ''' makes it active, and UnProtectSheet later acts on ActiveSheet. An error is thrown again once
+    ''' Excel has quit, and both workbooks, the source included, are saved in Finally.
     ''' </summary>
     Private Shared Function CopySheetAString(ByVal File As String) As String
 
@@ -767,7 +769,7 @@ Public Class frmStandAlon
         Dim DirPath As String = m_Variable.G_AplPath
         Dim tempFileName As String = "\AttStandAloneTemp"
 
-        Dim NewFileToWrite As String = DirPath & tempFileName & DateTime.Now.ToString("ddMMyyyyhhMMss") & ".xls"
+        Dim NewFileToWrite As String = DirPath & tempFileName & DateTime.Now.ToString("ddMMyyyyhhmmss") & ".xls"
         If System.IO.File.Exists(NewFileToWrite) Then
             System.IO.File.Delete(NewFileToWrite)
         End If
@@ -786,6 +788,7 @@ Public Class frmStandAlon
         Dim oldSheet As Microsoft.Office.Interop.Excel.Worksheet = Nothing
         Dim newSheet As Microsoft.Office.Interop.Excel.Worksheet = Nothing
         Dim Objt As Object = System.Type.Missing
+        Dim copyError As Exception = Nothing
 
         Try
 
@@ -804,7 +807,7 @@ Public Class frmStandAlon
 
 
         Catch ex As Exception
-
+            copyError = ex
         Finally
             If wBook Is Nothing = False Then
                 wBook.Save()
@@ -817,6 +820,10 @@ Public Class frmStandAlon
 
         End Try
         xlApplication.Quit()
+        If copyError IsNot Nothing Then
+            System.IO.File.Delete(NewFileToWrite)
+            Throw copyError
+        End If
         Return NewFileToWrite
     End Function
 
