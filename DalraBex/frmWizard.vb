@@ -38,6 +38,7 @@ Public Class frmWizard
             TabControlWizard.TabPages.Add(TabPage_company)
             Dim objMaster As New BCLCommonMaster(G_ConString, "COMPMST", strDatabaseType)
             objMasterDataSet = objMaster.GetMaster(Nothing, strDatabaseType)
+            objMaster.Dispose()
             objMaster = Nothing
             frmComapany = New frm_Company("MODIFY", , 1, objMasterDataSet.Tables(0), , strDatabaseType)
             ' A Form can be added to another control's Controls only when TopLevel is False, and
@@ -67,6 +68,7 @@ Public Class frmWizard
                 ' save keeps this page current.
                 If frmComapany.CheckControl = False Then Exit Sub
                 frmComapany.btn_Save_Click(sender, e)
+                If frmBranch IsNot Nothing Then frmBranch.Dispose()
                 blnCompany = False
                 TabControlWizard.TabPages.Clear()
                 TabControlWizard.TabPages.Add(TabPage_Branch)
@@ -88,6 +90,7 @@ Public Class frmWizard
             ElseIf blnBranch = True Then
                 If frmBranch.CheckControl = False Then Exit Sub
                 frmBranch.btn_Save_Click(sender, e)
+                If frmDepartment IsNot Nothing Then frmDepartment.Dispose()
                 blnBranch = False
                 TabControlWizard.TabPages.Clear()
                 TabControlWizard.TabPages.Add(TabPage_Department)
@@ -111,6 +114,7 @@ Public Class frmWizard
             ElseIf blnDepartment = True Then
                 If frmDepartment.CheckControl = False Then Exit Sub
                 frmDepartment.btn_Save_Click(sender, e)
+                If frmDesignation IsNot Nothing Then frmDesignation.Dispose()
                 blnDepartment = False
                 TabControlWizard.TabPages.Clear()
                 TabControlWizard.TabPages.Add(TabPage_Designation)
@@ -130,6 +134,7 @@ Public Class frmWizard
             ElseIf blnDesignation = True Then
                 If frmDesignation.CheckControl = False Then Exit Sub
                 frmDesignation.btn_Save_Click(sender, e)
+                If frmGrade IsNot Nothing Then frmGrade.Dispose()
                 blnDesignation = False
                 TabControlWizard.TabPages.Clear()
                 TabControlWizard.TabPages.Add(TabPage_Grade)
@@ -149,6 +154,7 @@ Public Class frmWizard
             ElseIf blnGrade = True Then
                 If frmGrade.CheckControl = False Then Exit Sub
                 frmGrade.btn_Save_Click(sender, e)
+                If frmShift IsNot Nothing Then frmShift.Dispose()
                 blnGrade = False
                 TabControlWizard.TabPages.Clear()
                 TabControlWizard.TabPages.Add(TabPage_Shift)
@@ -165,6 +171,7 @@ Public Class frmWizard
             ElseIf blnShift = True Then
                 If frmShift.CheckControl = False Then Exit Sub
                 frmShift.btn_Save_Click(sender, e)
+                If frmShiftGrp IsNot Nothing Then frmShiftGrp.Dispose()
                 blnShift = False
                 TabControlWizard.TabPages.Clear()
                 TabControlWizard.TabPages.Add(TabPage_shiftGroup)
@@ -183,6 +190,7 @@ Public Class frmWizard
             ElseIf blnShiftGrp = True Then
                 If frmShiftGrp.CheckControl = False Then Exit Sub
                 frmShiftGrp.btn_Save_Click(sender, e)
+                If frmEmpGroup IsNot Nothing Then frmEmpGroup.Dispose()
                 blnShiftGrp = False
                 TabControlWizard.TabPages.Clear()
                 TabControlWizard.TabPages.Add(TabPage_EmpGroup)
@@ -200,6 +208,7 @@ Public Class frmWizard
             ElseIf blnEmpGroup = True Then
                 If frmEmpGroup.CheckControl = False Then Exit Sub
                 frmEmpGroup.btn_Save_Click(sender, e)
+                If frmDevice IsNot Nothing Then frmDevice.Dispose()
                 TabControlWizard.TabPages.Clear()
                 TabControlWizard.TabPages.Add(TabPage_Device)
                 Using objBCLMaster As New BCLDevice(G_ConString, 0, strDatabaseType)
@@ -242,7 +251,9 @@ Public Class frmWizard
             ' Width - 1 and Height - 1 keep the one-pixel line inside the form, because
             ' DrawRectangle covers width + 1 pixels. On the 950 x 650 form it runs from (0, 0) to
             ' (949, 649).
-            e.Graphics.DrawRectangle(New Pen(Color.DodgerBlue), New Rectangle(0, 0, Width - 1, Height - 1))
+            Using borderPen As New Pen(Color.DodgerBlue)
+                e.Graphics.DrawRectangle(borderPen, New Rectangle(0, 0, Width - 1, Height - 1))
+            End Using
         End If
         GC.Collect()
     End Sub
@@ -281,6 +292,7 @@ Public Class frmWizard
             ' rebuilt from a fresh read of what was stored.
             If blnBranch = True Then
                 blnBranch = False
+                If frmComapany IsNot Nothing Then frmComapany.Dispose()
                 TabControlWizard.TabPages.Clear()
                 TabControlWizard.TabPages.Add(TabPage_company)
                 Using objMaster As New BCLCommonMaster(G_ConString, "COMPMST", strDatabaseType, 1)
@@ -296,6 +308,7 @@ Public Class frmWizard
                 btn_back.Enabled = False
             ElseIf blnDepartment = True Then
                 blnDepartment = False
+                If frmBranch IsNot Nothing Then frmBranch.Dispose()
                 TabControlWizard.TabPages.Clear()
                 TabControlWizard.TabPages.Add(TabPage_Branch)
                 Using objMaster As New BCLCommonMaster(G_ConString, "BRANCH", strDatabaseType, 1)
@@ -312,6 +325,7 @@ Public Class frmWizard
             ElseIf blnDesignation = True Then
                 ' Each Back branch raises the flag of the page it opens and lowers its own, so the
                 ' next Next or Back starts from the page now shown.
+                If frmDepartment IsNot Nothing Then frmDepartment.Dispose()
                 blnDepartment = True
                 TabControlWizard.TabPages.Clear()
                 TabControlWizard.TabPages.Add(TabPage_Department)
@@ -330,6 +344,7 @@ Public Class frmWizard
                 blnDesignation = False
             ElseIf blnGrade = True Then
                 blnDesignation = True
+                If frmDesignation IsNot Nothing Then frmDesignation.Dispose()
                 TabControlWizard.TabPages.Clear()
                 TabControlWizard.TabPages.Add(TabPage_Designation)
                 Using objMaster As New BCLCommonMaster(G_ConString, "DESIGNATION", strDatabaseType, 1)
@@ -347,6 +362,7 @@ Public Class frmWizard
                 blnGrade = False
             ElseIf blnShift = True Then
                 blnGrade = True
+                If frmGrade IsNot Nothing Then frmGrade.Dispose()
                 TabControlWizard.TabPages.Clear()
                 TabControlWizard.TabPages.Add(TabPage_Grade)
                 Using objMaster As New BCLCommonMaster(G_ConString, "GRADE", strDatabaseType, 1)
@@ -364,6 +380,7 @@ Public Class frmWizard
                 blnShift = False
             ElseIf blnShiftGrp = True Then
                 blnShift = True
+                If frmShift IsNot Nothing Then frmShift.Dispose()
                 TabControlWizard.TabPages.Clear()
                 TabControlWizard.TabPages.Add(TabPage_Shift)
 
@@ -379,6 +396,7 @@ Public Class frmWizard
                 blnShiftGrp = False
             ElseIf blnEmpGroup = True Then
                 blnShiftGrp = True
+                If frmShiftGrp IsNot Nothing Then frmShiftGrp.Dispose()
                 TabControlWizard.TabPages.Clear()
                 TabControlWizard.TabPages.Add(TabPage_shiftGroup)
 
@@ -394,6 +412,7 @@ Public Class frmWizard
                 blnEmpGroup = False
             ElseIf blnDevice = True Then
                 blnDevice = False
+                If frmEmpGroup IsNot Nothing Then frmEmpGroup.Dispose()
                 TabControlWizard.TabPages.Clear()
                 TabControlWizard.TabPages.Add(TabPage_EmpGroup)
                 Using objMaster As New BCLCommonMaster(G_ConString, "CATEGORY", strDatabaseType, 1)
