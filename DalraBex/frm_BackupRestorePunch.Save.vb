@@ -15,10 +15,10 @@ Partial Public Class frm_BackupRestorePunch
     Private Sub btn_Save_Click(sender As System.Object, e As System.EventArgs) Handles btn_Save.Click
         Dim Send_EmailAutomatic As Boolean = True
         Dim blnQuery As Boolean = False
-        ' Because the loop below reassigns strBrand from each device row, an earlier run can leave
-        ' it holding the last device's brand, and this check reads that value. For Face with
-        ' delete-administrator no employee list is built, matching the Hanvon removal below, which
-        ' takes none.
+        ' strBrand is set here from the checked devices: "Face" only when every checked device is
+        ' a Face unit. For Face with delete-administrator no employee list is built, matching the
+        ' Hanvon removal below, which takes none.
+        strBrand = If(Dt_ToDevice.Select("chk = 1 AND ISNULL(Dev_Type, '') <> 'Face'").Length = 0, "Face", "")
         If strBrand = "Face" And rdDeleteDeviceAdmin.Checked = True Then
         Else
             If dgv_Employee.RowCount = 0 Then
@@ -66,6 +66,9 @@ Partial Public Class frm_BackupRestorePunch
             ' The loop reads Dt_ToDevice itself, not the filtered copy above. fdev only proves
             ' that at least one device is checked.
             Dim DtDev As DataTable = Dt_ToDevice
+            ' Grid rows follow the table order only with no search filter or column sort.
+            DtDev.DefaultView.RowFilter = ""
+            DtDev.DefaultView.Sort = ""
             Dim WorkTable As New DataTable
             If strBrand = "Face" And rdDeleteDeviceAdmin.Checked = True Then
             Else
@@ -130,9 +133,8 @@ Partial Public Class frm_BackupRestorePunch
                                     lblStatus.Text = "Device ID :" + strDevCode + ", " + "Location : " + strDevLocation + " ," + "with IP Address :" + strIpAddress + " is not connected"
                                     lblStatus.Refresh()
                                     ' Rows of dgv_ToDevice are addressed by the same index i as
-                                    ' the Dt_ToDevice rows. The grid must therefore show the table
-                                    ' rows in their original order, or a different device gets
-                                    ' coloured.
+                                    ' the Dt_ToDevice rows, so the filter and sort are cleared
+                                    ' before the loop.
                                     dgv_ToDevice.Rows(i).DefaultCellStyle.BackColor = Color.Red
                                     dgv_ToDevice.Refresh()
                                 ElseIf status = True Then
@@ -331,10 +333,10 @@ Partial Public Class frm_BackupRestorePunch
                                 ElseIf strProduct.ToUpper = "S-F1K".ToUpper Or strProduct.ToUpper = "S-F2K".ToUpper Then
                                     Dim status As Boolean = mHanFace.Connect_hanvon(strIpAddress, intPortNum, intPassword)
                                     If status = False Then
-                                        ' Continue For bypasses the progress increment at skip. A
-                                        ' Hanvon device that fails to connect leaves the bar one
-                                        ' step short and is not coloured red.
-                                        Continue For
+                                        lblStatus.Text = "Device ID :" + strDevCode + ", " + "Location : " + strDevLocation + " ," + "with IP Address :" + strIpAddress + " is not connected"
+                                        lblStatus.Refresh()
+                                        dgv_ToDevice.Rows(i).DefaultCellStyle.BackColor = Color.Red
+                                        dgv_ToDevice.Refresh()
                                     ElseIf status = True Then
                                         If rdRestore.Checked = True Then
                                             Dt_Emp_Failed = mHanFace.Restore_HanvonFace(strDevCode, strIpAddress, intPortNum, intPassword, WorkTable, Dt_Emp_Failed)
