@@ -158,7 +158,7 @@ Partial Public Class frm_BackupRestorePunch
         Try
 
             ' A row is added to Dt_Emp_Failed when the device rejects a name. An exception ends
-            ' the loop without a message.
+            ' the loop, re-enables the device and shows the message.
             AxSBXPC.EnableDevice(intDevCode, False)
             For intRow = 0 To dsEnrolls.Tables(0).Rows.Count - 1
                 strCardNo = dsEnrolls.Tables(0).Rows(intRow).Item("card_no")
@@ -178,7 +178,8 @@ Partial Public Class frm_BackupRestorePunch
             Next
             AxSBXPC.EnableDevice(intDevCode, True)
         Catch ex As Exception
-
+            AxSBXPC.EnableDevice(intDevCode, True)
+            ShowErrorMessage(ex)
         End Try
     End Sub
     Private Sub Set_All_EmployeeName_Timmy(ByVal intDevCode As Integer, ByVal dsEnrolls As DataSet)
@@ -211,7 +212,8 @@ Partial Public Class frm_BackupRestorePunch
             Next
             TimeMain.AxFP_CLOCK.EnableDevice(intDevCode, True)
         Catch ex As Exception
-
+            TimeMain.AxFP_CLOCK.EnableDevice(intDevCode, True)
+            ShowErrorMessage(ex)
         End Try
     End Sub
     Private Sub Set_All_EmployeeName_temperature_SB6CB(ByVal intDevCode As Integer, ByVal dsEnrolls As DataSet)
@@ -242,7 +244,8 @@ Partial Public Class frm_BackupRestorePunch
             Next
             SBXPCDLL.EnableDevice(intDevCode, 255)
         Catch ex As Exception
-
+            SBXPCDLL.EnableDevice(intDevCode, 255)
+            ShowErrorMessage(ex)
         End Try
     End Sub
     ''' <summary>
@@ -420,19 +423,19 @@ Partial Public Class frm_BackupRestorePunch
             If objSbxpc.AxSBXPC.ConnectSerial(mMachineNumber, 0, 0) Then
                 m_BlnMachineOpenStat = True
             Else
-                Exit Sub
+                GoTo ReleaseBackup
             End If
         ElseIf strConnType = "NETWORK" Or strConnType = "PICTURE" Then
             If objSbxpc.AxSBXPC.ConnectTcpip(mMachineNumber, strIpAddress, intPortNum, intPassword) Then
                 m_BlnMachineOpenStat = True
             Else
-                Exit Sub
+                GoTo ReleaseBackup
             End If
         ElseIf strConnType = "COMM PORT" Then
             If objSbxpc.AxSBXPC.ConnectSerial(mMachineNumber, intCommPort, intbaudRate) Then
                 m_BlnMachineOpenStat = True
             Else
-                Exit Sub
+                GoTo ReleaseBackup
             End If
         End If
         Dim status As Integer
@@ -445,7 +448,7 @@ Partial Public Class frm_BackupRestorePunch
 
         If status = 0 Then
             lblMessage.Text = gstrNoDevice
-            Return
+            GoTo ReleaseBackup
         End If
 
         status = objSbxpc.AxSBXPC.ReadAllUserID(mMachineNumber)
@@ -457,7 +460,7 @@ Partial Public Class frm_BackupRestorePunch
             lblMessage.Text = ModDev.ErrorPrint(intErrorCode)
 
             objSbxpc.AxSBXPC.EnableDevice(mMachineNumber, True)
-            Return
+            GoTo ReleaseBackup
         End If
 
         Me.Cursor = Cursors.WaitCursor
@@ -496,7 +499,7 @@ RetryEnroll:
                     Me.Cursor = Cursors.Default
                     objSbxpc.AxSBXPC.EnableDevice(mMachineNumber, True)
                     gGetState = False
-                    Exit Sub
+                    GoTo ReleaseBackup
                 End If
             End If
 
@@ -512,14 +515,15 @@ RetryEnroll:
             m_dr("Sel") = 0
             m_dr("EMachineNumber") = intFinNo
             m_dr("EnrollNumber") = m_CardNo
-            ' This looks up the name through Dt_Emp's CardNo and "Employee Name" columns. The
-            ' filter is still set on Dt_Emp.DefaultView after this method returns.
-            Dt_Emp.DefaultView.RowFilter = "CardNo='" & m_CardNo & "'"
+            ' This looks up the name through Dt_Emp's card_no and name columns. The
+            ' filter is cleared on Dt_Emp.DefaultView after the lookup.
+            Dt_Emp.DefaultView.RowFilter = "card_no='" & m_CardNo & "'"
             If Dt_Emp.DefaultView.ToTable.Rows.Count > 0 Then
-                m_dr("Emp_Name") = Dt_Emp.DefaultView.ToTable.Rows(0).Item("Employee Name")
+                m_dr("Emp_Name") = Dt_Emp.DefaultView.ToTable.Rows(0).Item("name")
             Else
                 m_dr("Emp_Name") = "NA"
             End If
+            Dt_Emp.DefaultView.RowFilter = ""
             m_dr("FingerNumber") = FPTemplateSize
 
             m_dr("Privilige") = valPIN2
@@ -592,6 +596,10 @@ NextRecord:
         objSbxpc.AxSBXPC.EnableDevice(mMachineNumber, True)
         lblMessage.Text = "File Name"
 
+ReleaseBackup:
+        If hGlobal.IsAllocated Then hGlobal.Free()
+        objSbxpc.AxSBXPC.Disconnect()
+        objSbxpc.Dispose()
     End Sub
 
     Private Sub chk_All_ToDevice_CheckedChanged(sender As Object, e As EventArgs) Handles chk_All_ToDevice.CheckedChanged
