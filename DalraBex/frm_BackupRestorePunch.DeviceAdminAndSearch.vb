@@ -14,9 +14,9 @@ Partial Public Class frm_BackupRestorePunch
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Returns False only when the selection checks fail, and re-enables the controls before doing
-    ''' so. An exception anywhere in the loop stops the remaining rows, shows the error and still
-    ''' returns True.
+    ''' Returns False when the selection checks fail or an exception occurs, and re-enables the
+    ''' controls before doing so. An exception anywhere in the loop stops the remaining rows and
+    ''' shows the error.
     ''' </summary>
     Private Function Get_DeviceAdmin() As Boolean
         Get_DeviceAdmin = True
@@ -60,6 +60,9 @@ Partial Public Class frm_BackupRestorePunch
 
             Dim dt As DataTable
             dt = dgv_ToDevice.DataSource
+            ' Grid rows follow the table order only with no search filter or column sort.
+            dt.DefaultView.RowFilter = ""
+            dt.DefaultView.Sort = ""
 
             Dim iChk As Integer = 0
             Dim i As Integer
@@ -149,6 +152,7 @@ Partial Public Class frm_BackupRestorePunch
                                         MyProgress.Value += 1
                                         ' This path skips the shared increment at the bottom of
                                         ' the loop, so it advances the progress bar itself first.
+                                        objFrm.Dispose()
                                         Continue For
                                     ElseIf returnResult = True Then
                                         Ds_Permission = ModDev.Get_permission(objFrm.AxSBXPC, dgv_Employee, dsEnrolls, Ds_Permission, Integer.Parse(strDevCode), "", False)
@@ -176,6 +180,7 @@ Partial Public Class frm_BackupRestorePunch
                                     dgv_ToDevice.Rows(i).DefaultCellStyle.BackColor = Color.Red
                                     dgv_ToDevice.Refresh()
                                     MyProgress.Value += 1
+                                    objFrm.Dispose()
                                     Continue For
                                 ElseIf returnResult = True Then
                                     Ds_Permission = ModDev.Get_permission(objFrm.AxSBXPC, dgv_Employee, dsEnrolls, Ds_Permission, intDeviceCode, strDevCode, True)
@@ -269,6 +274,11 @@ Partial Public Class frm_BackupRestorePunch
             btn_Save.Enabled = True
         Catch ex As Exception
             ShowErrorMessage(ex)
+            HideWorking()
+            btnLoadData.Enabled = True
+            EnableTrue()
+            dgv_ToDevice.Enabled = True
+            Return False
         End Try
         Return True
     End Function
@@ -456,9 +466,14 @@ Partial Public Class frm_BackupRestorePunch
         For ix = 0 To dsEnrolls.Tables(0).Rows.Count() - 1
 
             ' iEmpCode is an Integer, so card_no has to hold a numeric value.
+            Err.Clear()
             iEmpCode = dsEnrolls.Tables(0).Rows(ix).Item("card_no").ToString
             strEmpname = dsEnrolls.Tables(0).Rows(ix).Item("name")
-            iResult = FK_SetUserName(intDevCode, iEmpCode, strEmpname)
+            If Err.Number <> 0 Then
+                iResult = 0
+            Else
+                iResult = FK_SetUserName(intDevCode, iEmpCode, strEmpname)
+            End If
             If iResult <> 1 Then
 
                 ' The whole enrol row is copied by position, so Dt_Emp_Failed must have the same

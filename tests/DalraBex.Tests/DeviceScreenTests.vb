@@ -640,6 +640,20 @@ Public Class DeviceScreenTests
                    frm.Close()
                End Sub)
         Assert.Equal("0|1", UserField(strDirs(0), "102", 2) & "|" & If(UserField(strDirs(1), "102", 2) = "0", "0", "1"))
+        ' The same with the device list narrowed to terminal 2 by its search box.
+        Ui.Run(Sub()
+                   Dim frm As frm_BackupRestorePunch = Ui.Open(New frm_BackupRestorePunch("SQL"))
+                   Ui.Find(Of RadioButton)(frm, "rdDeleteDeviceAdmin").PerformClick()
+                   Tick(frm, "dgv_ToDevice", "2")
+                   Dim grid As DataGridView = Ui.Find(Of DataGridView)(frm, "dgv_ToDevice")
+                   grid.CurrentCell = grid.Rows(0).Cells("Dev_Name")
+                   Ui.Find(Of TextBox)(frm, "txt_restoredev").Text = "Gate 2"
+                   Ui.Click(frm, "btnLoadData")
+                   TickEmployees(frm, "102")
+                   Ui.Click(frm, "btn_Save")
+                   frm.Close()
+               End Sub)
+        Assert.Equal("0", UserField(strDirs(1), "102", 2))
     End Sub
 
     <Fact>
