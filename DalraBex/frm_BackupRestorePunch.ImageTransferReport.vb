@@ -25,11 +25,12 @@ Partial Public Class frm_BackupRestorePunch
 
             strSubHeader = "Restore Punch Into Device"
             ' strDevCode must already be set, since ToString on Nothing throws.
-            Dim rptView As New frmReportsViewer(intCaller, strDevCode.ToString(), _
+            Using rptView As New frmReportsViewer(intCaller, strDevCode.ToString(), _
                                                  dtpFrom, dtpTo, Parameter2, Parameter3, _
                                                  Parameter5, strDbType, "", "", "", Nothing, _
                                                  "", "SQL", "")
-            rptView.ShowDialog()
+                rptView.ShowDialog()
+            End Using
         End If
     End Sub
 
