@@ -6,6 +6,8 @@ Imports System.Drawing.Color
 Partial Public Class frm_CustomRepExcel
     Inherits System.Windows.Forms.Form
 
+    Private strBranchFieldNm As String = "name"
+
     Private Sub dgv_Grade_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles dgv_Grade.CellValueChanged
         Try
             ' While blnLoad is True these handlers return at once, so filling the grids does not
@@ -107,8 +109,8 @@ Partial Public Class frm_CustomRepExcel
     Private Sub dgv_Company_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles dgv_Company.CellEnter
         Try
             If blnLoad = True Then Exit Sub
-            ' strFieldNm is shared by all grids. The search box typed in next filters on the
-            ' column last entered in any grid.
+            ' strFieldNm is shared by all grids but the branch grid. The search box typed in next
+            ' filters on the column last entered in any of them.
             strFieldNm = dgv_Company.Columns(e.ColumnIndex).Name
             ' The label names the column the next search will use.
             Lbl_SearchComp.Text = "Search " & dgv_Company.Columns(e.ColumnIndex).HeaderText
@@ -127,7 +129,7 @@ Partial Public Class frm_CustomRepExcel
     End Sub
     Private Sub txt_SearchBranch_TextChanged(sender As Object, e As EventArgs) Handles txt_SearchBranch.TextChanged
         Try
-            Call Search_Master_TextChanged(Dt_Branch, dgv_Branch, strFieldNm, txt_SearchBranch, Dt_SearchBranch)
+            Call Search_Master_TextChanged(Dt_Branch, dgv_Branch, strBranchFieldNm, txt_SearchBranch, Dt_SearchBranch)
         Catch ex As Exception
             ShowErrorMessage(ex)
         End Try
@@ -136,6 +138,7 @@ Partial Public Class frm_CustomRepExcel
         Try
             If blnLoad = True Then Exit Sub
             strFieldNm = dgv_Branch.Columns(e.ColumnIndex).Name
+            strBranchFieldNm = strFieldNm
             Lbl_SearchBranch.Text = "Search " & dgv_Branch.Columns(e.ColumnIndex).HeaderText
         Catch ex As Exception
             ShowErrorMessage(ex)
