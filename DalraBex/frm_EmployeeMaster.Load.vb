@@ -17,7 +17,7 @@ Partial Public Class frm_EmployeeMaster
 #Region " Form Properties "
     Private Sub frm_Employee_Master_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            ' Stays True while setup runs and is set back to False only after the last step.
+            ' Stays True while setup runs and is set back to False when setup ends, even on an error.
             blnFormLoad = True
 
             tc_EmpDetails.TabPages.Clear()
@@ -283,10 +283,10 @@ Partial Public Class frm_EmployeeMaster
             ' size.
             AddHandler Me.Resize, New System.EventHandler(AddressOf Me.Invalidate)
 
-            blnFormLoad = False
-
         Catch ex As Exception
             MsgBox(ex.Message)
+        Finally
+            blnFormLoad = False
         End Try
     End Sub
 
