@@ -58,39 +58,39 @@ Partial Public Class frm_EmployeeMaster
             objNewRow("monther_lname") = Trim(txt_MothLName.Text.Trim)
             objNewRow("res_address1") = Trim(txt_ResAdd1.Text.Trim)
             objNewRow("res_address2") = Trim(txt_ResAdd2.Text.Trim)
-            objNewRow("res_country_id") = -1
-            objNewRow("res_state_id") = -1
-            objNewRow("res_city_id") = -1
+            objNewRow("res_country_id") = IIf(intCountryId_Res = 0, -1, intCountryId_Res)
+            objNewRow("res_state_id") = IIf(intStateId_Res = 0, -1, intStateId_Res)
+            objNewRow("res_city_id") = IIf(intCityId_Res = 0, -1, intCityId_Res)
             objNewRow("res_pincode") = Trim(txt_ResPincode.Text.Trim)
             objNewRow("per_address1") = Trim(txt_PerAdd1.Text.Trim)
             objNewRow("per_address2") = Trim(txt_PerAdd2.Text.Trim)
-            objNewRow("per_country_id") = -1
-            objNewRow("per_state_id") = -1
-            objNewRow("per_city_id") = -1
+            objNewRow("per_country_id") = IIf(intCountryId_Per = 0, -1, intCountryId_Per)
+            objNewRow("per_state_id") = IIf(intStateId_Per = 0, -1, intStateId_Per)
+            objNewRow("per_city_id") = IIf(intCityId_Per = 0, -1, intCityId_Per)
             objNewRow("per_pincode") = Trim(txt_PerPincode.Text.Trim)
             objNewRow("res_phone_no") = Trim(txt_Phone.Text.Trim)
             objNewRow("res_mobile_no") = Trim(txt_MobileNo.Text.Trim)
             objNewRow("email") = Trim(txt_Email.Text)
-            objNewRow("bloodgroup") = intDef_BloodGrp
+            objNewRow("bloodgroup") = IIf(intBloodGrp_Id = 0, intDef_BloodGrp, intBloodGrp_Id)
             objNewRow("physical_status") = "Good" 'Temp
             objNewRow("extension_no") = txt_ExtensionNo.Text.Trim
             objNewRow("login_name") = Trim(txt_EmpId.Text.Trim)
             objNewRow("login_password") = Trim(txt_EmpId.Text.Trim)
             objNewRow("holiday_group") = IIf(IsNothing(intHolidayGroup) = True, intDef_Holiday, intHolidayGroup)
             objNewRow("leave_group") = IIf(IsNothing(intLeaveGroup) = True, VariantType.Null, intLeaveGroup)
-            objNewRow("paygroup_id") = VariantType.Null
+            objNewRow("paygroup_id") = DBNull.Value
             objNewRow("shift_groupid") = IIf(IsNothing(intShiftGroup) = True, intDef_ShiftGrp, intShiftGroup)
             objNewRow("ot_alwd") = ddl_OTApply.Text.Trim
             objNewRow("autoshift_alwd") = ddl_AutoShift.Text.Trim
 
-            objNewRow("ot_grp_id") = VariantType.Null
+            objNewRow("ot_grp_id") = DBNull.Value
             objNewRow("bonus_alwd") = ""
-            objNewRow("bonus_grp_id") = VariantType.Null
+            objNewRow("bonus_grp_id") = DBNull.Value
             objNewRow("shift_roasterid") = IIf(IsNothing(intRosterID) = True, VariantType.Null, intRosterID)
             objNewRow("marital_status") = ddl_MaritalStatus.Text.Trim
-            objNewRow("nationality") = intDef_Nationality
-            objNewRow("religion") = intDef_Religion
-            objNewRow("Social_Status") = intDef_SocialStatus
+            objNewRow("nationality") = IIf(intNationality_Id = 0, intDef_Nationality, intNationality_Id)
+            objNewRow("religion") = IIf(intReligion_Id = 0, intDef_Religion, intReligion_Id)
+            objNewRow("Social_Status") = IIf(intSocStatus_Id = 0, intDef_SocialStatus, intSocStatus_Id)
             objNewRow("machine_no") = "0"  ' Device Specific
             objNewRow("bank_account") = Trim(txt_BankAC.Text)
             objNewRow("bank_name") = Trim(txt_BankName.Text)
@@ -170,6 +170,7 @@ Partial Public Class frm_EmployeeMaster
 
         Catch ex As Exception
             MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 
@@ -178,7 +179,7 @@ Partial Public Class frm_EmployeeMaster
         Dim drNewArr() As DataRow
         Try
             If ddl_Company.Text.Length > 0 Then
-                drNewArr = Dt_Company.Select("company_nm='" & ddl_Company.Text.Trim & "'")
+                drNewArr = Dt_Company.Select("company_nm='" & ddl_Company.Text.Trim.Replace("'", "''") & "'")
                 If drNewArr.Length > 0 Then
                     intCompId = Val(drNewArr(0).Item("id"))
                 Else
@@ -186,102 +187,102 @@ Partial Public Class frm_EmployeeMaster
                 End If
             End If
 
-            drNewArr = Dt_Branch.Select("name='" & ddl_Branch.Text.Trim & "'")
+            drNewArr = Dt_Branch.Select("name='" & ddl_Branch.Text.Trim.Replace("'", "''") & "'")
             If drNewArr.Length > 0 Then
                 intBranchId = Val(drNewArr(0).Item("id"))
             Else
                 intBranchId = 1
             End If
 
-            drNewArr = Dt_Department.Select("name='" & ddl_Department.Text.Trim & "'")
+            drNewArr = Dt_Department.Select("name='" & ddl_Department.Text.Trim.Replace("'", "''") & "'")
             If drNewArr.Length > 0 Then
                 intDepartmentId = Val(drNewArr(0).Item("id"))
             Else
                 intDepartmentId = 1
             End If
 
-            drNewArr = Dt_Desig.Select("name='" & ddl_Designation.Text.Trim & "'")
+            drNewArr = Dt_Desig.Select("name='" & ddl_Designation.Text.Trim.Replace("'", "''") & "'")
             If drNewArr.Length > 0 Then
                 intDesignationId = Val(drNewArr(0).Item("id"))
             Else
                 intDesignationId = 1
             End If
 
-            drNewArr = Dt_Grade.Select("name='" & ddl_Grade.Text.Trim & "'")
+            drNewArr = Dt_Grade.Select("name='" & ddl_Grade.Text.Trim.Replace("'", "''") & "'")
             If drNewArr.Length > 0 Then
                 intGradeId = Val(drNewArr(0).Item("id"))
             Else
                 intGradeId = 1
             End If
 
-            drNewArr = Dt_EmpGroup.Select("name='" & ddl_EmpGroup.Text.Trim & "'")
+            drNewArr = Dt_EmpGroup.Select("name='" & ddl_EmpGroup.Text.Trim.Replace("'", "''") & "'")
             If drNewArr.Length > 0 Then
                 intCategoryId = Val(drNewArr(0).Item("id"))
             End If
 
-            drNewArr = Dt_Religion.Select("name='" & ddl_Religion.Text.Trim & "'")
+            drNewArr = Dt_Religion.Select("name='" & ddl_Religion.Text.Trim.Replace("'", "''") & "'")
             If drNewArr.Length > 0 Then
                 intReligion_Id = Val(drNewArr(0).Item("id"))
             End If
 
-            drNewArr = Dt_Social_Status.Select("name='" & ddl_Social_Status.Text.Trim & "'")
+            drNewArr = Dt_Social_Status.Select("name='" & ddl_Social_Status.Text.Trim.Replace("'", "''") & "'")
             If drNewArr.Length > 0 Then
                 intSocStatus_Id = Val(drNewArr(0).Item("id"))
             End If
 
-            drNewArr = Dt_Nationality.Select("name='" & ddl_Natinality.Text.Trim & "'")
+            drNewArr = Dt_Nationality.Select("name='" & ddl_Natinality.Text.Trim.Replace("'", "''") & "'")
             If drNewArr.Length > 0 Then
                 intNationality_Id = Val(drNewArr(0).Item("id"))
             End If
 
-            drNewArr = Dt_BloodGrp.Select("name='" & ddl_Blood_Grp.Text.Trim & "'")
+            drNewArr = Dt_BloodGrp.Select("name='" & ddl_Blood_Grp.Text.Trim.Replace("'", "''") & "'")
             If drNewArr.Length > 0 Then
                 intBloodGrp_Id = Val(drNewArr(0).Item("id"))
             End If
 
             If ddl_ShiftRoster.SelectedIndex > 0 Then
-                drNewArr = Dt_ShiftRoster.Select("name='" & ddl_ShiftRoster.Text.Trim & "'")
+                drNewArr = Dt_ShiftRoster.Select("name='" & ddl_ShiftRoster.Text.Trim.Replace("'", "''") & "'")
                 If drNewArr.Length > 0 Then
                     intRosterID = Val(drNewArr(0).Item("id"))
                 End If
             End If
 
-            drNewArr = Dt_HolidayGroup.Select("group_name='" & ddl_HolidayGroup.Text.Trim & "'")
+            drNewArr = Dt_HolidayGroup.Select("group_name='" & ddl_HolidayGroup.Text.Trim.Replace("'", "''") & "'")
             If drNewArr.Length > 0 Then
                 intHolidayGroup = Val(drNewArr(0).Item("id"))
             End If
 
-            drNewArr = Dt_LeaveGroup.Select("group_name='" & ddl_LeaveGroup.Text.Trim & "'")
+            drNewArr = Dt_LeaveGroup.Select("group_name='" & ddl_LeaveGroup.Text.Trim.Replace("'", "''") & "'")
             If drNewArr.Length > 0 Then
                 intLeaveGroup = Val(drNewArr(0).Item("id"))
             End If
-            drNewArr = Dt_ShiftGroup.Select("name='" & ddl_ShiftGroup.Text.Trim & "'")
+            drNewArr = Dt_ShiftGroup.Select("name='" & ddl_ShiftGroup.Text.Trim.Replace("'", "''") & "'")
             If drNewArr.Length > 0 Then
                 intShiftGroup = Val(drNewArr(0).Item("id"))
             End If
 
-            drNewArr = Dt_ShiftMst.Select("name='" & ddl_ShiftEmp.Text.Trim & "'")
+            drNewArr = Dt_ShiftMst.Select("name='" & ddl_ShiftEmp.Text.Trim.Replace("'", "''") & "'")
             If drNewArr.Length > 0 Then
                 intShiftID = Val(drNewArr(0).Item("id"))
             End If
 
-            drNewArr = Dt_CountryStateCity.Select("name='" & ddl_Country_Res.Text.Trim & "' and tag_type='COUNTRY'")
+            drNewArr = Dt_CountryStateCity.Select("name='" & ddl_Country_Res.Text.Trim.Replace("'", "''") & "' and tag_type='COUNTRY'")
             If drNewArr.Length > 0 Then
                 intCountryId_Res = Val(drNewArr(0).Item("id"))
             End If
 
-            drNewArr = Dt_CountryStateCity.Select("name='" & ddl_Country_Per.Text.Trim & "' and tag_type='COUNTRY'")
+            drNewArr = Dt_CountryStateCity.Select("name='" & ddl_Country_Per.Text.Trim.Replace("'", "''") & "' and tag_type='COUNTRY'")
             If drNewArr.Length > 0 Then
                 intCountryId_Per = Val(drNewArr(0).Item("id"))
             End If
 
             If intCountryId_Per <> 0 Then
-                drNewArr = Dt_CountryStateCity.Select("name='" & ddl_State_Per.Text.Trim & "' and parent_id=" & intCountryId_Per.ToString & "")
+                drNewArr = Dt_CountryStateCity.Select("name='" & ddl_State_Per.Text.Trim.Replace("'", "''") & "' and parent_id=" & intCountryId_Per.ToString & "")
                 If drNewArr.Length > 0 Then
                     intStateId_Per = Val(drNewArr(0).Item("id"))
                 End If
                 If intStateId_Per <> 0 Then
-                    drNewArr = Dt_CountryStateCity.Select("name='" & ddl_City_Per.Text.Trim & "' and parent_id=" & intStateId_Per.ToString & "")
+                    drNewArr = Dt_CountryStateCity.Select("name='" & ddl_City_Per.Text.Trim.Replace("'", "''") & "' and parent_id=" & intStateId_Per.ToString & "")
                     If drNewArr.Length > 0 Then
                         intCityId_Per = Val(drNewArr(0).Item("id"))
                     End If
@@ -289,12 +290,12 @@ Partial Public Class frm_EmployeeMaster
             End If
 
             If intCountryId_Res <> 0 Then
-                drNewArr = Dt_CountryStateCity.Select("name='" & ddl_State_Res.Text.Trim & "' and parent_id=" & intCountryId_Res.ToString & "")
+                drNewArr = Dt_CountryStateCity.Select("name='" & ddl_State_Res.Text.Trim.Replace("'", "''") & "' and parent_id=" & intCountryId_Res.ToString & "")
                 If drNewArr.Length > 0 Then
                     intStateId_Res = Val(drNewArr(0).Item("id"))
                 End If
                 If intStateId_Res <> 0 Then
-                    drNewArr = Dt_CountryStateCity.Select("name='" & ddl_City_Res.Text.Trim & "' and parent_id=" & intStateId_Res.ToString & "")
+                    drNewArr = Dt_CountryStateCity.Select("name='" & ddl_City_Res.Text.Trim.Replace("'", "''") & "' and parent_id=" & intStateId_Res.ToString & "")
                     If drNewArr.Length > 0 Then
                         intCityId_Res = Val(drNewArr(0).Item("id"))
                     End If
@@ -303,6 +304,7 @@ Partial Public Class frm_EmployeeMaster
 
         Catch ex As Exception
             MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 #End Region

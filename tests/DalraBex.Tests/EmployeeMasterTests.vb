@@ -54,6 +54,8 @@ Public Class EmployeeMasterTests
 
     <Fact>
     Public Sub NewEmployeeGetsTheBranchCodeAndIsRefusedTwice()
+        db.Execute("delete from country_state_city where id=81")
+        db.Execute("insert into country_state_city (id, name, parent_id, tag_type) values (81, 'Nepal', 0, 'COUNTRY')")
         Dim seen As List(Of String) = Ui.Run(
             Sub()
                 For Each strCard As String In {"501", "501"}
@@ -65,6 +67,8 @@ Public Class EmployeeMasterTests
                     SetText(frm, "ddl_Department", "Assembly")
                     SetText(frm, "ddl_EmpGroup", "Operators")
                     SetText(frm, "ddl_ShiftGroup", "Line")
+                    Ui.Find(Of CheckBox)(frm, "chk_AllTabs").Checked = True
+                    SetText(frm, "ddl_Country_Res", "Nepal")
                     Ui.Click(frm, "btn_Save")
                     If frm.Visible Then frm.Close()
                 Next
@@ -72,6 +76,7 @@ Public Class EmployeeMasterTests
         Assert.Equal("1", Scalar("select count(*) from employees"))
         ' The code is the branch prefix and the employee id padded to the branch's width.
         Assert.Equal("PN0001|501|Asha|71|73|72|75|78", Scalar("select employee_code + '|' + card_no + '|' + employee_fname + '|' + cast(branch_id as varchar(9)) + '|' + cast(department_id as varchar(9)) + '|' + cast(category_id as varchar(9)) + '|' + cast(shift_groupid as varchar(9)) + '|' + cast(shift_id as varchar(9)) from employees"))
+        Assert.Equal("81", Scalar("select res_country_id from employees"))
         Assert.Contains(seen, Function(s) s.Contains("Duplicate"))
     End Sub
 
