@@ -90,15 +90,15 @@ Partial Public Class frm_EmployeeMaster
             dr("login_name") = Trim(txt_EmpId.Text)
             dr("login_password") = Trim(txt_EmpId.Text)
             dr("holiday_group") = IIf(IsNothing(intHolidayGroup) = True, intDef_Holiday, intHolidayGroup)
-            dr("leave_group") = IIf(IsNothing(intLeaveGroup) = True, VariantType.Null, intLeaveGroup)
-            dr("paygroup_id") = VariantType.Null
+            dr("leave_group") = IIf(IsNothing(intLeaveGroup) = True, DBNull.Value, intLeaveGroup)
+            dr("paygroup_id") = DBNull.Value
             dr("shift_groupid") = IIf(IsNothing(intShiftGroup) = True, intDef_ShiftGrp, intShiftGroup)
             dr("ot_alwd") = ddl_OTApply.Text.Trim
             dr("autoshift_alwd") = ddl_AutoShift.Text.Trim
-            dr("ot_grp_id") = VariantType.Null
+            dr("ot_grp_id") = DBNull.Value
             dr("bonus_alwd") = ""
-            dr("bonus_grp_id") = VariantType.Null
-            dr("shift_roasterid") = IIf(IsNothing(intRosterID) = True, VariantType.Null, intRosterID)
+            dr("bonus_grp_id") = DBNull.Value
+            dr("shift_roasterid") = IIf(IsNothing(intRosterID) = True, DBNull.Value, intRosterID)
             dr("marital_status") = ddl_MaritalStatus.Text
             dr("nationality") = IIf(IsNothing(intNationality_Id) = True, intDef_Nationality, intNationality_Id)
             dr("religion") = IIf(IsNothing(intReligion_Id) = True, intDef_Religion, intReligion_Id)

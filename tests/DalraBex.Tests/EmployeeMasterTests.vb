@@ -153,6 +153,7 @@ Public Class EmployeeMasterTests
                    Return True
                End Function)
         Assert.Equal("Rao", Scalar("select employee_lname from employees where employee_id=1"))
+        Assert.Equal("", Scalar("select paygroup_id from employees where employee_id=1"))
         Assert.Equal("Graduate|Pune University", Scalar("select class_name + '|' + college_name from emp_qualification where employee_id=1"))
         Assert.Equal("Deccan Forge|3", Scalar("select previous_company + '|' + total_exp from emp_experience where employee_id=1"))
         Assert.Equal(15000D, CDec(Scalar("select rate from emp_allowance_tra where employee_id=1 and alw_nature='E' and alw_id=79")))
