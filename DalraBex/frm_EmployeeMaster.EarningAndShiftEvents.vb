@@ -16,6 +16,9 @@ Partial Public Class frm_EmployeeMaster
             End If
             ' Only column 6 gets the key filter and an 8-character limit. CType fails if that
             ' column's editor is not a TextBox, and the message box then shows the error.
+            If TxtBox IsNot Nothing Then
+                RemoveHandler TxtBox.KeyPress, AddressOf TextBox_KeyPress
+            End If
             If dgv_Deduction.CurrentCell.ColumnIndex = 6 Then
                 TxtBox = CType(e.Control, System.Windows.Forms.TextBox)
                 AddHandler TxtBox.KeyPress, AddressOf TextBox_KeyPress
@@ -203,14 +206,14 @@ Partial Public Class frm_EmployeeMaster
             If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
                 ' The old picture is cleared before the size check, so a rejected file leaves the
                 ' box empty while strFile keeps its earlier path.
+                Dim oldImage As System.Drawing.Image = pic_EmpImage.Image
                 pic_EmpImage.Image = Nothing
+                If oldImage IsNot Nothing Then oldImage.Dispose()
                 Dim oFile As System.IO.FileInfo
                 oFile = New System.IO.FileInfo(OpenFileDialog1.FileName)
-                ' Dividing with / gives a Double, and assigning it to Long rounds to the nearest
-                ' whole number, with ties going to even. 10,700 bytes (about 10.4 KB) becomes 10
-                ' and is accepted. 10,752 bytes (10.5 KB) also becomes 10. 10,900 bytes (about
-                ' 10.6 KB) becomes 11 and is rejected.
-                Dim lngOfileSize As Long = (oFile.Length / 1024)
+                ' The size in KB is rounded up to the next whole number, so any file larger than
+                ' 10,240 bytes becomes 11 or more and is rejected.
+                Dim lngOfileSize As Long = CLng(Math.Ceiling(oFile.Length / 1024))
 
                 If lngOfileSize > 10 Then
                     MessageBox.Show("Image size should be less than 10 KB", "Size Is Too Large", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -369,7 +372,7 @@ Partial Public Class frm_EmployeeMaster
         Try
             ' A manual shift needs a non-zero roster id taken from Col2 of the selected scheduler
             ' item. An empty list counts as roster 0 and is refused.
-            If ddl_ShiftScheduler.Items.Count > 0 Then
+            If ddl_ShiftScheduler.Items.Count > 0 AndAlso ddl_ShiftScheduler.SelectedItem IsNot Nothing Then
                 intRosterID = ddl_ShiftScheduler.SelectedItem.Col2
             Else
                 intRosterID = 0
@@ -412,9 +415,10 @@ Partial Public Class frm_EmployeeMaster
         ' right and bottom edges.
         If (cntrl.Name = Me.Name) Then
             Dim gfx As Graphics = e.Graphics
-            Dim borderPen As New Pen(Color.Blue)
-            Dim rect As New Rectangle(0, 0, Me.Width - 1, Me.Height - 1)
-            gfx.DrawRectangle(borderPen, rect)
+            Using borderPen As New Pen(Color.Blue)
+                Dim rect As New Rectangle(0, 0, Me.Width - 1, Me.Height - 1)
+                gfx.DrawRectangle(borderPen, rect)
+            End Using
         End If
         System.GC.Collect()
     End Sub
