@@ -305,6 +305,7 @@ Partial Public Class frm_EmployeeMaster
                 ' Five characters fit values such as "100.5" or "99.25". The limit of 100 is
                 ' enforced only after editing ends.
                 TxtBox.MaxLength = 5
+                RemoveHandler TxtBox.KeyPress, AddressOf TextBox_Leave_KeyPress
                 AddHandler TxtBox.KeyPress, AddressOf TextBox_Leave_KeyPress
             End If
         Catch ex As Exception
