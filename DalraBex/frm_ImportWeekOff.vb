@@ -1,6 +1,7 @@
 Imports System.Data.SqlClient
 Imports BCLWeldaRo
 Imports System.Data.OleDb
+Imports System.Globalization
 ''' <summary>
 ''' Imports each employee's weekly offs and shift from a CSV file. Browse copies the file next to
 ''' the program and reads it. Upload checks every row, stages the rows in tmpImport, deletes
@@ -52,7 +53,9 @@ Public Class frm_ImportWeekOff
             Dim da As New OleDbDataAdapter(query, sConnectionString)
             Ds_Record = New DataSet
             da.Fill(Ds_Record)
+            RemoveHandler Me.Paint, New PaintEventHandler(AddressOf BorderPaint)
             AddHandler Me.Paint, New PaintEventHandler(AddressOf BorderPaint)
+            RemoveHandler Me.Resize, New EventHandler(AddressOf Me.Invalidate)
             AddHandler Me.Resize, New EventHandler(AddressOf Me.Invalidate)
 
         Catch ex As Exception
@@ -86,10 +89,10 @@ Public Class frm_ImportWeekOff
             strFilepath = ""
 
             strFilepath = System.Windows.Forms.Application.StartupPath & "\"
-            dtpFrom.Text = DateTime.Now.ToString("dd/MM/yyyy")
+            dtpFrom.Value = DateTime.Now.Date
             ' The default range is one year less a day, e.g. from 1 April to 31 March of the next
             ' year.
-            dtpto_date.Text = DateTime.Now.AddYears(1).AddDays(-1).ToString("dd/MM/yyyy")
+            dtpto_date.Value = DateTime.Now.Date.AddYears(1).AddDays(-1)
             btn_Save.Enabled = False
             Call Fill_Grid()
             ' Must run before Upload, because MappingDatatable compares the file against
@@ -190,8 +193,8 @@ Public Class frm_ImportWeekOff
                     .Item("Emp_Code") = 0
                     .Item("I_WO") = "Saturday"
                     .Item("II_WO") = "Sunday"
-                    .Item("From_Date") = DateTime.Now.ToString("dd/MM/yyyy")
-                    .Item("To_Date") = DateTime.Now.AddYears(1).ToString("dd/MM/yyyy")
+                    .Item("From_Date") = DateTime.Now.Date
+                    .Item("To_Date") = DateTime.Now.Date.AddYears(1)
                     .Item("Shift") = "General"
                 End With
                 dtDisplay.Rows.Add(drowDisplay)
@@ -292,14 +295,12 @@ Public Class frm_ImportWeekOff
                 Exit Sub
             End If
 
-            ' DateDiff by year counts calendar year boundaries crossed, not elapsed years. 31
-            ' December to 1 January gives 1 and passes. 1 January to 31 December two years later
-            ' gives 2 and is refused.
-            If DateDiff(DateInterval.Year, dtpFrom.Value, dtpto_date.Value) > 1 Then
+            ' The end date may be at most one year after the start date.
+            If dtpto_date.Value.Date > dtpFrom.Value.Date.AddYears(1) Then
                 System.Windows.Forms.MessageBox.Show("Effective Date Range should not be greater than 1 year.", "Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
                 Exit Sub
             End If
-            btn_Save.Enabled = True
+            btn_Save.Enabled = False
 
             Dim sql As String
             ' For SQL, tmpImport is dropped and rebuilt so each upload stages only this file's
@@ -362,26 +363,26 @@ Public Class frm_ImportWeekOff
                     ' II-WO may be blank alone, but a row with II-WO and no I-WO is rejected.
                     If String.IsNullOrEmpty(Trim(Ds_Record.Tables("Emp").Rows(i)("I-WO").ToString().Trim())) And Not String.IsNullOrEmpty(Trim(Ds_Record.Tables("Emp").Rows(i)("II-WO").ToString().Trim())) Then
                         strError = strError & "" & "II-WO" & " can be blank whereas" & " " & "I-WO" & "" & " cannot be blank" & ","
-                    ElseIf Not String.IsNullOrEmpty(Trim(Ds_Record.Tables("Emp").Rows(i)("II-WO").ToString().Trim())) And Not String.IsNullOrEmpty(Trim(Ds_Record.Tables("Emp").Rows(i)("II-WO").ToString().Trim())) AndAlso (Not IstrWeek.Contains(Ds_Record.Tables("Emp").Rows(i)("I-WO").ToString().Trim.ToUpper()) And Not IstrWeek.Contains(Ds_Record.Tables("Emp").Rows(i)("II-WO").ToString().Trim.ToUpper())) Then
+                    ElseIf Not String.IsNullOrEmpty(Trim(Ds_Record.Tables("Emp").Rows(i)("I-WO").ToString().Trim())) And Not String.IsNullOrEmpty(Trim(Ds_Record.Tables("Emp").Rows(i)("II-WO").ToString().Trim())) AndAlso (Not IstrWeek.Contains(Ds_Record.Tables("Emp").Rows(i)("I-WO").ToString().Trim.ToUpper()) And Not IstrWeek.Contains(Ds_Record.Tables("Emp").Rows(i)("II-WO").ToString().Trim.ToUpper())) Then
                         strError = strError & "" & "Incorrect Week Days Name" & " ,"
                     End If
                     If String.IsNullOrEmpty(Trim(Ds_Record.Tables("Emp").Rows(i)("Shift").ToString().Trim())) Then
                         strError = strError + "" & "Shift" & " cannot be blank" & ","
                     End If
-                    If Not String.IsNullOrEmpty(Trim(Ds_Record.Tables("Emp").Rows(i)("I-WO").ToString().Trim())) And Not IstrWeek.Contains(Ds_Record.Tables("Emp").Rows(i)("I-WO").ToString().Trim.ToUpper()) Then
+                    If Not String.IsNullOrEmpty(Trim(Ds_Record.Tables("Emp").Rows(i)("I-WO").ToString().Trim())) And Not IstrWeek.Contains(Ds_Record.Tables("Emp").Rows(i)("I-WO").ToString().Trim.ToUpper()) AndAlso Not strError.Contains("Incorrect Week Days Name") Then
                         strError = strError + "" & "Incorrect Week Days Name" & " ,"
                     End If
-                    If Not String.IsNullOrEmpty(Trim(Ds_Record.Tables("Emp").Rows(i)("II-WO").ToString().Trim())) And Not IstrWeek.Contains(Ds_Record.Tables("Emp").Rows(i)("II-WO").ToString().Trim.ToUpper()) Then
+                    If Not String.IsNullOrEmpty(Trim(Ds_Record.Tables("Emp").Rows(i)("II-WO").ToString().Trim())) And Not IstrWeek.Contains(Ds_Record.Tables("Emp").Rows(i)("II-WO").ToString().Trim.ToUpper()) AndAlso Not strError.Contains("Incorrect Week Days Name") Then
                         strError = strError + "" & "Incorrect Week Days Name" & " ,"
                     End If
 
                     ' Column lookup ignores case, so "from date" finds "From Date". Both date
                     ' cells must hold dates; an empty one stops the whole upload through the
                     ' Catch.
-                    Dim strFDate As String = Convert.ToDateTime(Ds_Record.Tables("Emp").Rows(i)("from date")).ToString("dd/MM/yyyy")
-                    Dim strTDate As String = Convert.ToDateTime(Ds_Record.Tables("Emp").Rows(i)("to date")).ToString("dd/MM/yyyy")
-                    Dim strToDate As String = Convert.ToDateTime(dtpto_date.Value).ToString("dd/MM/yyyy")
-                    Dim strFromDate As String = Convert.ToDateTime(dtpFrom.Value).ToString("dd/MM/yyyy")
+                    Dim strFDate As String = ToFileDate(Ds_Record.Tables("Emp").Rows(i)("from date")).ToString("yyyy-MM-dd", CultureInfo.InvariantCulture)
+                    Dim strTDate As String = ToFileDate(Ds_Record.Tables("Emp").Rows(i)("to date")).ToString("yyyy-MM-dd", CultureInfo.InvariantCulture)
+                    Dim strToDate As String = Convert.ToDateTime(dtpto_date.Value).ToString("yyyy-MM-dd", CultureInfo.InvariantCulture)
+                    Dim strFromDate As String = Convert.ToDateTime(dtpFrom.Value).ToString("yyyy-MM-dd", CultureInfo.InvariantCulture)
                     ' Equal start and end dates pass.
                     If Convert.ToDateTime(strFDate) > Convert.ToDateTime(strTDate) Then
                         strError = strError + "" & "End Date should be greater than start date" & " ,"
@@ -432,6 +433,7 @@ Public Class frm_ImportWeekOff
                 Fill_error_Grid()
                 TabControl1.SelectedIndex = 0
             End If
+            btn_Save.Enabled = True
         Catch ex As Exception
             ShowErrorMessage(ex)
         End Try
@@ -524,7 +526,9 @@ Public Class frm_ImportWeekOff
     Private Sub BorderPaint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
         Dim _Control As Control = DirectCast(sender, Control)
         If _Control.Name = Me.Name Then
-            e.Graphics.DrawRectangle(New Pen(Color.Blue), New Rectangle(0, 0, Width - 1, Height - 1))
+            Using objPen As New Pen(Color.Blue)
+                e.Graphics.DrawRectangle(objPen, New Rectangle(0, 0, Width - 1, Height - 1))
+            End Using
         End If
         GC.Collect()
     End Sub
@@ -535,6 +539,13 @@ Public Class frm_ImportWeekOff
     Private Sub Invalidate(ByVal sender As Object, ByVal e As System.EventArgs)
         MyBase.Invalidate()
     End Sub
+
+    Private Function ToFileDate(ByVal value As Object) As DateTime
+        If TypeOf value Is DateTime Then
+            Return DirectCast(value, DateTime)
+        End If
+        Return DateTime.ParseExact(value.ToString().Trim(), "d/M/yyyy", CultureInfo.InvariantCulture)
+    End Function
 
     Private Sub lbl_Header_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles lbl_Header.MouseDown, pnl_Header.MouseDown
         ReleaseCapture()

@@ -158,7 +158,7 @@ Public Class HomeTests
             "btn_About=frmAbout",
             "btn_Help=",
             "btnLic=frmRegistration,MessageBox",
-            "btn_ImportRoster=frm_ImportWeekOff,MessageBox",
+            "btn_ImportRoster=frm_ImportWeekOff",
             "btnEmpRoster=frm_RosterAssign",
             "btn_ShiftMaster=UserControlMain:SHIFTMASTER",
             "btnSiftGrp=UserControlMain:SHIFTGROUP",
