@@ -101,7 +101,7 @@ Partial Public Class frm_ReportCallerMonthly
         If Ctrl.Name = Me.Name Then
             ' DrawRectangle covers width + 1 pixels, so Width - 1 keeps the border inside the
             ' form.
-            e.Graphics.DrawRectangle(New Pen(System.Drawing.Color.Blue), New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
+            e.Graphics.DrawRectangle(System.Drawing.Pens.Blue, New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
         End If
         GC.Collect()
     End Sub
