@@ -94,7 +94,7 @@ Partial Public Class frm_ReportCallerMonthly
                 If m_Variable.strSerialNo.ToUpper = "S01444215" Then
                     rbtn_DailyWorkHrs.Text = "Late In-Time Detail"
                 ElseIf m_Variable.strSerialNo.ToUpper = "S41632796" Then
-                    rbtn_monthlyformat.Text = "Monthly Working Summary"
+                    rbtn_DailyWorkHrs.Text = "Monthly Working Summary"
                 ElseIf m_Variable.strSerialNo = "S41562601" Or m_Variable.strSerialNo = "S41562955" Then
                     rbtn_DailyWorkHrs.Text = "Present Employee List"
                 ElseIf m_Variable.strSerialNo = "F71865317" Then
