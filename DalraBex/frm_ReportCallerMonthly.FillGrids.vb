@@ -285,9 +285,9 @@ Partial Public Class frm_ReportCallerMonthly
             ' for an employee gives no row for that employee. The V columns are copies of Branch,
             ' Department, Designation and Machine No, so each output row still carries them when
             ' the same field is folded into Field_Name. A temporary table made inside EXEC is
-            ' dropped when the EXEC ends, so the filtered rows go into the permanent table
-            ' EmpInfoFinal, which is dropped at the end. SELECT INTO fails if EmpInfoFinal already
-            ' exists. The loop appends a trailing comma so the last field is processed, then sets
+            ' dropped when the EXEC ends, so the filtered rows go into the temporary table
+            ' #EmpFinal, created before the EXEC and dropped at the end. Each session has its own
+            ' #EmpFinal. The loop appends a trailing comma so the last field is processed, then sets
             ' sno to each field's position in @DispFields, replacing the alphabetical ROW_NUMBER.
             ' For example, "[Grade],[Branch]" gives Grade sno 1 and Branch sno 2.
             strSql = "create procedure MySP_EmployeeInfoList " & _
@@ -338,20 +338,21 @@ Partial Public Class frm_ReportCallerMonthly
                      "CONVERT(NVARCHAR(500),[employee_id]) as [employee_id]," & _
                      "CONVERT(NVARCHAR(500),[VMachine No]) as [VMachine No] " & _
                      "into #EmpInfo FROM #TempEmp " & _
+                     "create table #EmpFinal (sno bigint, Field_Name nvarchar(128), Field_Value nvarchar(500), [employee_id] nvarchar(500), [Employee Code] nvarchar(500), VBranch nvarchar(500), VDepartment nvarchar(500), VDesignation nvarchar(500), [VMachine No] nvarchar(500)) " & _
                      "exec ('select ROW_NUMBER() OVER (partition by [Employee Code] ORDER BY  Field_Name ) AS sno,Field_Name,Field_Value,[employee_id],[Employee Code],VBranch,VDepartment,VDesignation,[VMachine No] into #EmpInfoFinal from #EmpInfo unpivot (Field_Value FOR Field_Name IN ('+ @Fields +')) AS unpvt " & _
-                     "select * into EmpInfoFinal from #EmpInfoFinal where employee_id in ('+  @EmpList +')') " & _
+                     "insert into #EmpFinal select * from #EmpInfoFinal where employee_id in ('+  @EmpList +')') " & _
                      "if (right(@Fldlist,1)<>',') " & _
                      "SET @Fldlist=@Fldlist+','; " & _
                      "WHILE charindex(',',@Fldlist)>0 BEGIN " & _
                      "SET @FldName = cast(substring(@Fldlist,0, charindex(',',@Fldlist)) as varchar(100)) " & _
-                     "update EmpInfoFinal set sno=@sno " & _
+                     "update #EmpFinal set sno=@sno " & _
                      "where Field_Name = @FldName " & _
                      "SET @Fldlist = substring(@Fldlist, charindex(',',@Fldlist)+1, " & _
                      "LEN(@Fldlist) - @position); " & _
                      "set @sno=@sno+1; " & _
                      "End " & _
-                     "select * from EmpInfoFinal " & _
-                     "drop table EmpInfoFinal "
+                     "select * from #EmpFinal " & _
+                     "drop table #EmpFinal "
 
             Using ObjDb As New BCLWeldaRo.BCLCreateDatabase(m_Variable.G_ConString, "SQL")
                 Try

@@ -1,7 +1,7 @@
 -- The tables of the time-attendance database, named and typed after the code that reads and writes
 -- them (the types follow the application's own DDL in 004 frmCompList.vb). Batches end at a line GO.
--- Tables the code makes itself at run time (Tran_DeviceAttTmp, tmp_devsno, tmpImport, tmpExlImport,
--- EmpInfoFinal) and the licence server's tables (database Product_Lic) are not here.
+-- Tables the code makes itself at run time (Tran_DeviceAttTmp, tmp_devsno, tmpImport, tmpExlImport)
+-- and the licence server's tables (database Product_Lic) are not here.
 
 CREATE TABLE company_detail (
     id int NOT NULL PRIMARY KEY, code nvarchar(15) NOT NULL, company_nm nvarchar(100) NOT NULL,

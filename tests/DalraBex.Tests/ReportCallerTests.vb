@@ -72,10 +72,13 @@ Public Class ReportCallerTests
     <InlineData("DEVICE", 0, "rpt_device", "21001")>
     <InlineData("DEVICE", 1, "rpt_device", "Gate21")>
     Public Sub EachReport_OpensForThePeriodAndEmployees(ByVal strScreen As String, ByVal intReport As Integer, ByVal strReport As String, ByVal strText As String)
+        ' A table left by an earlier run of the employee list procedure must not stop this one.
+        If strScreen = "EMPMST" Then db.Execute("create table EmpInfoFinal (sno int)")
         Dim res As ReportViewerTests.Shown = Callers.Generate(Screen(strScreen), Sub(frm)
                                                                                      June(frm, intReport)
                                                                                      If strScreen = "MEMO" Then Ui.Find(Of Control)(frm, "txt_ContinueDays").Text = "1"
                                                                                  End Sub)
+        If strScreen = "EMPMST" Then db.Execute("drop table EmpInfoFinal")
         Assert.Empty(res.Messages)
         Assert.Equal(strReport, res.Report)
         Assert.Contains(strText, res.Text)
