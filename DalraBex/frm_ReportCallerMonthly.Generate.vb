@@ -24,9 +24,9 @@ Partial Public Class frm_ReportCallerMonthly
                 dgv_EmpList.Refresh()
                 For chk = 0 To dgv_EmpList.Rows.Count - 1
                     ' The checkbox cell can hold DBNull, which counts as unchecked. Otherwise its
-                    ' value goes through a string into the Integer cntr, so a Boolean True becomes
-                    ' "True" and then -1. Both 1 and -1 are therefore taken as ticked.
-                    cntr = IIf(IsDBNull(dgv_EmpList.Item("chk", chk).Value), 0, dgv_EmpList.Item("chk", chk).Value).ToString
+                    ' value is converted to the Integer cntr, so a Boolean True becomes
+                    ' -1. Both 1 and -1 are therefore taken as ticked.
+                    cntr = IIf(IsDBNull(dgv_EmpList.Item("chk", chk).Value), 0, dgv_EmpList.Item("chk", chk).Value)
                     If cntr = 1 Or cntr = -1 Then
                         dr_SelectedEmployees = dt_SelectedEmployees.NewRow()
                         ' A row with a DBNull employee_id is still added, with the id "0".
@@ -274,6 +274,7 @@ Partial Public Class frm_ReportCallerMonthly
                                     Dt_ForExcel = oBCLCommonMaster_CSV.Execute_StoredProcedure(strstaticTable, dtp_From.Value.Date, dtp_Till.Value.Date, 0, strDbType).Tables("Attendance_info")
                                 Catch ex As Exception
                                     MessageBox.Show(ex.Message.ToString)
+                                    Exit Sub
                                 Finally
                                     If Not oBCLCommonMaster_CSV Is Nothing Then
                                         oBCLCommonMaster_CSV.Dispose()
@@ -303,6 +304,7 @@ Partial Public Class frm_ReportCallerMonthly
                                     Dt_ForExcel = oBCLCommonMaster_Excel_format.Execute_StoredProcedure(strstaticTable, dtp_From.Value.Date, dtp_Till.Value.Date, 0, "SQL").Tables("Attendance_info")
                                 Catch ex As Exception
                                     MessageBox.Show(ex.Message.ToString)
+                                    Exit Sub
                                 Finally
                                     If Not oBCLCommonMaster_Excel_format Is Nothing Then
                                         oBCLCommonMaster_Excel_format.Dispose()
@@ -339,8 +341,9 @@ Partial Public Class frm_ReportCallerMonthly
                                     End Try
                                 Catch ex As Exception
                                     ' Errors from the procedure or the file export are reported
-                                    ' here, and the handler then continues past the If chain.
+                                    ' here, and the handler then ends.
                                     ShowErrorMessage(ex)
+                                    Exit Sub
                                 End Try
                             ElseIf m_Variable.strSerialNo = "S41541907" Or m_Variable.strSerialNo = "F22318752" Or m_Variable.strSerialNo = "F22688053" Then
 
@@ -380,6 +383,7 @@ Partial Public Class frm_ReportCallerMonthly
                                     Dt_ForExcel = oBCLCommonMaster.Execute_StoredProcedure(strstaticTable, dtp_From.Value.Date, dtp_Till.Value.Date, 0, strDbType).Tables("Attendance_info")
                                 Catch ex As Exception
                                     MessageBox.Show(ex.Message.ToString)
+                                    Exit Sub
                                 Finally
                                     If Not oBCLCommonMaster Is Nothing Then
                                         oBCLCommonMaster.Dispose()
@@ -434,6 +438,7 @@ Partial Public Class frm_ReportCallerMonthly
 
                                 Catch ex As Exception
                                     ShowErrorMessage(ex)
+                                    Exit Sub
                                 End Try
                             Else
                                 Parameter2 = "SUMMARY_FORMAT"
