@@ -119,9 +119,9 @@ Partial Public Class frm_ReportCallerMonthly
     End Sub
 
     Private Sub WriteToExcel()
+        Dim xlApp As Object = Nothing
         Try
             'Retrieve Data From Database
-            Dim xlApp As Object
             Dim DtTable, DtEmp, Dt_TempEmp_List, dt_EmployeeList As New DataTable
             Dim dgv_EmpListArr() As String
             Dim ProgressBar1 As New ProgressBar
@@ -153,10 +153,6 @@ Partial Public Class frm_ReportCallerMonthly
             If objSaveFileDialog.ShowDialog() = DialogResult.Cancel Then Exit Sub
             ProgressBar1.Visible = True
             strFileName = objSaveFileDialog.FileName
-            ' Removing an existing file first means SaveAs never finds a file at that path.
-            If System.IO.File.Exists(strFileName) Then
-                System.IO.File.Delete(strFileName)
-            End If
 
             Using objBCLCommonMaster = New BCLWeldaRo.BCLCommonMaster(m_Variable.G_ConString, "EMP_OT_WORK_HRS", "SQL", m_Variable.intGlobalUserID)
                 Try
@@ -169,8 +165,13 @@ Partial Public Class frm_ReportCallerMonthly
 
                 Catch ex As Exception
                     MessageBox.Show(ex.Message.ToString)
+                    Exit Sub
                 End Try
             End Using
+            ' Removing an existing file first means SaveAs never finds a file at that path.
+            If System.IO.File.Exists(strFileName) Then
+                System.IO.File.Delete(strFileName)
+            End If
 
             'Retrieve Data From Database To Excel
             DtTable.Columns.Remove("Employee_id")
@@ -183,7 +184,7 @@ Partial Public Class frm_ReportCallerMonthly
             xlApp = CreateObject("Excel.Application")
             Dim xlWb = xlApp.Workbooks.Add
             Dim xlWs = xlWb.ActiveSheet
-            ProgressBar1.Maximum = DtTable.Rows.Count - 1
+            ProgressBar1.Maximum = Math.Max(0, DtTable.Rows.Count - 1)
             ProgressBar1.Value = 0
             Dim MergeColumn As Integer = 0
             ' Excel cells are one-based, so both counters step up before use: grid row 0, column 0
@@ -214,6 +215,14 @@ Partial Public Class frm_ReportCallerMonthly
                 xlApp = Nothing
             End If
         Catch ex As Exception
+            If xlApp IsNot Nothing Then
+                Try
+                    xlApp.DisplayAlerts = False
+                    xlApp.Quit()
+                Catch
+                End Try
+                xlApp = Nothing
+            End If
             ShowErrorMessage(ex)
         End Try
     End Sub
@@ -223,6 +232,7 @@ Partial Public Class frm_ReportCallerMonthly
     ''' already holds.
     ''' </summary>
     Private Sub WriteToExcelMelmevo()
+        Dim xlApp As Object = Nothing
         Try
             Dim DtTable As New DataTable
             Using objBCLCommonMaster = New BCLWeldaRo.BCLCommonMaster(m_Variable.G_ConString, "DAILY_ATT_MELMEVO", "SQL", m_Variable.intGlobalUserID)
@@ -246,7 +256,6 @@ Partial Public Class frm_ReportCallerMonthly
                 If saveFile.ShowDialog = Windows.Forms.DialogResult.OK Then
                     expFile = saveFile.FileName
                     If saveFile.FilterIndex = 1 Or saveFile.FilterIndex = 2 Then
-                        Dim xlApp As Object
                         xlApp = CreateObject("Excel.Application")
                         Dim xlWb = xlApp.WorkBooks.Add
                         Dim xlWs = xlWb.ActiveSheet
@@ -284,6 +293,14 @@ Partial Public Class frm_ReportCallerMonthly
                 End If
             End If
         Catch ex As Exception
+            If xlApp IsNot Nothing Then
+                Try
+                    xlApp.DisplayAlerts = False
+                    xlApp.Quit()
+                Catch
+                End Try
+                xlApp = Nothing
+            End If
             ShowErrorMessage(ex)
         End Try
     End Sub
@@ -337,7 +354,7 @@ Partial Public Class frm_ReportCallerMonthly
 
             For i As Integer = 0 To DtTable.Rows.Count - 1
                 For j As Integer = 0 To DtTable.Columns.Count - 1
-                    strExport = strExport & DtTable.Rows(i).Item(j).ToString & ","
+                    strExport = strExport & CsvField(DtTable.Rows(i).Item(j).ToString) & ","
                 Next
                 strExport += Environment.NewLine.ToString
             Next
@@ -354,5 +371,11 @@ Partial Public Class frm_ReportCallerMonthly
         End Try
     End Sub
 
+    Private Function CsvField(ByVal strValue As String) As String
+        If strValue.IndexOfAny(New Char() {","c, """"c, ControlChars.Cr, ControlChars.Lf}) >= 0 Then
+            Return """" & strValue.Replace("""", """""") & """"
+        End If
+        Return strValue
+    End Function
 
 End Class

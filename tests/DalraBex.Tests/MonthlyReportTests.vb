@@ -71,7 +71,7 @@ Public Class MonthlyReportTests
     <Theory>
     <InlineData("S81352245", "rbtn_monthlyformat", "att.xlsx", 2)>
     <InlineData("S41541031", "rbtn_monthlyformat", "att.xlsx", 2)>
-    <InlineData("S91778831", "rbtn_monthlyformat", "att.csv", 1)>
+    <InlineData("S91778831", "rbtn_monthlyformat", "att.csv", 1, """Anil Das, Jr""")>
     <InlineData("S41562601", "rbtn_DailyWorkHrs", "att.xlsx", 2)>
     <InlineData("F91759796", "rbtn_monthlyformat", "att.xlsx", 2)>
     <InlineData("F91760455", "rbtn_monthlyformat", "att.xlsx", 2)>
@@ -85,6 +85,8 @@ Public Class MonthlyReportTests
         m_Variable.strSerialNo = strSerial
         Dim strDir As String = IO.Path.Combine(IO.Path.GetTempPath, "rm_" & Guid.NewGuid.ToString("N"))
         IO.Directory.CreateDirectory(strDir)
+        ' A comma in a CSV value is quoted, so the columns stay in place.
+        If intType = 1 Then db.Execute("update employees set employee_lname='Das, Jr' where employee_id=2101")
         Try
             Dim strFile As String = IO.Path.Combine(strDir, strName)
             Dim res As ReportViewerTests.Shown = Callers.Generate(Monthly(), Sub(frm)
@@ -96,6 +98,7 @@ Public Class MonthlyReportTests
             Assert.True(IO.File.Exists(strFile), String.Join(" | ", res.Messages) & " files: " & strFound)
             Assert.Contains(strText, FileText(strFile))
         Finally
+            db.Execute("update employees set employee_lname='Das' where employee_id=2101")
             m_Variable.strSerialNo = ""
             IO.Directory.Delete(strDir, True)
         End Try
