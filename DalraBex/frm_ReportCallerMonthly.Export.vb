@@ -19,9 +19,10 @@ Partial Public Class frm_ReportCallerMonthly
         Dim dt1 As New DataTable
         Dim dt5 As New DataTable
         Dim m_ProgBar As New ProgressBar
+        Dim xlapp As Object = Nothing
         Try
             Dim row_no As Integer
-            Dim xlapp, xlbook, xlsheet As Object
+            Dim xlbook, xlsheet As Object
             Dim col_no As Integer
             Dim SFD As New SaveFileDialog
             Dim FileName As String = ""
@@ -35,16 +36,13 @@ Partial Public Class frm_ReportCallerMonthly
             End If
             m_ProgBar.Visible = True
             FileName = SFD.FileName
-            ' The old file is removed first so SaveAs never finds an existing file at that path.
-            If System.IO.File.Exists(FileName) = True Then
-                System.IO.File.Delete(FileName)
-            End If
             strEmpID = strTag & "~" & m_Variable.strstaticTable
             Using objCommon As New BCLCommonMaster(m_Variable.G_ConString, "FENRIVO", "SQL", m_Variable.intGlobalUserID)
                 Try
                     dt1 = objCommon.Execute_StoredProcedure(strEmpID, dtp_From.Value.Date, dtp_Till.Value.Date, 0, "SQL").Tables("Attendance_info")
                 Catch ex As Exception
                     Windows.Forms.MessageBox.Show(ex.Message.ToString)
+                    Exit Sub
                 End Try
             End Using
             ' These helper columns are dropped so they never reach the sheet. Remove throws if a
@@ -59,9 +57,8 @@ Partial Public Class frm_ReportCallerMonthly
             xlapp = CreateObject("Excel.Application")
             xlbook = xlapp.Workbooks.Add
             xlsheet = xlbook.ActiveSheet
-            ' With no rows this sets Maximum to -1. ProgressBar rejects that with an exception,
-            ' which the outer handler reports.
-            m_ProgBar.Maximum = dt1.Rows.Count - 1
+            ' With no rows Maximum is held at 0, since ProgressBar rejects a negative value.
+            m_ProgBar.Maximum = Math.Max(dt1.Rows.Count - 1, 0)
             m_ProgBar.Value = 0
             ' row_no starts at 0, so the title and count go in row 1, the headers in row 2 and the
             ' data from row 3. Excel cells are 1-based.
@@ -92,6 +89,10 @@ Partial Public Class frm_ReportCallerMonthly
                 Next
             Next
             xlsheet.Columns.AutoFit()
+            ' The old file is removed just before saving so SaveAs never finds an existing file at that path.
+            If System.IO.File.Exists(FileName) = True Then
+                System.IO.File.Delete(FileName)
+            End If
             xlbook.SaveAs(FileName)
             ' Yes returns before the cleanup below, leaving Excel running and visible with the
             ' workbook open for the user.
@@ -102,13 +103,21 @@ Partial Public Class frm_ReportCallerMonthly
             Else
                 Windows.Forms.MessageBox.Show("Export Complete.", "Program Info", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
-            ' Cleanup runs only when the user declines to open the file.
+            ' On success, cleanup runs only when the user declines to open the file.
             xlbook.Close()
             xlsheet = Nothing
             xlbook = Nothing
             xlapp.Quit()
             xlapp = Nothing
         Catch ex As Exception
+            If xlapp IsNot Nothing Then
+                Try
+                    xlapp.DisplayAlerts = False
+                    xlapp.Quit()
+                Catch
+                End Try
+                xlapp = Nothing
+            End If
             ShowErrorMessage(ex)
         End Try
     End Sub
@@ -119,6 +128,7 @@ Partial Public Class frm_ReportCallerMonthly
     ''' written.
     ''' </summary>
     Private Sub WriteToExcelLorvaLin()
+        Dim xlapp As Object = Nothing
         Try
             Dim dt5 As New DataTable
             If m_Variable.strSerialNo = "F91759796" Then
@@ -157,7 +167,7 @@ Partial Public Class frm_ReportCallerMonthly
             If dt5.Rows.Count > 0 Then
                 Dim FD As New SaveFileDialog
                 Dim FileName As String
-                Dim xlapp, xlbook, xlsheet As Object
+                Dim xlbook, xlsheet As Object
                 Dim row_no, i, j, k, col_no As Integer
                 FD.Filter = "Excel files (*.xls)|*.xls|Excel files(*.xlsx)|*.xlsx"
                 FD.FilterIndex = 1
@@ -201,6 +211,14 @@ Partial Public Class frm_ReportCallerMonthly
                 End If
             End If
         Catch ex As Exception
+            If xlapp IsNot Nothing Then
+                Try
+                    xlapp.DisplayAlerts = False
+                    xlapp.Quit()
+                Catch
+                End Try
+                xlapp = Nothing
+            End If
             ShowErrorMessage(ex)
         End Try
     End Sub
@@ -251,7 +269,7 @@ Partial Public Class frm_ReportCallerMonthly
 
             For j = 0 To dt5.Rows.Count - 1
                 For k = 0 To dt5.Columns.Count - 1
-                    delimitedData += dt5.Rows(j).Item(k).ToString + ","
+                    delimitedData += CsvField(dt5.Rows(j).Item(k).ToString) + ","
                 Next
                 delimitedData = delimitedData + System.Environment.NewLine.ToString()
             Next
@@ -348,7 +366,7 @@ Partial Public Class frm_ReportCallerMonthly
                         For j = 0 To dt6.Columns.Count - 1
                             If dt6.Columns(j).ColumnName.ToString = "Employee_id" Or dt6.Columns(j).ColumnName.ToString = "row_num" Then
                             Else
-                                tmpBulk += dt6.Rows(k).Item(j).ToString + ","
+                                tmpBulk += CsvField(dt6.Rows(k).Item(j).ToString) + ","
                             End If
                         Next
                         tmpBulk += System.Environment.NewLine.ToString()
