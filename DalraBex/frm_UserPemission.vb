@@ -11,6 +11,7 @@ Public Class frm_UserPemission
     Dim _frmHeadder As String
     Dim strUserName As String
     Dim strFieldNm As String
+    Dim strBranchFieldNm As String = "name"
     Dim strDbType As String
     Dim strBuildEmp As New System.Text.StringBuilder()
     Dim blnLoad As Boolean
@@ -94,7 +95,9 @@ Public Class frm_UserPemission
     Private Sub BorderPaint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
         Dim c As Control = CType(sender, Control)
         If c.Name = Me.Name Then
-            e.Graphics.DrawRectangle(New Pen(Color.Blue), New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
+            Using p As New Pen(Color.Blue)
+                e.Graphics.DrawRectangle(p, New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
+            End Using
         End If
         GC.Collect()
     End Sub
@@ -760,7 +763,7 @@ Public Class frm_UserPemission
     End Sub
     Private Sub txt_SearchBranch_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_SearchBranch.TextChanged
         Try
-            Search_Master_TextChanged(Dt_Branch, dgv_Branch, strFieldNm, txt_SearchBranch, Dt_SearchBranch)
+            Search_Master_TextChanged(Dt_Branch, dgv_Branch, strBranchFieldNm, txt_SearchBranch, Dt_SearchBranch)
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -801,7 +804,7 @@ Public Class frm_UserPemission
         Try
             If blnLoad Then Exit Sub
             ' strFieldNm is shared by all six grids. The column entered last in any grid decides
-            ' which field every search box filters on.
+            ' which field every search box except the branch box filters on.
             strFieldNm = dgv_user.Columns(e.ColumnIndex).Name
             Lbl_SearchUser.Text = "Search " & dgv_user.Columns(e.ColumnIndex).HeaderText
         Catch ex As Exception
@@ -821,6 +824,7 @@ Public Class frm_UserPemission
         Try
             If blnLoad Then Exit Sub
             strFieldNm = dgv_Branch.Columns(e.ColumnIndex).Name
+            strBranchFieldNm = strFieldNm
             Lbl_SearchBranch.Text = "Search " & dgv_Branch.Columns(e.ColumnIndex).HeaderText
         Catch ex As Exception
             MsgBox(ex.Message)
