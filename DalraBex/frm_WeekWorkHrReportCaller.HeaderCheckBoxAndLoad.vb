@@ -115,7 +115,9 @@ Partial Public Class frm_WeekWorkHrReportCaller
     Private Sub BorderPaint(ByVal sender As Object, ByVal e As PaintEventArgs)
         Dim thisControl As Control = CType(sender, Control)
         If thisControl.Name = Me.Name Then
-            e.Graphics.DrawRectangle(New Pen(Color.Blue), New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
+            Using borderPen As New Pen(Color.Blue)
+                e.Graphics.DrawRectangle(borderPen, New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
+            End Using
         End If
         GC.Collect()
     End Sub
