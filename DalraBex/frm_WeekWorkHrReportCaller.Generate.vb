@@ -111,6 +111,7 @@ Partial Public Class frm_WeekWorkHrReportCaller
             ' A new progress form is created for each click. Every path that reports a result
             ' closes and disposes it.
             df = New MyProgress
+            strErrorMsg = ""
             Dt_ExportData = New DataTable
             Dt_Select = New DataTable
             ' This works on a copy of the current view of Dt_EmpList, so any row filter already
@@ -122,12 +123,16 @@ Partial Public Class frm_WeekWorkHrReportCaller
             Dt_ExportData = Dt_Select.DefaultView.ToTable(String.Empty, False, arrFdNm(1))
             If Dt_ExportData.Rows.Count = 0 Then
                 MessageBox.Show("Please Select Employee...", "Require", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                strErrorMsg = "Please Select Employee..."
                 Exit Sub
             End If
 
 
             ' Validation returns True when the period is invalid.
-            If Validation() = True Then Exit Sub
+            If Validation() = True Then
+                strErrorMsg = "Invalid Period Selection"
+                Exit Sub
+            End If
             ' The selected ids are handed over before the stored procedure runs with
             ' strstaticTable.
             CraeteStaticBulk_EmpTable(Dt_ExportData, strDbType)
@@ -135,11 +140,10 @@ Partial Public Class frm_WeekWorkHrReportCaller
             strLimit = ""
             strLimit = txt_WorkHr.Text.Trim
             ' The limit is entered as hours.minutes. "9.30" gives 9 * 60 + 30 = 570 minutes, and
-            ' "9.5" gives 545 minutes, not 570. Text with no dot has no strTime(1), so it ends in
-            ' the Catch.
+            ' "9.5" gives 545 minutes, not 570. Text with no dot is taken as whole hours.
             strTime = strLimit.Split(".")
             intHrsLimit = Val(strTime(0))
-            intMinsLimit = Val(strTime(1))
+            intMinsLimit = If(strTime.Length > 1, Val(strTime(1)), 0)
             intWorkHrLimit = intHrsLimit * 60 + intMinsLimit
 
             Using objBll As New BCLWeldaRo.BCLCommonMaster(G_ConString, "EMP_WRK_DATA", strDbType, intGlobalUserID)
@@ -173,11 +177,13 @@ Partial Public Class frm_WeekWorkHrReportCaller
             Dt_EmailSetting = Dt_EmailSetting.DefaultView.ToTable
             If Dt_EmailSetting.Rows.Count = 0 Then
                 MessageBox.Show("Please configure sender email", "No Email Setup Found", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                strErrorMsg = "Please configure sender email"
                 Exit Sub
             End If
             strEmailSender = Dt_EmailSetting.Rows(0)("sender").ToString
             If ValidateEmail(strEmailTo) = False Then
                 MessageBox.Show("Sender Email Id is not correct", "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                strErrorMsg = "Sender Email Id is not correct"
                 Exit Sub
             End If
             df.show_data("Please Wait ...")
@@ -237,10 +243,11 @@ Partial Public Class frm_WeekWorkHrReportCaller
         Catch ex As Exception
             df.Close()
             df.Dispose()
+            strErrorMsg = ex.Message
             ShowErrorMessage(ex)
         Finally
             ' Finally also runs after the early Exit Sub paths. It logs whatever strErrorMsg
-            ' holds, and because that is a field, the text can come from an earlier click.
+            ' holds, which is set for this click's outcome.
             ExportErrorLog(strErrorMsg)
 
         End Try

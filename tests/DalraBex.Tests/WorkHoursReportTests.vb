@@ -18,7 +18,8 @@ Public Class WorkHoursReportTests
     <Theory>
     <InlineData("CSV", ".csv")>
     <InlineData("Excel", ".xlsx")>
-    Public Sub WorkHours_AreExportedAndMailed(ByVal strFormat As String, ByVal strExt As String)
+    <InlineData("CSV", ".csv", "40")>
+    Public Sub WorkHours_AreExportedAndMailed(ByVal strFormat As String, ByVal strExt As String, Optional ByVal strLimit As String = "40.00")
         Dim strDir As String = IO.Path.Combine(IO.Path.GetTempPath, "wh_" & Guid.NewGuid.ToString("N"))
         IO.Directory.CreateDirectory(IO.Path.Combine(strDir, "mail"))
         Dim strAplPath As String = m_Variable.G_AplPath
@@ -33,7 +34,7 @@ Public Class WorkHoursReportTests
                     Callers.Tick(frm, "dgv_EmpList", "employee_id", 0)
                     Callers.Tick(frm, "dgv_EmpList", "employee_id", 1, 2101, 2102)
                     Ui.Find(Of DateTimePicker)(frm, "dtp_From").Value = ReportStaff.Week
-                    Ui.Find(Of Control)(frm, "txt_WorkHr").Text = "40.00"
+                    Ui.Find(Of Control)(frm, "txt_WorkHr").Text = strLimit
                     Dim cbo As ComboBox = Ui.Find(Of ComboBox)(frm, "ddl_FileFormat")
                     cbo.SelectedIndex = If(strFormat = "CSV", 0, 1)
                 End Sub)
