@@ -1,5 +1,6 @@
 Imports System.Text
 Imports System.Math
+Imports System.Globalization
 Imports System.Data.Odbc
 
 
@@ -209,16 +210,16 @@ Partial Public Class frm_WeekWorkHrReportCaller
                 Case "SQL"
                     ' DataView expressions read #...# dates as MM/dd/yyyy whatever the user's
                     ' culture is, so the format must stay fixed.
-                    strLeftRowFilter = String.Format("(left_date= '01-01-1900 00:00:00' or left_date >= #{0:MM/dd/yyyy}#)", dtp_From.Value)
+                    strLeftRowFilter = String.Format(CultureInfo.InvariantCulture, "(left_date= '01-01-1900 00:00:00' or left_date >= #{0:MM/dd/yyyy}#)", dtp_From.Value)
                 Case "ACCESS"
-                    strLeftRowFilter = String.Format("(left_date= #01-01-1900# or left_date >= #{0:MM/dd/yyyy}#)", dtp_From.Value)
+                    strLeftRowFilter = String.Format(CultureInfo.InvariantCulture, "(left_date= #01-01-1900# or left_date >= #{0:MM/dd/yyyy}#)", dtp_From.Value)
                 Case "ORACLE"
-                    strLeftRowFilter = String.Format("(left_date= '01-01-1900 00:00:00' or left_date >= #{0:MM/dd/yyyy}#)", dtp_From.Value)
+                    strLeftRowFilter = String.Format(CultureInfo.InvariantCulture, "(left_date= '01-01-1900 00:00:00' or left_date >= #{0:MM/dd/yyyy}#)", dtp_From.Value)
             End Select
 
             ' Together with the left-date test, this keeps only staff employed at some point
             ' between From and Till: joined by Till and not gone before From.
-            strJoinRowFilter = String.Format("join_date <= #{0:MM/dd/yyyy}#", dtp_Till.Value)
+            strJoinRowFilter = String.Format(CultureInfo.InvariantCulture, "join_date <= #{0:MM/dd/yyyy}#", dtp_Till.Value)
 
             ' A branch id of 0 leaves out the branch_id condition, so staff from every branch
             ' pass.
@@ -350,7 +351,7 @@ Partial Public Class frm_WeekWorkHrReportCaller
         End Try
     End Sub
 
-    Private Sub dgv_Grade_ColumnWidthChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs) Handles dgv_Grade.ColumnWidthChanged
+    Private Sub dgv_Grade_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgv_Grade.CurrentCellDirtyStateChanged
         Try
             If blnLoad = True Then Exit Sub
 
