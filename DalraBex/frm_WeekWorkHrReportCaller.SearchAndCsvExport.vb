@@ -348,7 +348,8 @@ Partial Public Class frm_WeekWorkHrReportCaller
 
     ''' <summary>
     ''' The header names five columns, so dtEmpData must hold exactly those five, in that order.
-    ''' Values are written in the table's column order with no quoting.
+    ''' Values are written in the table's column order, quoted where they hold a comma, quote or
+    ''' line break.
     ''' </summary>
     Public Sub ExportToCsv(ByVal dtEmpData As DataTable)
         Try
@@ -386,7 +387,7 @@ Partial Public Class frm_WeekWorkHrReportCaller
                 For Each column In dt.Columns
                     intCnt = intCnt + 1
                     ' Every value, including the last in a row, is followed by a comma.
-                    strValue += row(column.ColumnName) + ","
+                    strValue += CsvField(row(column.ColumnName).ToString) & ","
                 Next
                 strValue += Environment.NewLine.ToString
             Next
@@ -402,4 +403,11 @@ Partial Public Class frm_WeekWorkHrReportCaller
             Call ShowErrorMessage(ex)
         End Try
     End Sub
+
+    Private Function CsvField(ByVal strValue As String) As String
+        If strValue.IndexOfAny(New Char() {","c, """"c, ControlChars.Cr, ControlChars.Lf}) >= 0 Then
+            Return """" & strValue.Replace("""", """""") & """"
+        End If
+        Return strValue
+    End Function
 End Class
