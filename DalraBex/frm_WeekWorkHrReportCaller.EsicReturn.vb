@@ -17,9 +17,9 @@ Partial Public Class frm_WeekWorkHrReportCaller
     '''''''''''''EXCELLLLLLLLLLLLLLLL
 
     Private Sub EmportEsicReturn(ByVal dtEmpData As DataTable)
-        Dim xlApp As Object
-        Dim XlBook As Object
-        Dim XlSheet As Object
+        Dim xlApp As Object = Nothing
+        Dim XlBook As Object = Nothing
+        Dim XlSheet As Object = Nothing
         Dim inty As Integer
         Dim inttemp As Integer
 
@@ -38,10 +38,9 @@ Partial Public Class frm_WeekWorkHrReportCaller
             XlSheet = XlBook.ActiveSheet
 
             ' Sheet 3 is deleted before sheet 2 so that the remaining sheets do not shift indexes
-            ' between the two deletes. If the new workbook has fewer than three sheets, the call
-            ' throws and the error is shown instead.
-            CType(xlApp.Sheets(3), Excel.Worksheet).Delete()
-            CType(xlApp.Sheets(2), Excel.Worksheet).Delete()
+            ' between the two deletes. Sheets that the new workbook does not have are skipped.
+            If xlApp.Sheets.Count >= 3 Then CType(xlApp.Sheets(3), Excel.Worksheet).Delete()
+            If xlApp.Sheets.Count >= 2 Then CType(xlApp.Sheets(2), Excel.Worksheet).Delete()
 
             tmptable = dtEmpData
 
@@ -102,12 +101,19 @@ Partial Public Class frm_WeekWorkHrReportCaller
             End If
             XlBook.SaveAs(strFileName)
             XlBook.Close()
-
+        Catch ex As Exception
+            Call ShowErrorMessage(ex)
+        Finally
+            If xlApp IsNot Nothing Then
+                Try
+                    xlApp.DisplayAlerts = False
+                    xlApp.Quit()
+                Catch
+                End Try
+            End If
             releaseObject(XlSheet)
             releaseObject(XlBook)
             releaseObject(xlApp)
-        Catch ex As Exception
-            Call ShowErrorMessage(ex)
         End Try
     End Sub
 
