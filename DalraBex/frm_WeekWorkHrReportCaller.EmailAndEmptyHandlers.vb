@@ -111,7 +111,7 @@ Partial Public Class frm_WeekWorkHrReportCaller
             Dim strAttachmentPath As String = Nothing
             Dim strDbName As String = Nothing
             Dim dt As New DataTable
-            Dim mailmessage As New MailMessage
+            Using mailmessage As New MailMessage
             mailmessage.From = New MailAddress(pGmailEmail)
             mailmessage.To.Add(pTo)
             mailmessage.Subject = pSubject
@@ -141,6 +141,7 @@ Partial Public Class frm_WeekWorkHrReportCaller
 
             mailmessage.Dispose()
             Return True
+            End Using
         Catch ex As SmtpException
             Return False
         End Try
