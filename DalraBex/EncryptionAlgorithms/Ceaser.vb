@@ -23,7 +23,7 @@ Public Class Ceaser
             Dim alphabetPos As Integer = Common.GetAlphabetPosition(textPosition, key, mode)
 
             ' Make sure we don't overshoot the alphabet
-            Dim alphabetPosIndex As Integer = alphabetPos Mod 37
+            Dim alphabetPosIndex As Integer = alphabetPos Mod 38
 
             For Each kvp As KeyValuePair(Of Char, Integer) In alphabet
                 If (kvp.Value = alphabetPosIndex) Then
