@@ -34,6 +34,10 @@ Public Class TCPServer
                 Dim endpoint As IPEndPoint = DirectCast(client.Client.RemoteEndPoint, IPEndPoint)
             Catch e As ObjectDisposedException
                 Return
+            Catch e As SocketException
+                ' A client that drops while being accepted does not end the accept chain.
+                server.BeginAcceptTcpClient(New AsyncCallback(AddressOf DoAccept), server)
+                Return
             End Try
 
             ' post notice to main thread
