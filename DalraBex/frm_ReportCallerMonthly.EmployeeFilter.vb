@@ -29,11 +29,11 @@ Partial Public Class frm_ReportCallerMonthly
 
             Dim strLeftRowFilter As String
             If strDbType.ToUpper = "ACCESS" Then
-                strLeftRowFilter = String.Format("(left_date= #01-01-1900# or left_date >= #{0:MM/dd/yyyy}#)", dtp_From.Value)
+                strLeftRowFilter = String.Format(System.Globalization.CultureInfo.InvariantCulture, "(left_date= #01-01-1900# or left_date >= #{0:MM/dd/yyyy}#)", dtp_From.Value)
             Else
-                strLeftRowFilter = String.Format("(left_date= '01-01-1900 00:00:00' or left_date >= #{0:MM/dd/yyyy}#)", dtp_From.Value)
+                strLeftRowFilter = String.Format(System.Globalization.CultureInfo.InvariantCulture, "(left_date= '01-01-1900 00:00:00' or left_date >= #{0:MM/dd/yyyy}#)", dtp_From.Value)
             End If
-            Dim strJoinRowFilter As String = String.Format("join_date <= #{0:MM/dd/yyyy}#", dtp_Till.Value)
+            Dim strJoinRowFilter As String = String.Format(System.Globalization.CultureInfo.InvariantCulture, "join_date <= #{0:MM/dd/yyyy}#", dtp_Till.Value)
 
             Dim strRowFilter As String = "comp_id in (" & IdList(strCompID) & ")"
             If intBranchID > 0 Then strRowFilter &= " and branch_id =" & intBranchID.ToString
