@@ -265,15 +265,15 @@ Partial Public Class frm_ReportCaller_Daily
             intBranchID = If(drow.Length > 0, CInt(drow(0)("id")), 0)
             Dim strLeftRowFilter As String
             If strDbType.ToUpper = "ACCESS" Then
-                strLeftRowFilter = String.Format("(left_date= #01-01-1900# or left_date >= #{0:MM/dd/yyyy}#)", dtp_From.Value)
+                strLeftRowFilter = String.Format(System.Globalization.CultureInfo.InvariantCulture, "(left_date= #01-01-1900# or left_date >= #{0:MM/dd/yyyy}#)", dtp_From.Value)
             Else
-                strLeftRowFilter = String.Format("(left_date= '01-01-1900 00:00:00' or left_date >= #{0:MM/dd/yyyy}#)", dtp_From.Value)
+                strLeftRowFilter = String.Format(System.Globalization.CultureInfo.InvariantCulture, "(left_date= '01-01-1900 00:00:00' or left_date >= #{0:MM/dd/yyyy}#)", dtp_From.Value)
             End If
             Dim strRowFilter As String = "comp_id in (" & IdList(strCompID) & ") and branch_id in (" & IdList(strBranchID) & ")"
             If intBranchID > 0 Then strRowFilter &= " and branch_id =" & intBranchID.ToString
             strRowFilter &= " and department_id in (" & IdList(strDeptID) & ") and designation_id in (" & IdList(strDesigId) & ") and grade_id in (" & IdList(strGradId) &
                 ") and shift_groupid in (" & IdList(strShiftGrpID) & ") and shift_id in (" & IdList(strShiftID) & ") and " & strLeftRowFilter &
-                String.Format(" and join_date <= #{0:MM/dd/yyyy}#", dtp_Till.Value)
+                String.Format(System.Globalization.CultureInfo.InvariantCulture, " and join_date <= #{0:MM/dd/yyyy}#", dtp_Till.Value)
             Dt_EmpList.DefaultView.RowFilter = strRowFilter
             lblNoOfEmp.Text = "No of Employees :  " & Dt_EmpList.DefaultView.Count.ToString
             lblNoOfEmp.Refresh()
