@@ -452,7 +452,9 @@ Public Class frmFTPMannual
         Dim ctrl As Control = DirectCast(sender, Control)
         ' The blue border is drawn only when the form itself paints, not its child controls.
         If ctrl.Name = Me.Name Then
-            e.Graphics.DrawRectangle(New Pen(Color.Blue), New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
+            Using p As New Pen(Color.Blue)
+                e.Graphics.DrawRectangle(p, New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
+            End Using
         End If
         System.GC.Collect()
     End Sub
