@@ -279,7 +279,9 @@ Partial Public Class frm_ReportCaller_Daily
 #End Region
 
     Private Sub BorderPaint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
-        e.Graphics.DrawRectangle(New Pen(System.Drawing.Color.Blue), New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
+        Using p As New Pen(System.Drawing.Color.Blue)
+            e.Graphics.DrawRectangle(p, New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
+        End Using
     End Sub
 
     Private Shadows Sub Invalidate(ByVal sender As Object, ByVal e As System.EventArgs)
