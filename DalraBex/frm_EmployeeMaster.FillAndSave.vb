@@ -538,6 +538,7 @@ Partial Public Class frm_EmployeeMaster
             If blnDataLoad = True Then Exit Sub
             If dgv_Earning.Columns(dgv_Earning.CurrentCell.ColumnIndex).Name = "rate" AndAlso TypeOf e.Control Is TextBox Then
                 TxtBox = CType(e.Control, TextBox)
+                RemoveHandler TxtBox.KeyPress, AddressOf TextBox_KeyPress
                 AddHandler TxtBox.KeyPress, AddressOf TextBox_KeyPress
                 TxtBox.MaxLength = 8
             End If
