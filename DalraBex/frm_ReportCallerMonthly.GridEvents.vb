@@ -10,6 +10,8 @@ Imports ADODB
 Partial Public Class frm_ReportCallerMonthly
     Inherits Form
 
+    Private strBranchFieldNm As String = "name"
+
 #Region "Methods"
 
 #Region "grid event"
@@ -218,8 +220,8 @@ Partial Public Class frm_ReportCallerMonthly
     End Sub
     Private Sub txt_SearchComp_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_SearchComp.TextChanged
         Try
-            ' strFieldNm is shared by every grid. The search uses whichever column was entered
-            ' last, in any grid, through a CellEnter handler.
+            ' strFieldNm is shared by every grid but the branch grid. The search uses whichever
+            ' column was entered last, in any of them, through a CellEnter handler.
             Search_Master_TextChanged(Dt_Company, dgv_Company, strFieldNm, txt_SearchComp, Dt_SearchCompany)
         Catch ex As Exception
             ShowErrorMessage(ex)
@@ -250,7 +252,7 @@ Partial Public Class frm_ReportCallerMonthly
 
     Private Sub txt_SearchBranch_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_SearchBranch.TextChanged
         Try
-            Search_Master_TextChanged(Dt_Branch, dgv_Branch, strFieldNm, txt_SearchBranch, Dt_SearchBranch)
+            Search_Master_TextChanged(Dt_Branch, dgv_Branch, strBranchFieldNm, txt_SearchBranch, Dt_SearchBranch)
         Catch ex As Exception
             ShowErrorMessage(ex)
         End Try
@@ -260,6 +262,7 @@ Partial Public Class frm_ReportCallerMonthly
         Try
             If blnLoad = True Then Exit Sub
             strFieldNm = dgv_Branch.Columns.Item(e.ColumnIndex).Name
+            strBranchFieldNm = strFieldNm
             Lbl_SearchBranch.Text = "Search " & dgv_Branch.Columns.Item(e.ColumnIndex).HeaderText
         Catch ex As Exception
             ShowErrorMessage(ex)
