@@ -246,6 +246,7 @@ Partial Public Class TimeMain
         TextShow("Download Attendance")
         Dim FrmPunchDwLog As New frmPunchDownload(strDbtype)
         FrmPunchDwLog.ShowDialog()
+        FrmPunchDwLog.Dispose()
     End Sub
 
 #End Region
@@ -424,7 +425,7 @@ Partial Public Class TimeMain
                 End If
             ElseIf e.KeyCode = Keys.F1 Then
                 If m_Variable.blnHelpDisable = True Then Exit Sub
-                Help.ShowHelp(Me.ParentForm, "DalraBex.chm", HelpNavigator.TopicId, "Introduction")
+                Help.ShowHelp(Me.ParentForm, "DalraBex.chm", HelpNavigator.KeywordIndex, "Introduction")
             ElseIf e.KeyCode = Keys.F3 Then 'ShortCuts Employee Master
                 If m_Variable.blnEmpMstDisable = True Then Exit Sub
                 ' pnlEmp_Click repeats the disable check and also returns while the employee
