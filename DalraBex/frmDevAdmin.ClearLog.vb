@@ -38,6 +38,7 @@ Partial Public Class frmDevAdmin
             Dim p As New Pen(Color.Blue)
             Dim r As New Rectangle(0, 0, Width - 1, Height - 1)
             g.DrawRectangle(p, r)
+            p.Dispose()
         End If
 
         GC.Collect()
