@@ -509,7 +509,9 @@ Public Class FrmMain
             ' DrawRectangle covers width + 1 pixels, so subtracting 1 keeps the right and bottom
             ' edges inside the form.
             Dim rc As Rectangle = New Rectangle(0, 0, Me.Width - 1, Me.Height - 1)
-            e.Graphics.DrawRectangle(New Pen(Color.Blue), rc)
+            Using p As New Pen(Color.Blue)
+                e.Graphics.DrawRectangle(p, rc)
+            End Using
         End If
         GC.Collect()
     End Sub
