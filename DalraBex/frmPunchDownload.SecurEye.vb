@@ -365,11 +365,11 @@ Partial Public Class frmPunchDownload
 
                         ' Works out the pay period from the employee's start_day. With start_day
                         ' 21, a punch on 7 March gives 21 Feb to 20 Mar, and a punch on 25 March
-                        ' gives 21 Mar to 20 Apr. New Date throws when start_day is past the
-                        ' month's last day, for example 31 in April, and the Catch then ends the
-                        ' whole download.
+                        ' gives 21 Mar to 20 Apr. A start_day past the previous month's last day,
+                        ' for example 31 before April, is taken as that month's last day.
                         If (CDate(vDate).Day < intStartDay) Then
-                            dt_start = New Date(CDate(vDate).Year, CDate(vDate).Month, intStartDay).AddMonths(-1)
+                            dt_start = New Date(CDate(vDate).Year, CDate(vDate).Month, 1).AddMonths(-1)
+                            dt_start = dt_start.AddDays(Math.Min(intStartDay, Date.DaysInMonth(dt_start.Year, dt_start.Month)) - 1)
                         Else
                             dt_start = New Date(CDate(vDate).Year, CDate(vDate).Month, intStartDay)
                         End If
