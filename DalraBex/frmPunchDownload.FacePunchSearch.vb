@@ -321,12 +321,11 @@ Partial Public Class frmPunchDownload
                         ' This finds the pay period that holds the punch, starting on the
                         ' employee's start_day. With start_day 21, a punch on the 5th falls in the
                         ' period from the 21st of the month before. A punch on the 25th falls in
-                        ' the period from the 21st of its own month. start_day must exist in the
-                        ' punch month, or New DateTime throws and the outer Catch ends the whole
-                        ' download.
+                        ' the period from the 21st of its own month. A start_day past the previous
+                        ' month's last day is taken as that month's last day.
                         If CDate(strPunchDate).Day < intStartDay Then
-                            Dim dd As Date = New DateTime(CDate(strPunchDate).Year, CDate(strPunchDate).Month, intStartDay)
-                            dt_start = dd.AddMonths(-1)
+                            Dim dd As Date = New DateTime(CDate(strPunchDate).Year, CDate(strPunchDate).Month, 1).AddMonths(-1)
+                            dt_start = dd.AddDays(Math.Min(intStartDay, Date.DaysInMonth(dd.Year, dd.Month)) - 1)
                         Else
                             Dim dd As Date = New DateTime(CDate(strPunchDate).Year, CDate(strPunchDate).Month, intStartDay)
                             dt_start = dd
@@ -485,8 +484,9 @@ Partial Public Class frmPunchDownload
                     Rw_PunchEmp.Item("Designation") = rowEmp.Item("Designation").ToString
                     Rw_PunchEmp.Item("employee_id") = empId
                     ' The pay period that holds the punch starts on the employee's start_day.
-                    dt_start = New DateTime(CDate(strPunchDate).Year, CDate(strPunchDate).Month, intStartDay)
+                    dt_start = New DateTime(CDate(strPunchDate).Year, CDate(strPunchDate).Month, 1)
                     If CDate(strPunchDate).Day < intStartDay Then dt_start = dt_start.AddMonths(-1)
+                    dt_start = dt_start.AddDays(Math.Min(intStartDay, Date.DaysInMonth(dt_start.Year, dt_start.Month)) - 1)
                     dt_end = dt_start.AddMonths(1).AddDays(-1)
                     Rw_PunchEmp.Item("dt_start") = dt_start
                     Rw_PunchEmp.Item("dt_end") = dt_end
