@@ -376,11 +376,11 @@ Partial Public Class frmPunchDownload
 
                         ' Pay periods start on the employee's start_day. A punch on day 10 with
                         ' start_day 21 falls in the period from day 21 of the previous month to
-                        ' day 20 of this month. start_day must exist in the punch's month, or New
-                        ' Date throws and the Catch ends the whole download.
+                        ' day 20 of this month. A start_day past the previous month's last day is
+                        ' taken as that month's last day.
                         If CDate(strMonth).Day < intStartDay Then
-                            Dim xDate As Date = New Date(CDate(strMonth).Year, (CDate(strMonth).Month), intStartDay)
-                            dt_start = xDate.AddMonths(-1)
+                            Dim xDate As Date = New Date(CDate(strMonth).Year, (CDate(strMonth).Month), 1).AddMonths(-1)
+                            dt_start = xDate.AddDays(Math.Min(intStartDay, Date.DaysInMonth(xDate.Year, xDate.Month)) - 1)
                         Else
                             Dim xDate As Date = New Date(CDate(strMonth).Year, (CDate(strMonth).Month), intStartDay)
                             dt_start = xDate

@@ -128,6 +128,10 @@ Public Class DeviceScreenTests
     <InlineData("Standard", "S-B8CB")>
     <InlineData("Face and Finger", "S-FBD4K")>
     <InlineData("Standard", "S-B7C")>
+    <InlineData("Standard", "S-B100")>
+    <InlineData("Face With Temperature", "S-B6CB")>
+    <InlineData("Face", "S-FB5K")>
+    <InlineData("Face", "S-F1K")>
     Public Sub PunchesBeforeALateStartDayAreDownloaded(ByVal strBrand As String, ByVal strProduct As String)
         ' The pay period starts on the 31st; April has 30 days.
         db.Execute("update category_master_tra set att_start_date='2024-01-31' where id=1")
