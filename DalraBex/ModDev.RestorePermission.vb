@@ -89,12 +89,12 @@ Partial Module ModDev
                         If FP_Data((intCount * 5)) = 0 Then Buffer(intIndex) = -Buffer(intIndex)
                         intCount = intCount + 1
                     Next intIndex
-                ElseIf intFingerIndex < 10 Then
+                ElseIf (intFingerIndex < 10) OrElse (intFingerIndex > 11 AndAlso intFingerIndex <> 15 AndAlso intFingerIndex < 50) Then
                     Dim FP_Data As Byte() = drw1("FP_Data")
                     Dim intCount As Integer = 0
-                    ' Fingers 0 to 9 carry 354 values, so FP_Data needs at least 1770 bytes. Only
-                    ' Buffer(0) to Buffer(353) are overwritten; the rest of Buffer keeps what an
-                    ' earlier row left in it.
+                    ' Fingers 0 to 9, 12 to 14, 16 and 18 to 49 carry 354 values, so FP_Data needs
+                    ' at least 1770 bytes. Only Buffer(0) to Buffer(353) are overwritten; the rest of
+                    ' Buffer keeps what an earlier row left in it.
                     For intIndex As Integer = 0 To 353
                         Buffer(intIndex) = FP_Data((intCount * 5) + 1)
                         Buffer(intIndex) = (Buffer(intIndex) * 256) + FP_Data((intCount * 5) + 2)
@@ -107,6 +107,7 @@ Partial Module ModDev
 
                 ' The buffer is pinned so the address handed to the SDK as an Integer cannot move
                 ' while the terminal reads it.
+                If hPtr.IsAllocated Then hPtr.Free()
                 hPtr = GCHandle.Alloc(Buffer, GCHandleType.Pinned)
                 Dim BuffLocation As IntPtr = hPtr.AddrOfPinnedObject() 'buffer pointer before sending to machine
 
@@ -186,6 +187,7 @@ Partial Module ModDev
         Success = False
         Application.DoEvents()
         AxSBXPC.EnableDevice(intDevIDD, -1)
+        If hPtr.IsAllocated Then hPtr.Free()
 
         Return Dt_Emp_Failed
     End Function
@@ -195,6 +197,7 @@ Partial Module ModDev
     ''' ActiveX control and without the photo step.
     ''' </summary>
     Function Restore_Employee_temperatureS_B6CB(ByVal intDevId As Integer, ByVal dbEnrollTble As DataTable, ByVal Dt_Emp_Failed As DataTable, Optional ByVal blnCloud As Boolean = False) As DataTable
+        Dim hPtr As GCHandle
         Try
             Dim drw As DataRow
             Dim intret As Integer
@@ -204,7 +207,6 @@ Partial Module ModDev
             Dim lpData As Integer
             Dim strActioned As String
             Dim intDevIDD As Integer
-            Dim hPtr As GCHandle
             Dim transstatus As Boolean
             Dim Success As Boolean
 
@@ -253,7 +255,7 @@ Partial Module ModDev
                             Buffer(intIndex) = (Buffer(intIndex) * 256) + FP_Data((intIndex * 5) + 4)
                             If FP_Data((intIndex * 5)) = 0 Then Buffer(intIndex) = -Buffer(intIndex)
                         Next intIndex
-                    ElseIf intFingerIndex < 10 Then
+                    ElseIf (intFingerIndex < 10) OrElse (intFingerIndex > 11 AndAlso intFingerIndex <> 15 AndAlso intFingerIndex < 50) Then
                         Dim FP_Data As Byte() = drw1("FP_Data")
                         For intIndex As Integer = 0 To 353
                             Buffer(intIndex) = FP_Data((intIndex * 5) + 1)
@@ -264,6 +266,7 @@ Partial Module ModDev
                         Next intIndex
                     End If
 
+                    If hPtr.IsAllocated Then hPtr.Free()
                     hPtr = GCHandle.Alloc(Buffer, GCHandleType.Pinned)
                     Dim BuffLocation As IntPtr = hPtr.AddrOfPinnedObject() 'buffer pointer before sending to machine
 
@@ -297,7 +300,13 @@ Partial Module ModDev
 
             Return Dt_Emp_Failed
         Catch ex As Exception
+            Try
+                SBXPCDLL.EnableDevice(intDevId, 255)
+            Catch
+            End Try
             ShowErrorMessage(ex)
+        Finally
+            If hPtr.IsAllocated Then hPtr.Free()
         End Try
 
     End Function
@@ -822,9 +831,8 @@ NextUser:
             End With
             ' CloseCom runs for all three transports.
             H_Bio.CloseCom()
-            ' This overwrites the CmdSetDeviceTime result, so the return value reflects only
-            ' whether the connection opened.
-            intRetStatus = -1
+            ' The return value reflects both the connection and the CmdSetDeviceTime result.
+            intRetStatus = If(intRetStatus = 0, -1, 0)
         Else
             intRetStatus = 0
         End If
