@@ -479,10 +479,10 @@ Public Class frmCompList
         obj.ShowDialog()
     End Sub
 
-    Public Sub Delay(ByVal DateCylonInterval As DateInterval, ByVal CylonInterval As Double)
+    Public Sub Delay(ByVal DateDelayInterval As DateInterval, ByVal DelayInterval As Double)
         Dim dtmStartTime As Date = Now
 
-        Do While DateAdd(DateCylonInterval, CylonInterval, dtmStartTime) >= Now
+        Do While DateAdd(DateDelayInterval, DelayInterval, dtmStartTime) >= Now
             Application.DoEvents()
         Loop
     End Sub
