@@ -604,7 +604,7 @@ Partial Module ModDev
                             APmgr.DeleteBackup("Update employees set dev_admin='USER' where CARD_NO='" & intCardNo & "' ", strDbType)
                         End If
                     Finally
-                        If APmgr IsNot Nothing Then CType(APmgr, IDisposable).Dispose()
+                        If APmgr IsNot Nothing Then APmgr.Dispose()
                     End Try
 
                 Else
@@ -667,7 +667,7 @@ Partial Module ModDev
                             APmgr.DeleteBackup("Update employees set dev_admin='USER' where CARD_NO='" & intCardNo & "' ", strDbType)
                         End If
                     Finally
-                        If APmgr IsNot Nothing Then CType(APmgr, IDisposable).Dispose()
+                        If APmgr IsNot Nothing Then APmgr.Dispose()
                     End Try
 
                 Else

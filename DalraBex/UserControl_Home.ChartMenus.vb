@@ -171,7 +171,7 @@ Partial Public Class UserControl_Home
             Finally
                 ' Disposes even when GetMaster throws. The DirectCast throws InvalidCastException
                 ' if BCLCommonMaster does not implement IDisposable.
-                If (objMaster IsNot Nothing) Then DirectCast(objMaster, IDisposable).Dispose()
+                If (objMaster IsNot Nothing) Then objMaster.Dispose()
             End Try
 
             ' Only the first APP_RULES row is read. The check ignores case, so "yes" and "Yes"
