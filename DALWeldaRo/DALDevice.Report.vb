@@ -80,12 +80,12 @@ Partial Public Class DALDevice
                         End If
 
                     Case 3 'frmAttData
-                        If Convert.ToString(Cond4).ToUpper = "HALFDAY" Then
+                        If Cond4.ToUpper = "HALFDAY" Then
                             SQL = "Exec MySP_DailyAttendance_Session '" & SqlText(strEmpID) & "','" & dtpFrom.ToString("MM/dd/yyyy HH:mm:ss") & "','" & dtTo.ToString("MM/dd/yyyy HH:mm:ss") & "','" + SqlText(Cond1) + "','" + SqlText(Cond2) + "','" + SqlText(Cond3) + "' "
 
-                        ElseIf Convert.ToString(Cond4).ToUpper = "CARDWISE" Then
+                        ElseIf Cond4.ToUpper = "CARDWISE" Then
                             SQL = "Exec MySP_DailyAttendance '" & SqlText(strEmpID) & "','" & dtpFrom.ToString("MM/dd/yyyy HH:mm:ss") & "','" & dtTo.ToString("MM/dd/yyyy HH:mm:ss") & "','" & SqlText(Cond1) & "','" & SqlText(Cond2) & "','" & SqlText(Cond3) & "','CARDWISE' "
-                        ElseIf Convert.ToString(Cond4).ToUpper = "UPA" Then
+                        ElseIf Cond4.ToUpper = "UPA" Then
                             SQL = "Exec MySP_DailyAttendance '" & SqlText(strEmpID) & "','" & dtpFrom.ToString("MM/dd/yyyy HH:mm:ss") & "','" & dtTo.ToString("MM/dd/yyyy HH:mm:ss") & "','" & SqlText(Cond1) & "','" & SqlText(Cond2) & "','" & SqlText(Cond3) & "','SUMMARY'"
                         ElseIf Cond4 = "ARMY" Then
                             SQL = "Exec sp_presentarmycust'" & dtpFrom.ToString("MM/dd/yyyy HH:mm") & "', '" & dtTo.ToString("MM/dd/yyyy HH:mm") & "'," & strEmpID & " "
@@ -93,17 +93,17 @@ Partial Public Class DALDevice
                             FillDataSet(dsTemp, "Emp_info_PaySlip", "SQL")
                             GoTo alpha
 
-                        ElseIf Convert.ToString(Cond4).ToUpper = "BRIRETRO" Then
+                        ElseIf Cond4.ToUpper = "BRIRETRO" Then
                             SQL = "Exec sp_AttendanceBRIRETRO " & strEmpID & ", '" & dtpFrom.ToString("MM/dd/yyyy HH:mm") & "', '" & dtTo.ToString("MM/dd/yyyy HH:mm") & "' "
 
-                        ElseIf Convert.ToString(Cond4).ToUpper = "NORVATIA" Then
+                        ElseIf Cond4.ToUpper = "NORVATIA" Then
                             SQL = "Exec MySP_DailyAttendanceNORVATIA '" + SqlText(strEmpID) + "','" + dtpFrom.ToString("MM/dd/yyyy HH:mm:ss") + "','" + dtTo.ToString("MM/dd/yyyy HH:mm:ss") + "','" + SqlText(Cond1) + "','" + SqlText(Cond2) + "','" + SqlText(Cond3) + "','" + SqlText(Cond4) + "' "
 
-                        ElseIf Convert.ToString(Cond4).ToUpper = "MONTHLY_DETAILED_LUNCH" Then
+                        ElseIf Cond4.ToUpper = "MONTHLY_DETAILED_LUNCH" Then
                             SQL = "exec  [Mysp_dailyattendance_shift_lunch] '" + SqlText(strEmpID) + "','" + dtpFrom.ToString("MM/dd/yyyy HH:mm:ss") + "','" + dtTo.ToString("MM/dd/yyyy HH:mm:ss") + "','" + SqlText(Cond1) + "','" + SqlText(Cond2) + "','" + SqlText(Cond3) + "','" + SqlText(Cond4) + "','" + SqlText(Cond5) + "'"
 
 
-                        ElseIf Convert.ToString(Cond4).ToUpper = "MONTHLY_DETAILED_LUNCH_SUMMARY" Then
+                        ElseIf Cond4.ToUpper = "MONTHLY_DETAILED_LUNCH_SUMMARY" Then
                             SQL = "exec  [Mysp_dailyattendance_shift_Summary] '" + SqlText(strEmpID) + "','" + dtpFrom.ToString("MM/dd/yyyy HH:mm:ss") + "','" + dtTo.ToString("MM/dd/yyyy HH:mm:ss") + "','" + SqlText(Cond1) + "','" + SqlText(Cond2) + "','" + SqlText(Cond3) + "','" + SqlText(Cond4) + "','" + SqlText(Cond5) + "'"
 
                         ElseIf Cond4 = "DAILYDUTY" Then
@@ -113,7 +113,7 @@ Partial Public Class DALDevice
                         Else
                             SQL = "Exec MySP_DailyAttendance '" & SqlText(strEmpID) & "','" & dtpFrom.ToString("MM/dd/yyyy HH:mm:ss") & "','" & dtTo.ToString("MM/dd/yyyy HH:mm:ss") & "','" & SqlText(Cond1) & "','" & SqlText(Cond2) & "','" & SqlText(Cond3) & "','" & SqlText(Cond4) & "','" & SqlText(Cond5) & "'"
                         End If
-                        If Convert.ToString(Cond4).ToUpper = "MONTHLY_DETAILED_LUNCH" Then
+                        If Cond4.ToUpper = "MONTHLY_DETAILED_LUNCH" Then
                             InitializeCommand("SQL")
                             FillDataSet(dsTemp, "Monthly_Lunch", "SQL")
                         Else
@@ -718,7 +718,7 @@ Partial Public Class DALDevice
                         AddParameter(":strCur", OracleDbType.RefCursor, ParameterDirection.Output)
                         FillDataSet(dsTemp, "Present_Absent", strDbtype)
                     Case 3 'frmAttData
-                        If Convert.ToString(Cond4).ToUpper = "HALFDAY" Then
+                        If Cond4.ToUpper = "HALFDAY" Then
                             SQL = "MySP_DailyAttendance_Session"
                             InitializeCommand(strDbtype)
                             AddParameter(":strEmpID", OracleDbType.Varchar2, 30, strEmpID, ParameterDirection.Input)
