@@ -461,7 +461,7 @@ Public Class frmEmpUpDown
                         dtEmpBack = Ds_Bkup.Tables("EmpMst")
                         dtBackDt = Ds_Bkup.Tables("Backup_Dt")
                     Else
-                        Ds_Bkup = objDevice.GetDeviceBackupEmployee(Convert.ToString(strDevCode), strDatabaseType)
+                        Ds_Bkup = objDevice.GetDeviceBackupEmployee(strDevCode, strDatabaseType)
                         dtEmpBack = Ds_Bkup.Tables("EmpMst")
                         dtBackDt = Ds_Bkup.Tables("Backup_Dt")
                     End If

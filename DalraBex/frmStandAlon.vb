@@ -874,7 +874,7 @@ Public Class frmStandAlon
 
                 command = New OleDbCommand()
                 command.Connection = conn
-                command.CommandText = Convert.ToString("Select * from [") & tbl & "]"
+                command.CommandText = "Select * from [" & tbl & "]"
 
                 Dim sTable As DataTable
                 sTable = New DataTable()
