@@ -53,7 +53,7 @@ Partial Public Class frmDevAdmin
         ReleaseCapture()
         ' Sending WM_NCLBUTTONDOWN with HTCAPTION (2) after releasing capture lets the header drag
         ' the form like a title bar.
-        SendMessage(Me.Handle, WM_NCLBUTTONDOWN, 2, 0)
+        SendMessage(Me.Handle, WM_NCLBUTTONDOWN, HT_CAPTION, 0)
     End Sub
 
     ''' <summary>

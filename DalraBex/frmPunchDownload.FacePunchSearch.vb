@@ -581,7 +581,7 @@ Partial Public Class frmPunchDownload
         ReleaseCapture()
         ' Sending WM_NCLBUTTONDOWN with hit-test value 2 (caption) lets the user drag the form by
         ' its header panel or label.
-        SendMessage(Me.Handle, WM_NCLBUTTONDOWN, 2, 0)
+        SendMessage(Me.Handle, WM_NCLBUTTONDOWN, HT_CAPTION, 0)
     End Sub
 
     Private Sub chkAll_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkAll.CheckedChanged

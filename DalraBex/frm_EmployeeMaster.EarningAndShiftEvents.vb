@@ -435,7 +435,7 @@ Partial Public Class frm_EmployeeMaster
         ' Mouse capture is released first, and then a caption hit (HTCAPTION, 2) is posted.
         ' Windows then treats a drag on the header panel as a drag of the window.
         ReleaseCapture()
-        SendMessage(Me.Handle, WM_NCLBUTTONDOWN, 2, 0)
+        SendMessage(Me.Handle, WM_NCLBUTTONDOWN, HT_CAPTION, 0)
     End Sub
 
     Private Sub ddl_ShiftGroup_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ddl_ShiftGroup.Click

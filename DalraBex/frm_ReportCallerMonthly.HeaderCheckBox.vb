@@ -114,6 +114,6 @@ Partial Public Class frm_ReportCallerMonthly
         ReleaseCapture()
         ' Hit-test 2 (HTCAPTION) makes Windows treat the press as a title-bar drag, so the form
         ' moves.
-        Call SendMessage(Me.Handle, WM_NCLBUTTONDOWN, 2, 0)
+        Call SendMessage(Me.Handle, WM_NCLBUTTONDOWN, HT_CAPTION, 0)
     End Sub
 End Class

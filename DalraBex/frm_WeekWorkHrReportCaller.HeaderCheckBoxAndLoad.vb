@@ -130,7 +130,7 @@ Partial Public Class frm_WeekWorkHrReportCaller
     ''' </summary>
     Private Sub pnl_Header_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pnl_Header.MouseDown
         ReleaseCapture()
-        SendMessage(Me.Handle, WM_NCLBUTTONDOWN, 2, 0)
+        SendMessage(Me.Handle, WM_NCLBUTTONDOWN, HT_CAPTION, 0)
     End Sub
 
     Private Sub frm_WeekWorkHrReportCaller_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
