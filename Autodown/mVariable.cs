@@ -615,8 +615,8 @@ namespace Autodown
                     {
                         eleavatedHigherTemperature = false;
                     }
-                    var row = (DataRow)null;
-                    var row2 = (DataRow)null;
+                    DataRow row = null;
+                    DataRow row2 = null;
                     switch (strDbtype.ToUpper())
                     {
                         case "ORACLE":
@@ -948,8 +948,8 @@ namespace Autodown
                     s_dev_sno = strSplitData[6].ToString();
                     s_attStatus = strSplitData[7].ToString();
                     s_antipass = strSplitData[8].ToString(); //for antipass
-                    var row = (DataRow)null;
-                    var row2 = (DataRow)null;
+                    DataRow row = null;
+                    DataRow row2 = null;
                     switch (this.strDbtype.ToUpper())
                     {
                         case "ORACLE":
