@@ -33,11 +33,9 @@ Class CommonFun
         Dim secondIndex As Integer
         firstIndex = resultStr.IndexOf("start_time=")
         secondIndex = resultStr.IndexOf("end_time=")
-        Dim str1 As String
         ' The result keeps the "start_time=" label and stops just before "end_time=". Substring
         ' throws if "end_time=" comes first or is missing.
-        str1 = resultStr.Substring(firstIndex, secondIndex - firstIndex)
-        Return str1
+        Return resultStr.Substring(firstIndex, secondIndex - firstIndex)
     End Function
 
     '获取夏令结束时间
@@ -46,10 +44,8 @@ Class CommonFun
         Dim secondIndex As Integer
         firstIndex = resultStr.IndexOf("end_time=")
         secondIndex = resultStr.IndexOf(" )")
-        Dim str1 As String
         ' The result keeps the "end_time=" label and runs up to the " )" marker.
-        str1 = resultStr.Substring(firstIndex, secondIndex - firstIndex)
-        Return str1
+        Return resultStr.Substring(firstIndex, secondIndex - firstIndex)
     End Function
 
     '获取考勤状态
@@ -60,9 +56,7 @@ Class CommonFun
         ' ends at the first ")" in the whole reply.
         firstIndex = resultStr.IndexOf("success") + 9
         segIndex = resultStr.IndexOf(")")
-        Dim workStr As String
-        workStr = resultStr.Substring(firstIndex, segIndex - firstIndex)
-        Return workStr
+        Return resultStr.Substring(firstIndex, segIndex - firstIndex)
     End Function
 
     '获取所有员工id
@@ -112,9 +106,7 @@ Class CommonFun
         Dim index As Integer
         ' With no backslash, LastIndexOf gives -1, so index is 0 and the whole string is returned.
         index = strPicPathName.LastIndexOf("\"c) + 1
-        Dim str As String
-        str = strPicPathName.Substring(index, strPicPathName.Length - index)
-        Return str
+        Return strPicPathName.Substring(index, strPicPathName.Length - index)
     End Function
 
     Public Shared Function isValidIPPort(ByVal strIPPort As String) As Boolean
