@@ -348,10 +348,8 @@ Partial Public Class DALDevice
 
     Public Function ImportUHF_Data(ByVal strDbType As String) As Boolean
         Try
-            Dim bResult As Boolean = Nothing
             ' The result is whatever the module function reports for the import.
-            bResult = DALWeldaRo.DalModuleFunction.sp_ImportUHF_Data(DALWeldaRo.DalModuleFunction.strConstring, strDbType)
-            Return bResult
+            Return DALWeldaRo.DalModuleFunction.sp_ImportUHF_Data(DALWeldaRo.DalModuleFunction.strConstring, strDbType)
         Catch ex As Exception
             Throw New Exception(ex.Message, ex.InnerException)
 
