@@ -191,8 +191,7 @@ Public Class frmFtpSetting
     Private Sub txtUsername_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtUsername.Enter
         Dim server = txtServerIP.Text
         If server.Contains("://") Then
-            Dim tempText As String = server.Substring(server.IndexOf("/"c) + 2)
-            txtServerIP.Text = tempText
+            txtServerIP.Text = server.Substring(server.IndexOf("/"c) + 2)
         End If
     End Sub
 End Class

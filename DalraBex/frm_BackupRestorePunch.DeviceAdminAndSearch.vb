@@ -480,9 +480,7 @@ Partial Public Class frm_BackupRestorePunch
                 ' columns in the same order as dsEnrolls.Tables(0). The table is not cleared here,
                 ' so failures add up across calls.
                 Dim dr As DataRow = Dt_Emp_Failed.NewRow()
-                Dim NewDr As DataRow = dsEnrolls.Tables(0).Rows(ix)
-                Dim obj As Object = NewDr.ItemArray
-                dr.ItemArray() = obj
+                dr.ItemArray() = dsEnrolls.Tables(0).Rows(ix).ItemArray
                 Dt_Emp_Failed.Rows.Add(dr)
             End If
         Next ix

@@ -148,8 +148,7 @@ Partial Public Class frm_EmployeeMaster
                 Throw New Exception("Update Employee Failed")
             Else
                 UpdateEmployee = True
-                Dim splusername As String = m_Variable.strBtnName
-                ModGeneral.Transaction_log(intMaxEmpId, strCallType, splusername, Me.Name.ToString, "Success", "", objDataSet.Tables("Master_info"), Dt_SelectedEmployee, Nothing, strDatabaseType)
+                ModGeneral.Transaction_log(intMaxEmpId, strCallType, m_Variable.strBtnName, Me.Name.ToString, "Success", "", objDataSet.Tables("Master_info"), Dt_SelectedEmployee, Nothing, strDatabaseType)
 
                 If blnChangeMobEmail = True Then
                     Dim dt_ChangeMEmp As New DataTable, sqlqryz As String = "", sqlqry As String, sqlqry1 As String, sErrDesc As String
