@@ -139,4 +139,15 @@ Public Module ModReportCaller
         Return "For Period   : " & dtFrom.ToString("dd/MM/yyyy") & " To " & dtTo.ToString("dd/MM/yyyy")
     End Function
 
+    ''' <summary>
+    ''' One CSV field: a value holding a comma, a quote or a line break is quoted, with its quotes
+    ''' doubled; any other value is written as it is.
+    ''' </summary>
+    Public Function CsvField(ByVal strValue As String) As String
+        If strValue.IndexOfAny(New Char() {","c, """"c, ControlChars.Cr, ControlChars.Lf}) >= 0 Then
+            Return """" & strValue.Replace("""", """""") & """"
+        End If
+        Return strValue
+    End Function
+
 End Module

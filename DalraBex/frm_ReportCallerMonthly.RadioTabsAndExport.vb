@@ -371,11 +371,4 @@ Partial Public Class frm_ReportCallerMonthly
         End Try
     End Sub
 
-    Private Function CsvField(ByVal strValue As String) As String
-        If strValue.IndexOfAny(New Char() {","c, """"c, ControlChars.Cr, ControlChars.Lf}) >= 0 Then
-            Return """" & strValue.Replace("""", """""") & """"
-        End If
-        Return strValue
-    End Function
-
 End Class
