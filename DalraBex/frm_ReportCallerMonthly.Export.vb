@@ -110,14 +110,7 @@ Partial Public Class frm_ReportCallerMonthly
             xlapp.Quit()
             xlapp = Nothing
         Catch ex As Exception
-            If xlapp IsNot Nothing Then
-                Try
-                    xlapp.DisplayAlerts = False
-                    xlapp.Quit()
-                Catch
-                End Try
-                xlapp = Nothing
-            End If
+            QuitExcel(xlapp)
             ShowErrorMessage(ex)
         End Try
     End Sub
@@ -211,14 +204,7 @@ Partial Public Class frm_ReportCallerMonthly
                 End If
             End If
         Catch ex As Exception
-            If xlapp IsNot Nothing Then
-                Try
-                    xlapp.DisplayAlerts = False
-                    xlapp.Quit()
-                Catch
-                End Try
-                xlapp = Nothing
-            End If
+            QuitExcel(xlapp)
             ShowErrorMessage(ex)
         End Try
     End Sub
@@ -384,5 +370,16 @@ Partial Public Class frm_ReportCallerMonthly
         Catch ex As Exception
             ShowErrorMessage(ex)
         End Try
+    End Sub
+
+    ''' <summary>Quits the Excel an export left running when it failed, without asking to save.</summary>
+    Private Sub QuitExcel(ByRef xlapp As Object)
+        If xlapp Is Nothing Then Exit Sub
+        Try
+            xlapp.DisplayAlerts = False
+            xlapp.Quit()
+        Catch
+        End Try
+        xlapp = Nothing
     End Sub
 End Class

@@ -215,14 +215,7 @@ Partial Public Class frm_ReportCallerMonthly
                 xlApp = Nothing
             End If
         Catch ex As Exception
-            If xlApp IsNot Nothing Then
-                Try
-                    xlApp.DisplayAlerts = False
-                    xlApp.Quit()
-                Catch
-                End Try
-                xlApp = Nothing
-            End If
+            QuitExcel(xlApp)
             ShowErrorMessage(ex)
         End Try
     End Sub
@@ -293,14 +286,7 @@ Partial Public Class frm_ReportCallerMonthly
                 End If
             End If
         Catch ex As Exception
-            If xlApp IsNot Nothing Then
-                Try
-                    xlApp.DisplayAlerts = False
-                    xlApp.Quit()
-                Catch
-                End Try
-                xlApp = Nothing
-            End If
+            QuitExcel(xlApp)
             ShowErrorMessage(ex)
         End Try
     End Sub
