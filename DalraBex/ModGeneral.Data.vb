@@ -37,6 +37,17 @@ Partial Public Module ModGeneral
         End Try
     End Function
 
+    ''' <summary>
+    ''' Points the connection back at DalraBex_Att when a backup or restore left it on master, for
+    ''' example because the backup failed or the user did not confirm the restore.
+    ''' </summary>
+    Public Sub LeaveMasterDatabase()
+        If G_strDatabaseNm = "master" Then
+            G_strDatabaseNm = "DalraBex_Att"
+            CheckSqlDatabaseConnection()
+        End If
+    End Sub
+
     ''' <summary>Runs every statement of arySql in one transaction on strConString.</summary>
     Public Sub Insert_Multiple_Tran(ByVal strConString As String, ByVal arySql As ArrayList, ByVal strDbType As String)
         Try

@@ -303,10 +303,7 @@ Partial Public Class UserControl_Home
             MessageBox.Show(ex.Message.ToString)
             MessageBox.Show("Sorry could not connect to sql server. Please try again...!", "Start Sql Server", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            If G_strDatabaseNm = "master" Then
-                G_strDatabaseNm = "DalraBex_Att"
-                CheckSqlDatabaseConnection()
-            End If
+            LeaveMasterDatabase()
             Me.Cursor = Cursors.Default
             If df IsNot Nothing Then df.Dispose()
         End Try
@@ -369,10 +366,7 @@ Partial Public Class UserControl_Home
             If df IsNot Nothing Then df.Dispose()
             MessageBox.Show(ex.Message.ToString)
         Finally
-            If G_strDatabaseNm = "master" Then
-                G_strDatabaseNm = "DalraBex_Att"
-                CheckSqlDatabaseConnection()
-            End If
+            LeaveMasterDatabase()
         End Try
 
     End Sub

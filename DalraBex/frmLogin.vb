@@ -134,10 +134,7 @@ Public Class frmLogin
                     MessageBox.Show("Sorry could not connect to sql server. Please try again...!", "Start Sql Server", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End If
                 Finally
-                    If G_strDatabaseNm = "master" Then
-                        G_strDatabaseNm = "DalraBex_Att"
-                        CheckSqlDatabaseConnection()
-                    End If
+                    LeaveMasterDatabase()
                 End Try
 
             Else
@@ -223,10 +220,7 @@ Public Class frmLogin
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            If G_strDatabaseNm = "master" Then
-                G_strDatabaseNm = "DalraBex_Att"
-                CheckSqlDatabaseConnection()
-            End If
+            LeaveMasterDatabase()
         End Try
 
     End Sub
