@@ -86,14 +86,7 @@ Public Class DeviceScreenTests
                                         "101 | 2024-03-05 09:01:00 | 1 | 0 | ", "102 | 2024-03-05 09:05:00 | 1 | 0 | ", "101 | 2024-03-05 18:02:00 | 1 | 1 | ")
         ' A network terminal keeps no serial settings.
         db.Execute("update Device_info set Dev_ComPort=null, Dev_BaudRate=null")
-        Dim seen As List(Of String) = Ui.Run(
-            Sub()
-                Dim frm As frmPunchDownload = Ui.Open(New frmPunchDownload("SQL"))
-                Ui.Find(Of CheckBox)(frm, "cbxNew").Checked = True
-                Tick(frm, "dgvDev", "1")
-                Ui.Click(frm, "btnDownload")
-                frm.Close()
-            End Sub)
+        Dim seen As List(Of String) = DownloadNew()
         Assert.Equal("3", Scalar("select count(*) from Tran_DeviceAttRec"))
         Assert.Equal("2", Scalar("select count(*) from Tran_DeviceAttRec where Emp_id=1"))
         Assert.Contains(seen, Function(s) s.Contains("3 Employee Punch Updated"))
@@ -136,15 +129,20 @@ Public Class DeviceScreenTests
         ' The pay period starts on the 31st; April has 30 days.
         db.Execute("update category_master_tra set att_start_date='2024-01-31' where id=1")
         Terminal(1, strBrand, strProduct, "SN1", "101 | 2024-03-05 09:01:00 | 1 | 0 | ", "102 | 2024-04-05 09:05:00 | 1 | 0 | ")
-        Ui.Run(Sub()
-                   Dim frm As frmPunchDownload = Ui.Open(New frmPunchDownload("SQL"))
-                   Ui.Find(Of CheckBox)(frm, "cbxNew").Checked = True
-                   Tick(frm, "dgvDev", "1")
-                   Ui.Click(frm, "btnDownload")
-                   frm.Close()
-               End Sub)
+        DownloadNew()
         Assert.Equal("2", Scalar("select count(*) from Tran_DeviceAttRec"))
     End Sub
+
+    ''' <summary>Downloads the new punches of terminal 1; returns the messages shown.</summary>
+    Private Function DownloadNew() As List(Of String)
+        Return Ui.Run(Sub()
+                          Dim frm As frmPunchDownload = Ui.Open(New frmPunchDownload("SQL"))
+                          Ui.Find(Of CheckBox)(frm, "cbxNew").Checked = True
+                          Tick(frm, "dgvDev", "1")
+                          Ui.Click(frm, "btnDownload")
+                          frm.Close()
+                      End Sub)
+    End Function
 
     Private Sub ThreePunches()
         Terminal(1, "Standard", "S-B100", "SN1", "101 | 2024-03-05 09:01:00 | 1 | 0 | ", "102 | 2024-03-06 09:05:00 | 3 | 0 | ", "101 | 2024-03-06 18:00:00 | 1 | 1 | ")
