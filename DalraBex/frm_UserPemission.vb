@@ -430,15 +430,8 @@ Public Class frm_UserPemission
                 End If
             ElseIf blnEdit Then
                 ' Edit mode does not call Validation. An empty selection is caught only by the
-                ' row-count check inside AddUserPermission, and that check runs after the delete
-                ' above.
+                ' row-count check inside AddUserPermission, which runs before its delete.
                 If MessageBox.Show("Do You Wish To Update, User Permission Master ", "Please Comfirm", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                    Using ObjDelete As New BCLCommonMaster(G_ConString, "USERPERMISSION", strDbType, 1)
-                        ' Every saved row for int_UserId is deleted before AddUserPermission runs,
-                        ' so the insert replaces the old permission set instead of adding to it.
-                        ObjDelete.DeleteMaster(int_UserId.ToString, Date.MinValue, 0, strDbType)
-                    End Using
-
                     If AddUserPermission() Then
                         MessageBox.Show("User Permission Updated Successfully", "Confirmation ", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Me.Close()
@@ -458,7 +451,8 @@ Public Class frm_UserPemission
 
     ''' <summary>
     ''' Builds the permission rows from the current grid checkboxes and bulk-inserts them into
-    ''' user_app_permission. Returns True only when the insert reports rows written.
+    ''' user_app_permission, in edit mode in place of int_UserId's saved rows. Returns True only
+    ''' when the insert reports rows written.
     ''' </summary>
     Function AddUserPermission() As Boolean
         Dim Dt_Permission As New DataTable
@@ -556,6 +550,13 @@ Public Class frm_UserPemission
         If Dt_Permission.Rows.Count = 0 Then
             MessageBox.Show("No Record selected", "Please select appropriate data", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Function
+        End If
+        If blnEdit Then
+            Using ObjDelete As New BCLCommonMaster(G_ConString, "USERPERMISSION", strDbType, 1)
+                ' Every saved row for int_UserId is deleted once the new set is built, so the
+                ' insert replaces the old permission set instead of adding to it.
+                ObjDelete.DeleteMaster(int_UserId.ToString, Date.MinValue, 0, strDbType)
+            End Using
         End If
 
         ' Only Oracle gets sno numbers from the client, running upward from GETMAXSNO. For

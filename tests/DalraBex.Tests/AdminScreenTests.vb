@@ -47,6 +47,12 @@ Partial Public Class AdminScreenTests
 
                 ' The auditor, limited to South Co, is moved to North Co and its staff.
                 Dim frm As frm_UserPemission = Ui.Open(New frm_UserPemission("USERPERMISSION", "MODIFY", "User Pemission Information", 72, Nothing, "SQL"))
+                ' Saved with the user unticked, nothing is to be saved: the old scope stays.
+                Dim dtUser As DataTable = CType(Ui.Find(Of DataGridView)(frm, "dgv_user").DataSource, DataTable)
+                dtUser.Select("id=72")(0)("chk") = 0
+                Ui.Click(frm, "btn_Save")
+                Assert.Equal("COMPANY:74", Column("select tag + ':' + cast(master_id as varchar(9)) from user_app_permission where userid=72"))
+                dtUser.Select("id=72")(0)("chk") = 1
                 Dim dtCompany As DataTable = CType(Ui.Find(Of DataGridView)(frm, "dgv_Company").DataSource, DataTable)
                 Assert.Equal(1, CInt(dtCompany.Select("id=74")(0)("chk")))
                 dtCompany.Select("id=74")(0)("chk") = 0
