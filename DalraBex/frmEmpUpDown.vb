@@ -2980,7 +2980,7 @@ DBEnd:
                     Exit Sub
                 End If
 
-                AxSBXPC.EnableDevice(strDevCode, False)
+                AxSBXPC.EnableDevice(strDevCode, -1)
             Next
             MessageBox.Show("Duration Saved Successfully!!!", "Save", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
