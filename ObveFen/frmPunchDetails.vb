@@ -206,7 +206,7 @@ Public Class frmPunchDetails
         End If
         dt.TableName = "tbldev"
 
-        If strDbtype = "SQL" Then
+        If strDbtype = "SQL" Or strDbtype = "ORACLE" Then
             Using sw As StringWriter = New StringWriter()
                 dt.WriteXml(sw)
                 strdevcode = sw.ToString()
@@ -272,7 +272,7 @@ Public Class frmPunchDetails
 
         Try
 
-            If strDbtype = "SQL" Then
+            If strDbtype = "SQL" Or strDbtype = "ORACLE" Then
 
                 strQuery = "Exec [SP_PUNCH_REPORT_auto] '" & Replace(p_Device_code, "'", "''") & "','" & strDateFrom & "','" & strDateTo & "','" & strBRowids & "','" & strDepRowids & "'"
 

@@ -116,6 +116,10 @@ Public Class FrmMainTests
                   "('1001','2020-01-01 08:00:00',getdate(),'1'), ('1001','" & S.Today & " 10:00:00',getdate(),'9')")
         Dim devices As Integer = -1
         Dim punches As String() = Nothing
+        Dim oraclePunches As String() = Nothing
+        ' In Oracle mode the report reads through the connection that the device grid reads through.
+        Dim dbType = GetType(FrmMain).Assembly.GetType("ObveFen.mVariable").GetProperty("strDbtype")
+        Dim shown = Function(details As Form) CType(Setup.Part(Of DataGridView)(details, "dgvPunch").DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r("AdmissionNo").ToString() & "|" & r("stu_name").ToString() & "|" & r("Dev_Name").ToString()).ToArray()
         Setup.OnUiThread(Sub()
                              Using frm As New FrmMain, look As New Timer With {.Interval = 100}
                                  AddHandler look.Tick, Sub()
@@ -123,7 +127,14 @@ Public Class FrmMainTests
                                                            If details Is Nothing Then Return
                                                            look.Stop()
                                                            devices = CType(Setup.Part(Of DataGridView)(details, "dgvDev").DataSource, DataTable).Rows.Count
-                                                           punches = CType(Setup.Part(Of DataGridView)(details, "dgvPunch").DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r("AdmissionNo").ToString() & "|" & r("stu_name").ToString() & "|" & r("Dev_Name").ToString()).ToArray()
+                                                           punches = shown(details)
+                                                           dbType.SetValue(Nothing, "ORACLE")
+                                                           Try
+                                                               Setup.Raise(details, "btnRefresh_Click")
+                                                           Finally
+                                                               dbType.SetValue(Nothing, "SQL")
+                                                           End Try
+                                                           oraclePunches = shown(details)
                                                            details.Close()
                                                        End Sub
                                  look.Start()
