@@ -242,7 +242,7 @@ Public Class FrmMain
 
 
         ' insertPunchdata reads nine "^"-separated fields in this order: user, date, device,
-        ' verify mode, "0", photo, empty, io mode, "NA". The same layout is built in the other two
+        ' verify mode, "0", photo, empty, io mode, "NA". The same layout is built in the other three
         ' places that store punches.
         buff = e.anSEnrollNumber.ToString & _
                "^" & _
@@ -310,14 +310,14 @@ Public Class FrmMain
         End While
         response = response.Replace(Environment.NewLine, "")
         response = response.Replace("""" & ":" & " " & """", """" & ":" & """")
-        ' Here field 6 holds the raw image string and field 7 is empty. Verify mode and io mode
-        ' stay as the numbers the terminal sent, not as text.
+        ' Here field 6 holds the image, its hex turned to the Base64 that insertPunchdata reads, and
+        ' field 7 is empty. Verify mode and io mode stay as the numbers the terminal sent, not as text.
         buff = fk_user_id & _
               "^" & _
               strDate & _
               "^" & fk_device_id & _
               "^" & verify_mode & "^0" & _
-              "^" & e.astrLogImage.ToString & _
+              "^" & Convert.ToBase64String(StringToByteArray(e.astrLogImage.ToString)) & _
               "^^" & _
               io_mode & _
               "^" & "NA"
@@ -349,6 +349,10 @@ Public Class FrmMain
         Dim strDate As String
         strDate = io_time.Substring(0, 4) & "-" & io_time.Substring(4, 2) & "-" & io_time.Substring(6, 2) & " " & io_time.Substring(8, 2) & ":" & io_time.Substring(10, 2) & ":" & io_time.Substring(12, 2)
         showLogImage(e.astrLogImage)
+        ' The punch is stored as the text-and-image handler stores it.
+        Dim buff As String = fk_user_id & "^" & strDate & "^" & fk_device_id & "^" & verify_mode & "^0" & _
+              "^" & Convert.ToBase64String(StringToByteArray(e.astrLogImage)) & "^^" & io_mode & "^" & "NA"
+        If buff.Split("^").Length = 9 Then insertPunchdata(buff)
         '-- Response to device
         Dim responseObj As Newtonsoft.Json.Linq.JObject = New Newtonsoft.Json.Linq.JObject
         responseObj.Add("log_id", log_id)

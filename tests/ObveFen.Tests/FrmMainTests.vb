@@ -84,18 +84,19 @@ Public Class FrmMainTests
         Dim log As String = "{""log_id"":""7"",""user_id"":""1001"",""fk_device_id"":""1"",""verify_mode"":""1"",""io_mode"":""0"",""io_time"":""" & S.Today.Replace("-", "") & "120000"""
         Dim photo As New MemoryStream
         Call New Bitmap(2, 2).Save(photo, Imaging.ImageFormat.Jpeg)
+        Dim image As String = BitConverter.ToString(photo.ToArray()).Replace("-", "")
         Dim answers As New List(Of String)
         Dim shown As Image = Nothing
         Setup.OnUiThread(Sub()
                              Using frm As New FrmMain, terminal As New TcpClient("127.0.0.1", S.RtPort)
                                  Dim writer As New StreamWriter(terminal.GetStream()) With {.AutoFlush = True, .NewLine = vbLf}
                                  Dim reader As New StreamReader(terminal.GetStream())
-                                 writer.WriteLine("TEXT" & vbTab & log & "}" & vbTab)
+                                 writer.WriteLine("TEXT" & vbTab & log & "}" & vbTab & image)
                                  Dim answer = Task.Run(Function() reader.ReadLine())
                                  Assert.True(Setup.PumpUntil(Function() answer.IsCompleted))
                                  answers.Add(answer.Result)
                                  writer.WriteLine("GLOG" & vbTab & "1" & vbTab & "1001" & vbTab & "3" & vbTab & "0" & vbTab & S.Today & " 13:00:00")
-                                 writer.WriteLine("DOOR" & vbTab & log.Replace("""7""", """8""") & ",""emergency"":""no""}" & vbTab & BitConverter.ToString(photo.ToArray()).Replace("-", ""))
+                                 writer.WriteLine("DOOR" & vbTab & log.Replace("""7""", """8""").Replace("120000", "140000") & ",""emergency"":""no""}" & vbTab & image)
                                  answer = Task.Run(Function() reader.ReadLine())
                                  Assert.True(Setup.PumpUntil(Function() answer.IsCompleted))
                                  answers.Add(answer.Result)
@@ -104,8 +105,12 @@ Public Class FrmMainTests
                          End Sub)
         Assert.Equal({"{""log_id"":""7"",""result"":""OK""}", "{""log_id"": ""8"",""result"": ""OK"",""mode"": ""nothing""}"}, answers)
         Assert.NotNull(shown)
-        Assert.Equal({"1001|" & S.Today & " 12:00:00|1|0", "1001|" & S.Today & " 13:00:00|Card|NA"},
+        Assert.Equal({"1001|" & S.Today & " 12:00:00|1|0", "1001|" & S.Today & " 13:00:00|Card|NA", "1001|" & S.Today & " 14:00:00|1|0"},
                      S.Rows("select Card_Number, convert(varchar(19), Att_PunchRecDate, 120), Dev_Verify, att_status from Tran_DeviceAttRec order by Att_PunchRecDate"))
+        ' The text and the door logs keep the photo they came with.
+        Dim photos As New DataTable
+        Call New SqlClient.SqlDataAdapter("select Punch_Img from Tran_DeviceAttRec where Dev_Verify = '1' order by Att_PunchRecDate", S.ConString()).Fill(photos)
+        Assert.Equal({photo.ToArray(), photo.ToArray()}, photos.Rows.Cast(Of DataRow).Select(Function(r) CType(r(0), Byte())))
     End Sub
 
     <Fact>
