@@ -421,9 +421,9 @@ Public Class FrmMain
 
     Private Sub FrmMain_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         If IsRunning Then
-            While (IsRunning = True)
+            If (IsRunning = True) Then
                 LoadDbDevices()
-            End While
+            End If
         End If
     End Sub
 

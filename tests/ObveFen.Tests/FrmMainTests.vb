@@ -148,6 +148,7 @@ Public Class FrmMainTests
                          End Sub)
         Assert.Equal(4, devices)
         Assert.Equal({"E001|Asha Rao|Gate", "NA|NA NA|Store"}, punches)
+        Assert.Equal(punches, oraclePunches)
     End Sub
 
     <Fact>
@@ -155,7 +156,6 @@ Public Class FrmMainTests
         Setup.OnUiThread(Sub()
                              Dim frm As New FrmMain
                              frm.Show()
-                             Setup.Raise(frm, "cmdStopMonitoring_Click")
                              Dim icon = Setup.Part(Of NotifyIcon)(frm, "NotifyIcon1")
                              Setup.Raise(frm, "btnMinimise_Click")
                              Assert.False(frm.Visible)
@@ -164,6 +164,22 @@ Public Class FrmMainTests
                              Assert.True(frm.Visible)
                              Assert.Equal(FormWindowState.Normal, frm.WindowState)
                              Assert.False(icon.Visible)
+                             ' Restored while monitoring, the form (activated, as Windows does on a
+                             ' restore) reads the terminals once more and returns; a further read
+                             ' stops monitoring here, or it would go on.
+                             Dim devices = GetType(FrmMain).GetField("Ds_Device", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                             Dim reads As New List(Of Object) From {devices.GetValue(frm)}
+                             Using watch As New Timer With {.Interval = 200}
+                                 AddHandler watch.Tick, Sub()
+                                                            If reads.Contains(devices.GetValue(frm)) Then Return
+                                                            reads.Add(devices.GetValue(frm))
+                                                            If reads.Count > 2 Then Setup.Raise(frm, "cmdStopMonitoring_Click")
+                                                        End Sub
+                                 watch.Start()
+                                 Setup.Raise(frm, "FrmMain_Activated")
+                             End Using
+                             Assert.Equal(2, reads.Count)
+                             Setup.Raise(frm, "cmdStopMonitoring_Click")
                              ' Exit asks first; the answer is Yes.
                              Using answer As New Timer With {.Interval = 100}
                                  AddHandler answer.Tick, Sub()
