@@ -203,20 +203,19 @@ Partial Public Class frmPunchDownload
                                 vRet = MakeXMLCommandHeader("GetGLogPhotoData", m_IntMachineNumber)
                                 ObjFrmSDK.AxSBXPC.XML_AddLong(vRet, "PhotoPos", m_intTMachineNumber)
                                 bRet = ObjFrmSDK.AxSBXPC.GeneralOperationXML(vRet)
-                                ' A failed photo fetch skips the whole record, so no row is added
-                                ' for that punch. A message box also appears for each failure.
+                                ' A failed photo fetch shows a message box for each failure; the
+                                ' punch is kept with the empty photo buffer.
                                 If bRet = False Then
                                     ObjFrmSDK.AxSBXPC.GetLastError(m_intErrorCode)
                                     lblMessage.Text = ErrorPrint(m_intErrorCode)
                                     MsgBox(ErrorPrint(m_intErrorCode))
-                                    Continue Do
                                 End If
                                 Dim ph2 As Runtime.InteropServices.GCHandle
                                 ' The native parser writes through a raw address, so the buffer
                                 ' must stay pinned while XML_ParseBinaryLong runs.
                                 ph2 = Runtime.InteropServices.GCHandle.Alloc(buffer, Runtime.InteropServices.GCHandleType.Pinned)
                                 Dim p2 As IntPtr = ph2.AddrOfPinnedObject()
-                                bRet = frmDeviceSdk.AxSBXPC.XML_ParseBinaryLong(vRet, "PhotoData", p2.ToInt64, gCompressPhotoSize)
+                                If bRet Then bRet = ObjFrmSDK.AxSBXPC.XML_ParseBinaryLong(vRet, "PhotoData", p2.ToInt64, gCompressPhotoSize)
                             End If
                         End If
                     End If
@@ -262,11 +261,11 @@ Partial Public Class frmPunchDownload
                     ' byte). For example, a remainder of 513 gives status 2 ("Overtime On") and
                     ' mode 1 ("Fp"). The order matters because each step reuses m_IntVerifyMode
                     ' after the previous Mod.
-                    intAntipass = m_IntVerifyMode / intDiv
+                    intAntipass = m_IntVerifyMode \ intDiv
 
                     m_IntVerifyMode = m_IntVerifyMode Mod intDiv
 
-                    intAttStatus = m_IntVerifyMode / 256
+                    intAttStatus = m_IntVerifyMode \ 256
                     m_IntVerifyMode = m_IntVerifyMode Mod 256
 
                     ' Codes not listed here become "--".

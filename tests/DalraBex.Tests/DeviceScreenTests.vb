@@ -133,6 +133,23 @@ Public Class DeviceScreenTests
         Assert.Equal("2", Scalar("select count(*) from Tran_DeviceAttRec"))
     End Sub
 
+    <Theory>
+    <InlineData("Picture", "S-B500")>
+    <InlineData("Picture", "Picture")>
+    Public Sub PicturePunchesKeepTheirStatusAndOutliveAMissingPhoto(ByVal strBrand As String, ByVal strProduct As String)
+        ' Verify words 153 (card, overtime) with status 0 and 151 with status 3; the 09:05 punch's
+        ' photo is gone from the terminal, the 12:00 punch's is there.
+        Dim strDir As String = Terminal(1, strBrand, strProduct, "SN1", "101 | 2024-03-05 09:01:00 | 153 | 0 | ", "102 | 2024-03-05 09:05:00 | 1 | 0 | gone.jpg",
+                                        "102 | 2024-03-05 12:00:00 | 1 | 1 | face.jpg", "101 | 2024-03-05 18:02:00 | 151 | 3 | ")
+        File.WriteAllBytes(Path.Combine(strDir, "face.jpg"), {&HFF, &HD8, &HFF, &HE0, 7})
+        Dim seen As List(Of String) = DownloadNew()
+        Assert.Equal("101 Duty On Card_OT|102 Duty On Fp|102 Duty Off Fp|101 Overtime Off Fp_OT",
+                     String.Join("|", db.Query("select Card_Number, att_status, Dev_Verify from Tran_DeviceAttRec order by Att_PunchRecDate").Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & r(1) & " " & r(2))))
+        Dim photo As Byte() = CType(db.Query("select Punch_Img from Tran_DeviceAttRec where Att_PunchRecDate='2024-03-05 12:00'").Rows(0)(0), Byte())
+        Assert.Equal(New Byte() {&HFF, &HD8, &HFF, &HE0, 7}, photo.Take(5).ToArray)
+        Assert.Contains(seen, Function(s) s.Contains("4 Employee Punch Updated"))
+    End Sub
+
     ''' <summary>Downloads the new punches of terminal 1; returns the messages shown.</summary>
     Private Function DownloadNew() As List(Of String)
         Return Ui.Run(Sub()
