@@ -209,7 +209,6 @@ Partial Public Class frmPunchDownload
                                 frmDevice.AxSBXPC.GetLastError(m_intErrorCode)
                                 lblMessage.Text = ErrorPrint(m_intErrorCode)
                                 MsgBox(ErrorPrint(m_intErrorCode))
-                                Continue While
                             End If
                             Dim phdata As GCHandle
                             Dim rawData As System.IntPtr
@@ -218,7 +217,7 @@ Partial Public Class frmPunchDownload
                             ' in between may leave the loop.
                             phdata = GCHandle.Alloc(PunchImage, GCHandleType.Pinned)
                             rawData = phdata.AddrOfPinnedObject()
-                            bRet = frmDeviceSdk.AxSBXPC.XML_ParseBinaryLong(xmlcommand, "PhotoData", rawData.ToInt64, gCompressPhotoSize)
+                            If bRet Then bRet = frmDevice.AxSBXPC.XML_ParseBinaryLong(xmlcommand, "PhotoData", rawData.ToInt64, gCompressPhotoSize)
                             phdata.Free()
 
                         End If
