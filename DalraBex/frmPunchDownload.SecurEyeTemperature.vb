@@ -191,9 +191,8 @@ Partial Public Class frmPunchDownload
                                     bRet = SBXPCDLL.GeneralOperationXML(m_IntMachineNumber, strCmd)
                                     If bRet = False Then
                                         lblMessage.Text = ErrorPrint(m_intErrorCode)
-                                        ' On the Cloud path, a failed photo request skips the
-                                        ' whole record, so no row is added for it.
-                                        Continue Do
+                                        ' On the Cloud path too, a failed photo request keeps the
+                                        ' record with its blank buffer.
                                     End If
                                     Dim h As GCHandle
                                     Dim pData As IntPtr
@@ -201,7 +200,7 @@ Partial Public Class frmPunchDownload
                                     pData = h.AddrOfPinnedObject    ' Get the address of the Memory Block
                                     ' The Cloud path always parses into the full 8192-byte buffer.
                                     ' It does not read PhotoSize.
-                                    bRet = frmDeviceSdk.AxSBXPC.XML_ParseBinaryLong(strCmd, "PhotoData", pData.ToInt64, gCompressPhotoSize)
+                                    If bRet Then bRet = SBXPCDLL.XML_ParseBinaryLong(strCmd, "PhotoData", pData.ToInt64, gCompressPhotoSize)
                                 End If
                             End If
                         Else
@@ -273,9 +272,9 @@ Partial Public Class frmPunchDownload
                     ' antipass, the part from 256 up is attendance status, and the low byte is the
                     ' verify mode. For example, a remainder of 286 after the intDiv step gives
                     ' status 1 ("Duty Off") and mode 30 ("Face").
-                    intAntipass = m_IntVerifyMode / intDiv
+                    intAntipass = m_IntVerifyMode \ intDiv
                     m_IntVerifyMode = m_IntVerifyMode Mod intDiv
-                    intAttStatus = m_IntVerifyMode / 256
+                    intAttStatus = m_IntVerifyMode \ 256
                     m_IntVerifyMode = m_IntVerifyMode Mod 256
 
                     ' Codes not listed here show as "--".

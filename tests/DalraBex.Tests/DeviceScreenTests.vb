@@ -136,12 +136,18 @@ Public Class DeviceScreenTests
     <Theory>
     <InlineData("Picture", "S-B500")>
     <InlineData("Picture", "Picture")>
+    <InlineData("Cloud", "S-B6CB")>
+    <InlineData("Face With Temperature", "S-B6CB")>
     Public Sub PicturePunchesKeepTheirStatusAndOutliveAMissingPhoto(ByVal strBrand As String, ByVal strProduct As String)
         ' Verify words 153 (card, overtime) with status 0 and 151 with status 3; the 09:05 punch's
         ' photo is gone from the terminal, the 12:00 punch's is there.
         Dim strDir As String = Terminal(1, strBrand, strProduct, "SN1", "101 | 2024-03-05 09:01:00 | 153 | 0 | ", "102 | 2024-03-05 09:05:00 | 1 | 0 | gone.jpg",
                                         "102 | 2024-03-05 12:00:00 | 1 | 1 | face.jpg", "101 | 2024-03-05 18:02:00 | 151 | 3 | ")
         File.WriteAllBytes(Path.Combine(strDir, "face.jpg"), {&HFF, &HD8, &HFF, &HE0, 7})
+        If strBrand = "Cloud" Then ' a cloud terminal is reached by its cloud id
+            File.AppendAllText(Path.Combine(strDir, "device.txt"), "uniqueid=CL1" & vbLf)
+            db.Execute("update Device_info set UniqueId='CL1' where Dev_Id=1")
+        End If
         Dim seen As List(Of String) = DownloadNew()
         Assert.Equal("101 Duty On Card_OT|102 Duty On Fp|102 Duty Off Fp|101 Overtime Off Fp_OT",
                      String.Join("|", db.Query("select Card_Number, att_status, Dev_Verify from Tran_DeviceAttRec order by Att_PunchRecDate").Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & r(1) & " " & r(2))))
