@@ -134,9 +134,9 @@ Partial Public Class frmDevAdmin
             End If
         End If
         If strBrand.ToUpper = "CLOUD" Then
-            bRes = frmDeviceSdk.AxSBXPC.EnableDevice(intDeviceCode, 0)
+            bRes = frmDeviceSdk.AxSBXPC.EnableDevice(intDeviceCode, -1)
         Else
-            bRes = frmDeviceSdk.AxSBXPC.EnableDevice(Integer.Parse(strDevCode), 0)
+            bRes = frmDeviceSdk.AxSBXPC.EnableDevice(Integer.Parse(strDevCode), -1)
         End If
 
     End Sub
