@@ -24,7 +24,7 @@ Partial Module ModDev
     Function Restore_Employee(ByVal AxSBXPC As AxSBXPC, ByVal intDevId As Integer, ByVal dbEnrollTble As DataTable, ByVal Dt_Emp_Failed As DataTable, Optional ByVal blnCloud As Boolean = False, Optional ByVal strDatabaseType As String = "SQL") As DataTable
         ' After any error, execution resumes at the next statement. A bad row or a failed photo
         ' lookup therefore does not stop the loop, and the function still reaches the re-enable
-        ' call and the return.
+        ' call and the return. A row whose template cannot be decoded is listed as failed.
         On Error Resume Next
         Dim drw As DataRow
         Dim dtbEmp_Photo As DataTable
@@ -72,6 +72,7 @@ Partial Module ModDev
                 Dim intEnrollPassword As Integer = CInt(Val(drw1("Password") & ""))
                 intEmpIndex = intEmpIndex + 1
 
+                Err.Clear()
                 If intFingerIndex = 17 Then 'Visual Finger
                     Dim FP_Data As Byte() = drw1("FP_Data")
                     Dim intCount As Integer = 0
@@ -112,8 +113,9 @@ Partial Module ModDev
                 Dim BuffLocation As IntPtr = hPtr.AddrOfPinnedObject() 'buffer pointer before sending to machine
 
                 ' SetEnrollData1 returns -1 on success; any other value sends the row to the
-                ' failed list.
-                intret = AxSBXPC.SetEnrollData1(intDeviceId1, intEnrollNumber, intFingerIndex, intPrivilege, BuffLocation.ToInt64, intEnrollPassword)
+                ' failed list. A row whose FP_Data is null or too short is not sent, as Buffer
+                ' still holds the previous row's template.
+                If Err.Number = 0 Then intret = AxSBXPC.SetEnrollData1(intDeviceId1, intEnrollNumber, intFingerIndex, intPrivilege, BuffLocation.ToInt64, intEnrollPassword) Else intret = 0
 
                 If intret = -1 Then
                     Success = True
