@@ -579,7 +579,7 @@ Partial Module ModDev
     End Function
     ''' <summary>
     ''' Pushes each row to the device behind AxFP_CLOCK while it is disabled, and copies every row
-    ''' the device rejects into Dt_Emp_Failed.
+    ''' the device rejects, or that cannot be sent, into Dt_Emp_Failed.
     ''' </summary>
     Public Function Restore_TimmyEmployee(ByVal intDevId As Integer, ByVal dbEnrollTble As DataTable, ByVal Dt_Emp_Failed As DataTable,
                                           Optional ByVal blnCloud As Boolean = False) As DataTable
@@ -633,6 +633,9 @@ Partial Module ModDev
                         End If
                     End If
                     Dim blnSetResult As Boolean
+                    ' A row that throws, such as a photo row with null FP_Data, is listed as failed
+                    ' and the rows after it are still sent.
+                    Try
                     If dwFingerIndex = 50 Then
                         vPhoto = dr("FP_Data")
                         ' The photo is copied into an unmanaged block of buffer.Length bytes
@@ -642,6 +645,9 @@ Partial Module ModDev
                     Else
                         blnSetResult = My.Forms.TimeMain.AxFP_CLOCK.SetEnrollData(iDevNumber, dwEnrollNumber, iDevNumber, dwFingerIndex, vUserInfo, tmp, dwPassword)
                     End If
+                    Catch exRow As Exception
+                        blnSetResult = False
+                    End Try
                     If blnSetResult = False Then
                         bIsTimeDisplayed = False
                         retData = "SetEnrollData"
