@@ -125,9 +125,9 @@ GET_ENROLL_DATA:
     End Function
 
     ''' <summary>
-    ''' Reads all users through H_Bio into one row each, listing the slots that hold templates.
-    ''' Separate rows are added for the card (Finger_No 11) and the password (Finger_No 10). Returns
-    ''' Nothing after an exception.
+    ''' Reads all users through H_Bio into one row for each slot that holds a template (one row
+    ''' with Finger_No 0 for a user without templates). Separate rows are added for the card
+    ''' (Finger_No 11) and the password (Finger_No 10). Returns Nothing after an exception.
     ''' </summary>
     Public Function Backup_Sylvia(ByVal dbEnrollTble As DataTable, ByVal intDevId As Integer, ByVal intDevStat As Integer, Optional ByVal strDbType As String = "SQL") As DataTable
         Try
@@ -182,8 +182,9 @@ GET_ENROLL_DATA:
                         If intRet = 0 Then
                             fingerIndex = ""
 
-                            ' Finger_No holds the template slots as text. For example, slots 0 and
-                            ' 2 give "0,2", and a user with no template gets "0".
+                            ' fingerIndex lists the template slots as text. For example, slots 0
+                            ' and 2 give "0,2", and a user with no template gets "0". Finger_No
+                            ' starts at the first of them; each slot gets a row of its own below.
                             For k As Integer = 0 To 4
                                 If syUinfo.sUserInfo.MbIndex(k) > 0 Then
                                     fingerIndex += "," & k.ToString
@@ -198,7 +199,7 @@ GET_ENROLL_DATA:
                             End If
                             objEnrollNo = u16ID
                             objPrivilige = syUinfo.sUserInfo.sUserType
-                            objPassword = fingerIndex
+                            objPassword = fingerIndex.Split(","c)(0)
 
                             DsTemp.Tables(0).DefaultView.RowFilter = "CardNo='" & objEnrollNo & "'"
                             If DsTemp.Tables(0).DefaultView.ToTable.Rows.Count > 0 Then
@@ -216,6 +217,13 @@ GET_ENROLL_DATA:
                             strTaskString = ""
                             For i = 0 To 4
                                 If syUinfo.sUserInfo.MbIndex(i) <> 0 Then
+                                    ' The row of the slot before is added as it stands, and the row
+                                    ' then takes this slot.
+                                    If Not IsDBNull(drErow("FP_Data")) Then
+                                        drErow("Backup_Date") = New DateTime(DateTime.Today.Year, DateTime.Today.Month, DateTime.Today.Day)
+                                        dbEnrollTble.Rows.Add(drErow.ItemArray)
+                                    End If
+                                    drErow("Finger_No") = i
                                     If H_Bio.iFingerSize = 768 Then
                                         ' The device numbers fingers from 1, so slot i is
                                         ' requested as i + 1. An iFingerSize of 768 selects the
