@@ -576,6 +576,48 @@ Public Class DeviceScreenTests
         Assert.Equal(strEnrolled, Templates(strDir))
     End Sub
 
+    ''' <summary>
+    ''' Each template row stands on its own: the two fingers of an H-series user are backed up as two
+    ''' rows, and a backup row without its data (a finger on an SBXPC terminal, a photo on an
+    ''' FP_CLOCK one) sends no other row's template in its place nor stops the rows after it.
+    ''' </summary>
+    <Fact>
+    Public Sub EachTemplateRowIsBackedUpAndRestoredOnItsOwn()
+        Dim strDir As String = Terminal(1, "Standard", "S-B7C", "SN1")
+        File.WriteAllText(Path.Combine(strDir, "templates.txt"), "101" & vbTab & "0" & vbTab & "0102030405060708" & vbLf & "101" & vbTab & "2" & vbTab & "1112131415161718" & vbLf)
+        Assert.Contains(EmpUpDown("btnDownloadEmp", Nothing), Function(s) s.Contains("BackUp Successfully taken"))
+        Dim dtFingers As DataTable = db.Query("select Finger_No, FP_Data from Mst_DevBackup where Device_Id='1' and Enroll_No='101' order by Finger_No")
+        Assert.Equal("0:1|2:17", String.Join("|", dtFingers.Rows.Cast(Of DataRow).Select(Function(r) r("Finger_No").ToString & ":" & CType(r("FP_Data"), Byte())(0))))
+        ' Terminals 2 to 3 and 4 to 5.
+        For Each strFamily() As String In {New String() {"Standard", "S-B100", "1", "2"}, New String() {"Face and Finger", "S-FBD4K", "50", "4"}}
+            db.Execute("delete from Device_info")
+            db.Execute("delete from Mst_DevBackup")
+            Dim intFrom As Integer = CInt(strFamily(3))
+            Dim strFrom As String = Terminal(intFrom, strFamily(0), strFamily(1), "SN" & intFrom)
+            Enrol(strFrom, 0)
+            Dim strTo As String = Terminal(intFrom + 1, strFamily(0), strFamily(1), "SN" & (intFrom + 1))
+            File.WriteAllText(Path.Combine(strTo, "users.txt"), "")
+            Ui.Run(Sub()
+                       Dim frm As frmBackUpFingre = Ui.Open(New frmBackUpFingre("SQL"))
+                       Tick(frm, "dgvDev", intFrom.ToString)
+                       Ui.Click(frm, "cmdBackUp")
+                       frm.Close()
+                   End Sub)
+            ' User 101 has one more record in the backup, without its data.
+            db.Execute("insert into Mst_DevBackup (Device_Id, Enroll_No, Finger_No, Privilige, Password, FP_Data, Backup_Date) values ('" & intFrom & "', '101', " & strFamily(2) & ", 0, 0, null, '" & Date.Today.ToString("yyyy-MM-dd") & "')")
+            Ui.Run(Sub()
+                       Dim frm As frm_BackupRestorePunch = Ui.Open(New frm_BackupRestorePunch("SQL"))
+                       Ui.Click(frm, "btnLoadData")
+                       ClickCheck(frm, "dgv_Device", intFrom.ToString)
+                       Ui.Find(Of CheckBox)(frm, "chk_AllEmp").Checked = True
+                       Tick(frm, "dgv_ToDevice", (intFrom + 1).ToString)
+                       Ui.Click(frm, "btn_Save")
+                       frm.Close()
+                   End Sub)
+            Assert.Equal(Templates(strFrom), Templates(strTo))
+        Next
+    End Sub
+
     ''' <summary>Field intField of user strEnroll in the terminal's users.txt.</summary>
     Private Shared Function UserField(ByVal strDir As String, ByVal strEnroll As String, ByVal intField As Integer) As String
         Dim f() As String = File.ReadAllLines(Path.Combine(strDir, "users.txt")).Select(Function(l) l.Split(CChar(vbTab))).First(Function(x) x(0) = strEnroll)
