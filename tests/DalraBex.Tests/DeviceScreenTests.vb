@@ -413,25 +413,34 @@ Public Class DeviceScreenTests
         File.WriteAllText(Path.Combine(strFrom, "users.txt"), "101" & vbTab & "Emp 101" & vbTab & "1" & vbTab & "1" & vbTab & "3391022" & vbTab & "1234" & vbLf & "102" & vbTab & "Emp 102" & vbTab & "0" & vbTab & "1" & vbTab & vbTab & vbLf)
         Dim strTo As String = Terminal(2, strBrand, strProduct, "SN2")
         File.WriteAllText(Path.Combine(strTo, "users.txt"), "")
-        Ui.Run(Sub()
-                   Dim frm As frmBackUpFingre = Ui.Open(New frmBackUpFingre("SQL"))
-                   Tick(frm, "dgvDev", "1")
-                   Ui.Click(frm, "cmdBackUp")
-                   frm.Close()
-               End Sub)
-        Dim seen As List(Of String) = Ui.Run(
-            Sub()
-                Dim frm As frm_BackupRestorePunch = Ui.Open(New frm_BackupRestorePunch("SQL"))
-                Ui.Click(frm, "btnLoadData")
-                ClickCheck(frm, "dgv_Device", "1")
-                Ui.Find(Of CheckBox)(frm, "chk_AllEmp").Checked = True
-                Tick(frm, "dgv_ToDevice", "2")
-                Ui.Click(frm, "btn_Save")
-                frm.Close()
-            End Sub)
+        BackUp(1)
+        RestoreAll(1, 2)
         Assert.Equal(Templates(strFrom), Templates(strTo))
         Assert.Contains("102", File.ReadAllText(Path.Combine(strTo, "users.txt")))
         Assert.Equal("1|3391022|1234", UserField(strTo, "101", 2) & "|" & UserField(strTo, "101", 4) & "|" & UserField(strTo, "101", 5))
+    End Sub
+
+    ''' <summary>Backs up terminal intFrom on the fingerprint backup screen.</summary>
+    Private Shared Sub BackUp(ByVal intFrom As Integer)
+        Ui.Run(Sub()
+                   Dim frm As frmBackUpFingre = Ui.Open(New frmBackUpFingre("SQL"))
+                   Tick(frm, "dgvDev", intFrom.ToString)
+                   Ui.Click(frm, "cmdBackUp")
+                   frm.Close()
+               End Sub)
+    End Sub
+
+    ''' <summary>Restores every employee of terminal intFrom's backup to terminal intTo.</summary>
+    Private Shared Sub RestoreAll(ByVal intFrom As Integer, ByVal intTo As Integer)
+        Ui.Run(Sub()
+                   Dim frm As frm_BackupRestorePunch = Ui.Open(New frm_BackupRestorePunch("SQL"))
+                   Ui.Click(frm, "btnLoadData")
+                   ClickCheck(frm, "dgv_Device", intFrom.ToString)
+                   Ui.Find(Of CheckBox)(frm, "chk_AllEmp").Checked = True
+                   Tick(frm, "dgv_ToDevice", intTo.ToString)
+                   Ui.Click(frm, "btn_Save")
+                   frm.Close()
+               End Sub)
     End Sub
 
     Private Shared Function AllControls(ByVal ctl As Control) As IEnumerable(Of Control)
@@ -597,23 +606,10 @@ Public Class DeviceScreenTests
             Enrol(strFrom, 0)
             Dim strTo As String = Terminal(intFrom + 1, strFamily(0), strFamily(1), "SN" & (intFrom + 1))
             File.WriteAllText(Path.Combine(strTo, "users.txt"), "")
-            Ui.Run(Sub()
-                       Dim frm As frmBackUpFingre = Ui.Open(New frmBackUpFingre("SQL"))
-                       Tick(frm, "dgvDev", intFrom.ToString)
-                       Ui.Click(frm, "cmdBackUp")
-                       frm.Close()
-                   End Sub)
+            BackUp(intFrom)
             ' User 101 has one more record in the backup, without its data.
             db.Execute("insert into Mst_DevBackup (Device_Id, Enroll_No, Finger_No, Privilige, Password, FP_Data, Backup_Date) values ('" & intFrom & "', '101', " & strFamily(2) & ", 0, 0, null, '" & Date.Today.ToString("yyyy-MM-dd") & "')")
-            Ui.Run(Sub()
-                       Dim frm As frm_BackupRestorePunch = Ui.Open(New frm_BackupRestorePunch("SQL"))
-                       Ui.Click(frm, "btnLoadData")
-                       ClickCheck(frm, "dgv_Device", intFrom.ToString)
-                       Ui.Find(Of CheckBox)(frm, "chk_AllEmp").Checked = True
-                       Tick(frm, "dgv_ToDevice", (intFrom + 1).ToString)
-                       Ui.Click(frm, "btn_Save")
-                       frm.Close()
-                   End Sub)
+            RestoreAll(intFrom, intFrom + 1)
             Assert.Equal(Templates(strFrom), Templates(strTo))
         Next
     End Sub
