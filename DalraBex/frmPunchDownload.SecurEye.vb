@@ -216,6 +216,7 @@ Partial Public Class frmPunchDownload
                                 ph2 = Runtime.InteropServices.GCHandle.Alloc(buffer, Runtime.InteropServices.GCHandleType.Pinned)
                                 Dim p2 As IntPtr = ph2.AddrOfPinnedObject()
                                 If bRet Then bRet = ObjFrmSDK.AxSBXPC.XML_ParseBinaryLong(vRet, "PhotoData", p2.ToInt64, gCompressPhotoSize)
+                                ph2.Free()
                             End If
                         End If
                     End If
