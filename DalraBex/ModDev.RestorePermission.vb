@@ -176,6 +176,7 @@ Partial Module ModDev
                         ' The photo result is not checked, and Dt_Emp_Failed lists fingerprint
                         ' rows only.
                         intret = SBXPCDLL.GeneralOperationXML(intDeviceId1, sActionId)
+                        hPtrpic.Free()
                     End If
 
                     Application.DoEvents()
