@@ -201,6 +201,7 @@ Partial Public Class frmPunchDownload
                                     ' The Cloud path always parses into the full 8192-byte buffer.
                                     ' It does not read PhotoSize.
                                     If bRet Then bRet = SBXPCDLL.XML_ParseBinaryLong(strCmd, "PhotoData", pData.ToInt64, gCompressPhotoSize)
+                                    h.Free()
                                 End If
                             End If
                         Else
@@ -237,6 +238,7 @@ Partial Public Class frmPunchDownload
                                         h = GCHandle.Alloc(pPhotoData, GCHandleType.Pinned)
                                         pData = h.AddrOfPinnedObject
                                         bRet = SBXPCDLL.XML_ParseBinaryLong(strCmd, "PhotoData", pData.ToInt64, lPhotoLen)
+                                        h.Free()
                                     End If
                                 End If
                             End If
