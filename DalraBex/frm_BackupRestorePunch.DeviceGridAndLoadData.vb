@@ -120,7 +120,8 @@ Partial Public Class frm_BackupRestorePunch
 
     ''' <summary>
     ''' Sends each stored enroll row to reader intDevId. The Finger_No value decides which SDK call
-    ''' is used for the row.
+    ''' is used for the row. Rows the reader rejects, or that cannot be sent, are added to
+    ''' Dt_Emp_Failed.
     ''' </summary>
     Private Sub Restore_FaceBackup(ByVal intDevId As Integer, ByVal dbEnrollTble As System.Data.DataTable)
 
@@ -134,6 +135,8 @@ Partial Public Class frm_BackupRestorePunch
         boolIsValid = False
         strId = ""
         MachineNumber = intDevId
+        ' Stays True only when the table has rows and the reader stores every one of them.
+        Dim blnAllStored As Boolean = dbEnrollTble.Rows.Count > 0
         ' A nonzero row count converts to True, so an empty table skips every write.
         If dbEnrollTble.Rows.Count Then
 
@@ -143,8 +146,11 @@ Partial Public Class frm_BackupRestorePunch
 
             For Each dbRw As System.Data.DataRow In dbEnrollTble.Rows
 
+                ' A row that throws, such as one with a blank or non-numeric Enroll_No or a null
+                ' field, is listed as failed and the rows after it are still sent.
+                Try
                 ' Parsing and converting back drops leading zeros, so "00123" is sent to the
-                ' reader as "123". A blank or non-numeric Enroll_No throws and ends the upload.
+                ' reader as "123".
                 strId = Int32.Parse(dbRw("Enroll_No").ToString())
                 FingerNo = dbRw("Finger_No")
                 ' Face_Data holds a finger template (0 to 9), a face template (50) or a card
@@ -179,17 +185,22 @@ Partial Public Class frm_BackupRestorePunch
                     boolIsValid = axCZKEM1.SetStrCardNumber(cardnumber)
 
                 End If
+                Catch exRow As Exception
+                    boolIsValid = False
+                End Try
+                If boolIsValid = False Then
+                    blnAllStored = False
+                    Dt_Emp_Failed.Rows.Add(dbRw.ItemArray)
+                End If
 
             Next
 
         End If
 
-        ' This also runs when the table has no rows, so the success message appears even when
-        ' nothing was sent.
         axCZKEM1.RefreshData(MachineNumber)
         axCZKEM1.EnableDevice(MachineNumber, True)
         Me.Cursor = Cursors.Default
-        MsgBox("Successfully Upload User templates", MsgBoxStyle.Information, "Success")
+        If blnAllStored Then MsgBox("Successfully Upload User templates", MsgBoxStyle.Information, "Success")
     End Sub
 
 
