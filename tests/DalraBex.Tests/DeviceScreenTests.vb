@@ -430,17 +430,42 @@ Public Class DeviceScreenTests
                End Sub)
     End Sub
 
-    ''' <summary>Restores every employee of terminal intFrom's backup to terminal intTo.</summary>
-    Private Shared Sub RestoreAll(ByVal intFrom As Integer, ByVal intTo As Integer)
-        Ui.Run(Sub()
-                   Dim frm As frm_BackupRestorePunch = Ui.Open(New frm_BackupRestorePunch("SQL"))
-                   Ui.Click(frm, "btnLoadData")
-                   ClickCheck(frm, "dgv_Device", intFrom.ToString)
-                   Ui.Find(Of CheckBox)(frm, "chk_AllEmp").Checked = True
-                   Tick(frm, "dgv_ToDevice", intTo.ToString)
-                   Ui.Click(frm, "btn_Save")
-                   frm.Close()
-               End Sub)
+    ''' <summary>
+    ''' Restores every employee of terminal intFrom's backup to terminal intTo and returns the
+    ''' windows seen; check, when given, looks at the screen before it is closed.
+    ''' </summary>
+    Private Shared Function RestoreAll(ByVal intFrom As Integer, ByVal intTo As Integer, Optional ByVal check As Action(Of Form) = Nothing) As List(Of String)
+        Return Ui.Run(Sub()
+                          Dim frm As frm_BackupRestorePunch = Ui.Open(New frm_BackupRestorePunch("SQL"))
+                          Ui.Click(frm, "btnLoadData")
+                          ClickCheck(frm, "dgv_Device", intFrom.ToString)
+                          Ui.Find(Of CheckBox)(frm, "chk_AllEmp").Checked = True
+                          Tick(frm, "dgv_ToDevice", intTo.ToString)
+                          Ui.Click(frm, "btn_Save")
+                          If check IsNot Nothing Then check(frm)
+                          frm.Close()
+                      End Sub)
+    End Function
+
+    ''' <summary>
+    ''' A face terminal is sent every backup row it can take; a row that cannot be sent (a blank
+    ''' enroll number, a finger without its template text) is listed as failed, with no success
+    ''' message.
+    ''' </summary>
+    <Fact>
+    Public Sub FaceTerminalRestoreListsTheRowsItCannotSend()
+        Dim strFrom As String = Terminal(1, "Face", "S-FB5K", "SN1")
+        Enrol(strFrom, 0)
+        Dim strTo As String = Terminal(2, "Face", "S-FB5K", "SN2")
+        File.WriteAllText(Path.Combine(strTo, "users.txt"), "")
+        BackUp(1)
+        db.Execute("insert into Mst_DevBackup (Device_Id, Enroll_No, Finger_No, Privilige, Password, FP_Data, Face_Data, Backup_Date) values ('1', '', 0, 0, 0, 0, 'AQID', '2024-03-05'), ('1', '101', 5, 0, 0, 0, null, '2024-03-05')")
+        Dim strFailed As String = ""
+        Dim seen As List(Of String) = RestoreAll(1, 2, Sub(frm) strFailed = String.Join("|", Ui.Find(Of DataGridView)(frm, "dgv_backup_failed").Rows.Cast(Of DataGridViewRow).Select(Function(r) CType(r.DataBoundItem, DataRowView)("card_no").ToString & ":" & CType(r.DataBoundItem, DataRowView)("Finger_No").ToString)))
+        Assert.Equal(Templates(strFrom), Templates(strTo))
+        Assert.Equal("101|102", String.Join("|", File.ReadAllLines(Path.Combine(strTo, "users.txt")).Select(Function(l) l.Split(CChar(vbTab))(0)).OrderBy(Function(x) x)))
+        Assert.Equal(":0|101:5", strFailed)
+        Assert.DoesNotContain(seen, Function(s) s.Contains("Successfully"))
     End Sub
 
     Private Shared Function AllControls(ByVal ctl As Control) As IEnumerable(Of Control)
