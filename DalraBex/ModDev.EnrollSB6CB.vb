@@ -221,19 +221,19 @@ likha:
       End Try
     End Function
     Public Function Backup_Employee_SB6CB_Series_NotUsed(ByVal dbEnrollTble As DataTable, ByVal intDevId As Integer, Optional ByVal strCloudId As String = "", Optional ByVal blnCloud As Boolean = False, Optional ByVal strDbType As String = "SQL") As DataTable
+      Dim gch2 As System.Runtime.InteropServices.GCHandle
+      Dim lon As Integer
       Try
         Dim id, dev, FingerNo, priv, Enrolled, Password, intTemp As Integer
         Dim pi() As Integer = New Integer(6918 - 1) {}
         Dim lfpdata() As Byte = New Byte(34586 - 1) {}
         Dim errstr As String = ""
         Dim dbRow As DataRow
-        Dim gch2 As System.Runtime.InteropServices.GCHandle
         gch2 = System.Runtime.InteropServices.GCHandle.Alloc(pi, System.Runtime.InteropServices.GCHandleType.Pinned)
         Dim pin As System.IntPtr
         pin = gch2.AddrOfPinnedObject
         Dim i As Integer
 
-        Dim lon As Integer
         ' A non-empty strCloudId makes intDeviceCode the device number, and intDevId is ignored.
         If strCloudId.Length > 0 Then
           SBXPCDLL.EnableDevice(intDeviceCode, 0)
@@ -377,7 +377,15 @@ likha:
           Return dbEnrollTble
         End If
       Catch ex As Exception
+        Try
+          SBXPCDLL.EnableDevice(lon, 255)
+          SBXPCDLL.Disconnect(lon)
+        Catch
+        End Try
+        ShowErrorMessage(ex)
         Return dbEnrollTble
+      Finally
+        If gch2.IsAllocated Then gch2.Free()
       End Try
     End Function
     ''' <summary>
@@ -516,8 +524,8 @@ likha:
 
     ''' <summary>
     ''' This writes each saved row back to the terminal through SBXPCDLL. It returns Dt_Emp_Failed
-    ''' with a copy of every row that SetEnrollData1 rejected. It returns Nothing when the terminal
-    ''' cannot be disabled or an exception is raised.
+    ''' with a copy of every row that SetEnrollData1 rejected or that cannot be sent. It returns
+    ''' Nothing when the terminal cannot be disabled or an exception is raised outside the rows.
     ''' </summary>
     Public Function Restore_Employee_temperature_SB6CB(ByVal intDevId As Integer, ByVal dbEnrollTble As DataTable, Dt_Emp_Failed As DataTable, Optional ByVal blnCloud As Boolean = False) As DataTable
       Dim gch2 As System.Runtime.InteropServices.GCHandle
@@ -559,6 +567,10 @@ likha:
           ' Appending "" turns DBNull into an empty string, so Val yields 0 instead of throwing.
           pass = Val(dbRow("Password") & "")
           k = k + 1
+          Dim intRet As Integer
+          ' A row that throws, such as one whose FP_Data is null or too short, is listed as failed
+          ' and the rows after it are still sent.
+          Try
           If (FinGer = 17) Then
             FpData = CType(dbRow("FP_Data"), System.Byte())
             ' This reverses the 5-byte packing. For example, bytes 0, 0, 0, 1, 44 give 1 × 256 +
@@ -588,9 +600,13 @@ likha:
           If gch2.IsAllocated Then gch2.Free()
           gch2 = System.Runtime.InteropServices.GCHandle.Alloc(pi, System.Runtime.InteropServices.GCHandleType.Pinned)
           pin = gch2.AddrOfPinnedObject
+          intRet = SBXPCDLL.SetEnrollData1(lon, fp_Lon, FinGer, Privilige, pin.ToInt64(), pass)
+          Catch exRow As Exception
+            intRet = 0
+          End Try
           ' A return of -1 means the terminal accepted the row. Any other result adds the row to
           ' the failed list and moves on to the next row.
-          If SBXPCDLL.SetEnrollData1(lon, fp_Lon, FinGer, Privilige, pin.ToInt64(), pass) <> -1 Then
+          If intRet <> -1 Then
             fgtmp = False
             Dim errstr As String = "SetEnrollData"
 
