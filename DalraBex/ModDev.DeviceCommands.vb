@@ -67,9 +67,10 @@ Partial Module ModDev
                     End If
                     ' Lengths per finger number: 10 and 11 copy 40 bytes, 0 to 9 copy 1680
                     ' converted bytes, 12 copies 20080, 20 copies 3080, 30 copies 40080, and 50 or
-                    ' more copy the whole stored photo. A stored value shorter than its length
-                    ' throws, and the Catch then ends the restore before the save, enables the
-                    ' device again and returns Nothing.
+                    ' more copy the whole stored photo. A stored value that is null or shorter
+                    ' than its length throws; that row is listed as failed and the rows after it
+                    ' are still sent and saved.
+                    Try
                     If intFingNo = 10 Or intFingNo = 11 Then
                         abytTemp2 = dbEnrollRow("FP_Data")
                         Array.Copy(abytTemp2, abytEmpPicture, 40)
@@ -113,6 +114,9 @@ Partial Module ModDev
                     If intFingNo <> 50 And lngRetVal <> -6 Then
                         lngRetVal = FK_PutEnrollData(intDevStat, intUserId, intFingNo, intPrivilege, abytEmpPicture, intPassWord)
                     End If
+                    Catch exRow As Exception
+                        lngRetVal = 0
+                    End Try
                     If lngRetVal <> 1 Then
                         Dim rowNewRowEnrl As Object = dbEnrollRow.ItemArray
                         Dim drownew As DataRow = Dt_Emp_Failed.NewRow
