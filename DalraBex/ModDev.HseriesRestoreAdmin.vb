@@ -160,7 +160,7 @@ Partial Module ModDev
                                             FPTemplateM.data(x) = 0
                                         End If
                                     Next
-                                    In_Index = CmdSetUserFingerPrint(FPTemplateM, UserInfoM.sUserInfo.wUserID, k + 1)
+                                    If CmdSetUserFingerPrint(FPTemplateM, UserInfoM.sUserInfo.wUserID, k + 1) <> 0 Then In_Index = 1
                                 Next
                             End If
                         End If
@@ -194,7 +194,9 @@ Partial Module ModDev
                         ' 0 + 192 = 210. More than 15 templates would spill into the password bit.
                         UserInfoM.sUserInfo.sEnrollStatus = in_FingerCnt + in_Enroll_passwd * 16 + in_Enroll_Card * 32 + in_verfication * 64
                         iResult = CmdSetUserInfo(UserInfoM, UserInfoM.sUserInfo.wUserID)
-                        If iResult <> 0 Then
+                        ' A user whose finger count or any of whose templates the terminal
+                        ' rejected is listed as failed too.
+                        If iResult <> 0 Or (Fingers.Count > 0 And In_Index <> 0) Then
                             Dim dtrFailed As DataRow = Dt_Emp_Failed.NewRow
                             dtrFailed.ItemArray = dbEnrollTble.Rows(i - 1).ItemArray
                             Dt_Emp_Failed.Rows.Add(dtrFailed)
