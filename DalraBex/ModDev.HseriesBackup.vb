@@ -491,11 +491,12 @@ Partial Module ModDev
                         End Try
 
 
+                        Dim intFpRet As Integer = 0
                         If lstBioData.Count > 0 Then
                             ' The fingerprint count is set first. If that call fails, none of this
                             ' user's templates are written.
-                            ret = H_Bio.CmdSetCountOfUserFingerPrint(udi.sUserInfo.wUserID, lstBioData.Count)
-                            If (ret = 0) Then
+                            intFpRet = H_Bio.CmdSetCountOfUserFingerPrint(udi.sUserInfo.wUserID, lstBioData.Count)
+                            If (intFpRet = 0) Then
                                 'Write the fingerprint number from user information
                                 'Write the fingerprint from FP_Data
                                 Dim fpString As String = ""
@@ -514,7 +515,7 @@ Partial Module ModDev
                                             EnrolldataH.data(j) = 0
                                         End If
                                     Next
-                                    ret = H_Bio.CmdSetUserFingerPrint(EnrolldataH, udi.sUserInfo.wUserID, n + 1)
+                                    If H_Bio.CmdSetUserFingerPrint(EnrolldataH, udi.sUserInfo.wUserID, n + 1) <> 0 Then intFpRet = 1
                                 Next
                             End If
                         End If
@@ -544,7 +545,9 @@ Partial Module ModDev
                         ' fits a byte only while the fingerprint count stays below 16.
                         udi.sUserInfo.sEnrollStatus = bytPrivilege + bytPasswd * 16 + bytCardPasswd * 32 + intLivenessCheck * 64
                         ret = H_Bio.CmdSetUserInfo(udi, udi.sUserInfo.wUserID)
-                        If (ret <> 0) Then
+                        ' A user whose finger count or any of whose templates the device rejected
+                        ' is listed as failed too.
+                        If (ret <> 0 Or intFpRet <> 0) Then
                             For Each drFailed As DataRow In dbEnrollTble.Rows
                                 If Convert.ToUInt16(drFailed("Enroll_No")) = newMachineNumber Then Dt_Emp_Failed.ImportRow(drFailed)
                             Next
