@@ -156,6 +156,7 @@ Partial Public Class frmDevAdmin
                     ElseIf strProduct = "S-F1k" Or strProduct = "S-F2k" Then
 
                     End If
+                    MessageBox.Show("Sorry could not set organisation name...!", "Please try again...!", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     EnableDisable(True)
 
                 ElseIf strBrand = "Face With Temperature" Then
@@ -363,6 +364,7 @@ Partial Public Class frmDevAdmin
                         MessageBox.Show("This device model is not supported for these operations...!", "Validation", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Exit Sub
                     End If
+                    MessageBox.Show("Sorry... Operation Fail", "Try Again", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
                 ElseIf strBrand = "Face With Temperature" Then
 
