@@ -315,6 +315,34 @@ Public Class DeviceScreenTests
         Assert.Equal("Weld Works", strShown)
     End Sub
 
+    <Fact>
+    Public Sub CompanyNameNotReachingTheDeviceIsToldAndTheScreenFreed()
+        Dim strFace As String = Terminal(1, "Face", "S-FB5K", "SN1")
+        Dim strCloud As String = Terminal(2, "Cloud", "S-B6CB", "SN2")
+        File.AppendAllText(Path.Combine(strCloud, "device.txt"), "uniqueid=CLOUD2" & vbLf)
+        db.Execute("update Device_info set UniqueId='CLOUD2' where Dev_Id=2")
+        Dim blnFreed As Boolean
+        Dim seen As List(Of String) = Ui.Run(
+            Sub()
+                Dim frm As frmDevAdmin = DevAdmin()
+                Ui.Find(Of TextBox)(frm, "txtComp").Text = "Weld Works"
+                Ui.Click(frm, "btnSetCompany")
+                Ui.Click(frm, "btnGetCompany")
+                ' The cloud terminal answers the connect and is gone when its name is read.
+                Ui.Click(frm, "btnConnect")
+                Ui.Find(Of ComboBox)(frm, "cboDeviceName").SelectedIndex = 1
+                Ui.Click(frm, "btnConnect")
+                File.WriteAllText(Path.Combine(strCloud, "device.txt"), "machine=2" & vbLf)
+                Ui.Click(frm, "btnGetCompany")
+                blnFreed = Ui.Find(Of Button)(frm, "btnGetCompany").Enabled
+                frm.Close()
+            End Sub)
+        Assert.Equal("", DeviceKey(strFace, "company"))
+        Assert.Contains(seen, Function(s) s.Contains("could not set organisation name"))
+        Assert.Contains(seen, Function(s) s.Contains("Operation Fail"))
+        Assert.True(blnFreed)
+    End Sub
+
     <Theory>
     <InlineData("Standard", "S-B100", True)>
     <InlineData("Face With Temperature", "S-B6CB", True)>
