@@ -94,7 +94,7 @@ Partial Public Class frm_EmployeeMaster
             objNewRow("machine_no") = "0"  ' Device Specific
             objNewRow("bank_account") = Trim(txt_BankAC.Text)
             objNewRow("bank_name") = Trim(txt_BankName.Text)
-            objNewRow("bank_branch_name") = ""
+            objNewRow("bank_branch_name") = Trim(txt_BankBranch.Text)
             objNewRow("code_ifsc") = Trim(txt_IfscCode.Text)
             objNewRow("reason_resign") = Trim(txt_ReasonResign.Text)
             objNewRow("pf_alwd") = ""
