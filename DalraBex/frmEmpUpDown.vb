@@ -1039,6 +1039,7 @@ Public Class frmEmpUpDown
                     dtTemp.Clear()
                     dtTemp = dsEnrolls.Tables(0).Copy
                     Dim objFrm As frmDeviceSdk
+                    Dim Dt_Failed As DataTable = Nothing
                     dtTemp.DefaultView.RowFilter = "Sel=1"
                     ' ToTable builds a new table holding only the ticked rows, separate from the
                     ' grid's table.
@@ -1071,7 +1072,11 @@ Public Class frmEmpUpDown
                             Dt_Tge = dsEnrolls.Tables(0).Clone
                             Dt_Tge = Restore_Hseries(Convert.ToDouble(strDevCode), strIpAddress, strCommunication,
                                                     intPortNum, intPassword, intCommPort, intbaudRate, strBrand, strProduct, Dt_Temp.DefaultView.Table, Dt_Tge)
-                            MessageBox.Show("Selected Fingerprint Restore Successfully...!", "Record Save", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                            If Dt_Tge IsNot Nothing AndAlso Dt_Tge.Rows.Count = 0 Then
+                                MessageBox.Show("Selected Fingerprint Restore Successfully...!", "Record Save", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                            Else
+                                MessageBox.Show("Selected Fingerprint Not Restore Successfully...!", "Record Save", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                            End If
                             Me.Close() : Me.Dispose()
                             Exit Sub
                         ElseIf strProduct = "S-FBD4K" Then
@@ -1102,7 +1107,7 @@ Public Class frmEmpUpDown
                                 Dim Dt_Tge As New DataTable
                                 dbEnrollTble = New DataTable
                                 dbEnrollTble = dsEnrolls.Tables(0)
-                                Dt_Tge = Restore_Employee(objFrm.AxSBXPC, Integer.Parse(strDevCode), Dt_Temp.DefaultView.Table, Dt_Tge, False, "SQL")
+                                Dt_Failed = Restore_Employee(objFrm.AxSBXPC, Integer.Parse(strDevCode), Dt_Temp.DefaultView.Table, Dt_Tge, False, "SQL")
                                 objFrm.AxSBXPC.Disconnect()
 
                             End If
@@ -1113,8 +1118,13 @@ Public Class frmEmpUpDown
                             Dim Dt_Tge As New DataTable
                             dbEnrollTble = New DataTable
                             dbEnrollTble = dsEnrolls.Tables(0)
-                            Dt_Tge = Restore_PelviVel(1, dbEnrollTble, Dt_Tge)
-                            MessageBox.Show("Selected Fingerprint Restore Successfully...!", "Record Save", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                            Dt_Tge = dsEnrolls.Tables(0).Clone
+                            Dt_Tge = Restore_PelviVel(1, Dt_Temp.DefaultView.Table, Dt_Tge)
+                            If Dt_Tge IsNot Nothing AndAlso Dt_Tge.Rows.Count = 0 Then
+                                MessageBox.Show("Selected Fingerprint Restore Successfully...!", "Record Save", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                            Else
+                                MessageBox.Show("Selected Fingerprint Not Restore Successfully...!", "Record Save", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                            End If
                             Me.Close() : Me.Dispose()
                             Exit Sub
                         Else
@@ -1126,7 +1136,7 @@ Public Class frmEmpUpDown
                                 Dim Dt_Tge As New DataTable
                                 dbEnrollTble = New DataTable
                                 dbEnrollTble = dsEnrolls.Tables(0)
-                                Dt_Tge = Restore_Employee(objFrm.AxSBXPC, intDeviceCode, Dt_Temp.DefaultView.Table, Dt_Tge, True, "SQL")
+                                Dt_Failed = Restore_Employee(objFrm.AxSBXPC, intDeviceCode, Dt_Temp.DefaultView.Table, Dt_Tge, True, "SQL")
                                 objFrm.AxSBXPC.Disconnect()
                             End If
                             objFrm.Dispose()
@@ -1144,7 +1154,12 @@ Public Class frmEmpUpDown
                         End If
                     End If
 
-                    MessageBox.Show("Selected Fingerprint Restore Successfully...!", "Record Save", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    ' Only a restore that was sent and refused no row is reported as done.
+                    If Dt_Failed IsNot Nothing AndAlso Dt_Failed.Rows.Count = 0 Then
+                        MessageBox.Show("Selected Fingerprint Restore Successfully...!", "Record Save", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    Else
+                        MessageBox.Show("Selected Fingerprint Not Restore Successfully...!", "Record Save", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    End If
                     Me.Close() : Me.Dispose()
                     Exit Sub
                 End If
@@ -2430,6 +2445,7 @@ DBEnd:
                     End If
                 End If
             Loop
+            FK_EnableDevice(intDevStat, 1)
 
             Ds_Permission.AcceptChanges()
             Me.Cursor = Cursors.Default
