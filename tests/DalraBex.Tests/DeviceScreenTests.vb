@@ -717,6 +717,29 @@ Public Class DeviceScreenTests
         Assert.Equal("|2024-04-01..2024-04-30", UserField(strDir, "101", 6) & "|" & UserField(strDir, "102", 6))
     End Sub
 
+    ''' <summary>
+    ''' A restore is reported done only when it was sent and nothing was refused: not when no terminal
+    ''' answers (SBXPC on a port without one, F7 with no FK terminal open) or the model takes no
+    ''' restore here (S-FB5K). A cloud F7 terminal gets the ticked users only.
+    ''' </summary>
+    <Fact>
+    Public Sub RestoreIsReportedDoneOnlyWhenSentAndSendsTheTickedUsers()
+        Dim strDir As String = Terminal(1, "Standard", "S-B8CB", "SN1")
+        Enrol(strDir, 0)
+        BackUp(1)
+        File.WriteAllText(Path.Combine(strDir, "templates.txt"), "")
+        Dim Restore = Function(strBrand As String, strProduct As String, strUniqueId As String, intPort As Integer, strCards() As String) _
+            Ui.Run(Sub() Call New frmEmpUpDown("1", "NETWORK", "127.0.0.1", intPort, 0, 0, 0, "ONLINE", strBrand, strProduct, "RESTORE", strUniqueId, "SQL").ShowDialog(), Operate(Nothing, strCards))
+        FK_DisConnect(1)
+        Assert.Contains(Restore("Cloud", "F7", "CL1", 5001, {}), Function(s) s.Contains("Not Restore"))
+        Assert.Contains(Restore("Standard", "S-B100", "", 5009, {}), Function(s) s.Contains("Not Restore"))
+        Assert.Contains(Restore("Face", "S-FB5K", "", 5001, {}), Function(s) s.Contains("Not Restore"))
+        FK_ConnectNet(1, "127.0.0.1", 5001, 5000, 0, 0, lngLicNo)
+        Assert.Contains(Restore("Cloud", "F7", "CL1", 5001, {"102"}), Function(s) s.Contains("Fingerprint Restore Successfully"))
+        FK_DisConnect(1)
+        Assert.Equal("102" & vbTab & "0" & vbTab & "090A0B0C0D0E0F10", Templates(strDir))
+    End Sub
+
     ''' <summary>Ticks the employees of grid dgv_Employee whose card_no is in strCards.</summary>
     Private Shared Sub TickEmployees(ByVal frm As Form, ByVal ParamArray strCards() As String)
         For Each row As DataGridViewRow In Ui.Find(Of DataGridView)(frm, "dgv_Employee").Rows

@@ -68,6 +68,7 @@ Public Class EmployeeMasterTests
                     SetText(frm, "ddl_EmpGroup", "Operators")
                     SetText(frm, "ddl_ShiftGroup", "Line")
                     Ui.Find(Of CheckBox)(frm, "chk_AllTabs").Checked = True
+                    SetText(frm, "txt_BankBranch", "Camp")
                     SetText(frm, "ddl_Country_Res", "Nepal")
                     Ui.Click(frm, "btn_Save")
                     If frm.Visible Then frm.Close()
@@ -76,7 +77,7 @@ Public Class EmployeeMasterTests
         Assert.Equal("1", Scalar("select count(*) from employees"))
         ' The code is the branch prefix and the employee id padded to the branch's width.
         Assert.Equal("PN0001|501|Asha|71|73|72|75|78", Scalar("select employee_code + '|' + card_no + '|' + employee_fname + '|' + cast(branch_id as varchar(9)) + '|' + cast(department_id as varchar(9)) + '|' + cast(category_id as varchar(9)) + '|' + cast(shift_groupid as varchar(9)) + '|' + cast(shift_id as varchar(9)) from employees"))
-        Assert.Equal("81", Scalar("select res_country_id from employees"))
+        Assert.Equal("81|Camp", Scalar("select cast(res_country_id as varchar(9)) + '|' + bank_branch_name from employees"))
         Assert.Contains(seen, Function(s) s.Contains("Duplicate"))
     End Sub
 
