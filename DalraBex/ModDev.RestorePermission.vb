@@ -247,6 +247,9 @@ Partial Module ModDev
                     Dim intEnrollPassword As Integer = CInt(Val(drw1("Password") & ""))
                     intEmpIndex = intEmpIndex + 1
 
+                    ' A row that throws, such as one whose FP_Data is null or too short, is listed as
+                    ' failed and the rows after it are still sent.
+                    Try
                     If intFingerIndex = 17 Then 'Visual Finger
                         Dim FP_Data As Byte() = drw1("FP_Data")
                         ' Same 5-byte group layout as in Restore_Employee, indexed directly by
@@ -274,6 +277,9 @@ Partial Module ModDev
                     Dim BuffLocation As IntPtr = hPtr.AddrOfPinnedObject() 'buffer pointer before sending to machine
 
                     intret = SBXPCDLL.SetEnrollData1(intDevIDD, intEnrollNumber, intFingerIndex, intPrivilege, BuffLocation.ToInt64, intEnrollPassword)
+                    Catch exRow As Exception
+                        intret = 0
+                    End Try
 
                     If intret <> -1 Then
                         transstatus = False
