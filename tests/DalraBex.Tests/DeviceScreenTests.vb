@@ -641,8 +641,8 @@ Public Class DeviceScreenTests
     ''' <summary>
     ''' Each template row stands on its own: the two fingers of an H-series user are backed up as two
     ''' rows, and a backup row without its data (a finger on an SBXPC terminal, a photo on an
-    ''' FP_CLOCK one, a face on an S-BC70 one) sends no other row's template in its place nor stops
-    ''' the rows after it.
+    ''' FP_CLOCK one, a face on an S-BC70 one, a finger on an S-B6CB one) is listed as failed and
+    ''' sends no other row's template in its place nor stops the rows after it.
     ''' </summary>
     <Fact>
     Public Sub EachTemplateRowIsBackedUpAndRestoredOnItsOwn()
@@ -651,9 +651,9 @@ Public Class DeviceScreenTests
         Assert.Contains(EmpUpDown("btnDownloadEmp", Nothing), Function(s) s.Contains("BackUp Successfully taken"))
         Dim dtFingers As DataTable = db.Query("select Finger_No, FP_Data from Mst_DevBackup where Device_Id='1' and Enroll_No='101' order by Finger_No")
         Assert.Equal("0:1|2:17", String.Join("|", dtFingers.Rows.Cast(Of DataRow).Select(Function(r) r("Finger_No").ToString & ":" & CType(r("FP_Data"), Byte())(0))))
-        ' Terminals 2 to 3, 4 to 5 and 6 to 7.
+        ' Terminals 2 to 3, 4 to 5, 6 to 7 and 8 to 9.
         For Each strFamily() As String In {New String() {"Standard", "S-B100", "1", "2"}, New String() {"Face and Finger", "S-FBD4K", "50", "4"},
-                                           New String() {"Standard", "S-BC70", "12", "6"}}
+                                           New String() {"Standard", "S-BC70", "12", "6"}, New String() {"Face With Temperature", "S-B6CB", "1", "8"}}
             db.Execute("delete from Device_info")
             db.Execute("delete from Mst_DevBackup")
             Dim intFrom As Integer = CInt(strFamily(3))
@@ -664,8 +664,10 @@ Public Class DeviceScreenTests
             BackUp(intFrom)
             ' User 101 has one more record in the backup, without its data.
             db.Execute("insert into Mst_DevBackup (Device_Id, Enroll_No, Finger_No, Privilige, Password, FP_Data, Backup_Date) values ('" & intFrom & "', '101', " & strFamily(2) & ", 0, 0, null, '" & Date.Today.ToString("yyyy-MM-dd") & "')")
-            RestoreAll(intFrom, intFrom + 1)
+            Dim strFailed As String = ""
+            RestoreAll(intFrom, intFrom + 1, Sub(frm) strFailed = String.Join("|", Ui.Find(Of DataGridView)(frm, "dgv_backup_failed").Rows.Cast(Of DataGridViewRow).Select(Function(r) CType(r.DataBoundItem, DataRowView)("card_no").ToString & ":" & CType(r.DataBoundItem, DataRowView)("Finger_No").ToString)))
             Assert.Equal(Templates(strFrom), Templates(strTo))
+            Assert.Equal("101:" & strFamily(2), strFailed)
         Next
     End Sub
 
