@@ -475,6 +475,11 @@ Public Class DeviceScreenTests
                       End Sub)
     End Function
 
+    ''' <summary>The rows of the backup screen's failed grid, as card_no:Finger_No joined by "|".</summary>
+    Private Shared Function FailedRows(ByVal frm As Form) As String
+        Return String.Join("|", Ui.Find(Of DataGridView)(frm, "dgv_backup_failed").Rows.Cast(Of DataGridViewRow).Select(Function(r) CType(r.DataBoundItem, DataRowView)("card_no").ToString & ":" & CType(r.DataBoundItem, DataRowView)("Finger_No").ToString))
+    End Function
+
     ''' <summary>
     ''' A face terminal is sent every backup row it can take; a row that cannot be sent (a blank
     ''' enroll number, a finger without its template text) is listed as failed, with no success
@@ -489,7 +494,7 @@ Public Class DeviceScreenTests
         BackUp(1)
         db.Execute("insert into Mst_DevBackup (Device_Id, Enroll_No, Finger_No, Privilige, Password, FP_Data, Face_Data, Backup_Date) values ('1', '', 0, 0, 0, 0, 'AQID', '2024-03-05'), ('1', '101', 5, 0, 0, 0, null, '2024-03-05')")
         Dim strFailed As String = ""
-        Dim seen As List(Of String) = RestoreAll(1, 2, Sub(frm) strFailed = String.Join("|", Ui.Find(Of DataGridView)(frm, "dgv_backup_failed").Rows.Cast(Of DataGridViewRow).Select(Function(r) CType(r.DataBoundItem, DataRowView)("card_no").ToString & ":" & CType(r.DataBoundItem, DataRowView)("Finger_No").ToString)))
+        Dim seen As List(Of String) = RestoreAll(1, 2, Sub(frm) strFailed = FailedRows(frm))
         Assert.Equal(Templates(strFrom), Templates(strTo))
         Assert.Equal("101|102", String.Join("|", File.ReadAllLines(Path.Combine(strTo, "users.txt")).Select(Function(l) l.Split(CChar(vbTab))(0)).OrderBy(Function(x) x)))
         Assert.Equal(":0|101:5", strFailed)
@@ -665,7 +670,7 @@ Public Class DeviceScreenTests
             ' User 101 has one more record in the backup, without its data.
             db.Execute("insert into Mst_DevBackup (Device_Id, Enroll_No, Finger_No, Privilige, Password, FP_Data, Backup_Date) values ('" & intFrom & "', '101', " & strFamily(2) & ", 0, 0, null, '" & Date.Today.ToString("yyyy-MM-dd") & "')")
             Dim strFailed As String = ""
-            RestoreAll(intFrom, intFrom + 1, Sub(frm) strFailed = String.Join("|", Ui.Find(Of DataGridView)(frm, "dgv_backup_failed").Rows.Cast(Of DataGridViewRow).Select(Function(r) CType(r.DataBoundItem, DataRowView)("card_no").ToString & ":" & CType(r.DataBoundItem, DataRowView)("Finger_No").ToString)))
+            RestoreAll(intFrom, intFrom + 1, Sub(frm) strFailed = FailedRows(frm))
             Assert.Equal(Templates(strFrom), Templates(strTo))
             Assert.Equal("101:" & strFamily(2), strFailed)
         Next
