@@ -161,6 +161,9 @@ Public Class TcpServerClient
     Protected Overridable Sub Dispose(ByVal disposing As Boolean)
         Try
             If Not Me.disposedValue Then
+                ' Disconnect stops the listener and, through Connection, closes the terminals' sockets.
+                MyServer.Disconnect()
+                MyServer.Dispose()
                 Me.MyServer = Nothing
                 VnServerPort = Nothing
                 mActiveDevice = ""
