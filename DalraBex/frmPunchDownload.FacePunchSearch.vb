@@ -403,9 +403,11 @@ Partial Public Class frmPunchDownload
             frmDevice.Dispose()
             Return True
         Catch ex As Exception
-            ' Only the SBXPC path re-enables and disconnects the terminal here.
+            ' Both paths re-enable and disconnect the terminal here and dispose frmDevice.
             If strConnType = "FACE" Then
-
+                axCZKEM1.EnableDevice(m_IntMachineNumber, True)
+                axCZKEM1.Disconnect()
+                frmDevice.Dispose()
             Else
                 frmDevice.AxSBXPC.EnableDevice(m_IntMachineNumber, -1)
                 frmDevice.AxSBXPC.Disconnect()
