@@ -441,6 +441,8 @@ Public Class frmEmpUpDown
                             Dim objF As Boolean = ModDev.Connect_Zkeeper(strCommunication, strIpAddress, intPortNum)
                             If Not objF Then
                             ElseIf objF = True Then
+                                Grid_Dataset()
+                                Fill_grid()
                                 dbEnrollTble = New DataTable
                                 dbEnrollTble = dsEnrolls.Tables(0)
                             End If
@@ -876,8 +878,9 @@ Public Class frmEmpUpDown
                     End If
                 End If
             Else
-                ' A fingerprint row is deleted only when the last return value was not -6.
-                If intret = 0 Or intret <> -6 Then
+                ' A fingerprint row is deleted only when the last return value was not -6; a -6
+                ' from a photo delete (Cnt_21 = 2) does not stop them.
+                If intret = 0 Or intret <> -6 Or Cnt_21 = 2 Then
 
                     intret = FK_DeleteEnrollData(intDevStat, vEnrollNumber, vFingerNumber)
 
