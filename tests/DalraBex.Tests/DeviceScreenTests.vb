@@ -644,6 +644,27 @@ Public Class DeviceScreenTests
     End Sub
 
     ''' <summary>
+    ''' A photo the S-BC70 terminal no longer holds (-6) stops no fingerprint ticked after it from
+    ''' being deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub FingerprintsAfterAMissingPhotoAreDeleted()
+        Dim strDir As String = Terminal(1, "Face With Temperature", "S-BC70", "SN1")
+        Dim strTemplates As String = Path.Combine(strDir, "templates.txt")
+        File.WriteAllText(strTemplates, "101" & vbTab & "50" & vbTab & "0102030405060708" & vbLf & "102" & vbTab & "0" & vbTab & "090A0B0C0D0E0F10" & vbLf)
+        EmpUpDown("btnDelEmp", Sub(f) File.WriteAllText(strTemplates, "102" & vbTab & "0" & vbTab & "090A0B0C0D0E0F10" & vbLf))
+        Assert.Equal("", Templates(strDir))
+    End Sub
+
+    ''' <summary>An S-FB5K terminal's backup screen opens empty and asks for a ticked employee.</summary>
+    <Fact>
+    Public Sub FaceTerminalBackupScreenOpensAndAsksForAnEmployee()
+        Terminal(1, "Face", "S-FB5K", "SN1")
+        Dim seen As List(Of String) = Ui.Run(Sub() Call New frmEmpUpDown("1", "NETWORK", "127.0.0.1", 5001, 0, 0, 0, "ONLINE", "Face", "S-FB5K", "BACKUP", "", "SQL").ShowDialog(), Operate(Nothing, {}))
+        Assert.Equal(New String() {"frmEmpUpDown: frmEmpUpDown", "Require: Please Select Employee..."}, seen.ToArray)
+    End Sub
+
+    ''' <summary>
     ''' Each template row stands on its own: the two fingers of an H-series user are backed up as two
     ''' rows, and a backup row without its data (a finger on an SBXPC terminal, a photo on an
     ''' FP_CLOCK one, a face on an S-BC70 one, a finger on an S-B6CB one) is listed as failed and

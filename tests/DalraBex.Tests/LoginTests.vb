@@ -103,6 +103,27 @@ Public Class LoginTests
         End Try
     End Sub
 
+    ''' <summary>Stopping the terminal listener frees its port and closes the sockets of the terminals it holds.</summary>
+    <Fact>
+    Public Sub StoppingTheListenerFreesItsPortAndClosesTheTerminals()
+        Dim mdl As Type = GetType(TimeMain).Assembly.GetType("DalraBex.MdlGeneral")
+        StopListener()
+        mdl.GetMethod("StartTcpServerClient").Invoke(Nothing, Nothing)
+        Dim listener As New TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Using terminal As New TcpClient("127.0.0.1", CType(listener.LocalEndpoint, Net.IPEndPoint).Port)
+            CType(mdl.GetField("ServerClient").GetValue(Nothing), TcpServerClient).TcpList.Add(listener.AcceptTcpClient)
+            listener.Stop()
+            mdl.GetMethod("StopTcpServerClient").Invoke(Nothing, Nothing)
+            terminal.ReceiveTimeout = 5000
+            Assert.Equal(0, terminal.GetStream.Read(New Byte(0) {}, 0, 1))
+        End Using
+        listener = New TcpListener(Net.IPAddress.Any, 7005)
+        listener.Start()
+        listener.Stop()
+        mdl.GetField("ServerClient").SetValue(Nothing, Nothing)
+    End Sub
+
     <Fact>
     Public Sub TheFirstAdministratorLogsInToANewDatabase()
         Dim strTestDb As String = m_Variable.G_strDatabaseNm
